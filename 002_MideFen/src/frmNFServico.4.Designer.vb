@@ -1,0 +1,65 @@
+Partial Class frmNFServico
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents ComboBox7 As System.Windows.Forms.ComboBox
+    Public WithEvents TextBox15 As System.Windows.Forms.TextBox
+    Public WithEvents TextBox16 As System.Windows.Forms.TextBox
+    Public WithEvents Label48 As System.Windows.Forms.Label
+    Public WithEvents Label49 As System.Windows.Forms.Label
+    Public WithEvents Label54 As System.Windows.Forms.Label
+    Public WithEvents txtVL_CSLL_RET As System.Windows.Forms.TextBox
+    Public WithEvents txtTotalPCC As System.Windows.Forms.TextBox
+    Public WithEvents Label55 As System.Windows.Forms.Label
+    Public WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Public WithEvents Label53 As System.Windows.Forms.Label
+    Public WithEvents txtVL_INSS_RET As System.Windows.Forms.TextBox
+    Public WithEvents Label51 As System.Windows.Forms.Label
+    Public WithEvents txtVL_IRRF_RET As System.Windows.Forms.TextBox
+    Public WithEvents txtCod_Servico As System.Windows.Forms.TextBox
+    Public WithEvents Label56 As System.Windows.Forms.Label
+    Public WithEvents txtAliq_Iss As System.Windows.Forms.TextBox
+    Public WithEvents Label57 As System.Windows.Forms.Label
+    Public WithEvents lblProdutoServico As System.Windows.Forms.Label
+    Public WithEvents chkCalculaRetencao As System.Windows.Forms.CheckBox
+    Public WithEvents sepWSSaoPaulo As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents btnWSSaoPaulo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Label58 As System.Windows.Forms.Label
+    Public WithEvents txtISS_RET As System.Windows.Forms.TextBox
+    Public WithEvents btnWSSaoPauloEmitidas As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents btnWSSaoPauloRecebidas As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents btnNumero As System.Windows.Forms.ToolStripButton
+    Public WithEvents chkRetencoesManuais As System.Windows.Forms.CheckBox
+    Public WithEvents sepGinfesWebService As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuGinfesWebService As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents btnWSGinfesEmitidas As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents btnWSGinfesRecebidas As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents btnImportarArquivosXML As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents btnProcurar As System.Windows.Forms.ToolStripButton
+    Public WithEvents fbd As System.Windows.Forms.FolderBrowserDialog
+    Public WithEvents lblDiscriminacao As System.Windows.Forms.Label
+    Public WithEvents txtDiscriminacao As System.Windows.Forms.TextBox
+    Public WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents btnExportarServTomados As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents btnFiltros As System.Windows.Forms.ToolStripDropDownButton
+    Public WithEvents chkFiltroComRetencaoNaoInformada As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents chkFiltroSomenteComINSS As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents chkFiltroSomentePessoaFisica As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ExportarArquivoNFSTToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents chkFiltroSomenteComIRRF As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents chkFiltroSomenteComPCC As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuImportarConsinco As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Public WithEvents btnImportaViewConsinco As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents tspExportarArquivoNFSe As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Label59 As System.Windows.Forms.Label
+    Public WithEvents txtDT_PGTO As System.Windows.Forms.DateTimePicker
+    Public WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents btnExcel As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents btnExcelSimp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+
+End Class
