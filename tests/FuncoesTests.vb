@@ -1,0 +1,14 @@
+Imports MideFen
+
+' The shared functions of 002_MideFen that the program's screens call through a Funcoes field.
+Public Class FuncoesTests
+
+    <Fact>
+    Public Sub CodigoUFCodigo_ConverteNosDoisSentidos()
+        Dim Funcoes As New TORROREXMonitorFuncoes
+        Assert.Equal("SP", Funcoes.CodigoUFCodigo("35"))
+        Assert.Equal("35", Funcoes.CodigoUFCodigo("SP"))
+        Assert.Equal("", Funcoes.CodigoUFCodigo(" 35"))
+    End Sub
+
+End Class
