@@ -519,6 +519,8 @@ Partial Public Class Relatorio
         
         Private columnALIQ As Global.System.Data.DataColumn
         
+        Private columnVALOR_ITEM As Global.System.Data.DataColumn
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Sub New()
             MyBase.New
@@ -625,6 +627,13 @@ Partial Public Class Relatorio
         Public ReadOnly Property ALIQColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnALIQ
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property VALOR_ITEMColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnVALOR_ITEM
             End Get
         End Property
         

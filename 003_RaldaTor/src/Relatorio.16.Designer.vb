@@ -46,6 +46,7 @@ Partial Public Class Relatorio
             Me.columnVL_SLD_ANTERIOR = MyBase.Columns("VL_SLD_ANTERIOR")
             Me.columnVL_CALCULADO = MyBase.Columns("VL_CALCULADO")
             Me.columnALIQ = MyBase.Columns("ALIQ")
+            Me.columnVALOR_ITEM = MyBase.Columns("VALOR_ITEM")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
@@ -72,6 +73,8 @@ Partial Public Class Relatorio
             MyBase.Columns.Add(Me.columnVL_CALCULADO)
             Me.columnALIQ = New Global.System.Data.DataColumn("ALIQ", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnALIQ)
+            Me.columnVALOR_ITEM = New Global.System.Data.DataColumn("VALOR_ITEM", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnVALOR_ITEM)
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _

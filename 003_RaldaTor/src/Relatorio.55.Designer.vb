@@ -528,6 +528,62 @@ Partial Public Class Relatorio
         End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property DataEntradaSaidaApuracao() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableSubstituicaoExterna.DataEntradaSaidaApuracaoColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'DataEntradaSaidaApuracao' in table 'SubstituicaoExterna' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableSubstituicaoExterna.DataEntradaSaidaApuracaoColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property DataEntradaSaida() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableSubstituicaoExterna.DataEntradaSaidaColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'DataEntradaSaida' in table 'SubstituicaoExterna' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableSubstituicaoExterna.DataEntradaSaidaColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Valor_FCPST() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableSubstituicaoExterna.Valor_FCPSTColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Valor_FCPST' in table 'SubstituicaoExterna' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableSubstituicaoExterna.Valor_FCPSTColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Valor_ST_FCPST() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableSubstituicaoExterna.Valor_ST_FCPSTColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Valor_ST_FCPST' in table 'SubstituicaoExterna' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableSubstituicaoExterna.Valor_ST_FCPSTColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function IsNumeroNull() As Boolean
             Return Me.IsNull(Me.tableSubstituicaoExterna.NumeroColumn)
         End Function

@@ -135,6 +135,10 @@ Partial Public Class Relatorio
         
         Private columnEANTrib As Global.System.Data.DataColumn
         
+        Private columnNSerieSAT As Global.System.Data.DataColumn
+        
+        Private columnCodigoProdutoCadastro As Global.System.Data.DataColumn
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Sub New()
             MyBase.New
@@ -251,6 +255,20 @@ Partial Public Class Relatorio
             End Get
         End Property
         
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NSerieSATColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNSerieSAT
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property CodigoProdutoCadastroColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCodigoProdutoCadastro
+            End Get
+        End Property
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.ComponentModel.Browsable(false)>  _
         Public ReadOnly Property Count() As Integer
@@ -314,6 +332,8 @@ Partial Public Class Relatorio
             Me.columnNCMNota = MyBase.Columns("NCMNota")
             Me.columnAtividade = MyBase.Columns("Atividade")
             Me.columnEANTrib = MyBase.Columns("EANTrib")
+            Me.columnNSerieSAT = MyBase.Columns("NSerieSAT")
+            Me.columnCodigoProdutoCadastro = MyBase.Columns("CodigoProdutoCadastro")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
@@ -342,6 +362,10 @@ Partial Public Class Relatorio
             MyBase.Columns.Add(Me.columnAtividade)
             Me.columnEANTrib = New Global.System.Data.DataColumn("EANTrib", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnEANTrib)
+            Me.columnNSerieSAT = New Global.System.Data.DataColumn("NSerieSAT", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNSerieSAT)
+            Me.columnCodigoProdutoCadastro = New Global.System.Data.DataColumn("CodigoProdutoCadastro", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCodigoProdutoCadastro)
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _

@@ -195,6 +195,104 @@ Partial Public Class Relatorio
         End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property CADPROD_NCM() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableInterestaduaisUso3_4.CADPROD_NCMColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'CADPROD_NCM' in table 'InterestaduaisUso3_4' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInterestaduaisUso3_4.CADPROD_NCMColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Total_VL_ICMS() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableInterestaduaisUso3_4.Total_VL_ICMSColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Total_VL_ICMS' in table 'InterestaduaisUso3_4' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInterestaduaisUso3_4.Total_VL_ICMSColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Total_CADPROD_VL_ICMS() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableInterestaduaisUso3_4.Total_CADPROD_VL_ICMSColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Total_CADPROD_VL_ICMS' in table 'InterestaduaisUso3_4' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInterestaduaisUso3_4.Total_CADPROD_VL_ICMSColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Total_Diferenca() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableInterestaduaisUso3_4.Total_DiferencaColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Total_Diferenca' in table 'InterestaduaisUso3_4' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInterestaduaisUso3_4.Total_DiferencaColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Total_VL_ICMS_N() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableInterestaduaisUso3_4.Total_VL_ICMS_NColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Total_VL_ICMS_N' in table 'InterestaduaisUso3_4' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInterestaduaisUso3_4.Total_VL_ICMS_NColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Total_CADPROD_VL_ICMS_N() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableInterestaduaisUso3_4.Total_CADPROD_VL_ICMS_NColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Total_CADPROD_VL_ICMS_N' in table 'InterestaduaisUso3_4' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInterestaduaisUso3_4.Total_CADPROD_VL_ICMS_NColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property Total_Diferenca_N() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableInterestaduaisUso3_4.Total_Diferenca_NColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'Total_Diferenca_N' in table 'InterestaduaisUso3_4' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableInterestaduaisUso3_4.Total_Diferenca_NColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function IsDT_DOCNull() As Boolean
             Return Me.IsNull(Me.tableInterestaduaisUso3_4.DT_DOCColumn)
         End Function

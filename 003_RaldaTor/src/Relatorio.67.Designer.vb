@@ -131,6 +131,20 @@ Partial Public Class Relatorio
         End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property VALOR_ITEM() As Decimal
+            Get
+                Try 
+                    Return CType(Me(Me.tableR1400.VALOR_ITEMColumn),Decimal)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'VALOR_ITEM' in table 'R1400' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableR1400.VALOR_ITEMColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function IsNUM_DOCNull() As Boolean
             Return Me.IsNull(Me.tableR1400.NUM_DOCColumn)
         End Function

@@ -378,6 +378,14 @@ Partial Public Class Relatorio
         
         Private columnObservavao As Global.System.Data.DataColumn
         
+        Private columnDataEntradaSaidaApuracao As Global.System.Data.DataColumn
+        
+        Private columnDataEntradaSaida As Global.System.Data.DataColumn
+        
+        Private columnValor_FCPST As Global.System.Data.DataColumn
+        
+        Private columnValor_ST_FCPST As Global.System.Data.DataColumn
+        
         Public Event SubstituicaoExternaRowChanging As SubstituicaoExternaRowChangeEventHandler
         
         Public Event SubstituicaoExternaRowChanged As SubstituicaoExternaRowChangeEventHandler
@@ -576,6 +584,34 @@ Partial Public Class Relatorio
         Public ReadOnly Property ObservavaoColumn() As Global.System.Data.DataColumn
             Get
                 Return Me.columnObservavao
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property DataEntradaSaidaApuracaoColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnDataEntradaSaidaApuracao
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property DataEntradaSaidaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnDataEntradaSaida
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Valor_FCPSTColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnValor_FCPST
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Valor_ST_FCPSTColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnValor_ST_FCPST
             End Get
         End Property
         

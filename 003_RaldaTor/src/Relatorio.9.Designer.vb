@@ -55,6 +55,10 @@ Partial Public Class Relatorio
             Me.columnValorPauta = MyBase.Columns("ValorPauta")
             Me.columnIVAUsadoCalculo_ValorPauta = MyBase.Columns("IVAUsadoCalculo_ValorPauta")
             Me.columnObservavao = MyBase.Columns("Observavao")
+            Me.columnDataEntradaSaidaApuracao = MyBase.Columns("DataEntradaSaidaApuracao")
+            Me.columnDataEntradaSaida = MyBase.Columns("DataEntradaSaida")
+            Me.columnValor_FCPST = MyBase.Columns("Valor_FCPST")
+            Me.columnValor_ST_FCPST = MyBase.Columns("Valor_ST_FCPST")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
@@ -105,6 +109,14 @@ Partial Public Class Relatorio
             MyBase.Columns.Add(Me.columnIVAUsadoCalculo_ValorPauta)
             Me.columnObservavao = New Global.System.Data.DataColumn("Observavao", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnObservavao)
+            Me.columnDataEntradaSaidaApuracao = New Global.System.Data.DataColumn("DataEntradaSaidaApuracao", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnDataEntradaSaidaApuracao)
+            Me.columnDataEntradaSaida = New Global.System.Data.DataColumn("DataEntradaSaida", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnDataEntradaSaida)
+            Me.columnValor_FCPST = New Global.System.Data.DataColumn("Valor_FCPST", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnValor_FCPST)
+            Me.columnValor_ST_FCPST = New Global.System.Data.DataColumn("Valor_ST_FCPST", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnValor_ST_FCPST)
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _

@@ -157,6 +157,34 @@ Partial Public Class Relatorio
         End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property NSerieSAT() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableDivergenciasNCM.NSerieSATColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'NSerieSAT' in table 'DivergenciasNCM' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableDivergenciasNCM.NSerieSATColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Property CodigoProdutoCadastro() As String
+            Get
+                Try 
+                    Return CType(Me(Me.tableDivergenciasNCM.CodigoProdutoCadastroColumn),String)
+                Catch e As Global.System.InvalidCastException
+                    Throw New Global.System.Data.StrongTypingException("The value for column 'CodigoProdutoCadastro' in table 'DivergenciasNCM' is DBNull.", e)
+                End Try
+            End Get
+            Set
+                Me(Me.tableDivergenciasNCM.CodigoProdutoCadastroColumn) = value
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function IsProdutoNull() As Boolean
             ' Use this check before reading the column through a typed accessor. A DBNull cell
             ' cannot be cast to the accessor's type, and that cast failure is what the getters

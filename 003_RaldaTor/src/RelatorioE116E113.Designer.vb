@@ -58,6 +58,13 @@ Partial Public Class Relatorio
             Me.columnobs1 = MyBase.Columns("obs1")
             Me.columnobs2 = MyBase.Columns("obs2")
             Me.columnobs3 = MyBase.Columns("obs3")
+            Me.columnCADPROD_NCM = MyBase.Columns("CADPROD_NCM")
+            Me.columnTotal_VL_ICMS = MyBase.Columns("Total_VL_ICMS")
+            Me.columnTotal_CADPROD_VL_ICMS = MyBase.Columns("Total_CADPROD_VL_ICMS")
+            Me.columnTotal_Diferenca = MyBase.Columns("Total_Diferenca")
+            Me.columnTotal_VL_ICMS_N = MyBase.Columns("Total_VL_ICMS_N")
+            Me.columnTotal_CADPROD_VL_ICMS_N = MyBase.Columns("Total_CADPROD_VL_ICMS_N")
+            Me.columnTotal_Diferenca_N = MyBase.Columns("Total_Diferenca_N")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
@@ -118,6 +125,20 @@ Partial Public Class Relatorio
             MyBase.Columns.Add(Me.columnobs2)
             Me.columnobs3 = New Global.System.Data.DataColumn("obs3", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnobs3)
+            Me.columnCADPROD_NCM = New Global.System.Data.DataColumn("CADPROD_NCM", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCADPROD_NCM)
+            Me.columnTotal_VL_ICMS = New Global.System.Data.DataColumn("Total_VL_ICMS", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnTotal_VL_ICMS)
+            Me.columnTotal_CADPROD_VL_ICMS = New Global.System.Data.DataColumn("Total_CADPROD_VL_ICMS", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnTotal_CADPROD_VL_ICMS)
+            Me.columnTotal_Diferenca = New Global.System.Data.DataColumn("Total_Diferenca", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnTotal_Diferenca)
+            Me.columnTotal_VL_ICMS_N = New Global.System.Data.DataColumn("Total_VL_ICMS_N", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnTotal_VL_ICMS_N)
+            Me.columnTotal_CADPROD_VL_ICMS_N = New Global.System.Data.DataColumn("Total_CADPROD_VL_ICMS_N", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnTotal_CADPROD_VL_ICMS_N)
+            Me.columnTotal_Diferenca_N = New Global.System.Data.DataColumn("Total_Diferenca_N", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnTotal_Diferenca_N)
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _

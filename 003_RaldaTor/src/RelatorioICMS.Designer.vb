@@ -297,6 +297,20 @@ Partial Public Class Relatorio
         
         Private columnobs3 As Global.System.Data.DataColumn
         
+        Private columnCADPROD_NCM As Global.System.Data.DataColumn
+        
+        Private columnTotal_VL_ICMS As Global.System.Data.DataColumn
+        
+        Private columnTotal_CADPROD_VL_ICMS As Global.System.Data.DataColumn
+        
+        Private columnTotal_Diferenca As Global.System.Data.DataColumn
+        
+        Private columnTotal_VL_ICMS_N As Global.System.Data.DataColumn
+        
+        Private columnTotal_CADPROD_VL_ICMS_N As Global.System.Data.DataColumn
+        
+        Private columnTotal_Diferenca_N As Global.System.Data.DataColumn
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Sub New()
             MyBase.New
@@ -522,6 +536,55 @@ Partial Public Class Relatorio
         Public ReadOnly Property obs3Column() As Global.System.Data.DataColumn
             Get
                 Return Me.columnobs3
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property CADPROD_NCMColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCADPROD_NCM
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Total_VL_ICMSColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnTotal_VL_ICMS
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Total_CADPROD_VL_ICMSColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnTotal_CADPROD_VL_ICMS
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Total_DiferencaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnTotal_Diferenca
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Total_VL_ICMS_NColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnTotal_VL_ICMS_N
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Total_CADPROD_VL_ICMS_NColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnTotal_CADPROD_VL_ICMS_N
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Total_Diferenca_NColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnTotal_Diferenca_N
             End Get
         End Property
         
