@@ -284,4 +284,31 @@ Partial Public Class frmNFC
         InitializeComponent()
     End Sub
 
+    Private Sub frmNFC_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Opened from the situational view, the form shows the day and the series it was given.
+        If VisaoSit Then
+            txtDe.Value = dataNFC
+            cmbSerie.Text = SerieEspecifico
+        Else
+            txtDe.Value = New Date(Now.Year, Now.Month, 1)
+            txtAte.Value = Now.Date
+        End If
+    End Sub
+
+    Private Sub frmNFC_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ' The NFC-e of the given day are read once, on the first activation.
+        If Not VisaoSit OrElse DataGridView1.DataSource IsNot Nothing Then Exit Sub
+        Dim Tabela As New DataTable
+        DataGridView1.DataSource = Tabela
+        Try
+            Funcoes.ExibicaoNFCDia(Tabela, Identificacao, SerieEspecifico, My.Settings.ConnectionStringDB, txtDe.Value, txtAte.Value, "")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
+    End Sub
+
+    Private Sub frmNFC_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        lblStatusProgressBar.Visible = False
+    End Sub
+
 End Class
