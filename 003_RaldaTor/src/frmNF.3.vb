@@ -231,4 +231,35 @@ Partial Public Class frmNF
         Me.Close()
     End Sub
 
+    Private Sub LimpaTela(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Every field of the note tabs is blanked, so nothing of the previous note stays on screen.
+        Dim Pilha As New Stack(Of Control)
+        Pilha.Push(tabDadosNF)
+        While Pilha.Count > 0
+            For Each c As Control In Pilha.Pop.Controls
+                If TypeOf c Is TextBoxBase Then
+                    c.Text = ""
+                ElseIf c.HasChildren Then
+                    Pilha.Push(c)
+                End If
+            Next
+        End While
+        DataGridItens.DataSource = Nothing
+        DataGridFaturas.Columns.Clear()
+        DataGridEventos.DataSource = Nothing
+        DataGridTimeLine.DataSource = Nothing
+    End Sub
+
+    Private Sub optS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If optS.Checked Then
+            lblDataEntradaSaida.Text = "Data Saida:"
+        End If
+    End Sub
+
+    Private Sub optE_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If optE.Checked Then
+            lblDataEntradaSaida.Text = "Data Entrada:"
+        End If
+    End Sub
+
 End Class

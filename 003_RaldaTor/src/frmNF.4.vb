@@ -461,7 +461,7 @@ Partial Public Class frmNF
             ' ** Implementação 262-II (23/07/2014)
 
             Funcoes.FormataDataGridItens(DataGridItens, optE.Checked, OptanteSimplesNacional, "G")
-            FormataDataGridFaturas()
+            Funcoes.FaturaFormataDataGridFaturas(DataGridFaturas, txtFaturas.Text)
             ' Read-only is set after formatting, so the item grid cannot be edited from this
             ' screen.
             DataGridItens.ReadOnly = True

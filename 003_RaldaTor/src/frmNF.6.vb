@@ -165,7 +165,7 @@ Partial Public Class frmNF
                 ' Value runs from 1 to Maximum, so the bar is full on the last selected row.
                 ' DoEvents lets the bar repaint while the loop runs.
                 lblStatusProgressBar.Value = (x + 1)
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
 
                 ' A DBNull cell becomes an empty string through ToString.
                 hSerie = DataGridView1.SelectedRows(x).Cells("Serie").Value.ToString.Trim
@@ -403,6 +403,11 @@ Partial Public Class frmNF
             DataGridRelatarManifest.DataSource = Nothing
 
         End If
+    End Sub
+
+    Private Sub btnCancelamentoPorResponsabilidade_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelamentoPorResponsabilidade.Click
+        ' Unchecking runs chkPorResponsabilidade_CheckedChanged, which hides the group and clears it.
+        ChkPorResponsabilidade.Checked = False
     End Sub
 
     ''' <summary>

@@ -369,6 +369,13 @@ Partial Public Class frmNF
     End Sub
 
 
+    Private Sub FormataDataGridRelatarManifest()
+        ' The Inconstencia column stays hidden until the import shows it.
+        If DataGridRelatarManifest.Columns.Contains("Inconstencia") Then
+            DataGridRelatarManifest.Columns("Inconstencia").Visible = False
+        End If
+    End Sub
+
     ''' <summary>
     ''' Sets the four acknowledgement buttons from movement type, status and validation filter.
     ''' Every call first resets them to disabled, visible and default text, which undoes an earlier

@@ -46,6 +46,7 @@ Partial Class frmNF
         Me.txtCondicaoPagto = New System.Windows.Forms.TextBox
         Me.txtNumero = New System.Windows.Forms.TextBox
         Me.txtSerie = New System.Windows.Forms.TextBox
+        Me.lblDataEntradaSaida = New System.Windows.Forms.Label
         Me.txtDataEmissao = New System.Windows.Forms.DateTimePicker
         Me.txtRazaoSocial = New System.Windows.Forms.TextBox
         Me.txtBairro = New System.Windows.Forms.TextBox
@@ -478,6 +479,7 @@ Partial Class frmNF
         Me.tabIdentificacao.Controls.Add(Me.txtCondicaoPagto)
         Me.tabIdentificacao.Controls.Add(Me.txtNumero)
         Me.tabIdentificacao.Controls.Add(Me.txtSerie)
+        Me.tabIdentificacao.Controls.Add(Me.lblDataEntradaSaida)
         Me.tabIdentificacao.Controls.Add(Me.txtDataEmissao)
         Me.tabIdentificacao.Controls.Add(Me.txtRazaoSocial)
         Me.tabIdentificacao.Controls.Add(Me.txtBairro)
@@ -536,222 +538,229 @@ Partial Class frmNF
         Me.txtSerie.Name = "txtSerie"
         Me.txtSerie.TabIndex = 6
         '
+        'lblDataEntradaSaida
+        '
+        Me.lblDataEntradaSaida.Location = New System.Drawing.Point(396, 6)
+        Me.lblDataEntradaSaida.Name = "lblDataEntradaSaida"
+        Me.lblDataEntradaSaida.Size = New System.Drawing.Size(120, 20)
+        Me.lblDataEntradaSaida.TabIndex = 7
+        '
         'txtDataEmissao
         '
-        Me.txtDataEmissao.Location = New System.Drawing.Point(396, 6)
+        Me.txtDataEmissao.Location = New System.Drawing.Point(526, 6)
         Me.txtDataEmissao.Name = "txtDataEmissao"
         Me.txtDataEmissao.Size = New System.Drawing.Size(120, 20)
-        Me.txtDataEmissao.TabIndex = 7
+        Me.txtDataEmissao.TabIndex = 8
         '
         'txtRazaoSocial
         '
-        Me.txtRazaoSocial.Location = New System.Drawing.Point(526, 6)
+        Me.txtRazaoSocial.Location = New System.Drawing.Point(656, 6)
         Me.txtRazaoSocial.Name = "txtRazaoSocial"
-        Me.txtRazaoSocial.TabIndex = 8
+        Me.txtRazaoSocial.TabIndex = 9
         '
         'txtBairro
         '
-        Me.txtBairro.Location = New System.Drawing.Point(656, 6)
+        Me.txtBairro.Location = New System.Drawing.Point(786, 6)
         Me.txtBairro.Name = "txtBairro"
-        Me.txtBairro.TabIndex = 9
+        Me.txtBairro.TabIndex = 10
         '
         'txtNro
         '
-        Me.txtNro.Location = New System.Drawing.Point(786, 6)
+        Me.txtNro.Location = New System.Drawing.Point(6, 32)
         Me.txtNro.Name = "txtNro"
-        Me.txtNro.TabIndex = 10
+        Me.txtNro.TabIndex = 11
         '
         'txtEndereco
         '
-        Me.txtEndereco.Location = New System.Drawing.Point(6, 32)
+        Me.txtEndereco.Location = New System.Drawing.Point(136, 32)
         Me.txtEndereco.Name = "txtEndereco"
-        Me.txtEndereco.TabIndex = 11
+        Me.txtEndereco.TabIndex = 12
         '
         'txtCidade
         '
-        Me.txtCidade.Location = New System.Drawing.Point(136, 32)
+        Me.txtCidade.Location = New System.Drawing.Point(266, 32)
         Me.txtCidade.Name = "txtCidade"
-        Me.txtCidade.TabIndex = 12
+        Me.txtCidade.TabIndex = 13
         '
         'cmbUF
         '
-        Me.cmbUF.Location = New System.Drawing.Point(266, 32)
+        Me.cmbUF.Location = New System.Drawing.Point(396, 32)
         Me.cmbUF.Name = "cmbUF"
-        Me.cmbUF.TabIndex = 13
+        Me.cmbUF.TabIndex = 14
         '
         'txtCep
         '
-        Me.txtCep.Location = New System.Drawing.Point(396, 32)
+        Me.txtCep.Location = New System.Drawing.Point(526, 32)
         Me.txtCep.Name = "txtCep"
-        Me.txtCep.TabIndex = 14
+        Me.txtCep.TabIndex = 15
         '
         'txtCnpjCpf
         '
-        Me.txtCnpjCpf.Location = New System.Drawing.Point(526, 32)
+        Me.txtCnpjCpf.Location = New System.Drawing.Point(656, 32)
         Me.txtCnpjCpf.Name = "txtCnpjCpf"
-        Me.txtCnpjCpf.TabIndex = 15
+        Me.txtCnpjCpf.TabIndex = 16
         '
         'txtIE
         '
-        Me.txtIE.Location = New System.Drawing.Point(656, 32)
+        Me.txtIE.Location = New System.Drawing.Point(786, 32)
         Me.txtIE.Name = "txtIE"
-        Me.txtIE.TabIndex = 16
+        Me.txtIE.TabIndex = 17
         '
         'txtIESubst
         '
-        Me.txtIESubst.Location = New System.Drawing.Point(786, 32)
+        Me.txtIESubst.Location = New System.Drawing.Point(6, 59)
         Me.txtIESubst.Name = "txtIESubst"
-        Me.txtIESubst.TabIndex = 17
+        Me.txtIESubst.TabIndex = 18
         '
         'cmbCFOP
         '
-        Me.cmbCFOP.Location = New System.Drawing.Point(6, 59)
+        Me.cmbCFOP.Location = New System.Drawing.Point(136, 59)
         Me.cmbCFOP.Name = "cmbCFOP"
-        Me.cmbCFOP.TabIndex = 18
+        Me.cmbCFOP.TabIndex = 19
         '
         'cmbFinalidadeNFE
         '
-        Me.cmbFinalidadeNFE.Location = New System.Drawing.Point(136, 59)
+        Me.cmbFinalidadeNFE.Location = New System.Drawing.Point(266, 59)
         Me.cmbFinalidadeNFE.Name = "cmbFinalidadeNFE"
-        Me.cmbFinalidadeNFE.TabIndex = 19
+        Me.cmbFinalidadeNFE.TabIndex = 20
         '
         'txtCodigoCidade
         '
-        Me.txtCodigoCidade.Location = New System.Drawing.Point(266, 59)
+        Me.txtCodigoCidade.Location = New System.Drawing.Point(396, 59)
         Me.txtCodigoCidade.Name = "txtCodigoCidade"
-        Me.txtCodigoCidade.TabIndex = 20
+        Me.txtCodigoCidade.TabIndex = 21
         '
         'txtComplemento
         '
-        Me.txtComplemento.Location = New System.Drawing.Point(396, 59)
+        Me.txtComplemento.Location = New System.Drawing.Point(526, 59)
         Me.txtComplemento.Name = "txtComplemento"
-        Me.txtComplemento.TabIndex = 21
+        Me.txtComplemento.TabIndex = 22
         '
         'txtPais
         '
-        Me.txtPais.Location = New System.Drawing.Point(526, 59)
+        Me.txtPais.Location = New System.Drawing.Point(656, 59)
         Me.txtPais.Name = "txtPais"
-        Me.txtPais.TabIndex = 22
+        Me.txtPais.TabIndex = 23
         '
         'txtCodigoPais
         '
-        Me.txtCodigoPais.Location = New System.Drawing.Point(656, 59)
+        Me.txtCodigoPais.Location = New System.Drawing.Point(786, 59)
         Me.txtCodigoPais.Name = "txtCodigoPais"
-        Me.txtCodigoPais.TabIndex = 23
+        Me.txtCodigoPais.TabIndex = 24
         '
         'txtMotivoCancelamento
         '
-        Me.txtMotivoCancelamento.Location = New System.Drawing.Point(786, 59)
+        Me.txtMotivoCancelamento.Location = New System.Drawing.Point(6, 86)
         Me.txtMotivoCancelamento.Name = "txtMotivoCancelamento"
-        Me.txtMotivoCancelamento.TabIndex = 24
+        Me.txtMotivoCancelamento.TabIndex = 25
         '
         'txtNumeroNFE
         '
-        Me.txtNumeroNFE.Location = New System.Drawing.Point(6, 86)
+        Me.txtNumeroNFE.Location = New System.Drawing.Point(136, 86)
         Me.txtNumeroNFE.Name = "txtNumeroNFE"
-        Me.txtNumeroNFE.TabIndex = 25
+        Me.txtNumeroNFE.TabIndex = 26
         '
         'txtEmail
         '
-        Me.txtEmail.Location = New System.Drawing.Point(136, 86)
+        Me.txtEmail.Location = New System.Drawing.Point(266, 86)
         Me.txtEmail.Name = "txtEmail"
-        Me.txtEmail.TabIndex = 26
+        Me.txtEmail.TabIndex = 27
         '
         'txtTelefone
         '
-        Me.txtTelefone.Location = New System.Drawing.Point(266, 86)
+        Me.txtTelefone.Location = New System.Drawing.Point(396, 86)
         Me.txtTelefone.Name = "txtTelefone"
-        Me.txtTelefone.TabIndex = 27
+        Me.txtTelefone.TabIndex = 28
         '
         'txtChaveAcessoNFE
         '
-        Me.txtChaveAcessoNFE.Location = New System.Drawing.Point(396, 86)
+        Me.txtChaveAcessoNFE.Location = New System.Drawing.Point(526, 86)
         Me.txtChaveAcessoNFE.Name = "txtChaveAcessoNFE"
-        Me.txtChaveAcessoNFE.TabIndex = 28
+        Me.txtChaveAcessoNFE.TabIndex = 29
         '
         'txtNaturezaOperacao
         '
-        Me.txtNaturezaOperacao.Location = New System.Drawing.Point(526, 86)
+        Me.txtNaturezaOperacao.Location = New System.Drawing.Point(656, 86)
         Me.txtNaturezaOperacao.Name = "txtNaturezaOperacao"
-        Me.txtNaturezaOperacao.TabIndex = 29
+        Me.txtNaturezaOperacao.TabIndex = 30
         '
         'txtDataEntradaSaida
         '
-        Me.txtDataEntradaSaida.Location = New System.Drawing.Point(656, 86)
+        Me.txtDataEntradaSaida.Location = New System.Drawing.Point(786, 86)
         Me.txtDataEntradaSaida.Name = "txtDataEntradaSaida"
-        Me.txtDataEntradaSaida.TabIndex = 30
+        Me.txtDataEntradaSaida.TabIndex = 31
         '
         'txtDataEntradaSaidaApuracao
         '
-        Me.txtDataEntradaSaidaApuracao.Location = New System.Drawing.Point(786, 86)
+        Me.txtDataEntradaSaidaApuracao.Location = New System.Drawing.Point(6, 112)
         Me.txtDataEntradaSaidaApuracao.Name = "txtDataEntradaSaidaApuracao"
-        Me.txtDataEntradaSaidaApuracao.TabIndex = 31
+        Me.txtDataEntradaSaidaApuracao.TabIndex = 32
         '
         'txtDataHoraImpSPED
         '
-        Me.txtDataHoraImpSPED.Location = New System.Drawing.Point(6, 112)
+        Me.txtDataHoraImpSPED.Location = New System.Drawing.Point(136, 112)
         Me.txtDataHoraImpSPED.Name = "txtDataHoraImpSPED"
-        Me.txtDataHoraImpSPED.TabIndex = 32
+        Me.txtDataHoraImpSPED.TabIndex = 33
         '
         'txtTudoCertoParaSPED
         '
-        Me.txtTudoCertoParaSPED.Location = New System.Drawing.Point(136, 112)
+        Me.txtTudoCertoParaSPED.Location = New System.Drawing.Point(266, 112)
         Me.txtTudoCertoParaSPED.Name = "txtTudoCertoParaSPED"
-        Me.txtTudoCertoParaSPED.TabIndex = 33
+        Me.txtTudoCertoParaSPED.TabIndex = 34
         '
         'txtUsuarioImpSPED
         '
-        Me.txtUsuarioImpSPED.Location = New System.Drawing.Point(266, 112)
+        Me.txtUsuarioImpSPED.Location = New System.Drawing.Point(396, 112)
         Me.txtUsuarioImpSPED.Name = "txtUsuarioImpSPED"
-        Me.txtUsuarioImpSPED.TabIndex = 34
+        Me.txtUsuarioImpSPED.TabIndex = 35
         '
         'btnSalvarDataEntradaApuracao
         '
-        Me.btnSalvarDataEntradaApuracao.Location = New System.Drawing.Point(396, 112)
+        Me.btnSalvarDataEntradaApuracao.Location = New System.Drawing.Point(526, 112)
         Me.btnSalvarDataEntradaApuracao.Name = "btnSalvarDataEntradaApuracao"
-        Me.btnSalvarDataEntradaApuracao.TabIndex = 35
+        Me.btnSalvarDataEntradaApuracao.TabIndex = 36
         Me.btnSalvarDataEntradaApuracao.Text = "Salvar Data Entrada Apuracao"
         '
         'txtFoiDevolConsumidor
         '
-        Me.txtFoiDevolConsumidor.Location = New System.Drawing.Point(526, 112)
+        Me.txtFoiDevolConsumidor.Location = New System.Drawing.Point(656, 112)
         Me.txtFoiDevolConsumidor.Name = "txtFoiDevolConsumidor"
-        Me.txtFoiDevolConsumidor.TabIndex = 36
+        Me.txtFoiDevolConsumidor.TabIndex = 37
         '
         'cmbIndPres
         '
-        Me.cmbIndPres.Location = New System.Drawing.Point(656, 112)
+        Me.cmbIndPres.Location = New System.Drawing.Point(786, 112)
         Me.cmbIndPres.Name = "cmbIndPres"
-        Me.cmbIndPres.TabIndex = 37
+        Me.cmbIndPres.TabIndex = 38
         '
         'cmbIndFinal
         '
-        Me.cmbIndFinal.Location = New System.Drawing.Point(786, 112)
+        Me.cmbIndFinal.Location = New System.Drawing.Point(6, 141)
         Me.cmbIndFinal.Name = "cmbIndFinal"
-        Me.cmbIndFinal.TabIndex = 38
+        Me.cmbIndFinal.TabIndex = 39
         '
         'GroupBox4
         '
         Me.GroupBox4.Controls.Add(Me.optE)
         Me.GroupBox4.Controls.Add(Me.optS)
-        Me.GroupBox4.Location = New System.Drawing.Point(6, 141)
+        Me.GroupBox4.Location = New System.Drawing.Point(6, 168)
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Size = New System.Drawing.Size(968, 55)
-        Me.GroupBox4.TabIndex = 39
+        Me.GroupBox4.TabIndex = 40
         Me.GroupBox4.Text = "Group Box4"
         '
         'optE
         '
         Me.optE.Location = New System.Drawing.Point(6, 19)
         Me.optE.Name = "optE"
-        Me.optE.TabIndex = 40
+        Me.optE.TabIndex = 41
         Me.optE.Text = "Entrada"
         '
         'optS
         '
         Me.optS.Location = New System.Drawing.Point(136, 19)
         Me.optS.Name = "optS"
-        Me.optS.TabIndex = 41
+        Me.optS.TabIndex = 42
         Me.optS.Text = "Saída"
         '
         'GroupBox25
@@ -760,38 +769,38 @@ Partial Class frmNF
         Me.GroupBox25.Controls.Add(Me.optR)
         Me.GroupBox25.Controls.Add(Me.optC)
         Me.GroupBox25.Controls.Add(Me.optN)
-        Me.GroupBox25.Location = New System.Drawing.Point(6, 202)
+        Me.GroupBox25.Location = New System.Drawing.Point(6, 229)
         Me.GroupBox25.Name = "GroupBox25"
         Me.GroupBox25.Size = New System.Drawing.Size(968, 55)
-        Me.GroupBox25.TabIndex = 42
+        Me.GroupBox25.TabIndex = 43
         Me.GroupBox25.Text = "Group Box25"
         '
         'optI
         '
         Me.optI.Location = New System.Drawing.Point(6, 19)
         Me.optI.Name = "optI"
-        Me.optI.TabIndex = 43
+        Me.optI.TabIndex = 44
         Me.optI.Text = "I"
         '
         'optR
         '
         Me.optR.Location = New System.Drawing.Point(136, 19)
         Me.optR.Name = "optR"
-        Me.optR.TabIndex = 44
+        Me.optR.TabIndex = 45
         Me.optR.Text = "R"
         '
         'optC
         '
         Me.optC.Location = New System.Drawing.Point(266, 19)
         Me.optC.Name = "optC"
-        Me.optC.TabIndex = 45
+        Me.optC.TabIndex = 46
         Me.optC.Text = "C"
         '
         'optN
         '
         Me.optN.Location = New System.Drawing.Point(396, 19)
         Me.optN.Name = "optN"
-        Me.optN.TabIndex = 46
+        Me.optN.TabIndex = 47
         Me.optN.Text = "N"
         '
         'GroupBox3
@@ -799,31 +808,31 @@ Partial Class frmNF
         Me.GroupBox3.Controls.Add(Me.optAvista)
         Me.GroupBox3.Controls.Add(Me.optPrazo)
         Me.GroupBox3.Controls.Add(Me.optOutros)
-        Me.GroupBox3.Location = New System.Drawing.Point(6, 263)
+        Me.GroupBox3.Location = New System.Drawing.Point(6, 290)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(968, 55)
-        Me.GroupBox3.TabIndex = 47
+        Me.GroupBox3.TabIndex = 48
         Me.GroupBox3.Text = "Group Box3"
         '
         'optAvista
         '
         Me.optAvista.Location = New System.Drawing.Point(6, 19)
         Me.optAvista.Name = "optAvista"
-        Me.optAvista.TabIndex = 48
+        Me.optAvista.TabIndex = 49
         Me.optAvista.Text = "À Vista"
         '
         'optPrazo
         '
         Me.optPrazo.Location = New System.Drawing.Point(136, 19)
         Me.optPrazo.Name = "optPrazo"
-        Me.optPrazo.TabIndex = 49
+        Me.optPrazo.TabIndex = 50
         Me.optPrazo.Text = "A Prazo"
         '
         'optOutros
         '
         Me.optOutros.Location = New System.Drawing.Point(266, 19)
         Me.optOutros.Name = "optOutros"
-        Me.optOutros.TabIndex = 50
+        Me.optOutros.TabIndex = 51
         Me.optOutros.Text = "Outros"
         '
         'grpDadosValidacao
@@ -833,41 +842,41 @@ Partial Class frmNF
         Me.grpDadosValidacao.Controls.Add(Me.txtStatusConsultaNFe)
         Me.grpDadosValidacao.Controls.Add(Me.txtIdentificacaoUsuarioConsultaNFe)
         Me.grpDadosValidacao.Controls.Add(Me.txtTipoValidacao)
-        Me.grpDadosValidacao.Location = New System.Drawing.Point(6, 324)
+        Me.grpDadosValidacao.Location = New System.Drawing.Point(6, 351)
         Me.grpDadosValidacao.Name = "grpDadosValidacao"
         Me.grpDadosValidacao.Size = New System.Drawing.Size(968, 51)
-        Me.grpDadosValidacao.TabIndex = 51
+        Me.grpDadosValidacao.TabIndex = 52
         Me.grpDadosValidacao.Text = "Dados Validacao"
         '
         'txtDataHoraConsultaNFe
         '
         Me.txtDataHoraConsultaNFe.Location = New System.Drawing.Point(6, 19)
         Me.txtDataHoraConsultaNFe.Name = "txtDataHoraConsultaNFe"
-        Me.txtDataHoraConsultaNFe.TabIndex = 52
+        Me.txtDataHoraConsultaNFe.TabIndex = 53
         '
         'txtUsuarioConsultaNFe
         '
         Me.txtUsuarioConsultaNFe.Location = New System.Drawing.Point(136, 19)
         Me.txtUsuarioConsultaNFe.Name = "txtUsuarioConsultaNFe"
-        Me.txtUsuarioConsultaNFe.TabIndex = 53
+        Me.txtUsuarioConsultaNFe.TabIndex = 54
         '
         'txtStatusConsultaNFe
         '
         Me.txtStatusConsultaNFe.Location = New System.Drawing.Point(266, 19)
         Me.txtStatusConsultaNFe.Name = "txtStatusConsultaNFe"
-        Me.txtStatusConsultaNFe.TabIndex = 54
+        Me.txtStatusConsultaNFe.TabIndex = 55
         '
         'txtIdentificacaoUsuarioConsultaNFe
         '
         Me.txtIdentificacaoUsuarioConsultaNFe.Location = New System.Drawing.Point(396, 19)
         Me.txtIdentificacaoUsuarioConsultaNFe.Name = "txtIdentificacaoUsuarioConsultaNFe"
-        Me.txtIdentificacaoUsuarioConsultaNFe.TabIndex = 55
+        Me.txtIdentificacaoUsuarioConsultaNFe.TabIndex = 56
         '
         'txtTipoValidacao
         '
         Me.txtTipoValidacao.Location = New System.Drawing.Point(526, 19)
         Me.txtTipoValidacao.Name = "txtTipoValidacao"
-        Me.txtTipoValidacao.TabIndex = 56
+        Me.txtTipoValidacao.TabIndex = 57
         '
         'tabItens
         '
@@ -881,7 +890,7 @@ Partial Class frmNF
         Me.DataGridItens.Location = New System.Drawing.Point(6, 6)
         Me.DataGridItens.Name = "DataGridItens"
         Me.DataGridItens.Size = New System.Drawing.Size(968, 150)
-        Me.DataGridItens.TabIndex = 57
+        Me.DataGridItens.TabIndex = 58
         '
         'tabTransporte
         '
@@ -910,97 +919,97 @@ Partial Class frmNF
         '
         Me.txtPlacaTransp.Location = New System.Drawing.Point(6, 6)
         Me.txtPlacaTransp.Name = "txtPlacaTransp"
-        Me.txtPlacaTransp.TabIndex = 58
+        Me.txtPlacaTransp.TabIndex = 59
         '
         'txtUFPlaca
         '
         Me.txtUFPlaca.Location = New System.Drawing.Point(136, 6)
         Me.txtUFPlaca.Name = "txtUFPlaca"
-        Me.txtUFPlaca.TabIndex = 59
+        Me.txtUFPlaca.TabIndex = 60
         '
         'txtPesoBruto
         '
         Me.txtPesoBruto.Location = New System.Drawing.Point(266, 6)
         Me.txtPesoBruto.Name = "txtPesoBruto"
-        Me.txtPesoBruto.TabIndex = 60
+        Me.txtPesoBruto.TabIndex = 61
         '
         'txtPesoLiquido
         '
         Me.txtPesoLiquido.Location = New System.Drawing.Point(396, 6)
         Me.txtPesoLiquido.Name = "txtPesoLiquido"
-        Me.txtPesoLiquido.TabIndex = 61
+        Me.txtPesoLiquido.TabIndex = 62
         '
         'txtNumeroVolume
         '
         Me.txtNumeroVolume.Location = New System.Drawing.Point(526, 6)
         Me.txtNumeroVolume.Name = "txtNumeroVolume"
-        Me.txtNumeroVolume.TabIndex = 62
+        Me.txtNumeroVolume.TabIndex = 63
         '
         'txtMarcaVolume
         '
         Me.txtMarcaVolume.Location = New System.Drawing.Point(656, 6)
         Me.txtMarcaVolume.Name = "txtMarcaVolume"
-        Me.txtMarcaVolume.TabIndex = 63
+        Me.txtMarcaVolume.TabIndex = 64
         '
         'txtEspecieVolume
         '
         Me.txtEspecieVolume.Location = New System.Drawing.Point(786, 6)
         Me.txtEspecieVolume.Name = "txtEspecieVolume"
-        Me.txtEspecieVolume.TabIndex = 64
+        Me.txtEspecieVolume.TabIndex = 65
         '
         'txtQtdeVolume
         '
         Me.txtQtdeVolume.Location = New System.Drawing.Point(6, 32)
         Me.txtQtdeVolume.Name = "txtQtdeVolume"
-        Me.txtQtdeVolume.TabIndex = 65
+        Me.txtQtdeVolume.TabIndex = 66
         '
         'txtANTTPlaca
         '
         Me.txtANTTPlaca.Location = New System.Drawing.Point(136, 32)
         Me.txtANTTPlaca.Name = "txtANTTPlaca"
-        Me.txtANTTPlaca.TabIndex = 66
+        Me.txtANTTPlaca.TabIndex = 67
         '
         'txtUFTransp
         '
         Me.txtUFTransp.Location = New System.Drawing.Point(266, 32)
         Me.txtUFTransp.Name = "txtUFTransp"
-        Me.txtUFTransp.TabIndex = 67
+        Me.txtUFTransp.TabIndex = 68
         '
         'txtIETransp
         '
         Me.txtIETransp.Location = New System.Drawing.Point(396, 32)
         Me.txtIETransp.Name = "txtIETransp"
-        Me.txtIETransp.TabIndex = 68
+        Me.txtIETransp.TabIndex = 69
         '
         'txtCGCTransp
         '
         Me.txtCGCTransp.Location = New System.Drawing.Point(526, 32)
         Me.txtCGCTransp.Name = "txtCGCTransp"
-        Me.txtCGCTransp.TabIndex = 69
+        Me.txtCGCTransp.TabIndex = 70
         '
         'txtCidadeTransp
         '
         Me.txtCidadeTransp.Location = New System.Drawing.Point(656, 32)
         Me.txtCidadeTransp.Name = "txtCidadeTransp"
-        Me.txtCidadeTransp.TabIndex = 70
+        Me.txtCidadeTransp.TabIndex = 71
         '
         'txtEnderecoTransp
         '
         Me.txtEnderecoTransp.Location = New System.Drawing.Point(786, 32)
         Me.txtEnderecoTransp.Name = "txtEnderecoTransp"
-        Me.txtEnderecoTransp.TabIndex = 71
+        Me.txtEnderecoTransp.TabIndex = 72
         '
         'txtTransportador
         '
         Me.txtTransportador.Location = New System.Drawing.Point(6, 58)
         Me.txtTransportador.Name = "txtTransportador"
-        Me.txtTransportador.TabIndex = 72
+        Me.txtTransportador.TabIndex = 73
         '
         'cmbIND_FRT
         '
         Me.cmbIND_FRT.Location = New System.Drawing.Point(136, 58)
         Me.cmbIND_FRT.Name = "cmbIND_FRT"
-        Me.cmbIND_FRT.TabIndex = 73
+        Me.cmbIND_FRT.TabIndex = 74
         '
         'GroupBox2
         '
@@ -1011,35 +1020,35 @@ Partial Class frmNF
         Me.GroupBox2.Location = New System.Drawing.Point(6, 85)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(968, 55)
-        Me.GroupBox2.TabIndex = 74
+        Me.GroupBox2.TabIndex = 75
         Me.GroupBox2.Text = "Group Box2"
         '
         'optEmitente
         '
         Me.optEmitente.Location = New System.Drawing.Point(6, 19)
         Me.optEmitente.Name = "optEmitente"
-        Me.optEmitente.TabIndex = 75
+        Me.optEmitente.TabIndex = 76
         Me.optEmitente.Text = "Emitente"
         '
         'optDestinatario
         '
         Me.optDestinatario.Location = New System.Drawing.Point(136, 19)
         Me.optDestinatario.Name = "optDestinatario"
-        Me.optDestinatario.TabIndex = 76
+        Me.optDestinatario.TabIndex = 77
         Me.optDestinatario.Text = "Destinatario"
         '
         'optTerceiros
         '
         Me.optTerceiros.Location = New System.Drawing.Point(266, 19)
         Me.optTerceiros.Name = "optTerceiros"
-        Me.optTerceiros.TabIndex = 77
+        Me.optTerceiros.TabIndex = 78
         Me.optTerceiros.Text = "Terceiros"
         '
         'optSemFrete
         '
         Me.optSemFrete.Location = New System.Drawing.Point(396, 19)
         Me.optSemFrete.Name = "optSemFrete"
-        Me.optSemFrete.TabIndex = 78
+        Me.optSemFrete.TabIndex = 79
         Me.optSemFrete.Text = "Sem Frete"
         '
         'tabEnderecos
@@ -1070,109 +1079,109 @@ Partial Class frmNF
         '
         Me.txtRetiradaComplemento.Location = New System.Drawing.Point(6, 6)
         Me.txtRetiradaComplemento.Name = "txtRetiradaComplemento"
-        Me.txtRetiradaComplemento.TabIndex = 79
+        Me.txtRetiradaComplemento.TabIndex = 80
         '
         'txtRetiradaCodigoCidade
         '
         Me.txtRetiradaCodigoCidade.Location = New System.Drawing.Point(136, 6)
         Me.txtRetiradaCodigoCidade.Name = "txtRetiradaCodigoCidade"
-        Me.txtRetiradaCodigoCidade.TabIndex = 80
+        Me.txtRetiradaCodigoCidade.TabIndex = 81
         '
         'txtRetiradaCNPJ
         '
         Me.txtRetiradaCNPJ.Location = New System.Drawing.Point(266, 6)
         Me.txtRetiradaCNPJ.Name = "txtRetiradaCNPJ"
-        Me.txtRetiradaCNPJ.TabIndex = 81
+        Me.txtRetiradaCNPJ.TabIndex = 82
         '
         'txtRetiradaCidade
         '
         Me.txtRetiradaCidade.Location = New System.Drawing.Point(396, 6)
         Me.txtRetiradaCidade.Name = "txtRetiradaCidade"
-        Me.txtRetiradaCidade.TabIndex = 82
+        Me.txtRetiradaCidade.TabIndex = 83
         '
         'cmbRetiradaUF
         '
         Me.cmbRetiradaUF.Location = New System.Drawing.Point(526, 6)
         Me.cmbRetiradaUF.Name = "cmbRetiradaUF"
-        Me.cmbRetiradaUF.TabIndex = 83
+        Me.cmbRetiradaUF.TabIndex = 84
         '
         'txtRetiradaBairro
         '
         Me.txtRetiradaBairro.Location = New System.Drawing.Point(656, 6)
         Me.txtRetiradaBairro.Name = "txtRetiradaBairro"
-        Me.txtRetiradaBairro.TabIndex = 84
+        Me.txtRetiradaBairro.TabIndex = 85
         '
         'txtRetiradaNro
         '
         Me.txtRetiradaNro.Location = New System.Drawing.Point(786, 6)
         Me.txtRetiradaNro.Name = "txtRetiradaNro"
-        Me.txtRetiradaNro.TabIndex = 85
+        Me.txtRetiradaNro.TabIndex = 86
         '
         'txtRetiradaEndereco
         '
         Me.txtRetiradaEndereco.Location = New System.Drawing.Point(6, 33)
         Me.txtRetiradaEndereco.Name = "txtRetiradaEndereco"
-        Me.txtRetiradaEndereco.TabIndex = 86
+        Me.txtRetiradaEndereco.TabIndex = 87
         '
         'txtEntregaComplemento
         '
         Me.txtEntregaComplemento.Location = New System.Drawing.Point(136, 33)
         Me.txtEntregaComplemento.Name = "txtEntregaComplemento"
-        Me.txtEntregaComplemento.TabIndex = 87
+        Me.txtEntregaComplemento.TabIndex = 88
         '
         'txtEntregaCodigoCidade
         '
         Me.txtEntregaCodigoCidade.Location = New System.Drawing.Point(266, 33)
         Me.txtEntregaCodigoCidade.Name = "txtEntregaCodigoCidade"
-        Me.txtEntregaCodigoCidade.TabIndex = 88
+        Me.txtEntregaCodigoCidade.TabIndex = 89
         '
         'txtEntregaCNPJ
         '
         Me.txtEntregaCNPJ.Location = New System.Drawing.Point(396, 33)
         Me.txtEntregaCNPJ.Name = "txtEntregaCNPJ"
-        Me.txtEntregaCNPJ.TabIndex = 89
+        Me.txtEntregaCNPJ.TabIndex = 90
         '
         'txtEntregaCidade
         '
         Me.txtEntregaCidade.Location = New System.Drawing.Point(526, 33)
         Me.txtEntregaCidade.Name = "txtEntregaCidade"
-        Me.txtEntregaCidade.TabIndex = 90
+        Me.txtEntregaCidade.TabIndex = 91
         '
         'cmbEntregaUF
         '
         Me.cmbEntregaUF.Location = New System.Drawing.Point(656, 33)
         Me.cmbEntregaUF.Name = "cmbEntregaUF"
-        Me.cmbEntregaUF.TabIndex = 91
+        Me.cmbEntregaUF.TabIndex = 92
         '
         'txtEntregaBairro
         '
         Me.txtEntregaBairro.Location = New System.Drawing.Point(786, 33)
         Me.txtEntregaBairro.Name = "txtEntregaBairro"
-        Me.txtEntregaBairro.TabIndex = 92
+        Me.txtEntregaBairro.TabIndex = 93
         '
         'txtEntregaNro
         '
         Me.txtEntregaNro.Location = New System.Drawing.Point(6, 60)
         Me.txtEntregaNro.Name = "txtEntregaNro"
-        Me.txtEntregaNro.TabIndex = 93
+        Me.txtEntregaNro.TabIndex = 94
         '
         'txtEntregaEndereco
         '
         Me.txtEntregaEndereco.Location = New System.Drawing.Point(136, 60)
         Me.txtEntregaEndereco.Name = "txtEntregaEndereco"
-        Me.txtEntregaEndereco.TabIndex = 94
+        Me.txtEntregaEndereco.TabIndex = 95
         '
         'txtExportaLocal
         '
         Me.txtExportaLocal.Location = New System.Drawing.Point(266, 60)
         Me.txtExportaLocal.Name = "txtExportaLocal"
-        Me.txtExportaLocal.TabIndex = 95
+        Me.txtExportaLocal.TabIndex = 96
         '
         'cmbExportaUF
         '
         Me.cmbExportaUF.Location = New System.Drawing.Point(396, 60)
         Me.cmbExportaUF.Name = "cmbExportaUF"
-        Me.cmbExportaUF.TabIndex = 96
+        Me.cmbExportaUF.TabIndex = 97
         '
         'tabTotais
         '
@@ -1222,225 +1231,225 @@ Partial Class frmNF
         '
         Me.chkIPInoICMS.Location = New System.Drawing.Point(6, 6)
         Me.chkIPInoICMS.Name = "chkIPInoICMS"
-        Me.chkIPInoICMS.TabIndex = 97
+        Me.chkIPInoICMS.TabIndex = 98
         Me.chkIPInoICMS.Text = "IPIno ICMS"
         '
         'txtFaturas
         '
         Me.txtFaturas.Location = New System.Drawing.Point(136, 6)
         Me.txtFaturas.Name = "txtFaturas"
-        Me.txtFaturas.TabIndex = 98
+        Me.txtFaturas.TabIndex = 99
         '
         'txtValorRetidoPrev
         '
         Me.txtValorRetidoPrev.Location = New System.Drawing.Point(266, 6)
         Me.txtValorRetidoPrev.Name = "txtValorRetidoPrev"
-        Me.txtValorRetidoPrev.TabIndex = 99
+        Me.txtValorRetidoPrev.TabIndex = 100
         '
         'txtBaseRetidoPrev
         '
         Me.txtBaseRetidoPrev.Location = New System.Drawing.Point(396, 6)
         Me.txtBaseRetidoPrev.Name = "txtBaseRetidoPrev"
-        Me.txtBaseRetidoPrev.TabIndex = 100
+        Me.txtBaseRetidoPrev.TabIndex = 101
         '
         'txtValorRetidoIRRF
         '
         Me.txtValorRetidoIRRF.Location = New System.Drawing.Point(526, 6)
         Me.txtValorRetidoIRRF.Name = "txtValorRetidoIRRF"
-        Me.txtValorRetidoIRRF.TabIndex = 101
+        Me.txtValorRetidoIRRF.TabIndex = 102
         '
         'txtBaseIRRF
         '
         Me.txtBaseIRRF.Location = New System.Drawing.Point(656, 6)
         Me.txtBaseIRRF.Name = "txtBaseIRRF"
-        Me.txtBaseIRRF.TabIndex = 102
+        Me.txtBaseIRRF.TabIndex = 103
         '
         'txtValorRetidoCSLL
         '
         Me.txtValorRetidoCSLL.Location = New System.Drawing.Point(786, 6)
         Me.txtValorRetidoCSLL.Name = "txtValorRetidoCSLL"
-        Me.txtValorRetidoCSLL.TabIndex = 103
+        Me.txtValorRetidoCSLL.TabIndex = 104
         '
         'txtValorRetidoCOFINS
         '
         Me.txtValorRetidoCOFINS.Location = New System.Drawing.Point(6, 36)
         Me.txtValorRetidoCOFINS.Name = "txtValorRetidoCOFINS"
-        Me.txtValorRetidoCOFINS.TabIndex = 104
+        Me.txtValorRetidoCOFINS.TabIndex = 105
         '
         'txtValorRetidoPIS
         '
         Me.txtValorRetidoPIS.Location = New System.Drawing.Point(136, 36)
         Me.txtValorRetidoPIS.Name = "txtValorRetidoPIS"
-        Me.txtValorRetidoPIS.TabIndex = 105
+        Me.txtValorRetidoPIS.TabIndex = 106
         '
         'txtTotalServicos
         '
         Me.txtTotalServicos.Location = New System.Drawing.Point(266, 36)
         Me.txtTotalServicos.Name = "txtTotalServicos"
-        Me.txtTotalServicos.TabIndex = 106
+        Me.txtTotalServicos.TabIndex = 107
         '
         'txtValorISS
         '
         Me.txtValorISS.Location = New System.Drawing.Point(396, 36)
         Me.txtValorISS.Name = "txtValorISS"
-        Me.txtValorISS.TabIndex = 107
+        Me.txtValorISS.TabIndex = 108
         '
         'txtTotalPISServicos
         '
         Me.txtTotalPISServicos.Location = New System.Drawing.Point(526, 36)
         Me.txtTotalPISServicos.Name = "txtTotalPISServicos"
-        Me.txtTotalPISServicos.TabIndex = 108
+        Me.txtTotalPISServicos.TabIndex = 109
         '
         'txtTotalCOFINSServicos
         '
         Me.txtTotalCOFINSServicos.Location = New System.Drawing.Point(656, 36)
         Me.txtTotalCOFINSServicos.Name = "txtTotalCOFINSServicos"
-        Me.txtTotalCOFINSServicos.TabIndex = 109
+        Me.txtTotalCOFINSServicos.TabIndex = 110
         '
         'txtValorOutras
         '
         Me.txtValorOutras.Location = New System.Drawing.Point(786, 36)
         Me.txtValorOutras.Name = "txtValorOutras"
-        Me.txtValorOutras.TabIndex = 110
+        Me.txtValorOutras.TabIndex = 111
         '
         'txtDesconto
         '
         Me.txtDesconto.Location = New System.Drawing.Point(6, 62)
         Me.txtDesconto.Name = "txtDesconto"
-        Me.txtDesconto.TabIndex = 111
+        Me.txtDesconto.TabIndex = 112
         '
         'txtValorSeguro
         '
         Me.txtValorSeguro.Location = New System.Drawing.Point(136, 62)
         Me.txtValorSeguro.Name = "txtValorSeguro"
-        Me.txtValorSeguro.TabIndex = 112
+        Me.txtValorSeguro.TabIndex = 113
         '
         'txtValorFrete
         '
         Me.txtValorFrete.Location = New System.Drawing.Point(266, 62)
         Me.txtValorFrete.Name = "txtValorFrete"
-        Me.txtValorFrete.TabIndex = 113
+        Me.txtValorFrete.TabIndex = 114
         '
         'txtTotalPIS
         '
         Me.txtTotalPIS.Location = New System.Drawing.Point(396, 62)
         Me.txtTotalPIS.Name = "txtTotalPIS"
-        Me.txtTotalPIS.TabIndex = 114
+        Me.txtTotalPIS.TabIndex = 115
         '
         'txtTotalCOFINS
         '
         Me.txtTotalCOFINS.Location = New System.Drawing.Point(526, 62)
         Me.txtTotalCOFINS.Name = "txtTotalCOFINS"
-        Me.txtTotalCOFINS.TabIndex = 115
+        Me.txtTotalCOFINS.TabIndex = 116
         '
         'txtTotalIPI
         '
         Me.txtTotalIPI.Location = New System.Drawing.Point(656, 62)
         Me.txtTotalIPI.Name = "txtTotalIPI"
-        Me.txtTotalIPI.TabIndex = 116
+        Me.txtTotalIPI.TabIndex = 117
         '
         'txtTotalProduto
         '
         Me.txtTotalProduto.Location = New System.Drawing.Point(786, 62)
         Me.txtTotalProduto.Name = "txtTotalProduto"
-        Me.txtTotalProduto.TabIndex = 117
+        Me.txtTotalProduto.TabIndex = 118
         '
         'txtBaseICMSSubs
         '
         Me.txtBaseICMSSubs.Location = New System.Drawing.Point(6, 88)
         Me.txtBaseICMSSubs.Name = "txtBaseICMSSubs"
-        Me.txtBaseICMSSubs.TabIndex = 118
+        Me.txtBaseICMSSubs.TabIndex = 119
         '
         'txtBaseICMS
         '
         Me.txtBaseICMS.Location = New System.Drawing.Point(136, 88)
         Me.txtBaseICMS.Name = "txtBaseICMS"
-        Me.txtBaseICMS.TabIndex = 119
+        Me.txtBaseICMS.TabIndex = 120
         '
         'txtValorICMSSubs
         '
         Me.txtValorICMSSubs.Location = New System.Drawing.Point(266, 88)
         Me.txtValorICMSSubs.Name = "txtValorICMSSubs"
-        Me.txtValorICMSSubs.TabIndex = 120
+        Me.txtValorICMSSubs.TabIndex = 121
         '
         'txtValorICMS
         '
         Me.txtValorICMS.Location = New System.Drawing.Point(396, 88)
         Me.txtValorICMS.Name = "txtValorICMS"
-        Me.txtValorICMS.TabIndex = 121
+        Me.txtValorICMS.TabIndex = 122
         '
         'txtTotalValorDespAdu
         '
         Me.txtTotalValorDespAdu.Location = New System.Drawing.Point(526, 88)
         Me.txtTotalValorDespAdu.Name = "txtTotalValorDespAdu"
-        Me.txtTotalValorDespAdu.TabIndex = 122
+        Me.txtTotalValorDespAdu.TabIndex = 123
         '
         'txtTotalValorBaseII
         '
         Me.txtTotalValorBaseII.Location = New System.Drawing.Point(656, 88)
         Me.txtTotalValorBaseII.Name = "txtTotalValorBaseII"
-        Me.txtTotalValorBaseII.TabIndex = 123
+        Me.txtTotalValorBaseII.TabIndex = 124
         '
         'txtTotalValorIOFII
         '
         Me.txtTotalValorIOFII.Location = New System.Drawing.Point(786, 88)
         Me.txtTotalValorIOFII.Name = "txtTotalValorIOFII"
-        Me.txtTotalValorIOFII.TabIndex = 124
+        Me.txtTotalValorIOFII.TabIndex = 125
         '
         'txtTotalValorII
         '
         Me.txtTotalValorII.Location = New System.Drawing.Point(6, 114)
         Me.txtTotalValorII.Name = "txtTotalValorII"
-        Me.txtTotalValorII.TabIndex = 125
+        Me.txtTotalValorII.TabIndex = 126
         '
         'txtValorTotal
         '
         Me.txtValorTotal.Location = New System.Drawing.Point(136, 114)
         Me.txtValorTotal.Name = "txtValorTotal"
-        Me.txtValorTotal.TabIndex = 126
+        Me.txtValorTotal.TabIndex = 127
         '
         'DataGridFaturas
         '
         Me.DataGridFaturas.Location = New System.Drawing.Point(6, 140)
         Me.DataGridFaturas.Name = "DataGridFaturas"
         Me.DataGridFaturas.Size = New System.Drawing.Size(968, 150)
-        Me.DataGridFaturas.TabIndex = 127
+        Me.DataGridFaturas.TabIndex = 128
         '
         'txtvTotTrib
         '
         Me.txtvTotTrib.Location = New System.Drawing.Point(6, 296)
         Me.txtvTotTrib.Name = "txtvTotTrib"
-        Me.txtvTotTrib.TabIndex = 128
+        Me.txtvTotTrib.TabIndex = 129
         '
         'txtvICMSDeson
         '
         Me.txtvICMSDeson.Location = New System.Drawing.Point(136, 296)
         Me.txtvICMSDeson.Name = "txtvICMSDeson"
-        Me.txtvICMSDeson.TabIndex = 129
+        Me.txtvICMSDeson.TabIndex = 130
         '
         'txtBaseICMSFCP
         '
         Me.txtBaseICMSFCP.Location = New System.Drawing.Point(266, 296)
         Me.txtBaseICMSFCP.Name = "txtBaseICMSFCP"
-        Me.txtBaseICMSFCP.TabIndex = 130
+        Me.txtBaseICMSFCP.TabIndex = 131
         '
         'txtValorICMSFCP
         '
         Me.txtValorICMSFCP.Location = New System.Drawing.Point(396, 296)
         Me.txtValorICMSFCP.Name = "txtValorICMSFCP"
-        Me.txtValorICMSFCP.TabIndex = 131
+        Me.txtValorICMSFCP.TabIndex = 132
         '
         'txtBaseICMSSubsFCP
         '
         Me.txtBaseICMSSubsFCP.Location = New System.Drawing.Point(526, 296)
         Me.txtBaseICMSSubsFCP.Name = "txtBaseICMSSubsFCP"
-        Me.txtBaseICMSSubsFCP.TabIndex = 132
+        Me.txtBaseICMSSubsFCP.TabIndex = 133
         '
         'txtValorICMSSubsFCP
         '
         Me.txtValorICMSSubsFCP.Location = New System.Drawing.Point(656, 296)
         Me.txtValorICMSSubsFCP.Name = "txtValorICMSSubsFCP"
-        Me.txtValorICMSSubsFCP.TabIndex = 133
+        Me.txtValorICMSSubsFCP.TabIndex = 134
         '
         'frmSuframa
         '
@@ -1456,64 +1465,64 @@ Partial Class frmNF
         Me.frmSuframa.Location = New System.Drawing.Point(6, 322)
         Me.frmSuframa.Name = "frmSuframa"
         Me.frmSuframa.Size = New System.Drawing.Size(968, 81)
-        Me.frmSuframa.TabIndex = 134
+        Me.frmSuframa.TabIndex = 135
         Me.frmSuframa.Text = "Suframa"
         '
         'txtSuframa
         '
         Me.txtSuframa.Location = New System.Drawing.Point(6, 19)
         Me.txtSuframa.Name = "txtSuframa"
-        Me.txtSuframa.TabIndex = 135
+        Me.txtSuframa.TabIndex = 136
         '
         'txtSuframaAliqDescPISCofins
         '
         Me.txtSuframaAliqDescPISCofins.Location = New System.Drawing.Point(136, 19)
         Me.txtSuframaAliqDescPISCofins.Name = "txtSuframaAliqDescPISCofins"
-        Me.txtSuframaAliqDescPISCofins.TabIndex = 136
+        Me.txtSuframaAliqDescPISCofins.TabIndex = 137
         '
         'txtSuframaAliqDescSefaz
         '
         Me.txtSuframaAliqDescSefaz.Location = New System.Drawing.Point(266, 19)
         Me.txtSuframaAliqDescSefaz.Name = "txtSuframaAliqDescSefaz"
-        Me.txtSuframaAliqDescSefaz.TabIndex = 137
+        Me.txtSuframaAliqDescSefaz.TabIndex = 138
         '
         'txtSuframaAliqBonif
         '
         Me.txtSuframaAliqBonif.Location = New System.Drawing.Point(396, 19)
         Me.txtSuframaAliqBonif.Name = "txtSuframaAliqBonif"
-        Me.txtSuframaAliqBonif.TabIndex = 138
+        Me.txtSuframaAliqBonif.TabIndex = 139
         '
         'chkSuframaIPI
         '
         Me.chkSuframaIPI.Location = New System.Drawing.Point(526, 19)
         Me.chkSuframaIPI.Name = "chkSuframaIPI"
-        Me.chkSuframaIPI.TabIndex = 139
+        Me.chkSuframaIPI.TabIndex = 140
         Me.chkSuframaIPI.Text = "Suframa IPI"
         '
         'chkSuframaICMS
         '
         Me.chkSuframaICMS.Location = New System.Drawing.Point(656, 19)
         Me.chkSuframaICMS.Name = "chkSuframaICMS"
-        Me.chkSuframaICMS.TabIndex = 140
+        Me.chkSuframaICMS.TabIndex = 141
         Me.chkSuframaICMS.Text = "Suframa ICMS"
         '
         'txtSuframaValDescPISCofins
         '
         Me.txtSuframaValDescPISCofins.Location = New System.Drawing.Point(786, 19)
         Me.txtSuframaValDescPISCofins.Name = "txtSuframaValDescPISCofins"
-        Me.txtSuframaValDescPISCofins.TabIndex = 141
+        Me.txtSuframaValDescPISCofins.TabIndex = 142
         '
         'txtSuframaValDescSefaz
         '
         Me.txtSuframaValDescSefaz.Location = New System.Drawing.Point(6, 49)
         Me.txtSuframaValDescSefaz.Name = "txtSuframaValDescSefaz"
-        Me.txtSuframaValDescSefaz.TabIndex = 142
+        Me.txtSuframaValDescSefaz.TabIndex = 143
         '
         'txtSuframaValBonif
         '
         Me.txtSuframaValBonif.Location = New System.Drawing.Point(136, 49)
         Me.txtSuframaValBonif.Name = "txtSuframaValBonif"
-        Me.txtSuframaValBonif.TabIndex = 143
+        Me.txtSuframaValBonif.TabIndex = 144
         '
         'tabInfReferenciadas
         '
@@ -1531,37 +1540,37 @@ Partial Class frmNF
         '
         Me.txtObsContribuinte.Location = New System.Drawing.Point(6, 6)
         Me.txtObsContribuinte.Name = "txtObsContribuinte"
-        Me.txtObsContribuinte.TabIndex = 144
+        Me.txtObsContribuinte.TabIndex = 145
         '
         'txtObsFisco
         '
         Me.txtObsFisco.Location = New System.Drawing.Point(136, 6)
         Me.txtObsFisco.Name = "txtObsFisco"
-        Me.txtObsFisco.TabIndex = 145
+        Me.txtObsFisco.TabIndex = 146
         '
         'txtCodObsFisco
         '
         Me.txtCodObsFisco.Location = New System.Drawing.Point(266, 6)
         Me.txtCodObsFisco.Name = "txtCodObsFisco"
-        Me.txtCodObsFisco.TabIndex = 146
+        Me.txtCodObsFisco.TabIndex = 147
         '
         'txtECFCupons
         '
         Me.txtECFCupons.Location = New System.Drawing.Point(396, 6)
         Me.txtECFCupons.Name = "txtECFCupons"
-        Me.txtECFCupons.TabIndex = 147
+        Me.txtECFCupons.TabIndex = 148
         '
         'txtNFEReferenciadas
         '
         Me.txtNFEReferenciadas.Location = New System.Drawing.Point(526, 6)
         Me.txtNFEReferenciadas.Name = "txtNFEReferenciadas"
-        Me.txtNFEReferenciadas.TabIndex = 148
+        Me.txtNFEReferenciadas.TabIndex = 149
         '
         'txtConteudoXML
         '
         Me.txtConteudoXML.Location = New System.Drawing.Point(656, 6)
         Me.txtConteudoXML.Name = "txtConteudoXML"
-        Me.txtConteudoXML.TabIndex = 149
+        Me.txtConteudoXML.TabIndex = 150
         '
         'tabEmissor
         '
@@ -1577,19 +1586,19 @@ Partial Class frmNF
         '
         Me.txtConsultaCadEmitXML.Location = New System.Drawing.Point(6, 6)
         Me.txtConsultaCadEmitXML.Name = "txtConsultaCadEmitXML"
-        Me.txtConsultaCadEmitXML.TabIndex = 150
+        Me.txtConsultaCadEmitXML.TabIndex = 151
         '
         'txtSituacaoContribuinteNaSefaz
         '
         Me.txtSituacaoContribuinteNaSefaz.Location = New System.Drawing.Point(136, 6)
         Me.txtSituacaoContribuinteNaSefaz.Name = "txtSituacaoContribuinteNaSefaz"
-        Me.txtSituacaoContribuinteNaSefaz.TabIndex = 151
+        Me.txtSituacaoContribuinteNaSefaz.TabIndex = 152
         '
         'txtIndicadorCredenciamentoNFE
         '
         Me.txtIndicadorCredenciamentoNFE.Location = New System.Drawing.Point(266, 6)
         Me.txtIndicadorCredenciamentoNFE.Name = "txtIndicadorCredenciamentoNFE"
-        Me.txtIndicadorCredenciamentoNFE.TabIndex = 152
+        Me.txtIndicadorCredenciamentoNFE.TabIndex = 153
         '
         'grpEmissor
         '
@@ -1607,74 +1616,74 @@ Partial Class frmNF
         Me.grpEmissor.Location = New System.Drawing.Point(6, 32)
         Me.grpEmissor.Name = "grpEmissor"
         Me.grpEmissor.Size = New System.Drawing.Size(968, 77)
-        Me.grpEmissor.TabIndex = 153
+        Me.grpEmissor.TabIndex = 154
         Me.grpEmissor.Text = "Emissor"
         '
         'txtUFEmitente
         '
         Me.txtUFEmitente.Location = New System.Drawing.Point(6, 19)
         Me.txtUFEmitente.Name = "txtUFEmitente"
-        Me.txtUFEmitente.TabIndex = 154
+        Me.txtUFEmitente.TabIndex = 155
         '
         'txtComplementoEmitente
         '
         Me.txtComplementoEmitente.Location = New System.Drawing.Point(136, 19)
         Me.txtComplementoEmitente.Name = "txtComplementoEmitente"
-        Me.txtComplementoEmitente.TabIndex = 155
+        Me.txtComplementoEmitente.TabIndex = 156
         '
         'txtCodigoCidadeEmitente
         '
         Me.txtCodigoCidadeEmitente.Location = New System.Drawing.Point(266, 19)
         Me.txtCodigoCidadeEmitente.Name = "txtCodigoCidadeEmitente"
-        Me.txtCodigoCidadeEmitente.TabIndex = 156
+        Me.txtCodigoCidadeEmitente.TabIndex = 157
         '
         'txtIEEmitente
         '
         Me.txtIEEmitente.Location = New System.Drawing.Point(396, 19)
         Me.txtIEEmitente.Name = "txtIEEmitente"
-        Me.txtIEEmitente.TabIndex = 157
+        Me.txtIEEmitente.TabIndex = 158
         '
         'txtCNPJCPFEmitente
         '
         Me.txtCNPJCPFEmitente.Location = New System.Drawing.Point(526, 19)
         Me.txtCNPJCPFEmitente.Name = "txtCNPJCPFEmitente"
-        Me.txtCNPJCPFEmitente.TabIndex = 158
+        Me.txtCNPJCPFEmitente.TabIndex = 159
         '
         'txtCidadeEmitente
         '
         Me.txtCidadeEmitente.Location = New System.Drawing.Point(656, 19)
         Me.txtCidadeEmitente.Name = "txtCidadeEmitente"
-        Me.txtCidadeEmitente.TabIndex = 159
+        Me.txtCidadeEmitente.TabIndex = 160
         '
         'txtCEPEmitente
         '
         Me.txtCEPEmitente.Location = New System.Drawing.Point(786, 19)
         Me.txtCEPEmitente.Name = "txtCEPEmitente"
-        Me.txtCEPEmitente.TabIndex = 160
+        Me.txtCEPEmitente.TabIndex = 161
         '
         'txtBairroEmitente
         '
         Me.txtBairroEmitente.Location = New System.Drawing.Point(6, 45)
         Me.txtBairroEmitente.Name = "txtBairroEmitente"
-        Me.txtBairroEmitente.TabIndex = 161
+        Me.txtBairroEmitente.TabIndex = 162
         '
         'txtNroEmitente
         '
         Me.txtNroEmitente.Location = New System.Drawing.Point(136, 45)
         Me.txtNroEmitente.Name = "txtNroEmitente"
-        Me.txtNroEmitente.TabIndex = 162
+        Me.txtNroEmitente.TabIndex = 163
         '
         'txtEnderecoEmitente
         '
         Me.txtEnderecoEmitente.Location = New System.Drawing.Point(266, 45)
         Me.txtEnderecoEmitente.Name = "txtEnderecoEmitente"
-        Me.txtEnderecoEmitente.TabIndex = 163
+        Me.txtEnderecoEmitente.TabIndex = 164
         '
         'txtRazaoSocialEmitente
         '
         Me.txtRazaoSocialEmitente.Location = New System.Drawing.Point(396, 45)
         Me.txtRazaoSocialEmitente.Name = "txtRazaoSocialEmitente"
-        Me.txtRazaoSocialEmitente.TabIndex = 164
+        Me.txtRazaoSocialEmitente.TabIndex = 165
         '
         'tabDocReferenciado
         '
@@ -1700,83 +1709,83 @@ Partial Class frmNF
         Me.grpDocReferenciado.Location = New System.Drawing.Point(6, 6)
         Me.grpDocReferenciado.Name = "grpDocReferenciado"
         Me.grpDocReferenciado.Size = New System.Drawing.Size(968, 81)
-        Me.grpDocReferenciado.TabIndex = 165
+        Me.grpDocReferenciado.TabIndex = 166
         Me.grpDocReferenciado.Text = "Doc Referenciado"
         '
         'txtC112_NUM_DA
         '
         Me.txtC112_NUM_DA.Location = New System.Drawing.Point(6, 19)
         Me.txtC112_NUM_DA.Name = "txtC112_NUM_DA"
-        Me.txtC112_NUM_DA.TabIndex = 166
+        Me.txtC112_NUM_DA.TabIndex = 167
         '
         'txtC112_DT_PGTO
         '
         Me.txtC112_DT_PGTO.Location = New System.Drawing.Point(136, 19)
         Me.txtC112_DT_PGTO.Name = "txtC112_DT_PGTO"
         Me.txtC112_DT_PGTO.Size = New System.Drawing.Size(120, 20)
-        Me.txtC112_DT_PGTO.TabIndex = 167
+        Me.txtC112_DT_PGTO.TabIndex = 168
         '
         'txtC112_DT_VCTO
         '
         Me.txtC112_DT_VCTO.Location = New System.Drawing.Point(266, 19)
         Me.txtC112_DT_VCTO.Name = "txtC112_DT_VCTO"
         Me.txtC112_DT_VCTO.Size = New System.Drawing.Size(120, 20)
-        Me.txtC112_DT_VCTO.TabIndex = 168
+        Me.txtC112_DT_VCTO.TabIndex = 169
         '
         'txtC112_COD_AUT
         '
         Me.txtC112_COD_AUT.Location = New System.Drawing.Point(396, 19)
         Me.txtC112_COD_AUT.Name = "txtC112_COD_AUT"
-        Me.txtC112_COD_AUT.TabIndex = 169
+        Me.txtC112_COD_AUT.TabIndex = 170
         '
         'txtC112_VL_DA
         '
         Me.txtC112_VL_DA.Location = New System.Drawing.Point(526, 19)
         Me.txtC112_VL_DA.Name = "txtC112_VL_DA"
-        Me.txtC112_VL_DA.TabIndex = 170
+        Me.txtC112_VL_DA.TabIndex = 171
         '
         'cmbC112_COD_DA
         '
         Me.cmbC112_COD_DA.Location = New System.Drawing.Point(656, 19)
         Me.cmbC112_COD_DA.Name = "cmbC112_COD_DA"
-        Me.cmbC112_COD_DA.TabIndex = 171
+        Me.cmbC112_COD_DA.TabIndex = 172
         '
         'cmbC112_UF
         '
         Me.cmbC112_UF.Location = New System.Drawing.Point(786, 19)
         Me.cmbC112_UF.Name = "cmbC112_UF"
-        Me.cmbC112_UF.TabIndex = 172
+        Me.cmbC112_UF.TabIndex = 173
         '
         'btnSalvaDocReferenciado
         '
         Me.btnSalvaDocReferenciado.Location = New System.Drawing.Point(6, 46)
         Me.btnSalvaDocReferenciado.Name = "btnSalvaDocReferenciado"
-        Me.btnSalvaDocReferenciado.TabIndex = 173
+        Me.btnSalvaDocReferenciado.TabIndex = 174
         Me.btnSalvaDocReferenciado.Text = "Salva Doc Referenciado"
         '
         'txtC112_COD_REC
         '
         Me.txtC112_COD_REC.Location = New System.Drawing.Point(136, 46)
         Me.txtC112_COD_REC.Name = "txtC112_COD_REC"
-        Me.txtC112_COD_REC.TabIndex = 174
+        Me.txtC112_COD_REC.TabIndex = 175
         '
         'txtC112_VL_JUROS_DA
         '
         Me.txtC112_VL_JUROS_DA.Location = New System.Drawing.Point(266, 46)
         Me.txtC112_VL_JUROS_DA.Name = "txtC112_VL_JUROS_DA"
-        Me.txtC112_VL_JUROS_DA.TabIndex = 175
+        Me.txtC112_VL_JUROS_DA.TabIndex = 176
         '
         'txtC112_VL_MULTA_DA
         '
         Me.txtC112_VL_MULTA_DA.Location = New System.Drawing.Point(396, 46)
         Me.txtC112_VL_MULTA_DA.Name = "txtC112_VL_MULTA_DA"
-        Me.txtC112_VL_MULTA_DA.TabIndex = 176
+        Me.txtC112_VL_MULTA_DA.TabIndex = 177
         '
         'txtC112_VL_TOT_DA
         '
         Me.txtC112_VL_TOT_DA.Location = New System.Drawing.Point(526, 46)
         Me.txtC112_VL_TOT_DA.Name = "txtC112_VL_TOT_DA"
-        Me.txtC112_VL_TOT_DA.TabIndex = 177
+        Me.txtC112_VL_TOT_DA.TabIndex = 178
         '
         'tabEventos
         '
@@ -1793,7 +1802,7 @@ Partial Class frmNF
         Me.DataGridEventos.Location = New System.Drawing.Point(6, 6)
         Me.DataGridEventos.Name = "DataGridEventos"
         Me.DataGridEventos.Size = New System.Drawing.Size(968, 150)
-        Me.DataGridEventos.TabIndex = 178
+        Me.DataGridEventos.TabIndex = 179
         '
         'grpManifestacao
         '
@@ -1807,55 +1816,55 @@ Partial Class frmNF
         Me.grpManifestacao.Location = New System.Drawing.Point(6, 162)
         Me.grpManifestacao.Name = "grpManifestacao"
         Me.grpManifestacao.Size = New System.Drawing.Size(968, 55)
-        Me.grpManifestacao.TabIndex = 179
+        Me.grpManifestacao.TabIndex = 180
         Me.grpManifestacao.Text = "Manifestacao"
         '
         'btnNaoRealizada
         '
         Me.btnNaoRealizada.Location = New System.Drawing.Point(6, 19)
         Me.btnNaoRealizada.Name = "btnNaoRealizada"
-        Me.btnNaoRealizada.TabIndex = 180
+        Me.btnNaoRealizada.TabIndex = 181
         Me.btnNaoRealizada.Text = "Nao Realizada"
         '
         'btnDesconhecimento
         '
         Me.btnDesconhecimento.Location = New System.Drawing.Point(136, 19)
         Me.btnDesconhecimento.Name = "btnDesconhecimento"
-        Me.btnDesconhecimento.TabIndex = 181
+        Me.btnDesconhecimento.TabIndex = 182
         Me.btnDesconhecimento.Text = "Desconhecimento"
         '
         'btnConfirmar
         '
         Me.btnConfirmar.Location = New System.Drawing.Point(266, 19)
         Me.btnConfirmar.Name = "btnConfirmar"
-        Me.btnConfirmar.TabIndex = 182
+        Me.btnConfirmar.TabIndex = 183
         Me.btnConfirmar.Text = "Confirmar"
         '
         'btnCiencia
         '
         Me.btnCiencia.Location = New System.Drawing.Point(396, 19)
         Me.btnCiencia.Name = "btnCiencia"
-        Me.btnCiencia.TabIndex = 183
+        Me.btnCiencia.TabIndex = 184
         Me.btnCiencia.Text = "Ciencia"
         '
         'chkManifestacaoPrilaVo
         '
         Me.chkManifestacaoPrilaVo.Location = New System.Drawing.Point(526, 19)
         Me.chkManifestacaoPrilaVo.Name = "chkManifestacaoPrilaVo"
-        Me.chkManifestacaoPrilaVo.TabIndex = 184
+        Me.chkManifestacaoPrilaVo.TabIndex = 185
         Me.chkManifestacaoPrilaVo.Text = "Manifestacao Prila Vo"
         '
         'txtJustificativaManual
         '
         Me.txtJustificativaManual.Location = New System.Drawing.Point(656, 19)
         Me.txtJustificativaManual.Name = "txtJustificativaManual"
-        Me.txtJustificativaManual.TabIndex = 185
+        Me.txtJustificativaManual.TabIndex = 186
         '
         'ChkPorResponsabilidade
         '
         Me.ChkPorResponsabilidade.Location = New System.Drawing.Point(786, 19)
         Me.ChkPorResponsabilidade.Name = "ChkPorResponsabilidade"
-        Me.ChkPorResponsabilidade.TabIndex = 186
+        Me.ChkPorResponsabilidade.TabIndex = 187
         Me.ChkPorResponsabilidade.Text = "Por Responsabilidade"
         '
         'grpManifPrilaVo
@@ -1865,7 +1874,7 @@ Partial Class frmNF
         Me.grpManifPrilaVo.Location = New System.Drawing.Point(6, 223)
         Me.grpManifPrilaVo.Name = "grpManifPrilaVo"
         Me.grpManifPrilaVo.Size = New System.Drawing.Size(968, 181)
-        Me.grpManifPrilaVo.TabIndex = 187
+        Me.grpManifPrilaVo.TabIndex = 188
         Me.grpManifPrilaVo.Text = "Manif Prila Vo"
         '
         'TooBarManifestacao
@@ -1917,7 +1926,7 @@ Partial Class frmNF
         Me.DataGridRelatarManifest.Location = New System.Drawing.Point(6, 19)
         Me.DataGridRelatarManifest.Name = "DataGridRelatarManifest"
         Me.DataGridRelatarManifest.Size = New System.Drawing.Size(956, 150)
-        Me.DataGridRelatarManifest.TabIndex = 188
+        Me.DataGridRelatarManifest.TabIndex = 189
         '
         'grpPorResponsabilidade
         '
@@ -1926,21 +1935,21 @@ Partial Class frmNF
         Me.grpPorResponsabilidade.Location = New System.Drawing.Point(6, 410)
         Me.grpPorResponsabilidade.Name = "grpPorResponsabilidade"
         Me.grpPorResponsabilidade.Size = New System.Drawing.Size(968, 54)
-        Me.grpPorResponsabilidade.TabIndex = 189
+        Me.grpPorResponsabilidade.TabIndex = 190
         Me.grpPorResponsabilidade.Text = "Por Responsabilidade"
         '
         'btnCancelamentoPorResponsabilidade
         '
         Me.btnCancelamentoPorResponsabilidade.Location = New System.Drawing.Point(6, 19)
         Me.btnCancelamentoPorResponsabilidade.Name = "btnCancelamentoPorResponsabilidade"
-        Me.btnCancelamentoPorResponsabilidade.TabIndex = 190
+        Me.btnCancelamentoPorResponsabilidade.TabIndex = 191
         Me.btnCancelamentoPorResponsabilidade.Text = "Cancelar"
         '
         'btnConfirmarOperacaoPorResponsabilidade
         '
         Me.btnConfirmarOperacaoPorResponsabilidade.Location = New System.Drawing.Point(136, 19)
         Me.btnConfirmarOperacaoPorResponsabilidade.Name = "btnConfirmarOperacaoPorResponsabilidade"
-        Me.btnConfirmarOperacaoPorResponsabilidade.TabIndex = 191
+        Me.btnConfirmarOperacaoPorResponsabilidade.TabIndex = 192
         Me.btnConfirmarOperacaoPorResponsabilidade.Text = "Confirmar"
         '
         'tabTimeLine
@@ -1955,13 +1964,13 @@ Partial Class frmNF
         Me.DataGridTimeLine.Location = New System.Drawing.Point(6, 6)
         Me.DataGridTimeLine.Name = "DataGridTimeLine"
         Me.DataGridTimeLine.Size = New System.Drawing.Size(968, 150)
-        Me.DataGridTimeLine.TabIndex = 192
+        Me.DataGridTimeLine.TabIndex = 193
         '
         'BarraStatus
         '
         Me.BarraStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.lblStatusProgressBar})
         Me.BarraStatus.Name = "BarraStatus"
-        Me.BarraStatus.TabIndex = 193
+        Me.BarraStatus.TabIndex = 194
         '
         'lblStatusProgressBar
         '
