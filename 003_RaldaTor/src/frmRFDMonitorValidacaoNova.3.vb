@@ -3,25 +3,6 @@ Imports System.Data.OleDb
 Partial Public Class frmRFDMonitorValidacaoNova
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents txtDataEntradaSaidaApuracao As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents chkFiltroDesc As System.Windows.Forms.CheckBox
-    Friend WithEvents chkFiltroNCM As System.Windows.Forms.CheckBox
-    Friend WithEvents chkFiltroEAN As System.Windows.Forms.CheckBox
-    Friend WithEvents txtFiltroDesc As System.Windows.Forms.TextBox
-    Friend WithEvents txtNumero As System.Windows.Forms.TextBox
-    Friend WithEvents txtSerie As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridItens As System.Windows.Forms.DataGridView
-    Friend WithEvents txtUFEmitente As System.Windows.Forms.TextBox
-    Friend WithEvents txtRazaoSocialEmitente As System.Windows.Forms.TextBox
-    Friend WithEvents txtFaturas As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridFaturas As System.Windows.Forms.DataGridView
-    Friend WithEvents txtCNPJCPFEmitente As System.Windows.Forms.TextBox
-    Friend WithEvents txtDataEntradaSaida As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents fbd As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents chkSalvarXML As System.Windows.Forms.CheckBox
-    Friend WithEvents lblPathSalvarXML As System.Windows.Forms.Label
-    Friend WithEvents chkFiltroEANTrib As System.Windows.Forms.CheckBox
-
     ''' <summary>
     ''' Returns the TipoCertificado of a certificate whose validity range contains the current date
     ''' for this inbox. When several are valid, the row with the smallest CNPJ is used. Returns an

@@ -120,6 +120,14 @@ Partial Public Class frmRFDMonitorValidacaoNova
     'Item 21.4 do roteiro
     Public NomeComputador As String = ""
     Dim ChaveAcessoPesquisada As String = ""
+    Public FlagCod9999 As Boolean
+    Public ObrigatorioProdutoValidacao As Boolean
+    Public ObrigatorioDigitarDataApuracao As Boolean
+    Public BloqueiaSemGNRE As Boolean
+    Public BloqueiaSemReferenciada As Boolean
+    Dim oCertificadoManifestacao As X509Certificates.X509Certificate2
+    Dim oCertificadoConsulta As X509Certificates.X509Certificate2
+    Private objTran, objTran2, objTran3 As OleDbTransaction
 
     ''' <summary>
     ''' Field initializers, including the Funcoes instance and the default codes, run before this
@@ -144,6 +152,104 @@ Partial Public Class frmRFDMonitorValidacaoNova
         Finally
             MyBase.Dispose(disposing)
         End Try
+    End Sub
+
+    Private Sub LimparTela()
+        ' Empties the note on screen, so the next access key starts from a clean form.
+        txtSerie.Text = "" : txtNumero.Text = "" : txtCNPJCPFEmitente.Text = "" : txtRazaoSocialEmitente.Text = ""
+        txtUFEmitente.Text = "" : txtValorTotal.Text = "" : txtFaturas.Text = "" : txtMensagemResposta.Text = ""
+        txtDataEntradaSaidaApuracao.Text = "" : txtDataEntradaSaida.Text = ""
+        DataGridItens.DataSource = Nothing
+        DataGridItens.Columns.Clear()
+        DataGridFaturas.Columns.Clear()
+        DataGridEventos.DataSource = Nothing
+        chkFiltroEAN.Checked = False : chkFiltroNCM.Checked = False : chkFiltroDesc.Checked = False
+        LinhaCorrente = -1
+    End Sub
+
+    ''' <summary>
+    ''' Entering another row takes that item's EAN, NCM, description and unit as the values the
+    ''' product filters search by, and clears the filters chosen for the previous row.
+    ''' </summary>
+    Private Sub DataGridItens_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridItens.CellEnter
+        If e.RowIndex = LinhaCorrente Then Exit Sub
+        LinhaCorrente = e.RowIndex
+        With DataGridItens.Rows(e.RowIndex)
+            EANCorrente = .Cells("EAN").Value.ToString.Trim
+            EANTribCorrente = .Cells("EANTRIB").Value.ToString.Trim
+            NCMCorrente = .Cells("NCM").Value.ToString.Trim
+            DescricaoCorrente = .Cells("Descricao").Value.ToString.Trim
+            UnidadeCorrente = .Cells("Unidade").Value.ToString.Trim
+        End With
+        chkFiltroEAN.Checked = False : chkFiltroNCM.Checked = False : chkFiltroDesc.Checked = False
+    End Sub
+
+    ''' <summary>
+    ''' The use must be one of 1 to 7 and the stock factor a number above zero. Any other value
+    ''' keeps the cell in edit with the row's error text.
+    ''' </summary>
+    Private Sub DataGridItens_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridItens.CellValidating
+        If Not DataGridItens.IsCurrentCellInEditMode Then Exit Sub
+        Dim Valor As String = e.FormattedValue.ToString.Trim
+        Select Case DataGridItens.Columns(e.ColumnIndex).Name
+            Case "UsoNFEntrada"
+                If Valor.Length <> 1 OrElse InStr("1234567", Valor) = 0 Then
+                    DataGridItens.Rows(e.RowIndex).ErrorText = "Uso Deve Ser 1, 2, 3, 4, 5, 6 ou 7"
+                    e.Cancel = True
+                End If
+            Case "FatorConvEstoque"
+                If Not IsNumeric(Valor) OrElse Val(Valor.Replace(",", ".")) <= 0 Then
+                    DataGridItens.Rows(e.RowIndex).ErrorText = "Fator de Conversão Deve Ser Maior Que Zero"
+                    e.Cancel = True
+                End If
+        End Select
+    End Sub
+
+    Private Sub DataGridItens_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridItens.CellEndEdit
+        DataGridItens.Rows(e.RowIndex).ErrorText = String.Empty
+    End Sub
+
+    Private Sub DataGridItens_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridItens.DataError
+        e.Cancel = True
+    End Sub
+
+    ''' <summary>
+    ''' The EAN filter searches the product by the current item's EAN alone, so it clears and
+    ''' locks the NCM and description filters. A row without an EAN leaves it unchecked.
+    ''' </summary>
+    Private Sub chkFiltroEAN_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFiltroEAN.CheckedChanged
+        If EANCorrente.Trim.Length = 0 Then
+            Me.chkFiltroEAN.Checked = False
+            Exit Sub
+        End If
+        If chkFiltroEAN.Checked Then
+            Me.chkFiltroNCM.Checked = False
+            Me.chkFiltroDesc.Checked = False
+        End If
+        Me.chkFiltroNCM.Enabled = Not chkFiltroEAN.Checked
+        Me.chkFiltroDesc.Enabled = Not chkFiltroEAN.Checked
+    End Sub
+
+    ''' <summary>
+    ''' NCM and description filters may be used together; while either is on, the EAN filter is
+    ''' locked. A row without that value leaves the box unchecked.
+    ''' </summary>
+    Private Sub chkFiltroNCM_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFiltroNCM.CheckedChanged
+        If NCMCorrente.Trim.Length = 0 Then
+            Me.chkFiltroNCM.Checked = False
+            Exit Sub
+        End If
+        Me.chkFiltroEAN.Enabled = Not (chkFiltroNCM.Checked Or chkFiltroDesc.Checked)
+    End Sub
+
+    Private Sub chkFiltroDesc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFiltroDesc.CheckedChanged
+        If DescricaoCorrente.Trim.Length = 0 Then
+            Me.chkFiltroDesc.Checked = False
+            Exit Sub
+        End If
+        Me.txtFiltroDesc.Text = IIf(chkFiltroDesc.Checked, DescricaoCorrente, "")
+        Me.txtFiltroDesc.Enabled = chkFiltroDesc.Checked
+        Me.chkFiltroEAN.Enabled = Not (chkFiltroNCM.Checked Or chkFiltroDesc.Checked)
     End Sub
 
 End Class

@@ -1,4 +1,4 @@
-Partial Class frmTORROREXMonitorValidacaoNova
+Partial Class frmRFDMonitorValidacaoNova
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents txtC112_VL_JUROS_DA As System.Windows.Forms.TextBox
