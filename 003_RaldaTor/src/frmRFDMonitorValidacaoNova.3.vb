@@ -562,4 +562,36 @@ Partial Public Class frmRFDMonitorValidacaoNova
 
     End Sub
 
+    Private Sub frmRFDMonitorValidacaoNova_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Funcoes.CriaComboUF(cmbC112_UF, False)
+        Dim Combo As New MideFen.ComboItem
+        Combo.add("0-Documento Estadual Arrecadação", "0")
+        Combo.add("1–GNRE", "1")
+        Combo.Bind(cmbC112_COD_DA)
+        cmbModalidade.SelectedIndex = 0
+        LimparTela()
+    End Sub
+
+    ''' <summary>
+    ''' A typed due date must be a dd/mm/aaaa date and a value a number, as the installment text
+    ''' is rebuilt from the grid after each accepted cell.
+    ''' </summary>
+    Private Sub DataGridFaturas_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridFaturas.CellValidating
+        If Not DataGridFaturas.IsCurrentCellInEditMode Then Exit Sub
+        Dim Valor As String = e.FormattedValue.ToString.Trim
+        Dim Erro As String = ""
+        If DataGridFaturas.Columns(e.ColumnIndex).Name = "Vencimento" And Valor.Length <> 0 And (Valor.Length <> 10 Or Not IsDate(Valor)) Then
+            Erro = "Data Inválida e Deve Ser No Formato dd/mm/aaaa"
+        ElseIf DataGridFaturas.Columns(e.ColumnIndex).Name = "Valor" And Valor.Length <> 0 And Not IsNumeric(Valor) Then
+            Erro = "Valor Inválido"
+        End If
+        DataGridFaturas.Rows(e.RowIndex).ErrorText = Erro
+        If Erro.Length <> 0 Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        DataGridFaturas.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Valor
+        txtFaturas.Text = Funcoes.FaturaAjustaParaStringPodendoTrocaNumeroFaturaNFE(DataGridFaturas, "", "")
+    End Sub
+
 End Class

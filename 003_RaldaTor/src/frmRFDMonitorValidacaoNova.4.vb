@@ -1513,4 +1513,57 @@ RetornaZinho:
 
     End Function
 
+    ''' <summary>
+    ''' Enter in the access key loads that note (model 57 is a CT-e, any other an NF-e); Escape
+    ''' closes the screen.
+    ''' </summary>
+    Private Sub frmRFDMonitorValidacaoNova_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Enter And Me.ActiveControl Is txtChaveAcessoNFE Then
+            TipoXML = IIf(Mid(txtChaveAcessoNFE.Text.Trim, 21, 2) = "57", "CTE", "NFE")
+            CarregarGridItens()
+        ElseIf e.KeyCode = Keys.Escape Then
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Double-clicking an item opens the product search with the filters checked for it, and the
+    ''' product chosen there becomes the item's effective code.
+    ''' </summary>
+    Private Sub DataGridItens_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridItens.CellDoubleClick
+        If e.RowIndex < 0 Or SomenteConsulta Then Exit Sub
+        Dim FormAuxiliar As New frmPRD
+        FormAuxiliar.ConnectionStringDB2 = ConnectionStringDB2
+        FormAuxiliar.ConnectionStringDBCentralizador = ConnectionStringDBCentralizador
+        FormAuxiliar.ConnectionStringSPED = MySettingsConnectionStringSPED
+        FormAuxiliar.NomeDatabaseSPED = NomeDatabaseSPED
+        FormAuxiliar.Identificacao = Identificacao
+        FormAuxiliar.MySettingsPRD = MySettingsPRD
+        FormAuxiliar.MySettingsDigitarProdutoRelacionado = MySettingsDigitarProdutoRelacionado
+        FormAuxiliar.MySettingsPermCadastroProdutos = MySettingsPermCadastroProdutos
+        FormAuxiliar.MySettingsIDCentralizador = MySettingsIDCentralizador
+        FormAuxiliar.MySettingsUsuarioLogin = MySettingsUsuarioLogin
+        FormAuxiliar.MySettingsPermSincronizacaoCad = MySettingsPermSincronizacaoCad
+        FormAuxiliar.MySettingsValidaNCM = MySettingsValidaNCM
+        FormAuxiliar.NomeCentralizador = NomeCentralizador
+        FormAuxiliar.NomeCaixaEntrada = NomeCaixaEntrada
+        FormAuxiliar.IndAtiv = IndAtiv
+        FormAuxiliar.INTE = MySettingsINTE
+        FormAuxiliar.INV = INV
+        FormAuxiliar.TSPED = MySettingsTSPED
+        FormAuxiliar.WSProducaoPRD = WSProducaoPRD
+        If chkFiltroEAN.Checked Then FormAuxiliar.FiltroEAN = EANCorrente
+        If chkFiltroEANTrib.Checked Then FormAuxiliar.FiltroEANTrib = EANTribCorrente
+        If chkFiltroNCM.Checked Then FormAuxiliar.FiltroNCM = NCMCorrente
+        If chkFiltroDesc.Checked Then FormAuxiliar.FiltroDesc = txtFiltroDesc.Text.Trim
+        FormAuxiliar.AtalhoNCMFabricante = NCMCorrente
+        FormAuxiliar.AtalhoEANFabricante = EANCorrente
+        FormAuxiliar.AtalhoDescricaoFabricante = DescricaoCorrente
+        FormAuxiliar.AtalhoUnidadeFabricante = UnidadeCorrente
+        FormAuxiliar.ShowDialog()
+        If FormAuxiliar.SelecionadoCodigoProduto <> "" Then
+            DataGridItens.Rows(e.RowIndex).Cells("CodigoProdutoEfetivado").Value = FormAuxiliar.SelecionadoCodigoProduto
+        End If
+    End Sub
+
 End Class
