@@ -393,7 +393,7 @@ Public Class frmTORROREXMonitorLMC1310_2
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
 
         If DataGridView1.Columns(e.ColumnIndex).Name = "VOL_SAIDAS" Then
-            Dim frmTORROREXMonitorLMC1320_2 As New frmTORROREXMonitorLMC1320_2
+            Dim frmTORROREXMonitorLMC1320_2 As New frmRFDMonitorLMC1320_2
 
             frmTORROREXMonitorLMC1320_2.Text = frmTORROREXMonitorLMC1320_2.Text & " -    (" & CaixaEntrada.Trim & ")"
             frmTORROREXMonitorLMC1320_2.CaixaEntrada = Me.CaixaEntrada
