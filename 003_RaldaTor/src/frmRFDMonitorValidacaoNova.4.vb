@@ -1519,6 +1519,7 @@ RetornaZinho:
     ''' </summary>
     Private Sub frmRFDMonitorValidacaoNova_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter And Me.ActiveControl Is txtChaveAcessoNFE Then
+            LimparTela()
             TipoXML = IIf(Mid(txtChaveAcessoNFE.Text.Trim, 21, 2) = "57", "CTE", "NFE")
             CarregarGridItens()
         ElseIf e.KeyCode = Keys.Escape Then

@@ -172,14 +172,14 @@ Partial Public Class frmRFDMonitorValidacaoNova
     ''' product filters search by, and clears the filters chosen for the previous row.
     ''' </summary>
     Private Sub DataGridItens_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridItens.CellEnter
-        If e.RowIndex = LinhaCorrente Then Exit Sub
+        If e.RowIndex = LinhaCorrente OrElse DataGridItens.Rows(e.RowIndex).IsNewRow Then Exit Sub
         LinhaCorrente = e.RowIndex
         With DataGridItens.Rows(e.RowIndex)
-            EANCorrente = .Cells("EAN").Value.ToString.Trim
-            EANTribCorrente = .Cells("EANTRIB").Value.ToString.Trim
-            NCMCorrente = .Cells("NCM").Value.ToString.Trim
-            DescricaoCorrente = .Cells("Descricao").Value.ToString.Trim
-            UnidadeCorrente = .Cells("Unidade").Value.ToString.Trim
+            EANCorrente = Convert.ToString(.Cells("EAN").Value).Trim
+            EANTribCorrente = Convert.ToString(.Cells("EANTRIB").Value).Trim
+            NCMCorrente = Convert.ToString(.Cells("NCM").Value).Trim
+            DescricaoCorrente = Convert.ToString(.Cells("Descricao").Value).Trim
+            UnidadeCorrente = Convert.ToString(.Cells("Unidade").Value).Trim
         End With
         chkFiltroEAN.Checked = False : chkFiltroNCM.Checked = False : chkFiltroDesc.Checked = False
     End Sub

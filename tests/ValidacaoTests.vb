@@ -1,0 +1,37 @@
+Imports System.Windows.Forms
+
+' The product filters of the validation monitor follow the item row the user is on.
+Public Class ValidacaoTests
+
+    <Fact>
+    Public Sub FiltrosProduto_SeguemOItemCorrente()
+        Using frm As New RaldaTor.frmRFDMonitorValidacaoNova
+            frm.Show()
+            Dim C = Function(Nome As String) frm.Controls.Find(Nome, True)(0)
+            Dim Grid As DataGridView = C("DataGridItens")
+            Dim EAN As CheckBox = C("chkFiltroEAN"), NCM As CheckBox = C("chkFiltroNCM"), Desc As CheckBox = C("chkFiltroDesc")
+            Dim Itens As New System.Data.DataTable("TabItens")
+            For Each Coluna In {"EAN", "EANTRIB", "NCM", "Descricao", "Unidade"}
+                Itens.Columns.Add(Coluna)
+            Next
+            Itens.Rows.Add("", "", "27101259", "GASOLINA COMUM", "LT")
+            Itens.Rows.Add("7891000100103", "", "", "OLEO 1L", "UN")
+            Grid.DataSource = Itens
+
+            Grid.CurrentCell = Grid.Rows(0).Cells(0)
+            EAN.Checked = True
+            Assert.False(EAN.Checked)                ' the item has no EAN to search by
+            Desc.Checked = True
+            Assert.Equal("GASOLINA COMUM", C("txtFiltroDesc").Text)
+            Assert.False(EAN.Enabled)
+
+            Grid.CurrentCell = Grid.Rows(1).Cells(0)
+            Assert.False(Desc.Checked)               ' another row clears the filters
+            EAN.Checked = True
+            Assert.True(EAN.Checked)
+            Assert.False(NCM.Enabled)
+            Assert.False(Desc.Enabled)
+        End Using
+    End Sub
+
+End Class
