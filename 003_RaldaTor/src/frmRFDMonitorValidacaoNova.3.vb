@@ -3,25 +3,6 @@ Imports System.Data.OleDb
 Partial Public Class frmRFDMonitorValidacaoNova
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents txtDataEntradaSaidaApuracao As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents chkFiltroDesc As System.Windows.Forms.CheckBox
-    Friend WithEvents chkFiltroNCM As System.Windows.Forms.CheckBox
-    Friend WithEvents chkFiltroEAN As System.Windows.Forms.CheckBox
-    Friend WithEvents txtFiltroDesc As System.Windows.Forms.TextBox
-    Friend WithEvents txtNumero As System.Windows.Forms.TextBox
-    Friend WithEvents txtSerie As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridItens As System.Windows.Forms.DataGridView
-    Friend WithEvents txtUFEmitente As System.Windows.Forms.TextBox
-    Friend WithEvents txtRazaoSocialEmitente As System.Windows.Forms.TextBox
-    Friend WithEvents txtFaturas As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridFaturas As System.Windows.Forms.DataGridView
-    Friend WithEvents txtCNPJCPFEmitente As System.Windows.Forms.TextBox
-    Friend WithEvents txtDataEntradaSaida As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents fbd As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents chkSalvarXML As System.Windows.Forms.CheckBox
-    Friend WithEvents lblPathSalvarXML As System.Windows.Forms.Label
-    Friend WithEvents chkFiltroEANTrib As System.Windows.Forms.CheckBox
-
     ''' <summary>
     ''' Returns the TipoCertificado of a certificate whose validity range contains the current date
     ''' for this inbox. When several are valid, the row with the smallest CNPJ is used. Returns an
@@ -579,6 +560,38 @@ Partial Public Class frmRFDMonitorValidacaoNova
             Me.chkFiltroDesc.Enabled = True
         End If
 
+    End Sub
+
+    Private Sub frmRFDMonitorValidacaoNova_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Funcoes.CriaComboUF(cmbC112_UF, False)
+        Dim Combo As New MideFen.ComboItem
+        Combo.add("0-Documento Estadual Arrecadação", "0")
+        Combo.add("1–GNRE", "1")
+        Combo.Bind(cmbC112_COD_DA)
+        cmbModalidade.SelectedIndex = 0
+        LimparTela()
+    End Sub
+
+    ''' <summary>
+    ''' A typed due date must be a dd/mm/aaaa date and a value a number, as the installment text
+    ''' is rebuilt from the grid after each accepted cell.
+    ''' </summary>
+    Private Sub DataGridFaturas_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridFaturas.CellValidating
+        If Not DataGridFaturas.IsCurrentCellInEditMode Then Exit Sub
+        Dim Valor As String = e.FormattedValue.ToString.Trim
+        Dim Erro As String = ""
+        If DataGridFaturas.Columns(e.ColumnIndex).Name = "Vencimento" And Valor.Length <> 0 And (Valor.Length <> 10 Or Not IsDate(Valor)) Then
+            Erro = "Data Inválida e Deve Ser No Formato dd/mm/aaaa"
+        ElseIf DataGridFaturas.Columns(e.ColumnIndex).Name = "Valor" And Valor.Length <> 0 And Not IsNumeric(Valor) Then
+            Erro = "Valor Inválido"
+        End If
+        DataGridFaturas.Rows(e.RowIndex).ErrorText = Erro
+        If Erro.Length <> 0 Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        DataGridFaturas.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Valor
+        txtFaturas.Text = Funcoes.FaturaAjustaParaStringPodendoTrocaNumeroFaturaNFE(DataGridFaturas, "", "")
     End Sub
 
 End Class
