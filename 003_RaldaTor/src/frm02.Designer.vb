@@ -4738,6 +4738,7 @@ Partial Class frm02
         '
         'cmbAnexo
         '
+        Me.cmbAnexo.Items.AddRange(New Object() {"III", "IV", "V", "VI"})
         Me.cmbAnexo.Location = New System.Drawing.Point(6, 46)
         Me.cmbAnexo.Name = "cmbAnexo"
         Me.cmbAnexo.Size = New System.Drawing.Size(200, 21)

@@ -275,4 +275,69 @@ Partial Public Class frm02
     Private RegimeTributarioAlterado As Boolean
     Private CarregandoDadosCaixaEntrada As Boolean
 
+    Private Sub cmbRegimeTributario_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbRegimeTributario.SelectedIndexChanged
+        If Not CarregandoDadosCaixaEntrada Then RegimeTributarioAlterado = True
+        cmbDeduzirICMSdePisConfinsNFEEntradas.Enabled = Mid(cmbRegimeTributario.Text, 1, 1) <> "P"
+    End Sub
+
+    Private Sub cmbAnexo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbAnexo.SelectedIndexChanged
+        ckbSeparaDAS.Enabled = cmbAnexo.SelectedIndex <> -1
+    End Sub
+
+    Private Sub cmbCodIncTrib_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCodIncTrib.SelectedIndexChanged
+        cmbIndAproCred.Enabled = Mid(cmbCodIncTrib.Text, 1, 1) <> "2"
+        cmbCodTipoCont.Enabled = Mid(cmbCodIncTrib.Text, 1, 1) <> "2"
+    End Sub
+
+    Private Sub cmbIndAtivSPEDFederal_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbIndAtivSPEDFederal.SelectedIndexChanged
+        cmbCLAS_ESTAB_IND.Enabled = Mid(cmbIndAtivSPEDFederal.Text, 1, 1) = "0"
+    End Sub
+
+    Private Sub cmbCacularAjusteInventario2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCacularAjusteInventario2.SelectedIndexChanged
+        If cmbCacularAjusteInventario2.SelectedIndex < cmbCacularAjusteInventario.Items.Count Then cmbCacularAjusteInventario.SelectedIndex = cmbCacularAjusteInventario2.SelectedIndex
+    End Sub
+
+    Private Sub cmbCodAjuste_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCodAjuste_20.SelectedIndexChanged, _
+            cmbCodAjuste_27.SelectedIndexChanged, cmbCodAjuste_28.SelectedIndexChanged, cmbCodAjuste_29.SelectedIndexChanged, cmbCodAjuste_30.SelectedIndexChanged, _
+            cmbCodAjuste_31.SelectedIndexChanged, cmbCodAjuste_32.SelectedIndexChanged, cmbCodAjuste_33.SelectedIndexChanged, cmbCodAjuste_34.SelectedIndexChanged, _
+            cmbCodAjuste_35.SelectedIndexChanged, cmbCodAjuste_36.SelectedIndexChanged, cmbCodAjuste_37.SelectedIndexChanged, cmbCodAjuste_38.SelectedIndexChanged, _
+            cmbCodAjuste_39.SelectedIndexChanged
+        If sender Is cmbCodAjuste_20 Then
+            txtDescricaoCompleta_2.Text = cmbCodAjuste_20.Text
+        Else
+            txtDescricaoCompleta_3.Text = CType(sender, ComboBox).Text
+        End If
+    End Sub
+
+    Private Sub chkCreditoOutorgado_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCreditoOutorgado.CheckedChanged
+        txtVigenciaInicialCreditoOutorgado.Enabled = chkCreditoOutorgado.Checked
+        txtVigenciaFinalCreditoOutorgado.Enabled = chkCreditoOutorgado.Checked
+    End Sub
+
+    Private Sub chkLimiteCredito_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkLimiteCredito.CheckedChanged
+        txtVigenciaInicialLimiteCredito.Enabled = chkLimiteCredito.Checked
+        txtVigenciaFinalLimiteCredito.Enabled = chkLimiteCredito.Checked
+    End Sub
+
+    Private Sub chkRegimeEspecialICMS2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkRegimeEspecialICMS2.Click
+        If Not chkRegimeEspecialICMS2.Checked Then txtDataRegimeEspecialICMS2.Text = ""
+    End Sub
+
+    Private Sub btnDeduzirICMSdePisConfins_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeduzirICMSdePisConfins.Click
+        pnlDeduzirICMSdePISCOFINS.Visible = True
+        pnlDeduzirICMSdePISCOFINS.BringToFront()
+    End Sub
+
+    Private Sub btnVoltarDeduzirICMSdePisConfins_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVoltarDeduzirICMSdePisConfins.Click, btnOKDeduzirICMSdePisConfins.Click
+        pnlDeduzirICMSdePISCOFINS.Visible = False
+    End Sub
+
+    Private Sub btnAjudaBlocoG_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAjudaBlocoG.Click
+        pnlAjudaBlocoG.Visible = Not pnlAjudaBlocoG.Visible
+    End Sub
+
+    Private Sub btnAjudaVigenciaExclusaoICMSBasePisCofinsEntradas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAjudaVigenciaExclusaoICMSBasePisCofinsEntradas.Click
+        pnlAjudaVigenciaExclusaoICMSBasePisCofinsEntradas.Visible = Not pnlAjudaVigenciaExclusaoICMSBasePisCofinsEntradas.Visible
+    End Sub
+
 End Class
