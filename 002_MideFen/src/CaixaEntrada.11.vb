@@ -4,58 +4,6 @@ Imports TORROREXCriptografia
 
 Partial Public Class CaixaEntrada
 
-    Public ContaContabilDebitoICMSTotalCreditos, _
-    ContaContabilCreditoICMSTotalCreditos, _
-    HistoricoICMSTotalCreditos, _
-    ComplementoHistoricoPadraoICMSTotalCreditos, _
-    ContaContabilDebitoICMSTotalDebitos, _
-    ContaContabilCreditoICMSTotalDebitos, _
-    HistoricoICMSTotalDebitos, _
-    ComplementoHistoricoPadraoICMSTotalDebitos, _
-    ContaContabilDebitoICMSTotalRecolher, _
-    ContaContabilCreditoICMSTotalRecolher, _
-    HistoricoICMSTotalRecolher, _
-    ComplementoHistoricoPadraoICMSTotalRecolher, _
-    ContaContabilDebitoICMSTotalCompensar, _
-    ContaContabilCreditoICMSTotalCompensar, _
-    HistoricoICMSTotalCompensar, _
-    ComplementoHistoricoPadraoICMSTotalCompensar, _
-    ContaContabilDebitoICMSF100, _
-    ContaContabilCreditoICMSF100, _
-    HistoricoICMSF100, _
-    ComplementoHistoricoPadraoICMSF100, _
-    ContaContabilDebitoIPITotalCreditos, _
-    ContaContabilCreditoIPITotalCreditos, _
-    HistoricoIPITotalCreditos, _
-    ComplementoHistoricoPadraoIPITotalCreditos, _
-    ContaContabilDebitoIPITotalDebitos, _
-    ContaContabilCreditoIPITotalDebitos, _
-    HistoricoIPITotalDebitos, _
-    ComplementoHistoricoPadraoIPITotalDebitos, _
-    ContaContabilDebitoIPITotalRecolher, _
-    ContaContabilCreditoIPITotalRecolher, _
-    HistoricoIPITotalRecolher, _
-    ComplementoHistoricoPadraoIPITotalRecolher, _
-    ContaContabilDebitoIPITotalCompensar, _
-    ContaContabilCreditoIPITotalCompensar, _
-    HistoricoIPITotalCompensar, _
-    ComplementoHistoricoPadraoIPITotalCompensar, _
-    ContaContabilDebitoICMSSTTotalCreditos, _
-    ContaContabilCreditoICMSSTTotalCreditos, _
-    HistoricoICMSSTTotalCreditos, _
-    ComplementoHistoricoPadraoICMSSTTotalCreditos, _
-    ContaContabilDebitoICMSSTTotalDebitos, _
-    ContaContabilCreditoICMSSTTotalDebitos, _
-    HistoricoICMSSTTotalDebitos, _
-    ComplementoHistoricoPadraoICMSSTTotalDebitos, _
-    ContaContabilDebitoICMSSTTotalRecolher, _
-    ContaContabilCreditoICMSSTTotalRecolher, _
-    HistoricoICMSSTTotalRecolher, _
-    ComplementoHistoricoPadraoICMSSTTotalRecolher, _
-    ContaContabilDebitoICMSSTTotalCompensar, _
-    ContaContabilCreditoICMSSTTotalCompensar, _
-    HistoricoICMSSTTotalCompensar, _
-    ComplementoHistoricoPadraoICMSSTTotalCompensar As String
 
     Public Function AlterarRegistroIcmsIpi(ByVal Filtro As String, ByVal CaixaEntrada As String, ByVal MySettingsUsuarioLogin As String, ByVal MySettingsNomeUsuario As String) As Boolean
 

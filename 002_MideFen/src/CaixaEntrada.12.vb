@@ -4,19 +4,8 @@ Imports DocumentFormat.OpenXml.Office2013.PowerPoint
 Partial Public Class CaixaEntrada
 
     '08/08/2018 DEDUZIR ICMS DA BASE DO PIS/COFINS'
-    Public DeduzirICMSdePisConfins_VigenciaInicialSaidas As String
-    Public DeduzirICMSdePisConfins_VigenciaFinalSaidas As String
-    Public DeduzirICMSdePisConfins_VigenciaInicialEntradas As String
-    Public DeduzirICMSdePisConfins_VigenciaFinalEntradas As String
-    Public DeduzirICMSdePisConfinsNFESaidas As String
-    Public DeduzirICMSdePisConfinsSATNFC As String
-    Public DeduzirICMSdePisConfinsECF As String
-    Public DeduzirICMSdePisConfinsDevolucoesEntradas As String
-    Public DeduzirICMSdePisConfinsDevolucoesSaidas As String
-    Public DeduzirICMSdePisConfinsCTESaidas As String
 
     '15/04/2019 Detalhar R1011
-    Public DetalharR1011 As String
 
 
     Public Sub AtualizarStatusCaixaEntradaMyGasGer(ByVal MySettingsIDCentralizador As String, ByVal MySettingsIdentificacao As String, ByVal NovoStatus As String, ByVal MySettingsUsuarioLogin As String)

@@ -3,7 +3,6 @@ Imports RalvaNia.WSMonitor
 
 Partial Public Class CaixaEntrada
 
-    Public ConsiderarComoMatrizFederal As String
 
     Public Function RetornaQtdeCaixasSemChaveConsultaSATSefaz() As String
         'Ticket #T3103288
@@ -103,7 +102,6 @@ Partial Public Class CaixaEntrada
     End Function
 #Region "Declaracao Classe"
 
-    Public ChaveConsultaSATSefaz As String
 
 #End Region
 

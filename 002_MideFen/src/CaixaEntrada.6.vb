@@ -1,7 +1,5 @@
 Partial Public Class CaixaEntrada
 
-    Public Nome As String
-    Public CNAE As String
 
     Public Function ProcessoCentralizado() As Boolean
         Dim retorno As Boolean = False

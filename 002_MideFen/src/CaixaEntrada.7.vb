@@ -2,21 +2,6 @@ Imports System.Data.OleDb
 
 Partial Public Class CaixaEntrada
 
-    Public Bairro As String
-    Public CodigoCidade As String
-    Public Cidade As String
-    Public UF As String
-    Public CEP As String
-    Public Telefone As String
-    Public Contato As String
-    Public Nro As String
-    Public Complemento As String
-    Public InscricaoMunicipal As String
-    Public IndAtiv As String
-    Public CLAS_ESTAB_IND As String
-    Public OptanteSimplesNacional As String
-    Public RegimeTributario As String
-    Public NroFabricacao As String
 
     ''' <summary>
     ''' Fills Tabela with the companies whose Identificacao is enabled for GDFELight under the given

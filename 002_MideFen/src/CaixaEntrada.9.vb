@@ -7,22 +7,6 @@ Partial Public Class CaixaEntrada
     '----------------------------------------------------------------------  
     'Campos da tabela de 
     '----------------------------------------------------------------------  
-    Public CaixaEntradaBaseRelacionaProduto As String
-    Public LogAlteracao As String
-    Public ContaContabilCreditoPISCredDescApurPer As String
-    Public HistoricoCreditoPISCredDescApurPer As String
-    Public ComplementoHistoricoPISCredDescApurPer As String
-    Public ContaContabilDebitoPISCredDescApurAnt As String
-    Public ContaContabilCreditoPISCredDescApurAnt As String
-    Public HistoricoCreditoPISCredDescApurAnt As String
-    Public ComplementoHistoricoPISCredDescApurAnt As String
-    Public ContaContabilCreditoCOFINSCredDescApurPer As String
-    Public HistoricoCreditoCOFINSCredDescApurPer As String
-    Public ComplementoHistoricoCOFINSCredDescApurPer As String
-    Public ContaContabilDebitoCOFINSCredDescApurAnt As String
-    Public ContaContabilCreditoCOFINSCredDescApurAnt As String
-    Public HistoricoCreditoCOFINSCredDescApurAnt As String
-    Public ComplementoHistoricoCOFINSCredDescApurAnt As String
     '----------------------------------------------------------------------  
 
 

@@ -7,11 +7,6 @@ Partial Public Class Produtos
 
 #Region "Declarações"
 
-    Public MySettingsUsuarioLogin, Produto, Apelido, ValorRefVenda, QtdeUnitICMSValorPauta, ProdutoRegistroSped, CB, TipoItem, Descricao, DescricaoFiscal, ContaContabil, ContaContabilEntradas,
-        Capitulo, ItemNCM, CodigoServico, CodigoServicoPrestados, OrigemMercadoria, GeneroItem, UnidadeEstoque, UnidadeComercial, FatorConvComercial, ProdutoReferencialSPED,
-        ArmazemSped, FlagCombustivel, BloqueadoImpSPED, ProdutoEssencial, ProdutoInsumoConsumoCreditoICMS, cProdANP, FormulacaoDireta, Desativado, NaoSincBuffer, IgnorarDivergICMS, IndicadorPropriedade, CnpjCpfPropriedade, EX_IPI,
-        FlagGenerico, FlagControlaEstoque, Departamento, Setor, Grupo, SubGrupo, Familia, VigenciaFinal, TSPED, FlagJaUsadoSPED, OrigemProcesso,
-        CaixaEntrada, CaixaEntradaUF As String
 
 
 #End Region

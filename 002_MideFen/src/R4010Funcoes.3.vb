@@ -4,15 +4,6 @@ Imports ConsoleApplication1
 
 Partial Public Class R4010Funcoes
 
-    ''' <summary>
-    ''' OleDb binds "?" markers by position, not by name, so callers must add values in the order
-    ''' the markers appear. Nothing is sent as an empty string, so a missing field matches or stores
-    ''' '' rather than NULL.
-    ''' </summary>
-    Private Sub AdicionaParametro(valor As String)
-        cmd.Parameters.Add("?", OleDbType.VarWChar).Value = If(valor, String.Empty)
-    End Sub
-
 #Region "Campos da tabela"
 #End Region
 

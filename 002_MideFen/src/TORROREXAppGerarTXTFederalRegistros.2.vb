@@ -1,14 +1,6 @@
 Partial Public Class TORROREXAppGerarTXTFederalRegistros
 
 
-    ''' <summary>
-    ''' C100 compares this period end as text against "201206".
-    ''' </summary>
-    Public DT_FIN As String
-    ''' <summary>
-    ''' Only the value "S" makes A170, C170 and C175 write COD_CTA as an empty field.
-    ''' </summary>
-    Public LimparCOD_CTA As String
 
 #Region "Bloco A - Documentos Fiscais - Servicos (ISS)"
 
