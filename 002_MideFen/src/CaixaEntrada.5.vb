@@ -115,7 +115,7 @@ Partial Public Class CaixaEntrada
             SQL = SQL & "DataRegimeEspecialICMS2 = " & SQLDate(DataRegimeEspecialICMS2, "S", "smalldatetime") & ","
 
             SQL = SQL & "Ativo = " & aspas(IIf(Ativo = True, "S", "N")) & ","
-            SQL = SQL & "RFDWeb = " & aspas(IIf(RFDWeb = True, "S", "N")) & ","
+            SQL = SQL & "TORROREXWeb = " & aspas(IIf(TORROREXWeb = True, "S", "N")) & ","
 
             SQL = SQL & "UsuarioSefaz = '" & Replace(UsuarioSefaz, "'", "''") & "',"
             trechoSenhaSefaz = "SenhaSefaz = '" & Replace(SenhaSefaz, "'", "''") & "',"

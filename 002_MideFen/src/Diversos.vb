@@ -22,6 +22,8 @@ Public Module Diversos
     Public SignatureMyGasSenha As String = "YOUR_MYGAS_SIGNATURE"
     Public createdatabaseSenha As String = ""
     Public SignatureCreateDatabaseSenha As String = "YOUR_CREATEDATABASE_SIGNATURE"
+    Public taldatoSenha As String = ""
+    Public SignatureTaldaToSenha As String = "YOUR_TALDATO_SIGNATURE"
     Public Reinv_var_tpAmb As String = "1"
     Public Reinv_var_verProc As String = "1"
 
@@ -51,6 +53,7 @@ Public Module Diversos
     Public ListaUsuariosAVG As String = "90000000142"
     Public ListaUsuariosCALRARA As String = "90000000143|90000000144"
     Public ListaUsuariosRevisaoPropria As String = "90000000145|90000000146"
+    Public ListaUsuariosHMPX As String = ""
 
     ''' <summary>
     ''' GerenciadorMsgComunicacaoHTMLLogin and GerenciadorNotificacaoLogin share this flag, so
@@ -59,13 +62,13 @@ Public Module Diversos
     Public JaMostrouMsgComunicacaoHTMLLogin As Boolean = False
     Public Sub GerenciadorMsgComunicacaoHTMLLogin()
         If JaMostrouMsgComunicacaoHTMLLogin = False Then
-            Dim Funcoes As New RFDMonitorFuncoes
+            Dim Funcoes As New TORROREXMonitorFuncoes
             Dim ArquivoINI As String = AppDomain.CurrentDomain.BaseDirectory & "RFD.INI"
             ' The list of read messages is kept in RFD.INI beside the executable, so it is kept
             ' per installation, not per user.
             Dim MensagensLidas As String = Funcoes.INIRead(ArquivoINI, "RFDNOTIFICACOES", "MensagensLidas", "")
 
-            Dim Mostra As New frmRFDBrowseIE
+            Dim Mostra As New frmTORROREXBrowseIE
             Mostra.Titulo = "Mensagem Importante"
             Mostra.ControlBox = False
             Dim PrecisaMostrarMsg As Boolean = False

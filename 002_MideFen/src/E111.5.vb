@@ -3,7 +3,6 @@ Imports System.Data.OleDb
 Partial Public Class E111
 
     Dim ConnectionStringSPED As String
-    Dim ConnectionStringLANROBEX As String
 
     Public REG As String
     Public IND_EMIT As String
@@ -33,7 +32,7 @@ Partial Public Class E111
 
         ' A separate E111 instance carries the fields for each record written. It receives the
         ' CaixaEntrada argument, which hides the field of the same name.
-        Dim C112 As New E111(ConnectionStringLANROBEX, ConnectionStringCENTRALIZADOR, ConnectionStringSPED, CaixaEntrada)
+        Dim C112 As New E111(ConnectionStringMYGASGER, ConnectionStringCENTRALIZADOR, ConnectionStringSPED, CaixaEntrada)
 
         C112.ANO = Ano
         C112.MES = Mes
@@ -306,7 +305,7 @@ Partial Public Class E111
                             End If
 
                         Else
-                            Classe195 = New C195(ConnectionStringLANROBEX, _
+                            Classe195 = New C195(ConnectionStringMYGASGER, _
                                                  ConnectionStringCENTRALIZADOR, _
                                                  ConnectionStringSPED, _
                       CaixaEntrada)

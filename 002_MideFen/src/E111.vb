@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Partial Public Class E111
 
-    Dim Funcoes As RFDMonitorFuncoes
+    Dim Funcoes As TORROREXMonitorFuncoes
     Dim DB As OleDb.OleDbConnection
     Dim cmd As OleDb.OleDbCommand
     Dim RS As OleDb.OleDbDataReader
@@ -36,6 +36,21 @@ Partial Public Class E111
 
     Public OrigemTela As String
     Public CHV_DOC As String
+
+    Public Sub New(ByVal _ConnectionStringMYGASGER As String, ByVal _ConnectionStringCENTRALIZADOR As String, ByVal _ConnectionStringSPED As String, ByVal _CaixaEntrada As String)
+        ConnectionStringSPED = _ConnectionStringSPED
+        ConnectionStringCENTRALIZADOR = _ConnectionStringCENTRALIZADOR
+        ConnectionStringMYGASGER = _ConnectionStringMYGASGER
+        CaixaEntrada = _CaixaEntrada
+        Funcoes = New TORROREXMonitorFuncoes
+        DB = New OleDbConnection(ConnectionStringCENTRALIZADOR)
+        If ConnectionStringSPED.Trim.Length > 0 Then
+            DB.ConnectionString = ConnectionStringSPED
+        End If
+        cmd = New OleDbCommand With {.Connection = DB}
+        DB2 = New OleDbConnection
+        cmd2 = New OleDbCommand
+    End Sub
 
     Private Sub DefinirParametrosAnoMes()
         cmd.Parameters.Clear()

@@ -9,7 +9,7 @@ Imports System.Data.OleDb
 ''' </summary>
 Public Class LerArquivoECF
 
-    Private Funcoes As New RFDMonitorFuncoes '--- INSTANCIA AS CLASSES
+    Private Funcoes As New TORROREXMonitorFuncoes '--- INSTANCIA AS CLASSES
 
 
     Private DB As New OleDbConnection

@@ -3,7 +3,7 @@ Public Class ListViewComparer
     Implements IComparer
 
 
-    Private Funcoes As New RFDMonitorFuncoes
+    Private Funcoes As New TORROREXMonitorFuncoes
     Private m_ColumnNumber As Integer
     Private m_SortOrder As SortOrder
 

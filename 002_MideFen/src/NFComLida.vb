@@ -5,7 +5,7 @@ Imports System.IO
 Public Class NFComLida
 
 #Region "Campos Privados"
-    Private Funcoes As New RFDMonitorFuncoes
+    Private Funcoes As New TORROREXMonitorFuncoes
 
     ' Objeto XMLDocument do XML a ser analizado
     Private DocumentoXML As New XmlDocument

@@ -1,8 +1,8 @@
 Imports System.Web.Services
 Imports System.Windows.Forms
 Imports System.Data.OleDb
-Imports MideFen.RFDMonitorFuncoes
-Imports MideFen.RFDMonitorFuncoes.Globais
+Imports MideFen.TORROREXMonitorFuncoes
+Imports MideFen.TORROREXMonitorFuncoes.Globais
 
 Partial Public Class R4010Funcoes
 

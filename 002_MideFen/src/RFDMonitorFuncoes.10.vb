@@ -29,7 +29,7 @@ Imports RFDCripto.RFDCripto
 Imports RestSharp
 Imports MideFen.Relatorio
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 
 
     Public Sub CalculaSaldoProdutorRural(ByVal Centralizador As String, ByVal CaixaEntrada As String, ByVal connectionString As String, _
@@ -470,15 +470,15 @@ Partial Public Class RFDMonitorFuncoes
                 If inicio = True Then
                     If Val(dr("ValorICMSApropriarG125").ToString.Trim) > 0 Then
                         ' Mes and Ano must be numeric; for example, Mes "3" prints as "03".
-                        tabelaRow.PeriodoCreditoG125 = Format(CDbl(Mes), "00") & "/" & Format(CDbl(Ano), "0000")
+                        tabelaRow.PeriodoCreditoG125 = Strings.Format(CDbl(Mes), "00") & "/" & Strings.Format(CDbl(Ano), "0000")
                         ' Val reads only '.' as the decimal separator, so commas are replaced
                         ' first.
-                        tabelaRow.CreditoApuradoG125 = Format(Val(dr("ValorICMSApropriarG125").ToString.Trim.Replace(",", ".")), "#0.00")
+                        tabelaRow.CreditoApuradoG125 = Strings.Format(Val(dr("ValorICMSApropriarG125").ToString.Trim.Replace(",", ".")), "#0.00")
                     End If
                 End If
 
                 tabelaRow.PeriodoCreditoG126 = dr("PeriodoCreditoG126").ToString.Trim
-                tabelaRow.CreditoApuradoG126 = Format(Val(dr("ValorICMSApropriarG126").ToString.Trim.Replace(",", ".")), "#0.00")
+                tabelaRow.CreditoApuradoG126 = Strings.Format(Val(dr("ValorICMSApropriarG126").ToString.Trim.Replace(",", ".")), "#0.00")
 
                 tabela.Rows.Add(tabelaRow)
 
@@ -498,7 +498,7 @@ Partial Public Class RFDMonitorFuncoes
             ' quotes.
             Relatorio.DataDefinition.FormulaFields("Title").Text = "'" & Titulo & "'"
             Relatorio.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntradaNome & "'"
-            Relatorio.DataDefinition.FormulaFields("Competencia").Text = "'" & Format(CDbl(Mes), "00") & "/" & Format(CDbl(Ano), "0000") & "'"
+            Relatorio.DataDefinition.FormulaFields("Competencia").Text = "'" & Strings.Format(CDbl(Mes), "00") & "/" & Strings.Format(CDbl(Ano), "0000") & "'"
 
             ' The table is empty only when no G110 row matches the period.
             If ds.Tables(0).Rows.Count = 0 Then

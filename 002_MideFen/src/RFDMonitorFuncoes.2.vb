@@ -14,7 +14,7 @@ Imports CrystalDecisions.Shared
 Imports Ionic.Utils.Zip
 
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 
 
     ''' <summary>

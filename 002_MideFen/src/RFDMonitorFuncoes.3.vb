@@ -11,7 +11,7 @@ Imports DocumentFormat.OpenXml.Spreadsheet
 Imports Excel = Microsoft.Office.Interop.Excel
 
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
     ''' <summary>
     ''' Reads the tax flags of one inbox from RFDCaixaEntrada into the ByRef outputs. With
     ''' Silencioso True, errors are thrown instead of shown in a message box.
@@ -194,7 +194,7 @@ Partial Public Class RFDMonitorFuncoes
                 System.IO.Directory.CreateDirectory(StrPath)
             End If
             NomeArquivo = StrPath + "\" + My.Application.Info.ProductName
-            NomeArquivo += "-" + Format(Now, "yyyy-MM-dd")
+            NomeArquivo += "-" + Strings.Format(Now, "yyyy-MM-dd")
             If Not (SufixoNomeArquivoLog.Trim.Length = 0) Then
                 NomeArquivo += "_" + SufixoNomeArquivoLog
             End If

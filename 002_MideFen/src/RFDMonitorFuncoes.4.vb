@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Net
 Imports RalvaNia
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 
 #Region "Funcoes"
 
@@ -32,7 +32,7 @@ Partial Public Class RFDMonitorFuncoes
             Dim mygasSenhaCriptoAglutine As String = ""
             Dim MensagemErro As String = ""
 
-            Dim RFDSetUserRecuperar As New RalvaNia.RFDSetuserRecuperar.RFDSetUserRecuperar
+            Dim RFDSetUserRecuperar As New RalvaNia.TORROREXSetuserRecuperar.TORROREXSetUserRecuperar
             Try
                 RFDSetUserRecuperar.PegaSenhaMyGas(SignatureMyGasSenha, mygasSenhaCriptoAglutine, MensagemErro)
                 If MensagemErro.Trim.Length <> 0 Then

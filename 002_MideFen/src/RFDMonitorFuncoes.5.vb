@@ -8,7 +8,7 @@ Imports RalvaNia
 Imports RFDCripto.RFDCripto
 Imports Ionic.Utils.Zip
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 #Region "Processamento de arquivos de Terceiros"
 
 

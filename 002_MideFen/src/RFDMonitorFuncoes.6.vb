@@ -17,7 +17,7 @@ Imports RestSharp
 Imports RestSharp.Deserializers
 Imports Ionic.Utils.Zip
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 
 
     Public Sub AtualizaStatusAcaoCompetencia(ByVal ConnectionStringDB As String, _

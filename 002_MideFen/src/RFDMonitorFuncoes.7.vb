@@ -5,7 +5,7 @@ Imports System.Data.SqlTypes
 Imports System.Security.Cryptography
 Imports System.Web.Services
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 
     ''' <summary>
     ''' Returns a plain-text report for Ano/Mes: documents not correct in the Buffer tables when

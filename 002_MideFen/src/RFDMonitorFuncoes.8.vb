@@ -22,7 +22,7 @@ Imports System.Web.Services
 Imports System.Data.SqlClient
 
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 
     ''' <summary>
     ''' Fills five lists that the caller passes in and reads back. Nothing is cleared first, so rows
@@ -231,7 +231,7 @@ Partial Public Class RFDMonitorFuncoes
             OnlyPasswordCrypt = ""
             MyMessageReturn = ""
             '
-            Dim RFDSetUser As RalvaNia.RFDSetuserRecuperar.RFDSetUserRecuperar = New RalvaNia.RFDSetuserRecuperar.RFDSetUserRecuperar
+            Dim RFDSetUser As RalvaNia.TORROREXSetuserRecuperar.TORROREXSetUserRecuperar = New RalvaNia.TORROREXSetuserRecuperar.TORROREXSetUserRecuperar
             '
             Try
                 'Buscando senha dinamica que será criptografada
@@ -604,7 +604,7 @@ Sai:
                 'Existe notificação não lida?
                 If MyNotificacaoIDNotificacao.Trim.Length <> 0 Then
                     '''
-                    Dim FormNotificacao As New frmRFDBrowseIE
+                    Dim FormNotificacao As New frmTORROREXBrowseIE
                     '
                     FormNotificacao.MySettingsConnectionStringDB2 = MySettingsConnectionStringDB2
                     '

@@ -21,7 +21,7 @@ Imports RestSharp
 Imports RestSharp.Authenticators
 Imports System.Net.Mime.MediaTypeNames
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
 
 
     Public Sub RecuperaNotificacoesAtivas(ByRef DataSet As DataSet,
@@ -213,7 +213,7 @@ Partial Public Class RFDMonitorFuncoes
                     sql += "?)"
                     ' The string is parsed with the current culture, and a non-date throws before
                     ' anything is written. The stored text keeps minutes and drops seconds.
-                    Cmd.Parameters.AddWithValue("@DataHoraProximaLeitura", Format(CType(DataHoraProximaLeitura, DateTime), "yyyy/MM/dd HH:mm"))
+                    Cmd.Parameters.AddWithValue("@DataHoraProximaLeitura", Strings.Format(CType(DataHoraProximaLeitura, DateTime), "yyyy/MM/dd HH:mm"))
                 End If
 
             Else
@@ -226,7 +226,7 @@ Partial Public Class RFDMonitorFuncoes
                     sql += "DataHoraProximaLeitura = NULL"
                 Else
                     sql += "DataHoraProximaLeitura = ?"
-                    Cmd.Parameters.AddWithValue("@DataHoraProximaLeitura", Format(CType(DataHoraProximaLeitura, DateTime), "yyyy/MM/dd HH:mm"))
+                    Cmd.Parameters.AddWithValue("@DataHoraProximaLeitura", Strings.Format(CType(DataHoraProximaLeitura, DateTime), "yyyy/MM/dd HH:mm"))
                 End If
 
                 sql += " where IDNotificacao = ?"

@@ -16,7 +16,7 @@ Imports System.Security.Cryptography
 
 Imports System.Data.SqlClient
 
-Partial Public Class RFDMonitorFuncoes
+Partial Public Class TORROREXMonitorFuncoes
     Public Function DataHoraUltimoPacoteSetupAtualizacao() As String
         Return "04/09/2024 18:18"
     End Function
@@ -137,12 +137,12 @@ Partial Public Class RFDMonitorFuncoes
 
     End Sub
 
-    Function aspas(ByVal Texto As String)
+    Shared Function aspas(ByVal Texto As String)
         If Texto Is Nothing Then Texto = ""
-        Return "'" & Replace(Texto, Chr$(39), "''") & "'"
+        Return "'" & Replace(Texto, Chr(39), "''") & "'"
     End Function
 
-    Function MyVal(ByVal varString As String) As Double
+    Shared Function MyVal(ByVal varString As String) As Double
 
         If varString Is Nothing Then varString = ""
 
@@ -160,7 +160,7 @@ Partial Public Class RFDMonitorFuncoes
         Return Val(Replace(varString, ",", "."))
     End Function
 
-    Function SQLDecimal(ByVal varString As String) As String
+    Shared Function SQLDecimal(ByVal varString As String) As String
 
         If varString Is Nothing Then varString = ""
 
@@ -178,7 +178,7 @@ Partial Public Class RFDMonitorFuncoes
         Return Replace(varString, ",", ".")
     End Function
 
-    Function SQLDate(ByVal valor As String, ByVal FormatoSQL As String, Optional ByVal TipoData As String = """" & " ou date|time|smalldatetime|datetime") As String
+    Shared Function SQLDate(ByVal valor As String, ByVal FormatoSQL As String, Optional ByVal TipoData As String = """" & " ou date|time|smalldatetime|datetime") As String
         Dim strRet As String = "NULL"
         If IsDate(valor) Then
             If TipoData.Trim = "" Or TipoData.Trim.ToUpper = "DATE" Then

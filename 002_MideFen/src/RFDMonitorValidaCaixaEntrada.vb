@@ -8,7 +8,7 @@ Imports System.Data.DataTable
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Public Module RFDMonitorValidaCaixaEntrada
-    Dim Funcoes As New RFDMonitorFuncoes
+    Dim Funcoes As New TORROREXMonitorFuncoes
     Dim LogadoAmbienteHomologacao As String = ""
 
     ''' <summary>
@@ -27,7 +27,7 @@ Public Module RFDMonitorValidaCaixaEntrada
         Try
             Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, "Tentando Pingar o RFDAppMonitor com o IDServidorAPP = " & IDServidorAPP, ArquivoLogOperacao)
             ' A failed ping is only logged. Validation continues either way.
-            Funcoes.AtualizaRFDAppMonitor(ConnectionStringMYGASGER, IDServidorAPP, "START", "")
+            Funcoes.AtualizaTORROREXAppMonitor(ConnectionStringMYGASGER, IDServidorAPP, "START", "")
             Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, "Ping do RFDAppMonitor Concluido.", ArquivoLogOperacao)
         Catch ex As Exception
             Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, "Erro ao Tentar Pingar o RFDAppMonitor - Erro: " & ex.Message.Trim, ArquivoLogOperacao)

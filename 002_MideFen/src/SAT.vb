@@ -18,7 +18,7 @@ Imports RalvaNia
 Public Class SAT
 
 
-    Dim Funcoes As New RFDMonitorFuncoes
+    Dim Funcoes As New TORROREXMonitorFuncoes
 
     Public Sub New()
 

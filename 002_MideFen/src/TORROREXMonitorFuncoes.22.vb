@@ -448,7 +448,7 @@ Partial Public Class TORROREXMonitorFuncoes
         If varCodigoReferencialTributario = "TEM_MULTIPLOS" Then
             HouveMultiplosReferenciais = True
             Dim TAGs As String = ""
-            Dim frmMultiTAGs99 As frm99
+            Dim frmMultiTAGs99 As frmProdutoReferencial
             Dim Cancelar99 As Boolean = True
 
             If Not Cancelar99 Then
@@ -463,7 +463,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 txtProdutoReferencialSPED = "" : Exit Sub
             End If
 
-            frmMultiTAGs99 = New frm99
+            frmMultiTAGs99 = New frmProdutoReferencial
             frmMultiTAGs99.Tabela = "EFDMatrizProdutos"
             frmMultiTAGs99.ConnectionStringDB = MySettingsConnectionStringDB2
             ' Both NCM parts must have at least 4 characters after trimming, or Substring raises.

@@ -5,7 +5,7 @@ Imports System.Linq
 Imports System
 Partial Public Class TSPED
 
-    Dim Funcoes As RFDMonitorFuncoes = New RFDMonitorFuncoes
+    Dim Funcoes As TORROREXMonitorFuncoes = New TORROREXMonitorFuncoes
     Dim ListaModeloNF1 As String = "01|06|07|08|21|22|28|29"
 
     Public descCentralizador As String

@@ -7,6 +7,9 @@ Imports System.Text.RegularExpressions
 Imports System.Security
 Partial Public Class TSPEDMalote
 
+    Public ConnectionStringDB As String = ""
+    Private DB As New OleDbConnection, cmd As New OleDbCommand, RS As OleDbDataReader, SQL As String = ""
+
     Public Sub ProcessarAnaliseNFEE(ByRef Registro As DataGridViewRow, _
                                     ByVal CaixaEntrada As String, _
                                      ByVal Ano As String, _

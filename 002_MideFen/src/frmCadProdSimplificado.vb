@@ -861,7 +861,7 @@ Final:
         If Not DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name = "NCM" Then
             MsgBox("Clique na Celula do NCM para a Pesquisa", MsgBoxStyle.Information, "MENSAGEM")
         Else
-            Dim frmIBPT As New frm99
+            Dim frmIBPT As New frmProdutoReferencial
 
             frmIBPT.Tabela = "RFDFLV"
             frmIBPT.ConnectionStringDB = MySettingsConnectionStringMYGASGER

@@ -5,7 +5,7 @@ Imports RalvaNia.utilitarios
 
 Public Class frmFilasAPP
 
-    Dim Funcoes As New RFDMonitorFuncoes
+    Dim Funcoes As New TORROREXMonitorFuncoes
     Public ConnectionStringDB2 As String = "" ' String de conexão com Banco de Dados.
     Dim DB As New OleDbConnection()
     Dim cmd As New OleDbCommand()

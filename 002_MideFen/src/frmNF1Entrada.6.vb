@@ -231,7 +231,7 @@ Partial Public Class frmNF1Entrada
             MsgBox("Selecione Primeiro o Estado", vbExclamation, "MENSAGEM")
             Exit Sub
         End If
-        Dim frm As New frm99
+        Dim frm As New frmProdutoReferencial
         frm.UF = cmbUF.Text
         frm.Tabela = "TORROREXMunicipio"
         frm.ConnectionStringDB = MySettingsConnectionStringDB
@@ -246,7 +246,7 @@ Partial Public Class frmNF1Entrada
     End Sub
 
     Private Sub cmdPais_Click(sender As System.Object, e As System.EventArgs) Handles cmdPais.Click
-        Dim frm As New frm99
+        Dim frm As New frmProdutoReferencial
         frm.Tabela = "TORROREXPaises"
         frm.ConnectionStringDB = MySettingsConnectionStringDB
 

@@ -526,8 +526,8 @@ PULA_DADOS_POR_CONTA_DO_PASSO:
             Exit Sub
         End If
 
-        Dim tbl99itens As frm99
-        tbl99itens = New frm99
+        Dim tbl99itens As frmProdutoReferencial
+        tbl99itens = New frmProdutoReferencial
 
         tbl99itens.Tabela = "FLV"
         tbl99itens.ConnectionStringDB = MySettingsConnectionStringMYGASGER

@@ -7,7 +7,7 @@ Imports DocumentFormat.OpenXml.Office2010.Excel
 Partial Public Class frmProdutoGerarCadastro
     Inherits System.Windows.Forms.Form
 
-    Dim Funcoes As RFDMonitorFuncoes
+    Dim Funcoes As TORROREXMonitorFuncoes
     Dim UsarBaseFisicaSPED As Boolean
     Public MySettingsConnectionStringCENTRALIZADOR As String
     Public ConnectionStringSPED As String

@@ -6,7 +6,7 @@ Imports System.Data.OleDb
 ''' call.
 ''' </summary>
 Public Class frmRFDDivergenciasNCM
-    Dim Funcoes As New RFDMonitorFuncoes
+    Dim Funcoes As New TORROREXMonitorFuncoes
 
     ''' <summary>
     ''' One connection and one command are shared by every method. Each method opens DB only if it

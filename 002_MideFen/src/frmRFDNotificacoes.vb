@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
 Public Class frmRFDNotificacoes
-    Private Funcoes As New RFDMonitorFuncoes
+    Private Funcoes As New TORROREXMonitorFuncoes
     Private DataSet As New DataSet
     Public MySettingsConnectionStringDB2 As String = ""
     Public MySettingsUsuarioLogin As String = ""
@@ -132,7 +132,7 @@ Public Class frmRFDNotificacoes
             End If
             dr.Close()
 
-            Dim frmIE As New frmRFDBrowseIE
+            Dim frmIE As New frmTORROREXBrowseIE
             frmIE.MySettingsConnectionStringDB2 = MySettingsConnectionStringDB2
             frmIE.NotificacaoAcaoCliente = NotificacaoAcaoCliente
             frmIE.NotificacaoCPF = MySettingsUsuarioLogin

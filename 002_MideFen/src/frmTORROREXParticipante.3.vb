@@ -28,7 +28,7 @@ Partial Public Class frmTORROREXParticipante
             Exit Sub
         End If
 
-        Dim frmPesquisa As New frm99
+        Dim frmPesquisa As New frmProdutoReferencial
         frmPesquisa.UF = cmbUF.Text
         frmPesquisa.Tabela = "TORROREXMatrizMunicipio"
         ' Municipalities come from the MYGASGER database, while countries come from CENTRALIZADOR.
@@ -45,7 +45,7 @@ Partial Public Class frmTORROREXParticipante
     End Sub 'cmdMunicipio_Click
 
     Private Sub cmdPais_Click(sender As System.Object, e As System.EventArgs) Handles cmdPais.Click
-        Dim frmPesquisa As New frm99
+        Dim frmPesquisa As New frmProdutoReferencial
         frmPesquisa.Tabela = "TORROREXPaises"
         frmPesquisa.ConnectionStringDB = MySettingsConnectionStringCENTRALIZADOR
         frmPesquisa.DescricaoDefault = txtPais.Text.Trim.ToUpper()

@@ -1,4 +1,4 @@
-Imports MideFen.RFDMonitorFuncoes
+Imports MideFen.TORROREXMonitorFuncoes
 Imports RalvaNia.RFDMonitorWS
 Imports MideFen.RFDMonitorFunctions.TipoArquivo
 Imports MideFen.RFDMonitorImportacaoTXT
@@ -241,7 +241,7 @@ Partial Public Class frm02
     ''' A class-level Dim is Private. Funcoes, the list strings and DataSetCNAE start as Nothing,
     ''' and the Boolean flags start as False, until some member of this class assigns them.
     ''' </summary>
-    Dim Funcoes As MideFen.RFDMonitorFuncoes
+    Dim Funcoes As MideFen.TORROREXMonitorFuncoes
 
     ''' <summary>
     ''' VB's = "" comparison treats a Nothing string as equal to "". Calling a String method on

@@ -4,7 +4,7 @@ Public Class frm02E
     ''' <summary>
     ''' Used only to check tax situation codes in the totalizer grid.
     ''' </summary>
-    Private Funcoes As New RFDMonitorFuncoes()
+    Private Funcoes As New TORROREXMonitorFuncoes()
     Public Identificacao As String = ""
     Public RazaoSocial As String = ""
 

@@ -7,7 +7,7 @@ Option Explicit On
 ''' layout.
 ''' </summary>
 Public Class frm04
-    Dim Funcoes As New MideFen.RFDMonitorFuncoes
+    Dim Funcoes As New MideFen.TORROREXMonitorFuncoes
     ''' <summary>
     ''' Set by the caller before the form loads. The exact text compared in the Load and
     ''' CellContentDoubleClick handlers switches the form into the all-inboxes view.

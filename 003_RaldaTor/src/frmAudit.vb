@@ -3,7 +3,7 @@ Imports MideFen
 Imports System.Web.HttpUtility
 
 Public Class frmAudit
-    Private Funcoes As New RFDMonitorFuncoes
+    Private Funcoes As New TORROREXMonitorFuncoes
     Public WorkStation As String
     Public Identificacao As String
     Public TSPED As String = ""

@@ -534,7 +534,7 @@ Public Class frmCaixaEntrada
             Exit Sub
         End If
 
-        Dim frm99 As New MideFen.frm99
+        Dim frm99 As New MideFen.frmProdutoReferencial
         frm99.UF = cmbUF.Text
         frm99.Tabela = "TORROREXMunicipio"
         frm99.ConnectionStringDB = My.Settings.ConnectionStringDB

@@ -1,11 +1,11 @@
-Imports MideFen.RFDMonitorFuncoes
+Imports MideFen.TORROREXMonitorFuncoes
 ''' <summary>
 ''' Keeps PIS/COFINS accounting parameters for one branch. The caller sets CaixaEntrada, TipoImposto
 ''' ("P" PIS, "C" COFINS, anything else services) and the connection strings before showing the
 ''' form.
 ''' </summary>
 Public Class frmClassificacaoContabilPISCOFINS
-    Private Funcoes As New MideFen.RFDMonitorFuncoes
+    Private Funcoes As New MideFen.TORROREXMonitorFuncoes
     Private objTran As OleDb.OleDbTransaction
 
     Public DB As New OleDb.OleDbConnection

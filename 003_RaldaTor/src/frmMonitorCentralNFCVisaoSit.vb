@@ -6,7 +6,7 @@ Imports System.Data.OleDb
 Imports System.IO.TextReader
 
 Public Class frmMonitorCentralNFCVisaoSit
-  Dim Funcoes As New MideFen.RFDMonitorFuncoes
+  Dim Funcoes As New MideFen.TORROREXMonitorFuncoes
   Dim DB As New OleDbConnection
   Dim cmd As New OleDbCommand
   Dim RS As New OleDbDataAdapter

@@ -11,7 +11,7 @@ Imports System.Web.Services
 
 Public Class frmRFDMonitor1600WS
 
-    Private Funcoes As New MideFen.RFDMonitorFuncoes
+    Private Funcoes As New MideFen.TORROREXMonitorFuncoes
     Public CaixaEntrada As String = ""
     Public MySettingsConnectionStringMYGASGER As String = ""
     Public MySettingsConnectionStringCENTRALIZADOR As String = ""

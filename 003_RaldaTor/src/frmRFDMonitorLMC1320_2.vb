@@ -5,7 +5,7 @@ Imports MideFen
 ''' </summary>
 Public Class frmRFDMonitorLMC1320_2
 
-    Dim Funcoes As New MideFen.RFDMonitorFuncoes
+    Dim Funcoes As New MideFen.TORROREXMonitorFuncoes
     Private ModoDeEntrada As String = ""
 
     Public CaixaEntrada As String = ""

@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 
 Public Class frmRFDMonitorLMC_2
 
-    Private Funcoes As New RFDMonitorFuncoes
+    Private Funcoes As New TORROREXMonitorFuncoes
     Public CaixaEntrada As String = ""
     Public TSPED As String = ""
     Public MySettingsConnectionStringSPED As String = ""

@@ -99,9 +99,9 @@ Partial Public Class frmRFDMonitorValidacaoNova
     Dim CodMsgSefaz As String = ""
     Dim MsgSefaz As String = ""
     ''' <summary>
-    ''' Each form instance creates its own RFDMonitorFuncoes when the form is constructed.
+    ''' Each form instance creates its own TORROREXMonitorFuncoes when the form is constructed.
     ''' </summary>
-    Dim Funcoes As New RFDMonitorFuncoes
+    Dim Funcoes As New TORROREXMonitorFuncoes
     Dim TipoXML As String = ""
     Dim UF As String = ""
     Public MySettingsValidaNCM As String = ""

@@ -102,7 +102,7 @@ Partial Public Class frmUsuariosAdmin
             Exit Sub
         End If
 
-        Dim frmNotas1 As New MideFen.frm99
+        Dim frmNotas1 As New MideFen.frmProdutoReferencial
         frmNotas1.UF = cmbUF.Text
         frmNotas1.Tabela = "TORROREXMunicipio"
         frmNotas1.ConnectionStringDB = My.Settings.ConnectionStringDB

@@ -8,7 +8,7 @@ Imports System.IO
 ''' when the caller fills ListaArquivos before it loads.
 ''' </summary>
 Public Class frmValida
-    Private Funcoes As New MideFen.RFDMonitorFuncoes
+    Private Funcoes As New MideFen.TORROREXMonitorFuncoes
     ''' <summary>
     ''' Expected value of E01 field c11. A file whose c11 differs after trimming is reported as not
     ''' belonging to the inbox and gets no further checks. The caller sets it.
