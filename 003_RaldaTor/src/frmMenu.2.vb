@@ -268,7 +268,7 @@ Partial Public Class frmMenu
     ''' is passed as it is.
     ''' </summary>
     Private Sub btnCertificadosGestao_Click(sender As System.Object, _
-                                            e As System.EventArgs) Handles btnCertificadosGestao.Click
+                                            e As System.EventArgs) Handles btnCertificadosGestao.Click, btnAtalhoAlertaCertificados.Click
         Dim frm As frmCertDigital
         '
         '  --- Capturando Erro de Acesso

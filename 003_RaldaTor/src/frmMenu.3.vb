@@ -14,7 +14,8 @@ Partial Public Class frmMenu
     ''' model (55, 65, 57 or 59) and whether the BaseARC path is taken. A button whose name matches
     ''' none of these strings leaves every model flag false.
     ''' </summary>
-    Private Sub btnEnviaMultiplosXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEnviaMultiplosXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviaMultiplosXML55.Click, btnEnviaMultiplosXML65.Click, btnEnviaMultiplosXML59.Click, btnEnviaMultiplosXML57.Click, _
+                                           btnEnviaMultiplosXML55_BaseARC.Click, btnEnviaMultiplosXML65_BaseARC.Click, btnEnviaMultiplosXML59_BaseARC.Click, btnEnviaMultiplosXML57_BaseARC.Click
         ' Each model flag pairs the plain button with its _BaseARC twin, so at most one of the
         ' four model flags is true.
         Dim RodarNFE55 As Boolean = (sender.name = "btnEnviaMultiplosXML55" Or sender.name = "btnEnviaMultiplosXML55_BaseARC")

@@ -1,6 +1,37 @@
 Partial Public Class frmMenu
     Inherits System.Windows.Forms.Form
 
+#Region "Variáveis do Formulário"
+    Dim Funcoes As New MideFen.TORROREXMonitorFuncoes
+    Friend m_ChildFormNumber As Integer
+    ' Inbox chosen in cmbCaixaEntrada and what VerificaBloqueioPermissoes returned for it.
+    Private CaixaEntradaSelecionada As String = ""
+    Private NomeCaixaEntradaSelecionada As String = ""
+    Private CaixaEntradaBloqueada As Boolean
+    Private BAK, PRD, INTE, GCD, SPK, OrigemCliente, TSPED, WSProducaoPRD, INTENativ, NFCSAT, INV, TipoClienteGestaoEmalote As String
+    Private DataInicioEnvioXML, DataInicioEnvioECF, DataInicioEnvioNFCSAT As String
+    Private ConnectionStringSPED, IPServidorSPED, NomeDatabaseSPED As String
+    Private LogadoAmbienteHomologacao As String = ""
+    Private ServidorLocalRemoto As String = ""
+    Private UltimaConsultaSeCentralizadorManutencao As Date
+    Private DataOriginalDetectadoVersaoSistema As String = ""
+
+    ''' <summary>
+    ''' Clears what the previous inbox left behind. The inbox stays blocked until
+    ''' VerificaBloqueioPermissoes clears it for the new choice.
+    ''' </summary>
+    Private Sub LimpaParametrosCaixaEntrada()
+        CaixaEntradaSelecionada = "" : NomeCaixaEntradaSelecionada = ""
+        CaixaEntradaBloqueada = True
+        BAK = "" : PRD = "" : INTE = "" : GCD = "" : SPK = "" : OrigemCliente = "" : TSPED = "" : WSProducaoPRD = ""
+        INTENativ = "" : NFCSAT = "" : INV = "" : TipoClienteGestaoEmalote = ""
+        DataInicioEnvioXML = "" : DataInicioEnvioECF = "" : DataInicioEnvioNFCSAT = ""
+        ConnectionStringSPED = "" : IPServidorSPED = "" : NomeDatabaseSPED = ""
+        lblMensagemCaixaBloqueada.Visible = False
+        pnlAlertaCertificados.Visible = False
+    End Sub
+#End Region
+
 #Region "Botões Menu Ferramentas"
     ''' <summary>
     ''' Shared click handler for the ad hoc XML upload buttons. The clicked button decides the
@@ -8,7 +39,7 @@ Partial Public Class frmMenu
     ''' content, duplicate lookup, confirmation, transmission. Any failed check exits before
     ''' anything is sent.
     ''' </summary>
-    Private Sub btnEnviarXMLAdHoc_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnEnviarXMLAdHoc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEnviarXMLAdHoc55.Click, btnEnviarXMLAdHoc65.Click, btnEnviarXMLAdHoc59.Click, btnEnviarXMLAdHoc57.Click, btnEnviarXMLAdHoc66.Click, btnEnviarXMLAdHoc62.Click
 
         Try
             Dim objSeguranca As New MideFen.Seguranca(My.Settings.UsuarioLogin)
