@@ -65,7 +65,7 @@ Public Module Diversos
             ' per installation, not per user.
             Dim MensagensLidas As String = Funcoes.INIRead(ArquivoINI, "RFDNOTIFICACOES", "MensagensLidas", "")
 
-            Dim Mostra As New frmRFDBrowseIE
+            Dim Mostra As New frmTORROREXBrowseIE
             Mostra.Titulo = "Mensagem Importante"
             Mostra.ControlBox = False
             Dim PrecisaMostrarMsg As Boolean = False

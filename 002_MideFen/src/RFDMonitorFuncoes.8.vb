@@ -604,7 +604,7 @@ Sai:
                 'Existe notificação não lida?
                 If MyNotificacaoIDNotificacao.Trim.Length <> 0 Then
                     '''
-                    Dim FormNotificacao As New frmRFDBrowseIE
+                    Dim FormNotificacao As New frmTORROREXBrowseIE
                     '
                     FormNotificacao.MySettingsConnectionStringDB2 = MySettingsConnectionStringDB2
                     '

@@ -462,7 +462,7 @@ VerificaErro:
             MsgBox("Entre Com Parte da Razão Social Para a Pesquisa", MsgBoxStyle.Exclamation, "MENSAGEM")
             Exit Sub
         End If
-        Dim FormParticipantes As New frmRFDParticipante
+        Dim FormParticipantes As New frmTORROREXParticipante
 
         FormParticipantes.MySettingsConnectionStringMYGASGER = MySettingsConnectionStringDB2
         FormParticipantes.MySettingsConnectionStringCENTRALIZADOR = MySettingsConnectionStringDB

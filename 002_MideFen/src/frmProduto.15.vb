@@ -336,7 +336,7 @@ Partial Public Class frmProduto
 
     End Sub
     Private Sub btnDivergenciaNCMProdNFE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDivergenciaNCMProdNFE.Click
-        Dim frm As frmTORROREXDivergenciasNCM
+        Dim frm As frmRFDDivergenciasNCM
 
 
         Try
@@ -353,7 +353,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        frm = New frmTORROREXDivergenciasNCM
+        frm = New frmRFDDivergenciasNCM
 
         ' The divergence screen gets its mode from flags set on it before ShowDialog. Entry NFEs
         ' set none.
@@ -375,7 +375,7 @@ Partial Public Class frmProduto
 
     End Sub
     Private Sub btnDivergenciaNCMProdNFESaida_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDivergenciaNCMProdNFESaida.Click
-        Dim frm As frmTORROREXDivergenciasNCM
+        Dim frm As frmRFDDivergenciasNCM
         Try
 
             Dim oSeguranca As Seguranca = New Seguranca(Me.MySettingsUsuarioLogin)
@@ -390,7 +390,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        frm = New frmTORROREXDivergenciasNCM
+        frm = New frmRFDDivergenciasNCM
 
         frm.Text = "NCMs Divergentes x NFEs de Saída -    (" + Me.CaixaEntrada + ")"
         frm.CaixaEntrada = Me.CaixaEntrada
@@ -412,7 +412,7 @@ Partial Public Class frmProduto
 
     End Sub
     Private Sub btnDivergenciaNCMProdSAT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDivergenciaNCMProdSAT.Click
-        Dim frm As frmTORROREXDivergenciasNCM
+        Dim frm As frmRFDDivergenciasNCM
 
         Try
 
@@ -428,7 +428,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        frm = New frmTORROREXDivergenciasNCM
+        frm = New frmRFDDivergenciasNCM
 
         frm.Text = "NCMs Divergentes Cadastro x SAT -    (" + Me.CaixaEntrada + ")"
         frm.CaixaEntrada = Me.CaixaEntrada
@@ -454,7 +454,7 @@ Partial Public Class frmProduto
 
     End Sub
     Private Sub btnDivergenciaNCMProdNFC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDivergenciaNCMProdNFC.Click
-        Dim frm As frmTORROREXDivergenciasNCM
+        Dim frm As frmRFDDivergenciasNCM
 
         Try
 
@@ -470,7 +470,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        frm = New frmTORROREXDivergenciasNCM
+        frm = New frmRFDDivergenciasNCM
 
         frm.Text = "NCMs Divergentes Cadastro x NFC -    (" + Me.CaixaEntrada + ")"
         frm.CaixaEntrada = Me.CaixaEntrada

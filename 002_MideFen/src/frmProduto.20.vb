@@ -9,7 +9,7 @@ Partial Public Class frmProduto
 
 
     Private Sub btnEANNotaCadastro_Click(sender As System.Object, e As System.EventArgs) Handles btnEANNotaCadastro.Click
-        Dim fd As frmTORROREXDivergenciasNCM
+        Dim fd As frmRFDDivergenciasNCM
 
         Try
             ' The clicked button is passed as sender to the permission check. A refusal or an
@@ -24,7 +24,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        fd = New frmTORROREXDivergenciasNCM
+        fd = New frmRFDDivergenciasNCM
         fd.Text = "NFe de Entrada - Produtos Não Cadastrados -    (" + Me.CaixaEntrada + ")"
         fd.CaixaEntrada = Me.CaixaEntrada
         fd.NomeCaixaEntrada = NomeCaixaEntrada

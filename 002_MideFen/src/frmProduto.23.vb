@@ -349,7 +349,7 @@ Partial Public Class frmProduto
 
     Private Sub btnDivergenciaCESTProdSAT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDivergenciaCESTProdSAT.Click
 
-        Dim curForm As frmTORROREXDivergenciasNCM
+        Dim curForm As frmRFDDivergenciasNCM
 
         Try
 
@@ -366,7 +366,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        curForm = New frmTORROREXDivergenciasNCM
+        curForm = New frmRFDDivergenciasNCM
         curForm.Text = "CESTs Divergentes Cadastro x SAT -    " & "(" & Me.CaixaEntrada & ")"
         curForm.CaixaEntrada = Me.CaixaEntrada
         curForm.NomeCaixaEntrada = Me.NomeCaixaEntrada

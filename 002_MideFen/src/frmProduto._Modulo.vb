@@ -246,7 +246,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        Dim Divergencias As New frmTORROREXDivergenciasNCM
+        Dim Divergencias As New frmRFDDivergenciasNCM
         Divergencias.Text = "CESTs Divergentes x NFEs de Entrada -    (" & Me.CaixaEntrada & ")"
         Divergencias.CaixaEntrada = Me.CaixaEntrada
         Divergencias.NomeCaixaEntrada = NomeCaixaEntrada
@@ -361,7 +361,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        Dim Divergencias As New frmTORROREXDivergenciasNCM
+        Dim Divergencias As New frmRFDDivergenciasNCM
         Divergencias.Text = "Origem de Mercadoria Divergentes x NFEs de Entrada -    (" & Me.CaixaEntrada & ")"
         Divergencias.CaixaEntrada = Me.CaixaEntrada
         Divergencias.NomeCaixaEntrada = NomeCaixaEntrada

@@ -41,7 +41,7 @@ Partial Public Class frmProduto
             Exit Sub
         End Try
 
-        Dim frm As New frmTORROREXDivergenciasNCM
+        Dim frm As New frmRFDDivergenciasNCM
         frm.Text = "CESTs Divergentes Cadastro x NFC-e -    (" & Me.CaixaEntrada & ")"
         frm.CaixaEntrada = Me.CaixaEntrada
         frm.NomeCaixaEntrada = NomeCaixaEntrada

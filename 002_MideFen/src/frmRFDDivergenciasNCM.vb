@@ -78,7 +78,7 @@ Public Class frmRFDDivergenciasNCM
     ''' This opens the participant register in prompt mode. A non-blank returned code fills the box.
     ''' </summary>
     Private Sub lnkCadParticipante_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCadParticipante.LinkClicked
-        Dim frm As New frmRFDParticipante
+        Dim frm As New frmTORROREXParticipante
         frm.MySettingsConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
         frm.MySettingsConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
         frm.MySettingsIDCentralizador = MySettingsIDCentralizador

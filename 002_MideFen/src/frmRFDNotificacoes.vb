@@ -132,7 +132,7 @@ Public Class frmRFDNotificacoes
             End If
             dr.Close()
 
-            Dim frmIE As New frmRFDBrowseIE
+            Dim frmIE As New frmTORROREXBrowseIE
             frmIE.MySettingsConnectionStringDB2 = MySettingsConnectionStringDB2
             frmIE.NotificacaoAcaoCliente = NotificacaoAcaoCliente
             frmIE.NotificacaoCPF = MySettingsUsuarioLogin

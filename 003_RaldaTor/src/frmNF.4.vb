@@ -582,7 +582,7 @@ Partial Public Class frmNF
             End If
         End If
 
-        Dim VisualizarEFD As New MideFen.frmRFDBrowseIE()
+        Dim VisualizarEFD As New MideFen.frmTORROREXBrowseIE()
         VisualizarEFD.NomeArquivoVisualizar = "Visualização de XML"
         VisualizarEFD.ConteudoPaginaXML = ConteudoXML
         ' Shown modally, so this screen waits until the viewer closes.
