@@ -22,7 +22,7 @@ Partial Public Class frmMenu
     Private Sub btnListagemNFE_Click(sender As System.Object, _
                                 e As System.EventArgs) Handles btnListagemNFE.Click
         'Listagem das Entradas de NFES 
-        Dim frmListagemNFES As frmNFEL
+        Dim frmListagemNFES As frmNF
         '
         Try
             '
@@ -51,7 +51,7 @@ Partial Public Class frmMenu
             Exit Sub
         End If
         '
-        frmListagemNFES = New frmNFEL()
+        frmListagemNFES = New frmNF()
         frmListagemNFES.MySettingsConnectionStringDBNotasFiscais = My.Settings.ConnectionStringDB
         frmListagemNFES.MySettingsCaixaEntradaCorrente = CaixaEntradaSelecionada
         frmListagemNFES.MySettingsNotaFiscalSQL = My.Settings.NotaFiscalSQL

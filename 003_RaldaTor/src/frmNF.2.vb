@@ -75,6 +75,25 @@ Partial Public Class frmNF
 
     Public NomeComputador As String = ""
 
+    ''' <summary>
+    ''' Set by the menu's NF-e listing. It names the inbox CaixaEntrada; this screen keeps it in
+    ''' Identificacao. The connection string and NotaFiscalSQL it passes are the settings this
+    ''' screen reads itself.
+    ''' </summary>
+    Public MySettingsConnectionStringDBNotasFiscais As String = ""
+    Public MySettingsCaixaEntradaCorrente As String = ""
+    Public MySettingsNotaFiscalSQL As String = ""
+    Public Origem As String = ""
+    Public Documento As String = ""
+    Public Property CaixaEntrada As String
+        Get
+            Return Identificacao
+        End Get
+        Set(value As String)
+            Identificacao = value
+        End Set
+    End Property
+
     Public Sub New()
         InitializeComponent()
     End Sub
