@@ -31,7 +31,7 @@ Partial Class frm08ConvINTE
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSair})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
-        Me.ToolStrip1.Size = New System.Drawing.Size(900, 25)
+        Me.ToolStrip1.Size = New System.Drawing.Size(700, 25)
         Me.ToolStrip1.TabIndex = 0
         '
         'btnSair
@@ -46,14 +46,14 @@ Partial Class frm08ConvINTE
         Me.lblInfo.Dock = System.Windows.Forms.DockStyle.Top
         Me.lblInfo.Location = New System.Drawing.Point(0, 25)
         Me.lblInfo.Name = "lblInfo"
-        Me.lblInfo.Size = New System.Drawing.Size(900, 40)
+        Me.lblInfo.Size = New System.Drawing.Size(700, 40)
         Me.lblInfo.TabIndex = 1
         '
         'frm08ConvINTE
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(900, 500)
+        Me.ClientSize = New System.Drawing.Size(700, 120)
         Me.Controls.Add(Me.lblInfo)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "frm08ConvINTE"
