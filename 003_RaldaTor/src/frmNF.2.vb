@@ -114,4 +114,14 @@ Partial Public Class frmNF
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Shows the inbox, period and status of the listing and how many notes it holds.
+    ''' </summary>
+    Private Sub btbInformacoes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btbInformacoes.Click
+        MsgBox("Caixa de Entrada: " & NomeIdentificacao & " - " & Identificacao & vbCrLf & _
+               "Período: " & txtDe.Text & " a " & txtAte.Text & vbCrLf & _
+               "Status: " & cmbStatus.Text & vbCrLf & _
+               "Notas Listadas: " & DataGridView1.Rows.Count, MsgBoxStyle.Information, "MENSAGEM")
+    End Sub
+
 End Class

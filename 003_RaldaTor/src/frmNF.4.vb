@@ -616,5 +616,54 @@ Partial Public Class frmNF
         End If
     End Sub
 
+    ''' <summary>
+    ''' As on the validation screen: the ST of the loaded note's items is calculated, then the GNRE
+    ''' screen opens on a copy of the items.
+    ''' </summary>
+    Private Sub btnCalcularGNRE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcularGNRE.Click
+        If DataGridItens.Rows.Count = 0 Then
+            MsgBox("Nenhuma Nota com Itens Foi Selecionada!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Dim Ocorrencias As String = ""
+        Funcoes.CalculaValorICMSSTComparaGNRE(ConnectionStringSPED, IndAtiv, txtDataEntradaSaida.Text, vUF, txtCnpjCpf.Text.Trim, cmbUF.Text.Trim, DataGridItens, Ocorrencias, False)
+        Dim frm As New frmRFDCalculoGNRE
+        Dim ds As DataSet = DataGridItens.DataSource
+        frm.Tabela = ds.Tables(DataGridItens.DataMember).Copy
+        frm.MySettingsConnectionStringSPED = ConnectionStringSPED
+        frm.IndAtiv = IndAtiv
+        frm.CaixaEntrada = Identificacao
+        frm.NomeCaixaEntrada = NomeIdentificacao
+        frm.UFCaixaEntrada = vUF
+        frm.CNPJCPFEmitente = txtCnpjCpf.Text.Trim
+        frm.RazaoSocialEmitente = txtRazaoSocial.Text.Trim
+        frm.UFEmitente = cmbUF.Text.Trim
+        frm.DataEmissaoNFE = txtDataEmissao.Text
+        frm.DataEntradaSaidaApuracao = txtDataEntradaSaida.Text
+        frm.Serie = txtSerie.Text.Trim
+        frm.NumeroNFE = txtNumeroNFE.Text.Trim
+        frm.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Queries the Sefaz events of each selected note, as the validation does for its note.
+    ''' </summary>
+    Private Sub btnBuscarEventosSefazGDFELight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscarEventosSefazGDFELight.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Nenhuma Nota Fiscal Selecionada", MsgBoxStyle.Information, "MENSAGEM")
+            Exit Sub
+        End If
+        Dim Eventos As New NFEEVE(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB, My.Settings.NotaFiscalSQL, Identificacao)
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Eventos.NovaConsultarEventosXML(Nothing, OpcaoCertificadoPublico, Linha.Cells("CNPJCPFEmitente").Value.ToString.Trim, Linha.Cells("Serie").Value.ToString.Trim, Linha.Cells("NumeroNFE").Value.ToString.Trim, Linha.Cells("ChaveAcessoNFE").Value.ToString.Trim, Mid(cmbStatus.Text, 1, 1), My.Settings.PathNFeWSDL, My.Settings.CertificadoSerial, My.Settings.PathNFeXML, My.Settings.ConnectionStringDB2, My.Settings.IDCentralizador, TSPED)
+            Next
+            MsgBox("Processamento Concluído Com Sucesso!", MsgBoxStyle.Exclamation, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
+        Me.Cursor = Cursors.Default
+    End Sub
 
 End Class

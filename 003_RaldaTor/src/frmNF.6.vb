@@ -411,6 +411,40 @@ Partial Public Class frmNF
     End Sub
 
     ''' <summary>
+    ''' Reports, under the user's responsibility, the confirmation of the operation (event 210200)
+    ''' of the selected note with the protocol and justification typed, through the service that
+    ''' the manifest sheet uses.
+    ''' </summary>
+    Private Sub btnConfirmarOperacaoPorResponsabilidade_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfirmarOperacaoPorResponsabilidade.Click
+        If DataGridView1.SelectedRows.Count <> 1 Then
+            MsgBox("Selecione Uma Única Nota Fiscal", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Dim ComandoEntrada As String = "<?xml version=""1.0"" encoding=""utf-8""?><RFDWS><Servico><Versao>001</Versao><Metodo>RelatarManifestacao</Metodo></Servico>"
+        ComandoEntrada &= "<Credencial><Centralizador>" & My.Settings.IDCentralizador.Trim & "</Centralizador><CaixaEntrada>" & Identificacao & "</CaixaEntrada><CodigoAcesso>" & CodigoAcesso & "</CodigoAcesso></Credencial>"
+        ComandoEntrada &= "<ParametroEntrada><ChaveAcessoXML>" & DataGridView1.SelectedRows(0).Cells("ChaveAcessoNFE").Value.ToString.Trim & "</ChaveAcessoXML><CodigoEvento>210200</CodigoEvento><VersaoEvento>1.00</VersaoEvento>"
+        ComandoEntrada &= "<Justificativa>" & txtJustificativaManual.Text.Trim & "</Justificativa><DataEvento>" & Format(Now, "yyyy-MM-dd") & "</DataEvento><DataHoraEnvio>" & Format(Now, "yyyy-MM-dd") & "</DataHoraEnvio>"
+        ComandoEntrada &= "<Protocolo>" & txtProtocoloSefaz.Text.Trim & "</Protocolo></ParametroEntrada></RFDWS>"
+        Dim ValorSaidaXML As String = "", ValorSaidaTXT As String = ""
+        Try
+            Dim WSRFD As New RalvaNia.RFDWS.RFDWS
+            WSRFD.Executar(ComandoEntrada, "", ValorSaidaXML, ValorSaidaTXT)
+            Dim DadosXML As New XmlDocument
+            DadosXML.LoadXml(ValorSaidaXML)
+            If DadosXML.GetElementsByTagName("mensagemErro")(0) Is Nothing Then
+                Throw New Exception("Erro de Retorno no Parametro ValorSaidaXML do RFDWS")
+            End If
+            If DadosXML.GetElementsByTagName("mensagemErro")(0).InnerText.Trim.Length <> 0 Then
+                Throw New Exception(DadosXML.GetElementsByTagName("mensagemErro")(0).InnerText.Trim)
+            End If
+            MsgBox("Processamento Concluído Com Sucesso!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MENSAGEM")
+            ChkPorResponsabilidade.Checked = False
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Opens the portal import for model 55 numbers in the competence of txtDe, only for outgoing
     ''' movement.
     ''' </summary>
