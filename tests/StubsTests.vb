@@ -1,0 +1,37 @@
+Imports MideFen
+Imports System.Windows.Forms
+
+' 002's cell-by-cell export of a grid to Excel (DisplayExportExcel), opened as
+' RFDMonitorFuncoes.ExportToExcel2Grids opens it. Excel is the stand-in in stubs/Excel.
+Public Class DisplayExportExcelTests
+
+    ' The export runs when the form is activated. Xvfb has no window manager to activate a shown
+    ' form, so this one raises Activated itself once its dialog loop runs, as a desktop would.
+    Private Class DisplayExportExcelAtivado
+        Inherits DisplayExportExcel
+
+        Protected Overrides Sub OnShown(ByVal e As EventArgs)
+            MyBase.OnShown(e)
+            BeginInvoke(New Action(Sub() OnActivated(e)))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ExportaCabecalhoELinhasDaGradeParaOArquivo()
+        Dim grid As New DataGridView With {.AllowUserToAddRows = False}
+        grid.Columns.Add("COD", "Código")
+        grid.Columns.Add("DESCR", "Descrição")
+        grid.Rows.Add("007", "Arroz")
+        grid.Rows.Add("12", "Feijão")
+        Dim arquivo = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".XLS")
+
+        Dim frm As New DisplayExportExcelAtivado
+        frm.dgvName = grid
+        frm.Filename = arquivo
+        frm.ShowDialog()
+
+        Assert.Equal({"Código" & vbTab & "Descrição", "007" & vbTab & "Arroz", "12" & vbTab & "Feijão"}, File.ReadAllLines(arquivo))
+        File.Delete(arquivo)
+    End Sub
+
+End Class
