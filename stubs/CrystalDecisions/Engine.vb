@@ -1,17 +1,15 @@
 ' Stand-in for Crystal Reports: CrystalDecisions.CrystalReports.Engine (report classes).
-' It renders nothing: the calls the program makes are accepted and the values it sets are kept.
+' It renders nothing: the calls the program makes are accepted.
 Namespace CrystalDecisions.CrystalReports.Engine
 
     Public Class ReportDocument
         Inherits System.ComponentModel.Component
 
-        Private _dataSource As Object
-
         Public ReadOnly Property DataDefinition As New DataDefinition()
         Public ReadOnly Property ReportDefinition As New ReportDefinition()
 
+        ' No renderer here: the data is not read.
         Public Sub SetDataSource(ByVal dataSource As Object)
-            _dataSource = dataSource
         End Sub
 
         ' No printer engine here: nothing is printed.

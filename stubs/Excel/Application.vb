@@ -36,7 +36,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly _items As New List(Of Workbook)
         Friend Active As Workbook
 
-        Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
+        Public Function Add() As Workbook
             Active = New Workbook()
             _items.Add(Active)
             Return Active
