@@ -32,7 +32,7 @@ Partial Public Class TORROREXMonitorFuncoes
             Dim mygasSenhaCriptoAglutine As String = ""
             Dim MensagemErro As String = ""
 
-            Dim RFDSetUserRecuperar As New RalvaNia.TORROREXSetuserRecuperar.TORROREXSetUserRecuperar
+            Dim RFDSetUserRecuperar As New RalvaNia.RFDSetuserRecuperar.RFDSetUserRecuperar
             Try
                 RFDSetUserRecuperar.PegaSenhaMyGas(SignatureMyGasSenha, mygasSenhaCriptoAglutine, MensagemErro)
                 If MensagemErro.Trim.Length <> 0 Then

@@ -231,7 +231,7 @@ Partial Public Class TORROREXMonitorFuncoes
             OnlyPasswordCrypt = ""
             MyMessageReturn = ""
             '
-            Dim RFDSetUser As RalvaNia.TORROREXSetuserRecuperar.TORROREXSetUserRecuperar = New RalvaNia.TORROREXSetuserRecuperar.TORROREXSetUserRecuperar
+            Dim RFDSetUser As RalvaNia.RFDSetuserRecuperar.RFDSetUserRecuperar = New RalvaNia.RFDSetuserRecuperar.RFDSetUserRecuperar
             '
             Try
                 'Buscando senha dinamica que será criptografada

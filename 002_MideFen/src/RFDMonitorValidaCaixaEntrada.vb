@@ -7,7 +7,7 @@ Imports System.Data.OleDb
 Imports System.Data.DataTable
 Imports Excel = Microsoft.Office.Interop.Excel
 
-Public Module RFDMonitorValidaCaixaEntrada
+Public Module TORROREXMonitorValidaCaixaEntrada
     Dim Funcoes As New TORROREXMonitorFuncoes
     Dim LogadoAmbienteHomologacao As String = ""
 
