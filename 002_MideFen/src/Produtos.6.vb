@@ -222,8 +222,8 @@ Partial Public Class Produtos
                 ' Val reads only a dot as the decimal sign, so the comma is swapped first: "12,5"
                 ' becomes 12.5 and shows as 12.50 with the current culture's separator. The "#"
                 ' drops the leading zero, so zero or blank shows as .00.
-                dr("ValorRefVenda") = Format(Val(RS("ValorRefVenda").ToString.Trim.Replace(",", ".")), "#.00")
-                dr("QtdeUnitICMSValorPauta") = Format(Val(RS("QtdeUnitICMSValorPauta").ToString.Trim.Replace(",", ".")), "#.0000")
+                dr("ValorRefVenda") = Strings.Format(Val(RS("ValorRefVenda").ToString.Trim.Replace(",", ".")), "#.00")
+                dr("QtdeUnitICMSValorPauta") = Strings.Format(Val(RS("QtdeUnitICMSValorPauta").ToString.Trim.Replace(",", ".")), "#.0000")
 
                 dr("FatorConvComercial") = RS("FatorConvComercial").ToString.Trim
                 dr("TipoItem") = RS("TipoItem").ToString.Trim
@@ -269,11 +269,11 @@ Partial Public Class Produtos
                     Else
                         ' The CONVERT above with style 102 sends text as yyyy.mm.dd; it is shown
                         ' here as dd/MM/yyyy.
-                        dr("DataCriacao") = Format(CDate(RS("DataCriacao")), "dd/MM/yyyy")
+                        dr("DataCriacao") = Strings.Format(CDate(RS("DataCriacao")), "dd/MM/yyyy")
                     End If
 
-                    dr("AliqIBPTNac") = Format(Val(RS("AliqIBPTNac").ToString.Trim.Replace(",", ".")), "#.00")
-                    dr("AliqIBPTImp") = Format(Val(RS("AliqIBPTImp").ToString.Trim.Replace(",", ".")), "#.00")
+                    dr("AliqIBPTNac") = Strings.Format(Val(RS("AliqIBPTNac").ToString.Trim.Replace(",", ".")), "#.00")
+                    dr("AliqIBPTImp") = Strings.Format(Val(RS("AliqIBPTImp").ToString.Trim.Replace(",", ".")), "#.00")
 
                 End If
 

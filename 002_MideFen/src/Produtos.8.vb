@@ -131,8 +131,8 @@ Partial Public Class Produtos
             SQL &= vbTab & vbTab & "and" & vbTab & "f.Produto = p.Produto"
             ' DataBase is parsed with CDate under the current culture and sent as yyyy/MM/dd. Both
             ' bounds are inclusive, so a row valid until that exact date still matches.
-            SQL &= " and  f.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-            SQL &= " and  f.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  f.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  f.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
 
             ' The activity condition sits inside the ON clause. It limits which tax rows are
             ' joined, not which products are listed.
@@ -143,8 +143,8 @@ Partial Public Class Produtos
             SQL &= " left Join ProdutosSefaz s (nolock) "
             SQL &= " ON (" & vbTab & "s.cnpjcpfMandatorio" & vbTab & "= p.cnpjcpfMandatorio"
             SQL &= vbTab & vbTab & "and" & vbTab & "s.Produto = p.Produto"
-            SQL &= " and  s.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-            SQL &= " and  s.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  s.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  s.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
 
             SQL &= Funcoes.AjustaAtividade(IndAtiv, "s")
 
@@ -193,8 +193,8 @@ Partial Public Class Produtos
                 SQL_CB &= " left Join ProdutosFederal f (nolock) "
                 SQL_CB &= " ON (" & vbTab & "f.cnpjcpfMandatorio" & vbTab & "= p.cnpjcpfMandatorio"
                 SQL_CB &= vbTab & vbTab & "and" & vbTab & "f.Produto = p.Produto"
-                SQL_CB &= " and  f.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-                SQL_CB &= " and  f.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  f.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  f.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
 
                 SQL_CB &= Funcoes.AjustaAtividade(IndAtiv, "f")
 
@@ -204,8 +204,8 @@ Partial Public Class Produtos
                 SQL_CB &= " left Join ProdutosSefaz s (nolock) "
                 SQL_CB &= " ON (" & vbTab & "s.cnpjcpfMandatorio" & vbTab & "= p.cnpjcpfMandatorio"
                 SQL_CB &= vbTab & vbTab & "and" & vbTab & "s.Produto = p.Produto"
-                SQL_CB &= " and  s.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-                SQL_CB &= " and  s.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  s.VigenciaInicio" & vbTab & "<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  s.VigenciaFinal" & vbTab & ">= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
 
                 SQL_CB &= Funcoes.AjustaAtividade(IndAtiv, "s")
 

@@ -167,15 +167,15 @@ Partial Public Class Produtos
             ' at both ends. The date is compared as quoted yyyy/MM/dd text. These are left joins,
             ' so products with no row in force still appear, with null tax columns. Each matching
             ' row adds a result row, for example one per UF in s.
-            SQL &= " and  f.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-            SQL &= " and  f.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  f.VigenciaInicio	<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  f.VigenciaFinal	>= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
             SQL &= Funcoes.AjustaAtividade(IndAtiv, "f")
             SQL &= " )"
             SQL &= " left Join ProdutosSefaz s (nolock) "
             SQL &= " ON (	s.cnpjcpfMandatorio	= p.cnpjcpfMandatorio"
             SQL &= "		and	s.Produto = p.Produto"
-            SQL &= " and  s.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-            SQL &= " and  s.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  s.VigenciaInicio	<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  s.VigenciaFinal	>= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
             SQL &= Funcoes.AjustaAtividade(IndAtiv, "s")
             SQL &= " )"
             ' The matrix is matched by ProdutoReferencialSPED and by s.UF, so its values are per
@@ -183,8 +183,8 @@ Partial Public Class Produtos
             ' comes out null.
             SQL &= " left Join BRANCO.[MYGASGER].dbo.EFDMatrizProdutosSefaz m (nolock) "
             SQL &= " ON (	m.Produto = p.ProdutoReferencialSPED"
-            SQL &= " and  m.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-            SQL &= " and  m.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  m.VigenciaInicio	<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+            SQL &= " and  m.VigenciaFinal	>= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
             SQL &= " and m.UF = s.UF"
             SQL &= " )"
 
@@ -227,21 +227,21 @@ Partial Public Class Produtos
                 SQL_CB &= " left Join ProdutosFederal f (nolock) "
                 SQL_CB &= " ON (	f.cnpjcpfMandatorio	= p.cnpjcpfMandatorio"
                 SQL_CB &= "		and	f.Produto = p.Produto"
-                SQL_CB &= " and  f.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-                SQL_CB &= " and  f.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  f.VigenciaInicio	<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  f.VigenciaFinal	>= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
                 SQL_CB &= Funcoes.AjustaAtividade(IndAtiv, "f")
                 SQL_CB &= " )"
                 SQL_CB &= " left Join ProdutosSefaz s (nolock) "
                 SQL_CB &= " ON (	s.cnpjcpfMandatorio	= p.cnpjcpfMandatorio"
                 SQL_CB &= "		and	s.Produto = p.Produto"
-                SQL_CB &= " and  s.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-                SQL_CB &= " and  s.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  s.VigenciaInicio	<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  s.VigenciaFinal	>= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
                 SQL_CB &= Funcoes.AjustaAtividade(IndAtiv, "s")
                 SQL_CB &= " )"
                 SQL_CB &= " left Join BRANCO.[MYGASGER].dbo.EFDMatrizProdutosSefaz m (nolock) "
                 SQL_CB &= " ON (	m.Produto = p.ProdutoReferencialSPED"
-                SQL_CB &= " and  m.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
-                SQL_CB &= " and  m.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  m.VigenciaInicio	<= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
+                SQL_CB &= " and  m.VigenciaFinal	>= " & Funcoes.aspas(Strings.Format(CDate(DataBase), "yyyy/MM/dd"))
                 SQL_CB &= " and m.UF = s.UF"
                 SQL_CB &= " )"
 

@@ -25,6 +25,9 @@ Public Class frmInventario
 
     Private Sub frmInventario_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         lblInfo.Text = "Caixa de Entrada: " & CaixaEntrada & "   UF: " & UF & "   Exercício: " & MySettingsExercicioEscolhido
+        ' The inventory at the end of the exercise: December, MOT_INV 01 (end of period).
+        Dim objInventario As New Inventario(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, CaixaEntrada)
+        objInventario.ConsultaInventarioH010_H030(DataGridView1, "12", MySettingsExercicioEscolhido, "01", "")
     End Sub
 
 End Class

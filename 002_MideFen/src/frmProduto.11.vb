@@ -347,6 +347,7 @@ Partial Public Class frmProduto
 
             ' Both logs are written on every save that reaches this point, whichever branch ran
             ' above.
+            ReferencialAtual = txtProdutoReferencialSPED.Text.Trim
             SalvarLOGFederal(ReferencialAnterior, ReferencialAtual)
             SalvarLOGEstadual(ReferencialAnterior, ReferencialAtual)
 

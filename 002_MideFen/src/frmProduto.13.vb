@@ -20,7 +20,7 @@ Partial Public Class frmProduto
             ' A comma is turned into a dot before parsing so "7,6" reads as 7.6. It is then shown
             ' with three decimals and at least one integer digit, as 7.600, with the separator
             ' taken from the current culture.
-            sender.Text = Format(Funcoes.MyVal(sender.Text.Replace(",", ".")), "#####0.000")
+            sender.Text = Strings.Format(Funcoes.MyVal(sender.Text.Replace(",", ".")), "#####0.000")
         ElseIf sender.name = "txtVigenciaFinal" Then
             Dim teste As String = sender.Text.Substring(0, 2) & "/" & sender.Text.Substring(2, 2) & "/" & sender.Text.Substring(4)
             If IsDate(sender.Text) Then
@@ -29,7 +29,7 @@ Partial Public Class frmProduto
         Else
             ' Every other handled field, such as txtLPresPISAliq and the Monofasico fields, gets
             ' two decimals; 7.6 shows as 7.60.
-            sender.Text = Format(Funcoes.MyVal(sender.Text.Replace(",", ".")), "###########0.00")
+            sender.Text = Strings.Format(Funcoes.MyVal(sender.Text.Replace(",", ".")), "###########0.00")
         End If
     End Sub
 
@@ -52,7 +52,7 @@ Partial Public Class frmProduto
         ' When the start is judged later than the end, both dates are cleared together so neither
         ' is left alone.
         If IsDate(cmbVigenciaInicio.Text) And IsDate(txtVigenciaFinal.Text) Then
-            If Format(cmbVigenciaInicio.Text, "yyyyMMdd") > Format(txtVigenciaFinal.Text, "yyyyMMdd") Then
+            If Strings.Format(cmbVigenciaInicio.Text, "yyyyMMdd") > Strings.Format(txtVigenciaFinal.Text, "yyyyMMdd") Then
                 MsgBox("Data Final Vigência Deve Ser Maior ou Igual a Data Inicial!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "MENSAGEM")
                 cmbVigenciaInicio.Text = "__/__/____"
                 txtVigenciaFinal.Text = "__/__/____"

@@ -10,13 +10,14 @@ Partial Public Class frmProdutoGerarCadastro
     Public MySettingsUsuarioLogin As String
 
     Public UF As String
+    Public INTE, TSPED, WSProducaoPRD, CaixaEntradaBaseRelacionaProduto, IndAtiv As String
 
     Friend WithEvents cmbCaixaEntrada As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents lstCaixaEntrada As System.Windows.Forms.ListBox
     Friend WithEvents mnuPopup As System.Windows.Forms.ContextMenuStrip
 
     Private Sub mnuEntrarDados_Click(ByVal sender As System.Object, _
-                                           ByVal e As System.EventArgs)
+                                           ByVal e As System.EventArgs) Handles mnuEntrarDados.Click
         Dim x As Integer
 
         Dim dgvCell As DataGridViewCell
@@ -52,7 +53,7 @@ Partial Public Class frmProdutoGerarCadastro
 
     End Sub
 
-    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
             ' A right-click on an empty grid does nothing. With rows present but nothing selected,
@@ -69,7 +70,7 @@ Partial Public Class frmProdutoGerarCadastro
 
     End Sub
 
-    Private Sub mnuVigenciaEstadual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuVigenciaEstadual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVigenciaEstadual.Click
         Dim x As Integer
         Dim dgvCell As DataGridViewCell
 
@@ -114,7 +115,7 @@ Partial Public Class frmProdutoGerarCadastro
         Next
     End Sub
 
-    Private Sub mnuVigenciaFederal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuVigenciaFederal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVigenciaFederal.Click
         Dim x As Integer
         Dim dgvCell As DataGridViewCell
 
@@ -154,7 +155,7 @@ Partial Public Class frmProdutoGerarCadastro
 
     End Sub
 
-    Private Sub btnGerarCadastroFilha2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGerarCadastroFilha2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGerarCadastroFilha2.Click
 
         If cmbCaixaEntrada.Text.Trim.Length = 0 Then
             MsgBox("Nenhuma Caixa de Entrada 'Depedente' Selecionada!", MsgBoxStyle.Information, _
@@ -434,6 +435,19 @@ Recomecar:
             If Connection.State = ConnectionState.Open Then Connection.Close()
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Lays out the grid of generated products: blank for nulls, columns sized to their cells,
+    ''' no new or deleted rows, alternating row colours.
+    ''' </summary>
+    Private Sub FormataDataGridView()
+        DataGridView1.DefaultCellStyle.NullValue = ""
+        DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells
+        DataGridView1.AllowUserToAddRows = False
+        DataGridView1.AllowUserToDeleteRows = False
+        DataGridView1.AlternatingRowsDefaultCellStyle.BackColor = Color.FromArgb(216, 228, 248)
+        DataGridView1.RowHeadersVisible = False
     End Sub
 
 End Class

@@ -7,7 +7,7 @@ Imports DocumentFormat.OpenXml.Office2010.Excel
 Partial Public Class frmProdutoGerarCadastro
     Inherits System.Windows.Forms.Form
 
-    Dim Funcoes As TORROREXMonitorFuncoes
+    Dim Funcoes As New TORROREXMonitorFuncoes
     Dim UsarBaseFisicaSPED As Boolean
     Public MySettingsConnectionStringCENTRALIZADOR As String
     Public ConnectionStringSPED As String
@@ -23,7 +23,7 @@ Partial Public Class frmProdutoGerarCadastro
     Friend WithEvents btnExcel As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnMarcarSalvarNaoSalvar As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub btnGerarCadastroTXT_Click(sender As Object, e As EventArgs)
+    Private Sub btnGerarCadastroTXT_Click(sender As Object, e As EventArgs) Handles btnGerarCadastroTXT.Click
 
 
         ' Clearing the columns first means the check after the load only sees columns from this

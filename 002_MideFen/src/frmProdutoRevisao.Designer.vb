@@ -23,12 +23,15 @@ Partial Class frmProdutoRevisao
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.btnSair = New System.Windows.Forms.ToolStripButton()
         Me.lblInfo = New System.Windows.Forms.Label()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.cmbRevisao = New System.Windows.Forms.ToolStripComboBox()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ToolStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSair})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSair, Me.cmbRevisao})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(700, 25)
@@ -41,6 +44,13 @@ Partial Class frmProdutoRevisao
         Me.btnSair.Text = "Sair"
         Me.btnSair.ToolTipText = "Sair Fechando a Tela"
         '
+        'cmbRevisao
+        '
+        Me.cmbRevisao.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbRevisao.Items.AddRange(New Object() {"Revisão Tributária – Industria LR", "Revisão Tributária – Atacado LR", "Revisão Tributária – Varejo LR", "Revisão Tributária – Industria LP", "Revisão Tributária – Atacado LP", "Revisão Tributária – Varejo LP", "Revisão Tributária - Simples Nacional"})
+        Me.cmbRevisao.Name = "cmbRevisao"
+        Me.cmbRevisao.Size = New System.Drawing.Size(260, 25)
+        '
         'lblInfo
         '
         Me.lblInfo.Dock = System.Windows.Forms.DockStyle.Top
@@ -49,16 +59,30 @@ Partial Class frmProdutoRevisao
         Me.lblInfo.Size = New System.Drawing.Size(700, 40)
         Me.lblInfo.TabIndex = 1
         '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridView1.Location = New System.Drawing.Point(0, 65)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.Size = New System.Drawing.Size(700, 335)
+        Me.DataGridView1.TabIndex = 2
+        '
         'frmProdutoRevisao
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(700, 120)
+        Me.ClientSize = New System.Drawing.Size(700, 400)
+        Me.Controls.Add(Me.DataGridView1)
         Me.Controls.Add(Me.lblInfo)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "frmProdutoRevisao"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Revisão de Produtos"
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
         Me.ResumeLayout(False)
@@ -69,4 +93,6 @@ Partial Class frmProdutoRevisao
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents btnSair As System.Windows.Forms.ToolStripButton
     Friend WithEvents lblInfo As System.Windows.Forms.Label
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents cmbRevisao As System.Windows.Forms.ToolStripComboBox
 End Class

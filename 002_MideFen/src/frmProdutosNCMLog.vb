@@ -24,6 +24,8 @@ Public Class frmProdutosNCMLog
 
     Private Sub frmProdutosNCMLog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         lblInfo.Text = "Caixa de Entrada: " & CaixaEntrada & "   UF: " & UF & "   Regime: " & RegimeTributario
+        Dim objProdutos As New Produtos(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, MySettingsConnectionStringSPED)
+        objProdutos.NCMLogPopularGridProdutos(DataGridView1, "", "", "", "")
     End Sub
 
 End Class
