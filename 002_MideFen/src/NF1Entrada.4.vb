@@ -48,7 +48,7 @@ Partial Public Class NF1Entrada
                     texto &= " Motivo: Nota Fiscal ENCONTRADA na base." & vbCrLf
                     texto &= " Data/Hora Alteração: " & Now & vbCrLf
 
-                    Call EnviaEmail("", 0, "", "", 1, "", "monitor@remetente.example", strMailTo, "", "", "Erro Sinc Notas Manuais Externo", texto, "", "", False)
+                    Call Funcoes.EnviaEmail("", 0, "", "", 1, "", "monitor@remetente.example", strMailTo, "", "", "Erro Sinc Notas Manuais Externo", texto, "", "", False)
 
                     Exit Sub
                 End If
@@ -96,7 +96,7 @@ Partial Public Class NF1Entrada
                     texto &= " Motivo: Nota já se encontra Importada no SPED, Favor Excluir a Mesma Para Dar Continuação na Alteração." & vbCrLf
                     texto &= " Data/Hora Alteração: " & Now & vbCrLf
 
-                    Call EnviaEmail("", 0, "", "", 1, "", "monitor@remetente.example", strMailTo, "", "", "Erro Sinc Notas Manuais Externo", texto, "", "", False)
+                    Call Funcoes.EnviaEmail("", 0, "", "", 1, "", "monitor@remetente.example", strMailTo, "", "", "Erro Sinc Notas Manuais Externo", texto, "", "", False)
 
                     Throw New Exception("Nota Fiscal Importada para o SPED em: " & Format(CType(DataImportacao, Date), "dd/MM/yyyy") & vbCrLf & "Para Efetuar Alterações é necessário que se faça a Exclusão da mesma no SPED.")
 
@@ -137,7 +137,7 @@ Partial Public Class NF1Entrada
                 texto &= " Motivo: A Competência se encontra Fechada, favor reabri-lá para continuar a alteração da Nota." & vbCrLf
                 texto &= " Data/Hora Alteração: " & Now & vbCrLf
 
-                Call EnviaEmail("", 0, "", "", 1, "", "monitor@remetente.example", strMailTo, "", "", "Erro Sinc Notas Manuais Externo", texto, "", "", False)
+                Call Funcoes.EnviaEmail("", 0, "", "", 1, "", "monitor@remetente.example", strMailTo, "", "", "Erro Sinc Notas Manuais Externo", texto, "", "", False)
 
                 Exit Sub
             End If
@@ -161,7 +161,9 @@ Partial Public Class NF1Entrada
 
             'Consistencias 
             msg = ""
-            msg &= ConsistenciasHeaderGeral()
+            Dim cmbUF As New ComboBox With {.BindingContext = New BindingContext}
+            Funcoes.CriaComboUF(cmbUF, False)
+            msg &= ConsistenciasHeaderGeral(cmbUF)
             msg &= ConsistenciasItensGeral(DataGridItens, estado_caixa_entrada, VIEWNotas)
 
             If msg.Trim.Length <> 0 Then
@@ -657,6 +659,30 @@ Partial Public Class NF1Entrada
             End If
         End Try
 
+    End Sub
+
+    Public Sub ExcluiRegistro()
+        If DB.State = ConnectionState.Closed Then DB.Open()
+        objTran = DB.BeginTransaction()
+        cmd.Transaction = objTran
+        Try
+            For Each Tabela As String In New String() {"RFDNota1Item", "RFDNota1"}
+                cmd.Parameters.Clear()
+                cmd.CommandText = "delete from " & Tabela & " where CaixaEntrada = ? and Numero = ? and Serie = ? and CNPJCPFEmitente = ?"
+                cmd.Parameters.AddWithValue("@CaixaEntrada", CaixaEntrada)
+                cmd.Parameters.AddWithValue("@Numero", Val(Numero.Trim))
+                cmd.Parameters.AddWithValue("@Serie", Serie.Trim)
+                cmd.Parameters.AddWithValue("@CNPJCPFEmitente", CNPJCPFEmitente)
+                cmd.ExecuteNonQuery()
+            Next
+            objTran.Commit()
+        Catch ex As Exception
+            objTran.Rollback()
+            Throw
+        Finally
+            cmd.Parameters.Clear()
+            DB.Close()
+        End Try
     End Sub
 
 End Class

@@ -8,6 +8,17 @@ Partial Public Class Participante
     Dim ConnectionStringCENTRALIZADOR As String
     Dim ConnectionStringMYGASGER As String
 
+    Sub New(ByVal _ConnectionStringMYGASGER As String, _
+            ByVal _ConnectionStringCENTRALIZADOR As String, _
+            ByVal _ConnectionStringSPED As String)
+        ConnectionStringMYGASGER = _ConnectionStringMYGASGER
+        ConnectionStringCENTRALIZADOR = _ConnectionStringCENTRALIZADOR
+        ConnectionStringSPED = _ConnectionStringSPED
+        Funcoes = New TORROREXMonitorFuncoes
+        DB = New System.Data.OleDb.OleDbConnection
+        cmd = New System.Data.OleDb.OleDbCommand
+        cmd.Connection = DB
+    End Sub
 
 #End Region
 

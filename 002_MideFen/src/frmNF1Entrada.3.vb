@@ -88,9 +88,9 @@ Partial Public Class frmNF1Entrada
         objC112_COD_DA.add("1–GNRE", "1")
         objC112_COD_DA.Bind(cmbC112_COD_DA)
 
-        Funcoes.CriaComboUF(cmbUF)
+        Funcoes.CriaComboUF(cmbUF, False)
 
-        Funcoes.CriaComboCFOP(cmbCFOP, "S", , My.Settings.ConnectionStringDB)
+        Funcoes.CriaComboCFOP(cmbCFOP, "S", False, My.Settings.ConnectionStringDB)
 
         ' An empty CFOP list stops the setup and closes the form, so nothing in the Else branch
         ' runs.
@@ -220,7 +220,7 @@ Partial Public Class frmNF1Entrada
         dtDataInicial = "01/" & Format(txtCompetencia.Value, "MM/yyyy")
         ' dtDataFinal is a String, so the Date result is turned back into text in the current
         ' culture's short date format.
-        dtDataFinal = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, dtDataInicial))
+        dtDataFinal = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, CDate(dtDataInicial)))
 
         Try
 
@@ -383,7 +383,7 @@ Partial Public Class frmNF1Entrada
         cmbIND_FRT.SelectedIndex = -1
 
         txtFaturas.Text = ""
-        Funcoes.FaturaFormataDataGridFaturas(DataGridFaturas)
+        Funcoes.FaturaFormataDataGridFaturas(DataGridFaturas, "")
 
         CongelaColunas()
 

@@ -300,7 +300,7 @@ Partial Public Class frmNF1Entrada
             ' DataSet now holds descriptions rather than codes. This must run after binding and
             ' before FormataDataGridItens. A null cell throws here.
             For J = 0 To DataGridItens.Rows.Count - 1
-                DataGridItens.Rows(J).Cells("SitTribISSQN").Value = Funcoes.RetornoDescricaoSitTribISSQN(DataGridItens.Rows(J).Cells("SitTribISSQN").Value.ToString.Trim)
+                DataGridItens.Rows(J).Cells("SitTribISSQN").Value = RetornoDescricaoSitTribISSQN(DataGridItens.Rows(J).Cells("SitTribISSQN").Value.ToString.Trim)
             Next
             FormataDataGridItens()
         Catch ex As Exception

@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class frmNF1Entrada
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnImpECF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpECF.Click
+    Private Sub btnImpECF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpECF.Click, btnImpMod01.Click, btnImpECFSExcel.Click
 
         ' Importing is blocked when connected to the historical database.
         If MySettingsEstaServidorHistorico = "S" Then
@@ -127,7 +127,7 @@ Partial Public Class frmNF1Entrada
             pnlMod01.Visible = True
             If sender.name = "btnImpMod01" Then
                 OrigemPlanilhaBacalhau = "NF1"
-            ElseIf sender.name = "btnImpECF" Then
+            ElseIf sender.name = "btnImpECF" Or sender.name = "btnImpECFSExcel" Then
                 OrigemPlanilhaBacalhau = "ECF"
             End If
 
