@@ -1,0 +1,281 @@
+Partial Public Class frmNFServico
+
+    Public Sub btnNovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNovo.Click
+        LimpaTela()
+        cmbIND_OPER.SelectedIndex = IIf(Mid(cmbTipoOperacao.Text, 1, 1) = "1", 1, 0)
+        cmbCOD_SIT.SelectedIndex = 0
+        cmbIND_PGTO.SelectedIndex = 0
+        Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
+        NF.CriaColunasDataGridItens(DataGridItens)
+        FormataDataGridItens()
+        PerguntarSalvar = False
+    End Sub
+
+    Public Sub btnNovoItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNovoItem.Click
+        AlterarItem(ProdutoServico, "I")
+        PerguntarSalvar = True
+    End Sub
+
+    Private Sub btnExcluirItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcluirItem.Click
+        If DataGridItens.CurrentRow Is Nothing Then Exit Sub
+        If MsgBox("Confirma a Exclusão do Item?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
+        DataGridItens.Rows.Remove(DataGridItens.CurrentRow)
+        CalculaTotalBrutoNota(True)
+    End Sub
+
+    Private Sub btnExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcluir.Click
+        If Not MySettingsPermNotaServico = "S" Then
+            MsgBox("Voce Não Tem Permissão Para Manutenção de Notas de Serviço.", vbCritical, "MENSAGEM")
+            Exit Sub
+        End If
+        If MySettingsEstaServidorHistorico = "S" Then
+            MsgBox("Esta Conexão é com o Database Histórico. Funcionalidade Não Disponível!", vbExclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        If OperacaoProibida Then
+            MsgBox("Operação Não Permitida! Competência Selecionada Já se Encontra Fechada/Encerrada", vbExclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Exclusão!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        If MsgBox("Deseja Excluir o(s) Registro(s) Selecionado(s) ?", vbQuestion + vbYesNo, "MENSAGEM") = vbNo Then Exit Sub
+
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
+                NF.IND_OPER = Linha.Cells("IND_OPER").Value.ToString.Trim
+                NF.IND_EMIT = Linha.Cells("IND_EMIT").Value.ToString.Trim
+                NF.COD_PART = Linha.Cells("COD_PART").Value.ToString.Trim
+                NF.COD_SIT = Linha.Cells("COD_SIT").Value.ToString.Trim
+                NF.SER = Linha.Cells("SER").Value.ToString.Trim
+                NF.OSUB = Linha.Cells("SUB").Value.ToString.Trim
+                NF.NUM_DOC = Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim
+                NF.ExcluiRegistro(BaseSPED)
+            Next
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+        btnRefresh_Click(btnRefresh, e)
+    End Sub
+
+    Private Function Consistencias() As Boolean
+        Consistencias = False
+        If cmbIND_OPER.SelectedIndex < 0 Or cmbIND_EMIT.SelectedIndex < 0 Then
+            MsgBox("Indicador do Tipo de Operação e do Emitente Devem Ser Informados!", MsgBoxStyle.Exclamation, "MENSAGEM")
+        ElseIf txtCOD_PART.Text.Trim.Length = 0 Then
+            MsgBox("Participante Não Informado!", MsgBoxStyle.Exclamation, "MENSAGEM")
+        ElseIf txtNUM_DOC.Text.Trim.Length = 0 Then
+            MsgBox("Número do Documento Não Informado!", MsgBoxStyle.Exclamation, "MENSAGEM")
+        ElseIf Val(txtVL_DOC.Text.Trim.Replace(",", ".")) = 0 Then
+            MsgBox("Valor do Documento Não Informado!", MsgBoxStyle.Exclamation, "MENSAGEM")
+        Else
+            Consistencias = True
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Soma os itens nos totais de desconto, base e valor do PIS/COFINS da nota. Alterou marca a nota
+    ''' como não salva.
+    ''' </summary>
+    Public Sub CalculaTotalBrutoNota(ByVal Alterou As Boolean)
+        Dim Desconto, BasePIS, PIS, BaseCOFINS, COFINS As Double
+        For Each Linha As DataGridViewRow In DataGridItens.Rows
+            Desconto += Val((Linha.Cells("VL_DESC").Value & "").Replace(",", "."))
+            BasePIS += Val((Linha.Cells("VL_BC_PIS").Value & "").Replace(",", "."))
+            PIS += Val((Linha.Cells("VL_PIS").Value & "").Replace(",", "."))
+            BaseCOFINS += Val((Linha.Cells("VL_BC_COFINS").Value & "").Replace(",", "."))
+            COFINS += Val((Linha.Cells("VL_COFINS").Value & "").Replace(",", "."))
+        Next
+        txtVL_DESC.Text = Format(Desconto, "###########0.00")
+        txtVL_BC_PIS.Text = Format(BasePIS, "###########0.00")
+        txtVL_PIS.Text = Format(PIS, "###########0.00")
+        txtVL_BC_COFINS.Text = Format(BaseCOFINS, "###########0.00")
+        txtVL_COFINS.Text = Format(COFINS, "###########0.00")
+        If Alterou Then PerguntarSalvar = True
+    End Sub
+
+    ''' <summary>
+    ''' Simplificado deixa visíveis só as colunas de identificação e valor da nota.
+    ''' </summary>
+    Private Sub FormataDataGrid(ByVal Simplificado As Boolean)
+        Dim Colunas As String() = {"IND_OPER", "COD_PART", "RazaoSocial", "Cod. Servico", "SER", "NUM_DOC", "DT_DOC", "VL_DOC"}
+        For Each Coluna As DataGridViewColumn In DataGridView1.Columns
+            Coluna.Visible = Not Simplificado OrElse Array.IndexOf(Colunas, Coluna.Name) >= 0
+            If Coluna.Name.StartsWith("VL_") Or Coluna.Name.StartsWith("A170_VL_") Then
+                Coluna.DefaultCellStyle.Format = "N2"
+                Coluna.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            End If
+        Next
+        If DataGridView1.Columns.Contains("NUM_DOC_EXCLUIR") Then DataGridView1.Columns("NUM_DOC_EXCLUIR").Visible = False
+        If DataGridView1.Columns.Contains("RazaoSocial") Then DataGridView1.Columns("RazaoSocial").HeaderText = "Razão Social"
+        If DataGridView1.Columns.Contains("DT_DOC") Then DataGridView1.Columns("DT_DOC").HeaderText = "Data Emissão"
+    End Sub
+
+    Private Sub FormataDataGridItens()
+        For Each Coluna As DataGridViewColumn In DataGridItens.Columns
+            Coluna.SortMode = DataGridViewColumnSortMode.NotSortable
+            If Coluna.Name.StartsWith("VL_") Or Coluna.Name.StartsWith("ALIQ_") Then
+                Coluna.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            End If
+        Next
+        If DataGridItens.Columns.Contains("NUM_ITEM") Then DataGridItens.Columns("NUM_ITEM").ReadOnly = True
+    End Sub
+
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.RowIndex < 0 Or modoBackground Then Exit Sub
+        If PerguntarSalvar = True Then
+            If MsgBox("As Informações Digitadas ainda Não Foram Salvas! Deseja Sair Assim Mesmo? ", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
+        End If
+        LimpaTela()
+        Seleciona_Linha(e.RowIndex)
+    End Sub
+
+    Private Sub DataGridItens_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridItens.CellValidating
+        If DataGridItens.IsCurrentCellInEditMode = False Then Exit Sub
+        Dim Col As String = DataGridItens.Columns(e.ColumnIndex).Name
+        If (Col.StartsWith("VL_") Or Col.StartsWith("ALIQ_")) And e.FormattedValue.ToString.Trim.Length > 0 And Not IsNumeric(e.FormattedValue.ToString.Trim.Replace(",", ".")) Then
+            DataGridItens.Rows(e.RowIndex).ErrorText = "Valor Inválido"
+            e.Cancel = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Base ou alíquota alterada refaz o valor do PIS/COFINS do item (base × alíquota / 100).
+    ''' </summary>
+    Private Sub DataGridItens_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridItens.CellEndEdit
+        DataGridItens.Rows(e.RowIndex).ErrorText = String.Empty
+        With DataGridItens.Rows(e.RowIndex)
+            For Each Imposto As String In New String() {"PIS", "COFINS"}
+                If DataGridItens.Columns(e.ColumnIndex).Name = "VL_BC_" & Imposto Or DataGridItens.Columns(e.ColumnIndex).Name = "ALIQ_" & Imposto Then
+                    .Cells("VL_" & Imposto).Value = Format(Val((.Cells("VL_BC_" & Imposto).Value & "").Replace(",", ".")) * Val((.Cells("ALIQ_" & Imposto).Value & "").Replace(",", ".")) / 100, "#0.00")
+                End If
+            Next
+        End With
+        CalculaTotalBrutoNota(True)
+    End Sub
+
+    Private Sub DataGridItens_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles DataGridItens.DataError
+        e.Cancel = True
+    End Sub
+
+    Private Sub txtVL_ISS_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVL_ISS.LostFocus
+        txtVL_ISS.Text = Format(Val(txtVL_ISS.Text.Replace(",", ".")), "###########0.00")
+    End Sub
+
+    Private Sub cmbTipoOperacao_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTipoOperacao.SelectedIndexChanged
+        If Me.Visible And Not modoBackground Then btnRefresh_Click(btnRefresh, e)
+    End Sub
+
+    Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcel.Click
+        Funcoes.ExportToExcel(DataGridView1, "")
+    End Sub
+
+    Private Sub btnExcelSimp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcelSimp.Click
+        If DataGridView1.DataSource Is Nothing Then Exit Sub
+        FormataDataGrid(True)
+        Dim Colunas As New List(Of String)
+        For Each Coluna As DataGridViewColumn In DataGridView1.Columns
+            If Coluna.Visible Then Colunas.Add(Coluna.DataPropertyName)
+        Next
+        FormataDataGrid(False)
+        Dim Simplificado As New DataGridView
+        Simplificado.DataSource = CType(DataGridView1.DataSource, DataView).ToTable(False, Colunas.ToArray)
+        Funcoes.ExportToExcel(Simplificado, "")
+    End Sub
+
+    Private Sub btnBuscaServico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscaServico.Click
+        Dim frm As New RFDNFServicoPLU
+        frm.MySettingsConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+        frm.MySettingsConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+        frm.ConnectionStringSPED = ConnectionStringSPED
+        frm.Ano = txtCompetencia.Value.Year
+        frm.Mes = txtCompetencia.Value.Month
+        frm.CaixaEntrada = CaixaEntrada
+        frm.TSPED = TSPED
+        frm.IND_OPER = Mid(cmbIND_OPER.Text, 1, 1)
+        frm.CodigoServico = txtCod_Servico.Text.Trim
+        frm.btnRefresh_Click(Nothing, Nothing)
+        frm.ShowDialog()
+        If frm.ProdutoServico.Trim.Length <> 0 Then
+            ProdutoServico = frm.ProdutoServico
+            DescricaoProduto = frm.DescricaoProduto
+            lblProdutoServico.Text = ProdutoServico.Trim + " - " + DescricaoProduto.Trim
+            AlterarItem(ProdutoServico, IIf(DataGridItens.Rows.Count = 0, "I", "A"))
+        End If
+    End Sub
+
+    Private Sub mnuAbrirCompetencia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbrirCompetencia.Click, mnuFecharCompetencia.Click
+        Dim Competencia As New TSPEDCompetencia(MySettingsConnectionStringCENTRALIZADOR)
+        If sender Is mnuAbrirCompetencia Then
+            If Competencia.AbrirCompetenciaNFServico(CaixaEntrada, txtCompetencia.Value.Year, txtCompetencia.Value.Month, MySettingsUsuarioLogin) = 0 Then
+                MsgBox("Competência Não Aberta! A Competência Federal Deve Estar Aberta.", MsgBoxStyle.Exclamation, "MENSAGEM")
+            End If
+        Else
+            Competencia.FecharCompetenciaNFServico(CaixaEntrada, txtCompetencia.Value.Year, txtCompetencia.Value.Month, MySettingsUsuarioLogin)
+        End If
+        txtCompetencia_ValueChanged(txtCompetencia, e)
+    End Sub
+
+    Private Sub btnControleRecebimentosRetencoesServicos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnControleRecebimentosRetencoesServicos.Click
+        Dim frm As New FrmRecebimentosRetencoesServicos
+        frm.ConnectionStringSPED = ConnectionStringSPED
+        frm.CaixaEntrada = CaixaEntrada
+        frm.MySettingsConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+        frm.MySettingsConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+        frm.MySettingsEstaServidorHistorico = MySettingsEstaServidorHistorico
+        frm.MySettingsExercicioEscolhido = MySettingsExercicioEscolhido
+        frm.MySettingsUsuarioLogin = MySettingsUsuarioLogin
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub btnConversaoCodigoServicoCodigoRendimento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConversaoCodigoServicoCodigoRendimento.Click
+        Dim frm As New FrmCodigoServicoCodigoRendimento
+        frm.ConnectionStringSPED = ConnectionStringSPED
+        frm.CaixaEntrada = CaixaEntrada
+        frm.MySettingsConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+        frm.MySettingsConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+        frm.MySettingsEstaServidorHistorico = MySettingsEstaServidorHistorico
+        frm.MySettingsExercicioEscolhido = MySettingsExercicioEscolhido
+        frm.MySettingsUsuarioLogin = MySettingsUsuarioLogin
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub mnuImportarConsinco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportarConsinco.Click
+        If MySettingsPermNotaServico <> "S" Then
+            MsgBox("Voce Não Tem Permissão Para Manutenção de Notas de Serviço.", MsgBoxStyle.Critical, "MENSAGEM")
+            Exit Sub
+        End If
+        If MySettingsEstaServidorHistorico = "S" Then
+            MsgBox("Esta Conexão é com o Database Histórico. Funcionalidade Não Disponível!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Me.ofd.Filter = "Planilha Excel|*.XLS*"
+        If Me.ofd.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Me.ImportarPlanilhaGrid(Me.DataGridView1, Me.ofd.FileName)
+        Dim Cid As New NFSCidades(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, Me.txtCompetencia.Value.Year, Me.txtCompetencia.Value.Month, Me.CaixaEntrada)
+        Cid.TSPED = Me.TSPED
+        Cid.ConnectionStringSPED = ConnectionStringSPED
+        Cid.ProcessaConsinco(Me, Me.CaixaEntrada, IndAtiv, RegimeTributario, IND_OPER, CodigoGenericoNFServico, IND_OPER, CodContribuicao)
+    End Sub
+
+    ''' <summary>
+    ''' Grava as linhas da grid no arquivo, uma nota por linha, com os campos separados por ";".
+    ''' </summary>
+    Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView)
+        Using Arquivo As New IO.StreamWriter(NomeArquivo, False, System.Text.Encoding.Default)
+            For Each Linha As DataGridViewRow In dgv.Rows
+                Dim Campos As New List(Of String)
+                For Each Celula As DataGridViewCell In Linha.Cells
+                    If Celula.OwningColumn.Visible Then Campos.Add((Celula.Value & "").ToString.Trim)
+                Next
+                Arquivo.WriteLine(String.Join(";", Campos))
+            Next
+        End Using
+    End Sub
+
+End Class
