@@ -1,0 +1,38 @@
+Public Class NFServicoTests
+
+    <Fact>
+    Public Sub RFDNFS_LeXMLsDaPasta_SoNotasDaCaixaDeEntrada()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "nfse_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim Nota As String = "<ns3:CompNfse xmlns:ns3=""http://www.ginfes.com.br/tipos_v03.xsd""><ns3:Nfse><ns3:InfNfse>" &
+            "<ns3:Numero>{0}</ns3:Numero><ns3:DataEmissao>2024-03-15T10:00:00</ns3:DataEmissao>" &
+            "<ns3:Servico><ns3:Valores><ns3:ValorServicos>1500.50</ns3:ValorServicos><ns3:IssRetido>1</ns3:IssRetido></ns3:Valores>" &
+            "<ns3:ItemListaServico>1.07</ns3:ItemListaServico></ns3:Servico>" &
+            "<ns3:PrestadorServico><ns3:IdentificacaoPrestador><ns3:Cnpj>11111111000111</ns3:Cnpj></ns3:IdentificacaoPrestador></ns3:PrestadorServico>" &
+            "<ns3:TomadorServico><ns3:IdentificacaoTomador><ns3:CpfCnpj><ns3:Cpf>{1}</ns3:Cpf></ns3:CpfCnpj></ns3:IdentificacaoTomador></ns3:TomadorServico>" &
+            "</ns3:InfNfse></ns3:Nfse>{2}</ns3:CompNfse>"
+        File.WriteAllText(Path.Combine(Pasta, "a.xml"), String.Format(Nota, "123", "12345678901", "<ns3:NfseCancelamento><ns3:Confirmacao><ns3:DataHora>2024-03-20T08:00:00</ns3:DataHora></ns3:Confirmacao></ns3:NfseCancelamento>"))
+        File.WriteAllText(Path.Combine(Pasta, "b.XML"), String.Format(Nota, "124", "99999999999", ""))
+        File.WriteAllText(Path.Combine(Pasta, "c.txt"), "x")
+        Try
+            Dim NFS As New MideFen.RFDNFS("", "", "", "12345678901")
+            NFS.CriarTabelaImportacaoGINFES()
+            Dim Ignorados As Integer = 0
+            NFS.ProcessarArquivosXML(Pasta, Ignorados)
+
+            Assert.Equal(1, Ignorados)
+            Assert.Equal(1, NFS.TabelaRFDNFS.Rows.Count)
+            Dim Linha As System.Data.DataRow = NFS.TabelaRFDNFS.Rows(0)
+            Assert.Equal("123", Linha("NumeroNFe"))
+            Assert.Equal("12345678901", Linha("CPFCNPJTomador"))
+            Assert.Equal("11111111000111", Linha("CPFCNPJPrestador"))
+            Assert.Equal("1.07", Linha("CodigoServico"))
+            Assert.Equal("S", Linha("ISSRetido"))
+            Assert.Equal(1500.5, CDbl(Linha("ValorServicos")))
+            Assert.NotEqual("", Linha("DataCancelamento").ToString)
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
+End Class
