@@ -78,7 +78,7 @@ Partial Public Class NFEManifestDestFuturo
 
         ' There is one log file per day. It is deleted at the start so it holds only this run's
         ' entries. A failed delete, such as a locked file, is ignored.
-        Dim XMLLOG As String = System.AppDomain.CurrentDomain.BaseDirectory & "LogOperacao\" & Format(Now, "ddMMyyyy") & "LOG_AdHoc.TXT"
+        Dim XMLLOG As String = System.AppDomain.CurrentDomain.BaseDirectory & "LogOperacao\" & Strings.Format(Now, "ddMMyyyy") & "LOG_AdHoc.TXT"
 
         If File.Exists(XMLLOG) Then
             Try
@@ -87,7 +87,7 @@ Partial Public Class NFEManifestDestFuturo
             End Try
         End If
 
-        Dim DataHora_Inicio As String = Format(Now, "dd/MM/yyyy HH:mm:ss")
+        Dim DataHora_Inicio As String = Strings.Format(Now, "dd/MM/yyyy HH:mm:ss")
 
         Try
 
@@ -143,7 +143,7 @@ Partial Public Class NFEManifestDestFuturo
             End If
 
             If CodigoResposta = "-01" Then
-                DataHoraResposta = Format(Now, "dd/MM/yyyy HH:mm:ss")
+                DataHoraResposta = Strings.Format(Now, "dd/MM/yyyy HH:mm:ss")
                 GoTo SES_PROCESSAMENTO
             End If
 
@@ -290,7 +290,7 @@ Partial Public Class NFEManifestDestFuturo
 
                         ' Of the values returned here, only Encontrou and
                         ' BaseCentralizadorEmManutencao are read afterwards.
-                        processar.ProcessaXMLNFe(nomeArqAssinado, , , , , cpfcnpjtoma, RodandoLocalmenteTelveza, ID, xRec, xProt, linha, cpfcnpjRemetente, versaoLayout, ServidorTelveza, NumNF, Me.MySettingsConnectionStringDB, Me.MySettingsConnectionStringDB2, , Serie, DataEmissao, Codlocal, BoletoNro, codigoCobranca, Numbanco, UFtoma, cpfcnpjDestinatario, CodTS, Codtra, vUF, ValorNFE, CodCli, TipoNF, AliqICMS, TipoFaturamento, EXCECAO1, EXCECAO2, EXCECAO3, JaFoiProcessado, ehNFEImportacao, , procDEVOL, "N", , Encontrou)
+                        processar.ProcessaXMLNFe(nomeArqAssinado, "", False, "", "", cpfcnpjtoma, RodandoLocalmenteTelveza, ID, xRec, xProt, linha, cpfcnpjRemetente, versaoLayout, ServidorTelveza, NumNF, Me.MySettingsConnectionStringDB, Me.MySettingsConnectionStringDB2, "", Serie, DataEmissao, Codlocal, BoletoNro, codigoCobranca, Numbanco, UFtoma, cpfcnpjDestinatario, CodTS, Codtra, vUF, ValorNFE, CodCli, TipoNF, AliqICMS, TipoFaturamento, EXCECAO1, EXCECAO2, EXCECAO3, JaFoiProcessado, ehNFEImportacao, False, procDEVOL, "N", False, Encontrou)
 
                         ' Leaving here keeps the saved file in the inbox and skips the remaining
                         ' docZip entries.

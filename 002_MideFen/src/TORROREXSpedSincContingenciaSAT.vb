@@ -13,7 +13,7 @@ Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.ReportSource
 Imports System.Data.SqlClient
-Imports Ionic.Utils.Zip
+Imports Ionic.Zip
 
 
 ''' <summary>
@@ -79,7 +79,7 @@ Public Class TORROREXSpedSincContingenciaSAT
 
             Dim PathZIP As String = ""
             Dim Contador As Integer = 0
-            Dim ZipFiles As Ionic.Utils.Zip.ZipFile
+            Dim ZipFiles As Ionic.Zip.ZipFile
             ' Starts True so the first XML opens the first ZIP.
             Dim Achou As Boolean = True
 
@@ -91,7 +91,7 @@ Public Class TORROREXSpedSincContingenciaSAT
             End If
 
             Arquivos = Directory.GetFiles(PathXML, "*.xml")
-            ZipFiles = New Ionic.Utils.Zip.ZipFile()
+            ZipFiles = New Ionic.Zip.ZipFile()
             For Count As Integer = 0 To Arquivos.Length - 1
                 If Arquivos(Count).Trim.Length <> 0 Then
 
@@ -117,8 +117,8 @@ Public Class TORROREXSpedSincContingenciaSAT
                         Contador = Contador + 1
                         ' The prefix already ends in "_", so names come out as Prefixo_001.ZIP,
                         ' Prefixo_002.ZIP. Contador restarts at 1 on every call.
-                        PathZIP = PathArquivoZIP & "\" & Prefixo & "_" & Format(Contador, "000") & ".ZIP"
-                        ZipFiles = New Ionic.Utils.Zip.ZipFile(PathZIP)
+                        PathZIP = PathArquivoZIP & "\" & Prefixo & "_" & Strings.Format(Contador, "000") & ".ZIP"
+                        ZipFiles = New Ionic.Zip.ZipFile(PathZIP)
                         Achou = False
                     End If
 
@@ -180,7 +180,7 @@ Public Class TORROREXSpedSincContingenciaSAT
         String1 = String1 & "declare @CaixaEntrada char(14) = " & CaixaEntrada & ","
         ' Only the date part is sent. The >= and <= tests below then match only rows whose
         ' DataEmissao equals that day exactly.
-        String1 = String1 + "@DataEmissao smalldatetime = " & Funcoes.aspas(Format(CDate(DataEmissao), "yyyy/MM/dd"))
+        String1 = String1 + "@DataEmissao smalldatetime = " & Funcoes.aspas(Strings.Format(CDate(DataEmissao), "yyyy/MM/dd"))
 
         ' @FiltroNserieSAT is declared only here. Every later use is guarded by the same test, so
         ' the two must stay paired.
@@ -390,7 +390,7 @@ Public Class TORROREXSpedSincContingenciaSAT
                     ' including, yesterday. Example: last query on day 10, today day 12, gives
                     ' days 8, 9 and 10. The string round trip drops the time and relies on the
                     ' current culture reading dd/MM/yyyy.
-                    Dim DataEmissao As Date = Format(CDate(DataHoraUltimaConsulta).AddDays(-2), "dd/MM/yyyy")
+                    Dim DataEmissao As Date = Strings.Format(CDate(DataHoraUltimaConsulta).AddDays(-2), "dd/MM/yyyy")
                     Dim DataEmissaoFinal As Date = CDate(Now).Date.AddDays(-1)
                     If OrigemExecuxao = "C212" Then
                         DataEmissao = FiltroDataDe
@@ -475,12 +475,12 @@ Public Class TORROREXSpedSincContingenciaSAT
                             Dim Prefixo As String
 
                             ' Example name: <store>_yyyyMMdd_ADC_<serial>__001.ZIP.
-                            Prefixo = Me.CaixaEntrada.Replace("'", "") & "_" & Format(DataEmissao, "yyyyMMdd") & "_ADC_" & nserieSAT.Rows(CountnserieSAT).Item("nserieSAT") & "_"
+                            Prefixo = Me.CaixaEntrada.Replace("'", "") & "_" & Strings.Format(DataEmissao, "yyyyMMdd") & "_ADC_" & nserieSAT.Rows(CountnserieSAT).Item("nserieSAT") & "_"
                             ' Cancellations are zipped first. Each call empties its folder, so the
                             ' next serial starts with no leftover XMLs.
                             EscreverXMLPasta(PathArquivoZIP, PathRascunhoCanceladas, Me.CaixaEntrada, Prefixo, Numero, ArquivoLogOperacao)
 
-                            Prefixo = Me.CaixaEntrada.Replace("'", "") & "_" & Format(DataEmissao, "yyyyMMdd") & "_AD_" & nserieSAT.Rows(CountnserieSAT).Item("nserieSAT") & "_"
+                            Prefixo = Me.CaixaEntrada.Replace("'", "") & "_" & Strings.Format(DataEmissao, "yyyyMMdd") & "_AD_" & nserieSAT.Rows(CountnserieSAT).Item("nserieSAT") & "_"
                             EscreverXMLPasta(PathArquivoZIP, PathRascunho, Me.CaixaEntrada, Prefixo, Numero, ArquivoLogOperacao)
 
                             If DB.State = ConnectionState.Open Then
