@@ -28,7 +28,7 @@ Partial Public Class frmImpExp
     ''' into the GLANDATA folder under the application base directory, with one record per grid row
     ''' in each file.
     ''' </summary>
-    Private Sub btnGLANDATA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGLANDATA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGLANDATA.Click
         ' This checks columns, not rows. A grid with columns but no rows passes this check.
         If Me.DataGridView1.Columns.Count = 0 Then
             MsgBox("Não existem registros na Grid a serem exportados.", MsgBoxStyle.Information, "MENSAGEM")
@@ -235,7 +235,7 @@ Partial Public Class frmImpExp
     ''' Saves the first table of the DataSet bound to the grid as CSV. The grid's DataSource must be
     ''' a DataSet for this to work.
     ''' </summary>
-    Private Sub btnExportarCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExportarCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportarCSV.Click
 
         If Me.DataGridView1.Columns.Count = 0 Then
             MsgBox("Não Existem Registros Na GRID Para Serem Exportados", MsgBoxStyle.Information, "MENSAGEM")

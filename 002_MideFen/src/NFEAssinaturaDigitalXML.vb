@@ -43,18 +43,18 @@ Public Class NFEAssinaturaDigitalXML
         reference.AddTransform(New XmlDsigEnvelopedSignatureTransform())
         reference.AddTransform(New XmlDsigC14NTransform())
 
-        Dim signedXml As New SignedXml(Documento)
-        signedXml.SigningKey = oCertificado.PrivateKey
-        signedXml.SignedInfo.SignatureMethod = SignedXml.XmlDsigRSASHA1Url
-        signedXml.AddReference(reference)
+        Dim Assinador As New SignedXml(Documento)
+        Assinador.SigningKey = oCertificado.PrivateKey
+        Assinador.SignedInfo.SignatureMethod = SignedXml.XmlDsigRSASHA1Url
+        Assinador.AddReference(reference)
         Dim keyInfo As New KeyInfo()
         keyInfo.AddClause(New KeyInfoX509Data(oCertificado))
-        signedXml.KeyInfo = keyInfo
-        signedXml.ComputeSignature()
+        Assinador.KeyInfo = keyInfo
+        Assinador.ComputeSignature()
 
         Dim Pai As XmlNode = Documento.DocumentElement
         If URI.StartsWith("#") Then Pai = Documento.SelectSingleNode("//*[@Id='" & URI.Substring(1) & "']").ParentNode
-        Pai.AppendChild(Documento.ImportNode(signedXml.GetXml(), True))
+        Pai.AppendChild(Documento.ImportNode(Assinador.GetXml(), True))
         Documento.Save(ArquivoXMLAssinado)
     End Sub
 

@@ -66,7 +66,7 @@ Partial Public Class frmAppFilasTSped2
                 Exit Sub
             End If
 
-            Dim CaixaEntrada As New TORROREXSysNfe.CaixaEntrada(Me.ConnectionStringDB2, ConnectionStringDB)
+            Dim CaixaEntrada As New MideFen.CaixaEntrada(Me.ConnectionStringDB2, ConnectionStringDB)
 
             ' Set explicitly so the inbox lookup runs against the centralizer's connection string.
             CaixaEntrada.DB.ConnectionString = ConnectionStringDB

@@ -10,7 +10,7 @@ Partial Public Class frmImpExp
     ''' Disables every action button before anything else. Each exit below then leaves them off
     ''' until a new path is chosen and confirmed.
     ''' </summary>
-    Private Sub btnBrowse_Click(sender As Object, e As EventArgs)
+    Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
 
         btnValidar.Enabled = False
         btnImportar.Enabled = False
@@ -134,7 +134,7 @@ Partial Public Class frmImpExp
     ''' Clears the grid and hides every toolbar control first. Each mode then turns on only its own
     ''' controls.
     ''' </summary>
-    Private Sub cmbImpExp_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmbImpExp_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbImpExp.SelectedIndexChanged
 
         DataGridView1.DataSource = Nothing
         DataGridView1.Rows.Clear()
@@ -256,7 +256,7 @@ Partial Public Class frmImpExp
     ''' Every registry change discards the chosen path and the grid. The grid goes back to the
     ''' import layout at top 33, height 575.
     ''' </summary>
-    Private Sub cmbCadastro_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmbCadastro_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbCadastro.SelectedIndexChanged
 
         txtPathPlanilha.Text = ""
         ProgressBar1.Visible = False
@@ -372,6 +372,36 @@ Partial Public Class frmImpExp
             grpImpostos.Visible = False
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Fills the mode list (only "Exportar" when opened as "SomenteExportarINTE") and the NCM
+    ''' chapters; the registry list follows the chosen mode.
+    ''' </summary>
+    Private Sub frmImpExp_Load(sender As Object, e As EventArgs) Handles Me.Load
+        UsarBaseFisicaSPED = Funcoes.UsarBaseFisicaSPED(PRD, INTE, TSPED, "")
+        cmbImpExp.Items.Clear()
+        cmbImpExp.Items.Add("-selecione-")
+        If TelaOrigem <> "SomenteExportarINTE" Then cmbImpExp.Items.Add("Importar")
+        cmbImpExp.Items.Add("Exportar")
+        If TelaOrigem <> "SomenteExportarINTE" Then cmbImpExp.Items.Add("Template")
+        Dim Produto As New Produtos(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED)
+        Produto.CaixaEntrada = CaixaEntrada
+        Produto.PopulaComboNCM(cmbNCMCapitulo, "")
+        cmbImpExp.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' Esc closes the screen; Ctrl+V in the grid pastes the clipboard text into every selected cell.
+    ''' </summary>
+    Private Sub frmImpExp_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
+            Me.Close()
+        ElseIf e.Control And e.KeyCode = Keys.V And ActiveControl Is DataGridView1 Then
+            For i As Integer = 0 To DataGridView1.SelectedCells.Count - 1
+                DataGridView1.SelectedCells(i).Value = Clipboard.GetText
+            Next
+        End If
     End Sub
 
 End Class

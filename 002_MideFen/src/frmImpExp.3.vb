@@ -12,7 +12,7 @@ Partial Public Class frmImpExp
     ''' and updates the row counter. Any step may end the refresh early through Exit Sub after a
     ''' message.
     ''' </summary>
-    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
 
         ' Stays False unless an export branch asks the user and gets Yes. Import runs always load
         ' every product.

@@ -17,7 +17,7 @@ Partial Public Class frmImpExp
 
 
 
-    Private Sub btnExportar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnExportar_Click(sender As System.Object, e As System.EventArgs) Handles btnExportar.Click
         Dim adicionouLinhaDescricaoColunas As Boolean
         Dim p As Produtos
         Dim l As DataRow
@@ -150,7 +150,7 @@ Partial Public Class frmImpExp
     End Sub
 
 
-    Private Sub btnValidar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnValidar_Click(sender As System.Object, e As System.EventArgs) Handles btnValidar.Click
 
         ' "-selecione-" is the placeholder entry, meaning no table has been chosen.
         If cmbCadastro.Text = "-selecione-" Then
@@ -333,7 +333,7 @@ Fim:
 
     End Sub
 
-    Private Sub btnSalvarInconsitencia_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnSalvarInconsitencia_Click(sender As System.Object, e As System.EventArgs) Handles btnSalvarInconsitencia.Click
 
         If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbNewLine & vbNewLine & "Exportar?", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "MENSAGEM") = MsgBoxResult.No Then
             Exit Sub

@@ -116,7 +116,7 @@ Partial Public Class frmImpExp
 
 #Region "Botões da Menubar"
 
-    Private Sub btnImportar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnImportar_Click(sender As System.Object, e As System.EventArgs) Handles btnImportar.Click
         If MsgBox("Deseja Importar Conteúdo da Tela para a Tabela no Database?", vbQuestion + vbYesNo + vbCritical, "MENSAGEM") = vbNo Then
             Exit Sub
         End If
@@ -206,7 +206,7 @@ Partial Public Class frmImpExp
 
 #Region "Botões da Interface"
 
-    Private Sub cmbNCMCapitulo_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cmbNCMCapitulo_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbNCMCapitulo.SelectedIndexChanged
         cmbNCMItem.DataSource = Nothing
         cmbNCMItem.Items.Clear()
         cmbNCMItem.Items.Add("")
@@ -228,7 +228,7 @@ Partial Public Class frmImpExp
         cmbNCMItem.SelectedIndex = -1
     End Sub
 
-    Private Sub btnMapearColunas_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnMapearColunas_Click(sender As System.Object, e As System.EventArgs) Handles btnMapearColunas.Click
         Dim ValoresCompletos As String = ""
         For colunm As Integer = 0 To Me.DataGridView1.Columns.Count - 1
             ' Builds "NN-NAME|" per column with a two-digit index, e.g. columns Produto and CB
@@ -257,7 +257,7 @@ Partial Public Class frmImpExp
         End If
     End Sub
 
-    Private Sub btnLayoutUnitec_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnLayoutUnitec_Click(sender As System.Object, e As System.EventArgs) Handles btnLayoutUnitec.Click
         ' The Unitec export is offered only when TelaOrigem is "GADGETS".
         If TelaOrigem <> "GADGETS" Then
             MsgBox("Disponível Apenas para Clientes com Cadastro Simplificado do TORROREXGadget", vbExclamation, "MENSAGEM")

@@ -14,7 +14,7 @@ Partial Public Class frmSincro
     ''' </summary>
     Private Sub frmSincro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'carrega Flags Tributarias da CaixaEntradaBase
-        Call RecuperaFlagsTributarias(MySettingsConnectionStringCENTRALIZADOR, Me.CaixaEntrada, RegimeTributario, IndAtiv, UF, CaixaEntradaBaseRelacionaProduto, Perfil, RegimeEspecialICMS, RegimeEspecialICMSDePara, RegimeEspecialICMS2, RegimeBenefEspICMS, CodContribuicao, False, VincularCaixaEntradaProdutosCB)
+        Call Funcoes.RecuperaFlagsTributarias(MySettingsConnectionStringCENTRALIZADOR, Me.CaixaEntrada, RegimeTributario, IndAtiv, UF, CaixaEntradaBaseRelacionaProduto, Perfil, RegimeEspecialICMS, RegimeEspecialICMSDePara, RegimeEspecialICMS2, RegimeBenefEspICMS, CodContribuicao, False, VincularCaixaEntradaProdutosCB)
 
         ' A blank or whitespace-only value in either flag rejects the inbox.
         If RegimeTributario.Trim.Length = 0 Or IndAtiv.Trim.Length = 0 Then
@@ -28,7 +28,7 @@ Partial Public Class frmSincro
 
         'Verirficar se Processamento está Habilitado
         Dim SincSPED As String = ""
-        VerificaHabilitacaoRobos(MySettingsConnectionStringMYGASGER, MySettingsIDCentralizador, Me.CaixaEntrada, SincSPED)
+        Funcoes.VerificaHabilitacaoRobos(MySettingsConnectionStringMYGASGER, MySettingsIDCentralizador, Me.CaixaEntrada, SincSPED)
 
         ' The group stays hidden unless the robot is enabled ("S") and a reference inbox is set.
         ' Even then it starts disabled until the permission check below.

@@ -24,8 +24,8 @@ Partial Public Class frmSincro
         End If
 
         Dim SQL As String = ""
-        Dim Produtos As TORROREXMonitorRegras.Produtos
-        Dim ProdFLV As TORROREXMonitorRegras.Produtos
+        Dim Produtos As MideFen.Produtos
+        Dim ProdFLV As MideFen.Produtos
         Dim DataImpostoProduto As String = ""
 
         ' The two checkboxes count as a valid choice because both switch the form to the tax sync
@@ -79,7 +79,7 @@ Partial Public Class frmSincro
             ' then passed to SincronizaImpostos3 as the product filter. An empty result stops the
             ' sync here.
             If Me.txtProduto.Text.ToUpper().Trim() = "<SEM>" Then
-                Produtos = New TORROREXMonitorRegras.Produtos(Me.MySettingsConnectionStringMYGASGER,
+                Produtos = New MideFen.Produtos(Me.MySettingsConnectionStringMYGASGER,
                 Me.MySettingsConnectionStringCENTRALIZADOR,
                 Me.MySettingsConnectionStringSPED)
                 SQL = Produtos.RetornaListaSemImpostos(Me.chkFederal.Checked,
@@ -181,7 +181,7 @@ Partial Public Class frmSincro
                 goOK = SincronizaBasesRelacionadas(Me.optObservacoes, Me.NomeDatabaseSPED)
 
             ElseIf Me.optImpostos.Checked Then
-                Produtos = New TORROREXMonitorRegras.Produtos(Me.MySettingsConnectionStringMYGASGER,
+                Produtos = New MideFen.Produtos(Me.MySettingsConnectionStringMYGASGER,
                                                          Me.MySettingsConnectionStringCENTRALIZADOR,
                                                          Me.MySettingsConnectionStringSPED)
                 ' DataImpostoProduto is empty unless a valid past or current date was typed.
@@ -201,7 +201,7 @@ Partial Public Class frmSincro
                 goOK = SincronizaBasesRelacionadas(Me.optPlanoContasReferencial, Me.NomeDatabaseSPED)
 
             ElseIf Me.optFLV.Checked Then
-                ProdFLV = New TORROREXMonitorRegras.Produtos(Me.MySettingsConnectionStringMYGASGER,
+                ProdFLV = New MideFen.Produtos(Me.MySettingsConnectionStringMYGASGER,
                                                                   Me.MySettingsConnectionStringCENTRALIZADOR,
                                                                   Me.MySettingsConnectionStringSPED)
                 ' FLV is the only sync that also drives the progress bar and reads chkFLVDel.

@@ -53,7 +53,7 @@ Partial Public Class frmSincro
         ' Fills dt with the table TabelaBasesSPED. Every block below walks its rows and
         ' splices each trimmed NomeDatabaseSPED into the SQL as a bracketed database name.
         ' Comparing it with BaseSPEDComandando tells the lead apart from the targets.
-        PopulaTabelaBasesSPEDFilhas(MySettingsConnectionStringMYGASGER, CaixaEntrada, CaixaEntradaBaseRelacionaProduto, dt, DataUltimaSincronizacao, dtaIni)
+        Funcoes.PopulaTabelaBasesSPEDFilhas(MySettingsConnectionStringMYGASGER, CaixaEntrada, CaixaEntradaBaseRelacionaProduto, dt, DataUltimaSincronizacao, dtaIni)
 
         ' From here on cn points at the SPED server; the Produto block later closes it and
         ' reuses the same object for MYGASGER.

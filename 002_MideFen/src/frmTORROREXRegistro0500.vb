@@ -142,7 +142,7 @@ Public Class frmTORROREXRegistro0500
             ObjectOrc.MySettingsUsuarioLogin = MySettingsUsuarioLogin
             Dim oPlanoContasReferencial As New PlanoContasReferencial(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED)
             Dim dsPlanoContasReferencial As New DataSet
-            Call oPlanoContasReferencial.PopulaGridImpExp(dsPlanoContasReferencial)
+            Call oPlanoContasReferencial.PopulaGridImpExp(dsPlanoContasReferencial, "")
             Dim strVigenciaFinal As String = ""
 
             ' btnValidar.Enabled doubles as the mode flag: True means the grid holds an imported
@@ -361,7 +361,7 @@ RetornaData:
             oPlanoContasReferencial.CNPJEstab = txtPesq_CNPJEstab.Text.Trim
 
             Dim dsPlanoContasReferencial As New DataSet
-            Call oPlanoContasReferencial.PopulaGridImpExp(dsPlanoContasReferencial)
+            Call oPlanoContasReferencial.PopulaGridImpExp(dsPlanoContasReferencial, "")
             DataGridView1.DataSource = dsPlanoContasReferencial
             DataGridView1.DataMember = "TabPlanoContasReferencial"
 
