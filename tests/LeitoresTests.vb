@@ -1,0 +1,78 @@
+Imports MideFen
+
+' The XML readers as ProcessarXML uses them (a file path, no text), and the CSV export of the
+' grids' "Exportar CSV" buttons.
+Public Class LeitoresTests
+
+    Private Function Grava(ByVal Nome As String, ByVal Conteudo As String) As String
+        Dim Arquivo As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & Nome)
+        File.WriteAllText(Arquivo, Conteudo, System.Text.Encoding.UTF8)
+        Return Arquivo
+    End Function
+
+    <Fact>
+    Public Sub NFELida_LeCabecalhoEItensDoArquivo()
+        Dim Arquivo As String = Grava("-nfe.xml",
+            "<?xml version=""1.0"" encoding=""UTF-8""?><nfeProc versao=""4.00"" xmlns=""http://www.portalfiscal.inf.br/nfe""><NFe>" &
+            "<infNFe Id=""NFe35240112345678000199550010000012341000012345"" versao=""4.00"">" &
+            "<ide><cNF>00001234</cNF><natOp>VENDA</natOp><mod>55</mod><serie>1</serie><nNF>1234</nNF><dhEmi>2024-01-15T10:30:00-03:00</dhEmi></ide>" &
+            "<emit><CNPJ>12345678000199</CNPJ><xNome>EMITENTE TESTE LTDA</xNome><enderEmit><UF>SP</UF></enderEmit></emit>" &
+            "<dest><CNPJ>98765432000155</CNPJ><xNome>DESTINATARIO</xNome></dest>" &
+            "<det nItem=""1""><prod><cProd>P001</cProd><xProd>PRODUTO UM</xProd><NCM>22021000</NCM><CFOP>5102</CFOP></prod></det>" &
+            "<det nItem=""2""><prod><cProd>P002</cProd><xProd>PRODUTO DOIS</xProd><NCM>22030000</NCM><CFOP>5405</CFOP></prod></det>" &
+            "<total><ICMSTot><vNF>30.00</vNF></ICMSTot></total></infNFe></NFe></nfeProc>")
+        Dim Nota As New NFELida
+        Nota.LeituraXML(Arquivo, "")
+        Assert.Equal("35240112345678000199550010000012341000012345", Nota.nfeHeader.ChaveAcessoNFEContraProva)
+        Assert.Equal("55", Nota.nfeHeader.ModeloDocumento)
+        Assert.Equal("1234", Nota.nfeHeader.Numero)
+        Assert.Equal("12345678000199", Nota.nfeHeader.CNPJCPFEmitente)
+        Assert.Equal("SP", Nota.nfeHeader.UFEmitente)
+        Assert.Equal("98765432000155", Nota.nfeHeader.CnpjCpf)
+        Assert.Equal("30.00", Nota.nfeHeader.ValorTotal)
+        ' Items start after the leading blank row; the header CFOP is the first item's.
+        Assert.Equal("5102", Nota.nfeHeader.CFOP)
+        Assert.Equal("PRODUTO DOIS", Nota.tabItens.Rows(2).Item("Descricao"))
+        Assert.Equal("22030000", Nota.tabItens.Rows(2).Item("NCM"))
+        File.Delete(Arquivo)
+    End Sub
+
+    <Fact>
+    Public Sub CTELido_LeIdentificacaoEmitenteEValor()
+        Dim Arquivo As String = Grava("-cte.xml",
+            "<?xml version=""1.0"" encoding=""UTF-8""?><cteProc versao=""4.00"" xmlns=""http://www.portalfiscal.inf.br/cte""><CTe>" &
+            "<infCte Id=""CTe35240111222333000144570010000000451000000451"" versao=""4.00"">" &
+            "<ide><CFOP>5353</CFOP><mod>57</mod><serie>1</serie><nCT>45</nCT><dhEmi>2024-01-20T08:00:00-03:00</dhEmi><UFIni>SP</UFIni><UFFim>RJ</UFFim><toma3><toma>0</toma></toma3></ide>" &
+            "<emit><CNPJ>11222333000144</CNPJ><xNome>TRANSPORTADORA TESTE</xNome></emit>" &
+            "<vPrest><vTPrest>150.00</vTPrest><vRec>150.00</vRec></vPrest>" &
+            "<infCTeNorm><infDoc><infNFe><chave>35240112345678000199550010000012341000012345</chave></infNFe></infDoc></infCTeNorm>" &
+            "</infCte></CTe></cteProc>")
+        Dim Conhecimento As New CTELido
+        Conhecimento.LeituraXML(Arquivo, "")
+        Assert.Equal("35240111222333000144570010000000451000000451", Conhecimento.cteHeader.ChaveAcessoCTE)
+        Assert.Equal("5353", Conhecimento.cteHeader.CFOP)
+        Assert.Equal("45", Conhecimento.cteHeader.Numero)
+        Assert.Equal("2024-01-20 08:00:00-03:00", Conhecimento.cteHeader.DataEmissao)
+        Assert.Equal("0", Conhecimento.cteHeader.PapelTomador)
+        Assert.Equal("11222333000144", Conhecimento.cteHeader.CNPJCPFEmitente)
+        Assert.Equal("150.00", Conhecimento.cteHeader.ValorPrestacao)
+        Assert.Equal("35240112345678000199550010000012341000012345", Conhecimento.cteHeader.NFEReferenciadas)
+        File.Delete(Arquivo)
+    End Sub
+
+    <Fact>
+    Public Sub ExportarCSVGenerica_GravaCabecalhoELinhasComApostrofo()
+        Dim Tabela As New System.Data.DataTable
+        Tabela.Columns.Add("Produto")
+        Tabela.Columns.Add("Descricao")
+        Tabela.Rows.Add("001", "Café ""Especial""")
+        Tabela.Rows.Add("002", "")
+        Dim Arquivo As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        Dim Csv As New ExportarCSVGenerica
+        Csv.Salvar(Arquivo, Tabela)
+        Dim Linhas() As String = File.ReadAllLines(Arquivo, System.Text.Encoding.GetEncoding("ISO-8859-1"))
+        File.Delete(Arquivo)
+        Assert.Equal({"Produto;Descricao", "'001;'Café """"Especial""""", "'002; "}, Linhas)
+    End Sub
+
+End Class
