@@ -185,4 +185,56 @@ Partial Public Class frmAppFilasTSped2
         btnRefreshDashboard_Click(sender, e)
     End Sub
 
+    ''' <summary>
+    ''' Reloads the dashboard: ticket totals per status (procedure function 'D') into the four status
+    ''' bars, and the inboxes with most tickets (function 'T') into the two top-10 lists, status X
+    ''' and N. Each top-10 bar's Tag holds "inbox|centralizer" for barTop10_Click. The timer then
+    ''' restarts from now.
+    ''' </summary>
+    Private Sub btnRefreshDashboard_Click(sender As Object, e As EventArgs) Handles btnRefreshDashboard.Click
+        TimerDashboard.Stop()
+        AtualizaMsgStatusDashboard("Atualizando...")
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            Dim oTSPED As New TSPED
+            Dim Tabela As New DataTable
+            oTSPED.RefreshDashBoard(ConnectionStringDB2, PerfilUsuario, Tabela, cmbCentralizador, cmbCaixaEntrada, "", "", UsuarioLogin, UsuarioLogin)
+            Dim Total As Integer = 0
+            If Tabela.Columns.Contains("Qtde") Then Total = Val(Tabela.Compute("SUM(Qtde)", "").ToString)
+            For Each Status As String In New String() {"E", "R", "X", "N"}
+                Dim Qtde As Integer = 0
+                If Tabela.Columns.Contains("Qtde") Then Qtde = Val(Tabela.Compute("SUM(Qtde)", "Status = '" & Status & "'").ToString)
+                Dim Barra As ProgressBar = Me.Controls.Find("barStatus" & Status, True)(0)
+                Barra.Maximum = System.Math.Max(Total, 1)
+                Barra.Value = Qtde
+                Me.Controls.Find("txtStatus" & Status, True)(0).Text = "(" & Qtde & ")"
+            Next
+
+            Tabela = New DataTable
+            oTSPED.RefreshDashBoardTop10(ConnectionStringDB2, PerfilUsuario, Tabela, cmbCentralizador)
+            For Each Sufixo As String In New String() {"", "Cad"}
+                Dim Linhas() As DataRow = {}
+                If Tabela.Columns.Contains("Status") Then Linhas = Tabela.Select("Status = '" & IIf(Sufixo = "", "X", "N") & "'", "Qtde DESC")
+                For i As Integer = 1 To 10
+                    Dim Barra As ProgressBar = Me.Controls.Find("barQT" & i & Sufixo, True)(0)
+                    Dim Nome As System.Windows.Forms.Control = Me.Controls.Find("lblQT" & i & Sufixo, True)(0)
+                    Dim Quantidade As System.Windows.Forms.Control = Me.Controls.Find("txtQT" & i & Sufixo, True)(0)
+                    Barra.Value = 0
+                    Nome.Text = ""
+                    Quantidade.Text = ""
+                    If i <= Linhas.Length Then
+                        Barra.Maximum = System.Math.Max(Val(Linhas(0)("Qtde").ToString), 1)
+                        Barra.Value = Val(Linhas(i - 1)("Qtde").ToString)
+                        Barra.Tag = Linhas(i - 1)("CaixaEntrada").ToString & "|" & Linhas(i - 1)("Centralizador").ToString
+                        Nome.Text = Linhas(i - 1)("CaixaEntrada").ToString & " " & Linhas(i - 1)("Nome").ToString
+                        Quantidade.Text = "(" & Barra.Value & ")"
+                    End If
+                Next
+            Next
+        Finally
+            Me.Cursor = Cursors.Default
+            ResetTimerDashBoard()
+        End Try
+    End Sub
+
 End Class
