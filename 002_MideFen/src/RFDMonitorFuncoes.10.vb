@@ -422,14 +422,14 @@ Partial Public Class TORROREXMonitorFuncoes
 
         Try
 
-            Dim tabela As New Relatorio.CIAPCreditosApropriarDataTable
+            Dim tabela As New CIAPCreditosApropriarDataTable
             tabela.Namespace = "CIAPCreditosApropriar"
 
             Dim connection As OleDbConnection = New OleDbConnection
             Dim command As OleDbCommand = New OleDbCommand
             Dim sql As String = ""
             Dim dataadapterDB As OleDbDataAdapter = New OleDbDataAdapter
-            Dim tabelaRow As Relatorio.CIAPCreditosApropriarRow
+            Dim tabelaRow As CIAPCreditosApropriarRow
             Dim inicio As Boolean
 
             connection.ConnectionString = ConnectionStringDB
