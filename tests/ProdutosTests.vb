@@ -5,7 +5,9 @@ Public Class ProdutosTests
 
     <Fact>
     Public Sub AberturaSolicitacao_SoSemEANNCMOuItemDeRevenda()
-        Dim p As New Produtos("", "", "")
+        ' Mono's OleDbConnection constructor throws, so Produtos' field initializers can't run here;
+        ' the rule reads no field.
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
         Dim Abre As Boolean = True
         p.DeterminarComportamentoAberturaSolicitacao("00", "7891000100103", "2202", "1000", Abre)
         Assert.False(Abre)
