@@ -4,15 +4,14 @@
 ''' </summary>
 Module ClasseGlobal
 
-    Private ReadOnly FuncoesRFD As New MideFen.RFDMonitorFuncoes
-    Private ReadOnly FuncoesTORROREX As New MideFen.TORROREXMonitorFuncoes
+    Private ReadOnly Funcoes As New MideFen.TORROREXMonitorFuncoes
 
     Public Sub GravaLogOperacao(ByVal Arquivo As String, ByVal CaixaEntrada As String, ByVal Mensagem As String, ByVal ArquivoLogOperacao As String)
-        FuncoesRFD.GravaLogOperacao(Arquivo, CaixaEntrada, Mensagem, ArquivoLogOperacao)
+        Funcoes.GravaLogOperacao(Arquivo, CaixaEntrada, Mensagem, ArquivoLogOperacao)
     End Sub
 
     Public Function MyRight(ByVal Texto As String, ByVal Tamanho As Integer) As String
-        Return FuncoesTORROREX.MyRight(Texto, Tamanho)
+        Return Funcoes.MyRight(Texto, Tamanho)
     End Function
 
 End Module
