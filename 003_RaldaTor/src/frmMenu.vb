@@ -32,6 +32,106 @@ Partial Public Class frmMenu
     End Sub
 #End Region
 
+#Region "Formulário"
+    ''' <summary>
+    ''' Fills the group list at start, the way the inbox screen refreshes it when it closes.
+    ''' </summary>
+    Private Sub frmMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Dim CaixaEntrada As New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
+            If Val(My.Settings.AdminUser) = 0 Then
+                CaixaEntrada.PopulaComboGrupoEconomicos(cmbGrupoEconomico, My.Settings.UsuarioLogin, False, My.Settings.AdminUser, My.Settings.CaixasEntradasRestritas)
+            Else
+                CaixaEntrada.PopulaComboGrupoEconomicos2(cmbGrupoEconomico, My.Settings.UsuarioLogin, False, My.Settings.AdminUser, My.Settings.CaixasEntradasRestritas)
+            End If
+            cmbGrupoEconomico.SelectedIndex = 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lists the inboxes of the chosen group; none stays selected until the user picks one.
+    ''' </summary>
+    Private Sub cmbGrupoEconomico_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbGrupoEconomico.SelectedIndexChanged
+        Try
+            Dim CaixaEntrada As New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
+            If Val(My.Settings.AdminUser) = 0 Then
+                CaixaEntrada.PopulaComboCaixaEntrada(cmbCaixaEntrada, cmbGrupoEconomico.Text, My.Settings.UsuarioLogin, False, My.Settings.AdminUser, My.Settings.CaixasEntradasRestritas, My.Settings.EstaServidorHistorico)
+            Else
+                CaixaEntrada.PopulaComboCaixaEntrada2(cmbCaixaEntrada, cmbGrupoEconomico.Text, My.Settings.UsuarioLogin, False, My.Settings.AdminUser, My.Settings.CaixasEntradasRestritas, My.Settings.EstaServidorHistorico)
+            End If
+            cmbCaixaEntrada.SelectedIndex = -1
+            cmbCaixaEntrada.Text = ""
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
+    End Sub
+#End Region
+
+#Region "Botões Menu Documentos"
+    ''' <summary>
+    ''' Service invoices of the chosen inbox. The connections are handed on as the program's other
+    ''' callers hand them to MideFen (register base ConnectionStringDB2, centralizer ConnectionStringDB).
+    ''' </summary>
+    Private Sub btnNFServicos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNFServicos.Click, mnuNFServico.Click
+        If Not CaixaEntradaLiberada(sender) Then Exit Sub
+        Dim frm As New MideFen.frmNFServico
+        frm.CaixaEntrada = CaixaEntradaSelecionada
+        frm.NomeCaixaEntrada = NomeCaixaEntradaSelecionada
+        frm.MySettingsConnectionStringMYGASGER = My.Settings.ConnectionStringDB2
+        frm.MySettingsConnectionStringCENTRALIZADOR = My.Settings.ConnectionStringDB
+        frm.ConnectionStringSPED = ConnectionStringSPED
+        frm.TSPED = TSPED
+        frm.GCD = GCD
+        frm.MySettingsEstaServidorHistorico = My.Settings.EstaServidorHistorico
+        frm.MySettingsExercicioEscolhido = My.Settings.ExercicioEscolhido
+        frm.MySettingsIDCentralizador = My.Settings.IDCentralizador
+        frm.MySettingsUsuarioLogin = My.Settings.UsuarioLogin
+        frm.MySettingsPathNFeXML = My.Settings.PathNFeXML
+        frm.Text &= "   (" & cmbCaixaEntrada.Text.Trim & ")"
+        frm.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Participant register of the chosen inbox, handed what frmNFServico hands it.
+    ''' </summary>
+    Private Sub mnuParticipante_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuParticipante.Click
+        If Not CaixaEntradaLiberada(sender) Then Exit Sub
+        Dim frm As New MideFen.frmTORROREXParticipante
+        frm.MySettingsConnectionStringMYGASGER = My.Settings.ConnectionStringDB2
+        frm.MySettingsConnectionStringCENTRALIZADOR = My.Settings.ConnectionStringDB
+        frm.MySettingsIDCentralizador = My.Settings.IDCentralizador
+        frm.MySettingsUsuarioLogin = My.Settings.UsuarioLogin
+        frm.EstaServidorHistorico = My.Settings.EstaServidorHistorico
+        frm.MySettingsPathNFeXML = My.Settings.PathNFeXML
+        frm.Text = "Cadastro de Participantes -    (" & CaixaEntradaSelecionada & ")"
+        frm.CaixaEntrada = CaixaEntradaSelecionada
+        frm.ConnectionStringSPED = ConnectionStringSPED
+        frm.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' The checks before a screen of one inbox opens, as the NF-e listing makes them: permission,
+    ''' one specific inbox chosen, inbox not blocked.
+    ''' </summary>
+    Private Function CaixaEntradaLiberada(ByVal sender As Object) As Boolean
+        Try
+            If Not (New MideFen.Seguranca(My.Settings.UsuarioLogin)).TelaAutorizada(My.Settings.ConnectionStringDB2, sender, My.Settings.PerfilUsuario) Then
+                MsgBox("Usuário Sem Permissão de Acesso!", MsgBoxStyle.Exclamation, "MENSAGEM") : Return False
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+            Return False
+        End Try
+        If cmbCaixaEntrada.SelectedIndex = -1 Or cmbCaixaEntrada.Text = "<todas as caixas de entrada que tenho permissão>" Or CaixaEntradaSelecionada.Trim.Length = 0 Then
+            MsgBox("Selecione Uma Caixa de Entrada Específica na Barra de Ferramentas", MsgBoxStyle.Information, "MENSAGEM")
+            Return False
+        End If
+        Return Not CaixaEntradaBloqueada
+    End Function
+#End Region
+
 #Region "Botões Menu Ferramentas"
     ''' <summary>
     ''' Shared click handler for the ad hoc XML upload buttons. The clicked button decides the

@@ -4,7 +4,7 @@ Public Class frmRFDListExtratoNFE
     ''' Statement of the NF-e held in the database; the menu hands over its economic group combo.
     ''' </summary>
     Public Centralizador As String = ""
-    Public ComboGrupoEconomico As ComboBox
+    Public ComboGrupoEconomico As ToolStripComboBox
 
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
         Me.Close()
