@@ -354,4 +354,46 @@ Partial Public Class frmNF1Entrada
 
     End Sub
 
+    ''' <summary>
+    ''' Abre o ticket de importação no TurboSped da nota modelo 1 de entrada que acabou de ser salva
+    ''' (TipoArquivo NF1, sem chave de acesso), com a Funcao definida no salvamento.
+    ''' </summary>
+    Private Sub GerarTicketTSPED()
+        Dim cn As New OleDb.OleDbConnection(MySettingsConnectionStringDB2)
+        Dim cm As New OleDb.OleDbCommand
+        Dim hComando As String
+        Try
+            cn.Open()
+            cm.Connection = cn
+            hComando = "EXEC PrTORROREXTurboSpedTicket "
+            hComando &= " @Funcao = ?,"
+            cm.Parameters.AddWithValue("@Funcao", FuncaoTicket)
+            hComando &= " @IND_OPER = '0',"
+            hComando &= " @TipoArquivo = 'NF1',"
+            hComando &= " @COD_MOD = ?,"
+            cm.Parameters.AddWithValue("@COD_MOD", cmbModeloDocumento.SelectedValue.ToString.Trim)
+            hComando &= " @Centralizador = ?,"
+            cm.Parameters.AddWithValue("@Centralizador", MySettingsIDCentralizador)
+            hComando &= " @CaixaEntrada = ?,"
+            cm.Parameters.AddWithValue("@CaixaEntrada", Identificacao)
+            hComando &= " @DataMovimento = ?,"
+            cm.Parameters.AddWithValue("@DataMovimento", Format(CDate(txtDataEntradaSaidaApuracao.Text), "yyyy/MM/dd"))
+            hComando &= " @NroFabricacao = NULL,"
+            hComando &= " @SeqRecepcao = NULL,"
+            hComando &= " @CNPJCPFEmitente = ?,"
+            cm.Parameters.AddWithValue("@CNPJCPFEmitente", txtCNPJCPFEmitente.Text.Trim)
+            hComando &= " @Serie = ?,"
+            cm.Parameters.AddWithValue("@Serie", txtSerie.Text.Trim)
+            hComando &= " @Numero = ?,"
+            cm.Parameters.AddWithValue("@Numero", txtNumero.Text.Trim)
+            hComando &= " @ChaveAcessoDOC = NULL,"
+            hComando &= " @ImportarNotasBarradasProxDia = ?"
+            cm.Parameters.AddWithValue("@ImportarNotasBarradasProxDia", MySettingsImportarNotasBarradasProxDiaUtil)
+            cm.CommandText = hComando
+            cm.ExecuteNonQuery()
+        Finally
+            If cn.State = ConnectionState.Open Then cn.Close()
+        End Try
+    End Sub
+
 End Class
