@@ -22,6 +22,8 @@ Partial Class frmCertDigital
     Private Sub InitializeComponent()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.btnSair = New System.Windows.Forms.ToolStripButton()
+        Me.btnIncluir = New System.Windows.Forms.ToolStripButton()
+        Me.btnExcluir = New System.Windows.Forms.ToolStripButton()
         Me.lblInfo = New System.Windows.Forms.Label()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.ToolStrip1.SuspendLayout()
@@ -30,7 +32,7 @@ Partial Class frmCertDigital
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSair})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSair, Me.btnIncluir, Me.btnExcluir})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(900, 25)
@@ -42,6 +44,18 @@ Partial Class frmCertDigital
         Me.btnSair.Name = "btnSair"
         Me.btnSair.Text = "Sair"
         Me.btnSair.ToolTipText = "Sair Fechando a Tela"
+        '
+        'btnIncluir
+        '
+        Me.btnIncluir.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.btnIncluir.Name = "btnIncluir"
+        Me.btnIncluir.Text = "Incluir Certificado"
+        '
+        'btnExcluir
+        '
+        Me.btnExcluir.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.btnExcluir.Name = "btnExcluir"
+        Me.btnExcluir.Text = "Excluir Certificado"
         '
         'lblInfo
         '
@@ -82,6 +96,8 @@ Partial Class frmCertDigital
 
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents btnSair As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnIncluir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnExcluir As System.Windows.Forms.ToolStripButton
     Friend WithEvents lblInfo As System.Windows.Forms.Label
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

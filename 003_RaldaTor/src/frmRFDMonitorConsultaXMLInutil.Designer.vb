@@ -22,13 +22,14 @@ Partial Class frmRFDMonitorConsultaXMLInutil
     Private Sub InitializeComponent()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.btnSair = New System.Windows.Forms.ToolStripButton()
+        Me.btnSalvarFaixa = New System.Windows.Forms.ToolStripButton()
         Me.lblInfo = New System.Windows.Forms.Label()
         Me.ToolStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSair})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSair, Me.btnSalvarFaixa})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(700, 25)
@@ -40,6 +41,12 @@ Partial Class frmRFDMonitorConsultaXMLInutil
         Me.btnSair.Name = "btnSair"
         Me.btnSair.Text = "Sair"
         Me.btnSair.ToolTipText = "Sair Fechando a Tela"
+        '
+        'btnSalvarFaixa
+        '
+        Me.btnSalvarFaixa.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.btnSalvarFaixa.Name = "btnSalvarFaixa"
+        Me.btnSalvarFaixa.Text = "Salvar Faixa Inutilizada"
         '
         'lblInfo
         '
@@ -68,5 +75,6 @@ Partial Class frmRFDMonitorConsultaXMLInutil
 
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents btnSair As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSalvarFaixa As System.Windows.Forms.ToolStripButton
     Friend WithEvents lblInfo As System.Windows.Forms.Label
 End Class
