@@ -9,7 +9,7 @@ Partial Public Class frm02
     ''' controls and builds the change-log fields. It then inserts or updates, queues confirmation
     ''' e-mails, writes the daily log and refreshes the list.
     ''' </summary>
-    Private Sub btnSalvar_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnSalvar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSalvar.Click
 
         ' AlterarRegistro receives DataGridView2 itself. A cell still in edit mode has not
         ' committed its value to the grid, so saving now would pass the grid without the value the
@@ -395,7 +395,7 @@ Partial Public Class frm02
         oCAIXAENTRADA.NF1 = chkNF1.Checked
         oCAIXAENTRADA.NFE = chkNFE.Checked
         oCAIXAENTRADA.BAK = chkBAK.Checked
-        oCAIXAENTRADA.TORROREXWeb = chkTORROREXWeb.Checked
+        oCAIXAENTRADA.TORROREXWeb = chkRFDWeb.Checked
         oCAIXAENTRADA.Notificacao = chkNotificacao.Checked
         oCAIXAENTRADA.CodigoServicoISS = txtCodigoServicoISS.Text.Trim
         oCAIXAENTRADA.InscricaoMunicipal = txtInscricaoMunicipal.Text.Trim

@@ -290,7 +290,7 @@ Partial Public Class frm02
     ''' <summary>
     ''' Only shows a message. No record is deleted here.
     ''' </summary>
-    Private Sub btnExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcluir.Click
 
         MsgBox("Função Não Disponível", MsgBoxStyle.Information, "MENSAGEM")
 
@@ -299,7 +299,7 @@ Partial Public Class frm02
     ''' <summary>
     ''' The panel is usable only while the company is marked active.
     ''' </summary>
-    Private Sub chkAtivo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkAtivo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAtivo.CheckedChanged
         If chkAtivo.Checked Then
             panArquivo.Enabled = True
         Else

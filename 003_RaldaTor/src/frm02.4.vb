@@ -11,7 +11,7 @@ Partial Public Class frm02
     ''' Loads the selected client into every tab: code tables per UF, flags, deadlines, court-case
     ''' data and deduction settings, then applies the tab permissions.
     ''' </summary>
-    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
         Try
             ' A click on the header row arrives with index -1. It exits before the loading flag is
             ' set, so there is nothing to reset.
@@ -139,7 +139,7 @@ Partial Public Class frm02
             SPK = False
             ' TORROREXWeb is set before btnAtualizarOpcoes_Click, so that handler sees this
             ' client's value and not the previous client's.
-            chkTORROREXWeb.Checked = CaixaEntrada.TORROREXWeb
+            chkRFDWeb.Checked = CaixaEntrada.TORROREXWeb
             btnAtualizarOpcoes_Click(sender, e)
             txtCodigoAcesso.Text = CaixaEntrada.CodigoAcesso
             txtNome.Text = CaixaEntrada.Nome

@@ -415,7 +415,7 @@ Partial Public Class frm02
             ' GETDATE() stamps the database server's time, not the client's clock.
             Sql = Sql + "GETDATE(),"
             Sql = Sql + "?,"
-            Sql = Sql & aspas("tabDadosSPEDSefaz") & ","
+            Sql = Sql & Funcoes.aspas("tabDadosSPEDSefaz") & ","
             Sql = Sql + "?,"
             Sql = Sql + "?"
             Sql = Sql + ")"

@@ -131,14 +131,15 @@ Partial Public Class frmUsuariosAdmin
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "MENSAGEM")
         End Try
     End Sub
-    Private Sub AtualizaBaseHistorica()
+    Private Sub AtualizaBaseHistorica(Optional ByVal ConnectionStringDB As String = "")
+        If ConnectionStringDB = "" Then ConnectionStringDB = My.Settings.ConnectionStringDB
         Dim UsuariosHist As New MideFen.Usuarios(My.Settings.UsuarioLogin)
         Dim Usuarios As MideFen.Usuarios
         Dim existe As Boolean = False
         Dim OK As Boolean = False
         Dim CPFCadastrado As String = ""
 
-        UsuariosHist.VerificaExistenciaUsuarioCPF(txtCPF.Text.Trim, existe, OK, CPFCadastrado, My.Settings.ConnectionStringDB)
+        UsuariosHist.VerificaExistenciaUsuarioCPF(txtCPF.Text.Trim, existe, OK, CPFCadastrado, ConnectionStringDB)
 
         If CPFCadastrado.Trim.Length = 0 = False Then
             MsgBox("Na Base Histórica este CPF ja esta associado a outro usuario " & CPFCadastrado & " e não pode ser associado a este usuario " & txtUsuario.Text, MsgBoxStyle.Information, "MENSAGEM")
@@ -146,7 +147,7 @@ Partial Public Class frmUsuariosAdmin
         End If
 
         Usuarios = New MideFen.Usuarios(My.Settings.UsuarioLogin)
-        Usuarios.DB.ConnectionString = My.Settings.ConnectionStringDB
+        Usuarios.DB.ConnectionString = ConnectionStringDB
         Usuarios.CPF = txtCPF.Text
         ' In the historical base the login name is set to the CPF, not to txtUsuario.
         Usuarios.Usuario = txtCPF.Text
@@ -224,6 +225,17 @@ Partial Public Class frmUsuariosAdmin
             End If
         End If
 
+    End Sub
+    ''' <summary>
+    ''' Writes the user with the saved permissions (ADM) into the base of each centralizer of
+    ''' Lista ("ID1|ID2"), as AtualizaBaseHistorica does for the historical base.
+    ''' </summary>
+    Private Sub AtualizarCentralizadores(ByVal sender As Object, ByVal Lista As String)
+        Dim TSPED As New MideFen.TSPED
+        For Each Centralizador As String In Lista.Split("|"c)
+            Dim ConnectionStringDB As String = TSPED.RemontarStringConexaoComCentralizador(My.Settings.ConnectionStringDB2, My.Settings.UsuarioLogin, Centralizador)
+            If ConnectionStringDB <> "" Then Call AtualizaBaseHistorica(ConnectionStringDB)
+        Next
     End Sub
     Private Sub btnConsultaLOG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Log As New MideFen.frmSPEDConsultaLOG(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB, "")
