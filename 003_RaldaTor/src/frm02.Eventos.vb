@@ -22,7 +22,7 @@ Partial Public Class frm02
         Funcoes.CriaTabela_R1050_IND_NAT(cmbR1050_Ind_Nat_Ajuste_BC, False)
         Funcoes.CriaTabela_R1050_IND_APROP(cmbR1050_Ind_Aprop_Ajuste, False)
         Dim R4020 As New MideFen.R4020Funcoes
-        R4020.CriaComboNatRend(New DataGridViewComboBoxColumn, cmbNatRendPadraoR4080)
+        R4020.CriaComboNatRend(Nothing, cmbNatRendPadraoR4080)
         btnRefresh_Click(sender, e)
     End Sub
 
