@@ -34,4 +34,24 @@ Public Class ValidacaoTests
         End Using
     End Sub
 
+    ' The ECF validation screen lists a folder's files, leaving out those already chosen.
+    <Fact>
+    Public Sub Valida_ListaSoArquivosNaoEscolhidos()
+        Dim Pasta = IO.Path.Combine(IO.Path.GetTempPath(), "valida_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(Pasta)
+        IO.File.WriteAllText(IO.Path.Combine(Pasta, "A.txt"), "E01")
+        IO.File.WriteAllText(IO.Path.Combine(Pasta, "B.txt"), "E01")
+        Using frm As New RaldaTor.frmValida
+            frm.Show()
+            Dim C = Function(Nome As String) frm.Controls.Find(Nome, True)(0)
+            CType(C("ListView2"), ListView).Items.Add(IO.Path.Combine(Pasta, "A.txt"))
+            C("txtPathCaixaEntrada").Text = Pasta
+            CType(C("chkAtivarFiltro"), CheckBox).Checked = False   ' refreshes the folder list
+            Dim Lista As ListView = C("ListView1")
+            Assert.Equal(1, Lista.Items.Count)
+            Assert.Equal(IO.Path.Combine(Pasta, "B.txt"), Lista.Items(0).Text)
+        End Using
+        IO.Directory.Delete(Pasta, True)
+    End Sub
+
 End Class
