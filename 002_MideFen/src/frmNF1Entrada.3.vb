@@ -399,13 +399,13 @@ Partial Public Class frmNF1Entrada
         txtNumero.Enabled = True
     End Sub
 
-    Private Sub optS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub optS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optS.CheckedChanged
         If optS.Checked Then
             lblDataEntradaSaida.Text = "Data Saida:"
         End If
     End Sub
 
-    Private Sub optE_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub optE_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optE.CheckedChanged
         If optE.Checked Then
             lblDataEntradaSaida.Text = "Data Entrada:"
         End If

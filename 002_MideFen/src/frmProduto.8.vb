@@ -425,7 +425,7 @@ Partial Public Class frmProduto
     ''' <summary>
     ''' Clears the row error once editing of a cell ends.
     ''' </summary>
-    Private Sub dtgIEstadual_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dtgIEstadual_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgIEstadual.CellEndEdit
 
         dtgIEstadual.Rows(e.RowIndex).ErrorText = String.Empty
 

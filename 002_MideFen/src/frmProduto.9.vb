@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmProduto
     Inherits System.Windows.Forms.Form
 
-    Private Sub dtgIEstadual_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub dtgIEstadual_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dtgIEstadual.CellValidating
 
         ' Validation runs only while a cell is being edited, so values set from code and plain
         ' cell navigation leave here.
@@ -182,7 +182,7 @@ Mensagem:
     ''' Handling DataError keeps the grid's default error dialog from appearing, and Cancel keeps
     ''' the failing value from being committed.
     ''' </summary>
-    Private Sub dtgIEstadual_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub dtgIEstadual_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dtgIEstadual.DataError
         Try
             e.Cancel = True
         Catch erro As Exception

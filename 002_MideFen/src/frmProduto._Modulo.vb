@@ -64,7 +64,7 @@ Partial Public Class frmProduto
         TrocaDePLU.ShowDialog()
     End Sub
 
-    Private Sub DataGridView3_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView3_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView3.RowEnter
         If DataGridView3.Columns(e.ColumnIndex).Name = "LinkWeb" Then
             Dim Celula As DataGridViewCell
 

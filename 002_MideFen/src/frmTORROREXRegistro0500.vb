@@ -584,7 +584,7 @@ RetornaData:
         End If
     End Sub
 
-    Private Sub txtInicial_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtInicial_LostFocus(sender As Object, e As EventArgs) Handles txtInicial.LostFocus
         If txtInicial.Text.Trim <> "" Then
             If IsDate(txtInicial.Text) = True Then mskDT_ALT.Text = txtInicial.Text
         End If

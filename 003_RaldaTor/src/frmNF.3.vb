@@ -227,7 +227,7 @@ Partial Public Class frmNF
     ''' <summary>
     ''' This handler has no Handles clause here. Load calls it directly to close the form.
     ''' </summary>
-    Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
         Me.Close()
     End Sub
 
@@ -250,13 +250,13 @@ Partial Public Class frmNF
         DataGridTimeLine.DataSource = Nothing
     End Sub
 
-    Private Sub optS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub optS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optS.CheckedChanged
         If optS.Checked Then
             lblDataEntradaSaida.Text = "Data Saida:"
         End If
     End Sub
 
-    Private Sub optE_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub optE_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optE.CheckedChanged
         If optE.Checked Then
             lblDataEntradaSaida.Text = "Data Entrada:"
         End If

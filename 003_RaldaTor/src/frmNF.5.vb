@@ -14,7 +14,7 @@ Partial Public Class frmNF
     ''' the period are not counted as gaps. Gaps that were voided at another date, and all numbers
     ''' voided in the period, are added as extra sections of the report.
     ''' </summary>
-    Private Sub btnNumeroNFInexistentes_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnNumeroNFInexistentes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNumeroNFInexistentes.Click
         Dim NumeroInicial As Integer
         Dim NumeroFinal As Integer
         Dim sQuery As String
@@ -240,12 +240,12 @@ Partial Public Class frmNF
 
     End Sub
 
-    Private Sub tabDadosNF_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tabDadosNF_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabDadosNF.SelectedIndexChanged
         Call EscondeMostraTabEmissorNF()
         Call EscondeMostraTabDocReferenciado()
     End Sub
 
-    Private Sub cmbStatus_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbStatus_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbStatus.SelectedIndexChanged
         DataGridView1.Columns.Clear()
         Call LimpaTela(sender, e)
         ' The event search items are first made visible again, then hidden below for W and C. When
@@ -313,7 +313,7 @@ Partial Public Class frmNF
 
     End Sub
 
-    Private Sub cmbTipoMovimento_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbTipoMovimento_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTipoMovimento.SelectedIndexChanged
 
         DataGridView1.Columns.Clear()
         Call LimpaTela(sender, e)
@@ -442,7 +442,7 @@ ZeraInutil:
     ''' Asks first because the export time grows with rows times columns. Answering No returns
     ''' before the cursor changes.
     ''' </summary>
-    Private Sub btnExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExcel.Click
         If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbNewLine & vbNewLine & "Exportar?", _
             MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Return
         Me.Cursor = Cursors.WaitCursor

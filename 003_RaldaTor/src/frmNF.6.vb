@@ -22,7 +22,7 @@ Partial Public Class frmNF
     ''' Queues one ticket per selected note that passes the checks below and counts the rest as
     ''' ignored, adding a line to ResultadoTicket for each reason met.
     ''' </summary>
-    Private Sub btnGerarTicketTSPED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGerarTicketTSPED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGerarTicketTSPED.Click
         Dim hCabecalho As String
         Dim hTicketAberto As String
         Dim ResultadoTicket As String
@@ -362,7 +362,7 @@ Partial Public Class frmNF
     ''' Switching this mode off hides both groups and clears the protocol, the justification and the
     ''' manifestation grid.
     ''' </summary>
-    Private Sub chkManifestacaoPrilaVo_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkManifestacaoPrilaVo_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkManifestacaoPrilaVo.CheckedChanged
         If chkManifestacaoPrilaVo.Checked = True Then
             ' Unchecking the other box raises its CheckStateChanged handler, which hides both
             ' groups and clears the fields. The visibility lines below must stay after this one,
@@ -448,7 +448,7 @@ Partial Public Class frmNF
     ''' Opens the portal import for model 55 numbers in the competence of txtDe, only for outgoing
     ''' movement.
     ''' </summary>
-    Private Sub btnNFEInutilizadasPortalSefaz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNFEInutilizadasPortalSefaz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNFEInutilizadasPortalSefaz.Click
 
 
         If My.Settings.EstaServidorHistorico = "S" Then
@@ -504,7 +504,7 @@ Partial Public Class frmNF
 
     End Sub
 
-    Private Sub btnSalvarDataInutilizada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSalvarDataInutilizada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalvarDataInutilizada.Click
 
         If My.Settings.EstaServidorHistorico = "S" Then
             MsgBox("Esta Conexão é com o Database Histórico. Funcionalidade Não Disponível!", MsgBoxStyle.Exclamation, "MENSAGEM")

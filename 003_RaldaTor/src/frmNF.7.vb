@@ -13,7 +13,7 @@ Partial Public Class frmNF
     ''' Serves both the blank-template button and the grid button, told apart by sender name. The
     ''' grid button exports the listed invoices, and the other button exports one sample row.
     ''' </summary>
-    Private Sub btnPlanilhaManifestGerar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPlanilhaManifestGerar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestGerar.Click
 
         If Me.DataGridView1.Columns.Count = 0 Then
             MsgBox("Faça Refresh das Notas", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MENSAGEM")
@@ -107,7 +107,7 @@ Partial Public Class frmNF
     ''' Loads sheet Plan1 into the sheet grid for validation. The save button stays off until
     ''' validation passes.
     ''' </summary>
-    Private Sub btnPlanilhaManifestImportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPlanilhaManifestImportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestImportar.Click
 
         Dim XLSFound As New OpenFileDialog
         XLSFound.FileName = ""
@@ -159,7 +159,7 @@ Partial Public Class frmNF
     ''' <summary>
     ''' Shared by the Validar and AplicarFiltro buttons, told apart by sender name.
     ''' </summary>
-    Private Sub btnPlanilhaManifestValidar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPlanilhaManifestValidar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestValidar.Click
 
         ' Saving is re-enabled only when a Validar run ends with no inconsistency.
         Me.btnPlanilhaManifestSalvar.Enabled = False
@@ -286,7 +286,7 @@ Partial Public Class frmNF
 
     End Sub
 
-    Private Sub btnPlanilhaManifestSalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPlanilhaManifestSalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestSalvar.Click
 
         ' One justification text is sent with every row. If any row has event 210240, saving is
         ' refused without it; otherwise the user is asked to confirm.

@@ -482,7 +482,7 @@ Fim:
         End If
     End Sub
 
-    Private Sub txtDataDe_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDataDe_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDataDe.ValueChanged
         btnRefresh_Click(sender, e)
     End Sub
 

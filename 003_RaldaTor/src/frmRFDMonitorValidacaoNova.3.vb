@@ -507,7 +507,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
         ' Mirrored on leave as well as on each text change.
         txtDataEntradaSaida.Text = txtDataEntradaSaidaApuracao.Text 'Para efetivar produto na base do server como usuário de master
     End Sub
-    Private Sub chkSalvarXML_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkSalvarXML_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSalvarXML.CheckedChanged
 
         ' Cleared first, so unchecking or cancelling the folder dialog leaves no path.
         lblPathSalvarXML.Text = ""
@@ -531,7 +531,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
 
 
     End Sub
-    Private Sub chkFiltroEANTrib_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkFiltroEANTrib_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFiltroEANTrib.CheckedChanged
 
         ' Both the EAN and the taxable EAN of the current item must be filled. Otherwise a filter
         ' box is unchecked and nothing else changes.

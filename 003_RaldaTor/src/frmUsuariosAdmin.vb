@@ -31,7 +31,7 @@ Partial Public Class frmUsuariosAdmin
     Friend WithEvents txtTelefone As System.Windows.Forms.TextBox
     Friend WithEvents txtCNPJContabilista As System.Windows.Forms.TextBox
 
-    Private Sub btnReplicarFlagPermissoes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReplicarFlagPermissoes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReplicarFlagPermissoes.Click
         ' On the historical server the click only copies this user to the historical base. It
         ' skips the hub list, the unsaved-changes check and the confirmations below.
         If My.Settings.EstaServidorHistorico = "S" Then
@@ -89,7 +89,7 @@ Partial Public Class frmUsuariosAdmin
         If Me.Tag = "load" Then Exit Sub
         Me.Tag = "sujo"
     End Sub
-    Private Sub chkBloqueioAplicacao_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkBloqueioAplicacao_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBloqueioAplicacao.CheckedChanged
         If chkBloqueioAplicacao.Checked Then
             txtCfopBloqueio.Visible = True
         Else
