@@ -412,7 +412,7 @@ ProximoRegistro:
         End If
     End Sub
 
-    Private Sub btnExportarServTomados_Click(sender As System.Object, e As System.EventArgs) Handles btnExportarServTomados.Click
+    Private Sub btnExportarServTomados_Click(sender As System.Object, e As System.EventArgs) Handles btnExportarServTomados.Click, btnExportarServTomados_Novo.Click
         Dim FileNameServTomados As String
         Try
             ' Rows.Count counts every row in the grid, not only selected ones.

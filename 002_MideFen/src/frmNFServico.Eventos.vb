@@ -264,6 +264,28 @@ Partial Public Class frmNFServico
     End Sub
 
     ''' <summary>
+    ''' Envia à prefeitura (web service de serviços tomados) as notas selecionadas na grid, com o login
+    ''' e o responsável que o form recebe; mostra o protocolo e os erros devolvidos.
+    ''' </summary>
+    Private Sub btnEnviarWST_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviarWST.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Envio!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Dim Mensagem As String = ""
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
+            NF.PrefeituraTaubateWebServiceEnviaNotaProd(txtCompetencia.Value.Year, txtCompetencia.Value.Month, "", CodigoUsuario, CodigoContribuinte, CpfResponsavel, NomeResponsavel, EMailResponsavel, DataGridView1, Mensagem)
+            MsgBox(Mensagem, MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Grava as linhas da grid no arquivo, uma nota por linha, com os campos separados por ";".
     ''' </summary>
     Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView)

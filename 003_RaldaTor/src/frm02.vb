@@ -340,4 +340,12 @@ Partial Public Class frm02
         pnlAjudaVigenciaExclusaoICMSBasePisCofinsEntradas.Visible = Not pnlAjudaVigenciaExclusaoICMSBasePisCofinsEntradas.Visible
     End Sub
 
+    Private Sub txtDeduzirICMSdePisConfins_Vigencia_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDeduzirICMSdePisConfins_VigenciaInicialEntradas.LostFocus, _
+            txtDeduzirICMSdePisConfins_VigenciaFinalEntradas.LostFocus, txtDeduzirICMSdePisConfins_VigenciaInicialSaidas.LostFocus, txtDeduzirICMSdePisConfins_VigenciaFinalSaidas.LostFocus
+        Dim Vigencia As MaskedTextBox = CType(sender, MaskedTextBox)
+        If Vigencia.Text.Replace("/", "").Trim.Length <> 0 And Not IsDate(Vigencia.Text) Then
+            MsgBox("Data Inválida!", MsgBoxStyle.Exclamation, "MENSAGEM")
+        End If
+    End Sub
+
 End Class
