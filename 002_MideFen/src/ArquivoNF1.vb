@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Windows.Forms
 Imports System.Xml
 
-Public Class ArquivoNF1
+Partial Public Class ArquivoNF1
 
     ''' <summary>
     ''' All methods share this connection, command and reader. Only one reader can be open at a
@@ -35,6 +35,7 @@ Public Class ArquivoNF1
     Public StatusConsultaNFe As String = ""
     Public UsuarioConsultaNFe As String = ""
     Public IdentificacaoUsuarioConsultaNFe As String = ""
+    Public IdentificacaoUsuarioImpSPED As String = ""
     Public DataHoraConsultaNFe As String = ""
     Public Telefone As String = ""
     Public Faturas As String = ""
@@ -440,6 +441,7 @@ Public Class ArquivoNF1
                         SQL += ",n1.C112_COD_AUT"
                         SQL += ",n1.C112_COD_REC"
                         SQL += ",n1.DataEntradaSaidaApuracao"
+                        SQL += ",IdentificacaoUsuarioImpSPED = (select top 1 u.nome from [branco].[mygasger].dbo.TORROREXUsuariosAdmin u with (NOLOCK) where u.cpf = n1.UsuarioImpSPED and len(rtrim(u.cpf))>0)"
                     End If
                 Else
                     SQL += ", (select Email from TORROREXDestinatarios"
@@ -632,6 +634,7 @@ Public Class ArquivoNF1
                     C112_COD_AUT = RS("C112_COD_AUT").ToString.Trim
                     If Not IsDBNull(RS("DataEntradaSaidaApuracao")) Then DataEntradaSaidaApuracao = Format(RS("DataEntradaSaidaApuracao"), "dd/MM/yyyy")
                     C112_COD_REC = RS("C112_COD_REC").ToString.Trim
+                    IdentificacaoUsuarioImpSPED = RS("IdentificacaoUsuarioImpSPED").ToString.Trim
                     ' An empty EmitenteSNac defaults to "N".
                     EmitenteSNac = IIf(RS("EmitenteSNac").ToString.Trim.Length = 0, "N", RS("EmitenteSNac").ToString.Trim)
                 End If

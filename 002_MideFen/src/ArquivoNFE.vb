@@ -8,7 +8,7 @@ Imports System.Xml
 ''' they are loaded by SelectDadosCaixaEntrada and overwritten from each note when a conversion rule
 ''' is active.
 ''' </summary>
-Public Class ArquivoNFE
+Partial Public Class ArquivoNFE
 
     Private Funcoes As New TORROREXMonitorFuncoes
 
