@@ -3,7 +3,7 @@ Imports MideFen
 Partial Public Class frmNF
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnExportarXML_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnExportarXML_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportarXML.Click
 
         Dim PastaXML As String = ""
         Dim dlgPastaXML As New FolderBrowserDialog
@@ -72,7 +72,7 @@ FimGeracao:
     ''' Clears all four filter fields first, so no earlier filter is still set when the list
     ''' reloads.
     ''' </summary>
-    Private Sub btnChaveAcesso_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnChaveAcesso_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChaveAcesso.Click
 
         FiltroRazaoSocial = ""
         NumeroEspecifico = ""
@@ -102,7 +102,7 @@ FimGeracao:
         End If
     End Sub
 
-    Private Sub btnProdEfetivado_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnProdEfetivado_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnProdEfetivado.Click
 
         FiltroRazaoSocial = ""
         NumeroEspecifico = ""
@@ -132,7 +132,7 @@ FimGeracao:
         End If
     End Sub
 
-    Private Sub mnuAusenciaFCI_Click(sender As Object, e As EventArgs)
+    Private Sub mnuAusenciaFCI_Click(sender As Object, e As EventArgs) Handles mnuAusenciaFCI.Click
 
         ' Blocks the report only when both dates fall before the cutoff. A range that spans the
         ' cutoff is allowed.
