@@ -28,7 +28,7 @@ Partial Public Class frmNF
     ''' carry no invoice, so only series, number and date are copied and the method returns
     ''' early.
     ''' </summary>
-    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
 
         ' A click on the column header arrives with RowIndex -1, which has no row to read.
         If e.RowIndex < 0 Then Exit Sub
@@ -531,7 +531,7 @@ Partial Public Class frmNF
     ''' from the text boxes filled by the last cell click, not from a fresh read of the selected
     ''' row.
     ''' </summary>
-    Private Sub btnVisualizarXMLNFE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnVisualizarXMLNFE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVisualizarXMLNFE.Click
 
         ' Exactly one selected row is required before anything is shown.
         If DataGridView1.SelectedRows.Count = 0 Then
@@ -595,7 +595,7 @@ Partial Public Class frmNF
     ''' example, "12345" enables them, while "" or "ABC" disables them. Disabling clears the
     ''' rates, values and both checkboxes, so the loaded data is lost.
     ''' </summary>
-    Private Sub txtSuframa_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSuframa_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSuframa.LostFocus
         If txtSuframa.Text.Trim.Length = 0 Or IsNumeric(txtSuframa.Text.Trim) = False Then
             frmSuframa.Enabled = False
             txtSuframaAliqBonif.Text = ""
