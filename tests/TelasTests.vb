@@ -1,19 +1,25 @@
+Imports System.Windows.Forms
 Imports RaldaTor
 
-' frmRFDMonitorConsultaXMLInutil as frmNF's btnSalvarDataInutilizada uses it: never shown, its
-' fields set and AlteraDataEmissaoNFENFC called; the caller reports success only when the call
-' returns, and shows the error otherwise.
+' frm05 as frmValida's "visualizar" opens it: the caller names the chosen file and the screen
+' shows that file's text, with the file in its title.
 Public Class TelasTests
 
     <Fact>
-    Public Sub AlteraDataEmissaoNFENFC_SemBancoDevolveOErroAoChamador()
-        Dim Form As New frmRFDMonitorConsultaXMLInutil
-        Form.Modelo = "55"
-        Form.CaixaEntrada = "11111111000111"
-        Form.Ano = "2024"
-        Form.Mes = "03"
-        Form.ConnectionStringSPED = "Provider=SQLOLEDB.1;Data Source=localhost"
-        Assert.ThrowsAny(Of Exception)(Sub() Form.AlteraDataEmissaoNFENFC("1", "123", "15/03/2024"))
+    Public Sub Frm05_MostraOConteudoDoArquivoEscolhido()
+        Dim Arquivo As String = Path.GetTempFileName()
+        File.WriteAllText(Arquivo, "E14|0001" & vbCrLf & "E15|0001")
+        Try
+            Using Visualizacao As New frm05
+                Visualizacao.ArquivoFonte = Arquivo
+                Visualizacao.Show()
+                Application.DoEvents()
+                Assert.Contains("E15|0001", Visualizacao.Controls.Find("txtConteudo", True)(0).Text)
+                Assert.Contains(Arquivo, Visualizacao.Text)
+            End Using
+        Finally
+            File.Delete(Arquivo)
+        End Try
     End Sub
 
 End Class
