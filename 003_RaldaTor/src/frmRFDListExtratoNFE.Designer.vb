@@ -23,7 +23,9 @@ Partial Class frmRFDListExtratoNFE
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.btnSair = New System.Windows.Forms.ToolStripButton()
         Me.lblInfo = New System.Windows.Forms.Label()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.ToolStrip1.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'ToolStrip1
@@ -49,11 +51,23 @@ Partial Class frmRFDListExtratoNFE
         Me.lblInfo.Size = New System.Drawing.Size(700, 40)
         Me.lblInfo.TabIndex = 1
         '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridView1.Location = New System.Drawing.Point(0, 65)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.Size = New System.Drawing.Size(700, 335)
+        Me.DataGridView1.TabIndex = 2
+        '
         'frmRFDListExtratoNFE
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(700, 120)
+        Me.ClientSize = New System.Drawing.Size(700, 400)
+        Me.Controls.Add(Me.DataGridView1)
         Me.Controls.Add(Me.lblInfo)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "frmRFDListExtratoNFE"
@@ -61,6 +75,7 @@ Partial Class frmRFDListExtratoNFE
         Me.Text = "(NFE) - Listagem Extrato"
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -69,4 +84,5 @@ Partial Class frmRFDListExtratoNFE
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents btnSair As System.Windows.Forms.ToolStripButton
     Friend WithEvents lblInfo As System.Windows.Forms.Label
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class
