@@ -286,6 +286,57 @@ Partial Public Class frmNFServico
     End Sub
 
     ''' <summary>
+    ''' Abertura, fechamento ou retificação da declaração da competência no web service da prefeitura,
+    ''' com a operação do item clicado; mostra o retorno e a mensagem de erro devolvidos.
+    ''' </summary>
+    Private Sub btnCompetenciaWST_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAberturaWST.Click, btnFechamentoWST.Click, btnRetificacaoWST.Click
+        Dim Operacao As String = IIf(sender Is btnAberturaWST, "ABERTURA", IIf(sender Is btnFechamentoWST, "FECHAMENTO", "RETIFICACAO"))
+        Dim Mensagem As String = ""
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
+            NF.PrefeituraTaubateWebServiceCompetenciaProd(txtCompetencia.Value.Year, txtCompetencia.Value.Month, Operacao, CodigoUsuario, CodigoContribuinte, CpfResponsavel, NomeResponsavel, EMailResponsavel, Mensagem)
+            MsgBox(Mensagem, MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Exporta para a pasta escolhida as notas da competência como NFServico as monta: NFSe, os
+    ''' serviços prestados; NFTS, os serviços tomados das notas selecionadas na grid.
+    ''' </summary>
+    Private Sub ExportarArquivoNFSeNFTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspExportarArquivoNFSe.Click, ExportarArquivoNFSTToolStripMenuItem.Click
+        Dim Tipo As String = IIf(sender Is tspExportarArquivoNFSe, "NFSe", "NFTS")
+        fbd.Description = "Diretorio Para Salvar o Arquivo " & Tipo
+        If fbd.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
+            Dim Dados As New DataSet
+            If Tipo = "NFSe" Then
+                NF.PopulaNFSe(Dados)
+            Else
+                Dim Doctos As New List(Of String)
+                For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                    Doctos.Add("'" & Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim.Replace("'", "''") & "'")
+                Next
+                NF.ListaDoctos = String.Join(",", Doctos)
+                NF.PopulaNFTS(Dados)
+            End If
+            Dim Grid As New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = Dados.Tables("Tabela")}
+            ExportaServTomados(fbd.SelectedPath & "\" & Me.CaixaEntrada & "_" & Tipo & "_" & txtCompetencia.Value.Month & "_" & txtCompetencia.Value.Year & ".txt", Grid)
+            MsgBox("Salvo com sucesso!", MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Grava as linhas da grid no arquivo, uma nota por linha, com os campos separados por ";".
     ''' </summary>
     Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView)
