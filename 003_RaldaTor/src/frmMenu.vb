@@ -76,7 +76,19 @@ Partial Public Class frmMenu
     ''' </summary>
     Private Sub btnNFServicos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNFServicos.Click, mnuNFServico.Click
         If Not CaixaEntradaLiberada(sender) Then Exit Sub
+        ' The prefeitura login, its responsible person and the REINF default income nature are
+        ' kept on the inbox record, read as the Sintegra conversion reads it.
+        Dim cx As New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
+        cx.Identificacao = CaixaEntradaSelecionada
+        If Not cx.SelectRegistro Then Exit Sub
         Dim frm As New MideFen.frmNFServico
+        frm.MySettingsPermNotaServico = My.Settings.PermNotaServico
+        frm.CodigoUsuario = cx.CodigoUsuario
+        frm.CodigoContribuinte = cx.CodigoContribuinte
+        frm.CpfResponsavel = cx.CpfResponsavel
+        frm.NomeResponsavel = cx.NomeResponsavel
+        frm.EMailResponsavel = cx.EMailResponsavel
+        frm.NatRendPadraoR4080 = cx.NatRendPadraoR4080
         frm.CaixaEntrada = CaixaEntradaSelecionada
         frm.NomeCaixaEntrada = NomeCaixaEntradaSelecionada
         frm.MySettingsConnectionStringMYGASGER = My.Settings.ConnectionStringDB2

@@ -112,6 +112,15 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
+        Public ReadOnly Property PermNotaServico() As String
+            Get
+                Return CType(Me("PermNotaServico"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("")>  _
         Public ReadOnly Property EmailRemetenteXML() As String
             Get
