@@ -15,7 +15,7 @@ Partial Public Class frmProduto
 
 #Region "Campos com Atualizações Imediatas"
 
-    Private Sub FormataValores_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLRealPISValor.LostFocus, txtLPresPISValor.LostFocus, txtLRealPISAliq.LostFocus, txtLPresPISAliq.LostFocus, txtLRealPISAliqSaida.LostFocus, txtLPresPISMonofasico.LostFocus, txtLRealPISMonofasico.LostFocus
+    Private Sub FormataValores_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLRealPISValor.LostFocus, txtLPresPISValor.LostFocus, txtLRealPISAliq.LostFocus, txtLPresPISAliq.LostFocus, txtLRealPISAliqSaida.LostFocus, txtLPresPISMonofasico.LostFocus, txtLRealPISMonofasico.LostFocus, txtLRealCOFINSValor.LostFocus, txtLPresCOFINSValor.LostFocus, txtLRealCOFINSAliq.LostFocus, txtLRealCOFINSAliqSaida.LostFocus
         If sender.name = "txtLRealPISValor" Or sender.name = "txtLPresPISValor" Or sender.name = "txtLRealCOFINSValor" Or sender.name = "txtLPresCOFINSValor" Or sender.name = "txtLRealPISAliq" Or sender.name = "txtLRealPISAliqSaida" Or sender.name = "txtLRealCOFINSAliq" Or sender.name = "txtLRealCOFINSAliqSaida" Then
             ' A comma is turned into a dot before parsing so "7,6" reads as 7.6. It is then shown
             ' with three decimals and at least one integer digit, as 7.600, with the separator

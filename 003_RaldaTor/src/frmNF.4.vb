@@ -531,7 +531,7 @@ Partial Public Class frmNF
     ''' from the text boxes filled by the last cell click, not from a fresh read of the selected
     ''' row.
     ''' </summary>
-    Private Sub btnVisualizarXMLNFE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVisualizarXMLNFE.Click
+    Private Sub btnVisualizarXMLNFE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVisualizarXMLNFE.Click, btnVisualizarXMLNFE2.Click, btnVisualizarXMLCadEmit.Click
 
         ' Exactly one selected row is required before anything is shown.
         If DataGridView1.SelectedRows.Count = 0 Then
@@ -648,7 +648,7 @@ Partial Public Class frmNF
     ''' <summary>
     ''' Queries the Sefaz events of each selected note, as the validation does for its note.
     ''' </summary>
-    Private Sub btnBuscarEventosSefazGDFELight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscarEventosSefazGDFELight.Click
+    Private Sub btnBuscarEventosSefazGDFELight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscarEventosSefazGDFELight.Click, btnBuscarEventosSefaz.Click
         If DataGridView1.SelectedRows.Count = 0 Then
             MsgBox("Nenhuma Nota Fiscal Selecionada", MsgBoxStyle.Information, "MENSAGEM")
             Exit Sub

@@ -13,7 +13,7 @@ Partial Public Class frmNF
     ''' Serves both the blank-template button and the grid button, told apart by sender name. The
     ''' grid button exports the listed invoices, and the other button exports one sample row.
     ''' </summary>
-    Private Sub btnPlanilhaManifestGerar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestGerar.Click
+    Private Sub btnPlanilhaManifestGerar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestGerar.Click, btnPlanilhaManifestGerarGrid.Click
 
         If Me.DataGridView1.Columns.Count = 0 Then
             MsgBox("Faça Refresh das Notas", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MENSAGEM")
@@ -159,7 +159,7 @@ Partial Public Class frmNF
     ''' <summary>
     ''' Shared by the Validar and AplicarFiltro buttons, told apart by sender name.
     ''' </summary>
-    Private Sub btnPlanilhaManifestValidar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestValidar.Click
+    Private Sub btnPlanilhaManifestValidar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlanilhaManifestValidar.Click, btnPlanilhaManifestAplicarFiltro.Click
 
         ' Saving is re-enabled only when a Validar run ends with no inconsistency.
         Me.btnPlanilhaManifestSalvar.Enabled = False

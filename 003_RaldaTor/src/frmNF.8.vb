@@ -132,6 +132,34 @@ FimGeracao:
         End If
     End Sub
 
+    ''' <summary>
+    ''' As btnChaveAcesso: one refresh filtered by the note number (NumeroEspecifico) or by the
+    ''' company name (FiltroRazaoSocial), which btnRefresh_Click reads; the filter is then cleared.
+    ''' </summary>
+    Private Sub btnNumero_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNumero.Click, btnFiltroRazao.Click
+        FiltroRazaoSocial = ""
+        NumeroEspecifico = ""
+        ChaveEspecifica = ""
+        ProdutoEfetivado = ""
+        If sender Is btnNumero Then
+            NumeroEspecifico = InputBox("Entre Com o Número da Nota para Pesquisar:", "Filtrar Número da Nota", "")
+            If Val(NumeroEspecifico) = 0 Then
+                NumeroEspecifico = ""
+                MsgBox("Número Inválido Ou Não Informado", MsgBoxStyle.Information, "MENSAGEM")
+                Exit Sub
+            End If
+        Else
+            FiltroRazaoSocial = InputBox("Entre Com a Razão Social para Pesquisar:", "Filtrar Razão Social")
+            If FiltroRazaoSocial.Trim = "" Then
+                MsgBox("Razão Social Não Informada", MsgBoxStyle.Information, "MENSAGEM")
+                Exit Sub
+            End If
+        End If
+        btnRefresh_Click(sender, e)
+        NumeroEspecifico = ""
+        FiltroRazaoSocial = ""
+    End Sub
+
     Private Sub mnuAusenciaFCI_Click(sender As Object, e As EventArgs) Handles mnuAusenciaFCI.Click
 
         ' Blocks the report only when both dates fall before the cutoff. A range that spans the
