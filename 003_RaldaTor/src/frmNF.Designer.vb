@@ -9,6 +9,18 @@ Partial Class frmNF
     Private Sub InitializeComponent()
         Me.Toolbar = New System.Windows.Forms.ToolStrip
         Me.btnRefresh = New System.Windows.Forms.ToolStripButton
+        Me.btnSair = New System.Windows.Forms.ToolStripButton
+        Me.btnExcel = New System.Windows.Forms.ToolStripMenuItem
+        Me.btnExportarXML = New System.Windows.Forms.ToolStripMenuItem
+        Me.btnGerarTicketTSPED = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuAusenciaFCI = New System.Windows.Forms.ToolStripMenuItem
+        Me.btnNFEInutilizadasPortalSefaz = New System.Windows.Forms.ToolStripMenuItem
+        Me.btnSalvarDataInutilizada = New System.Windows.Forms.ToolStripMenuItem
+        Me.btnPlanilhaManifestImportar = New System.Windows.Forms.ToolStripButton
+        Me.btnNumero = New System.Windows.Forms.ToolStripButton
+        Me.btnFiltroRazao = New System.Windows.Forms.ToolStripButton
+        Me.btnChaveAcesso = New System.Windows.Forms.ToolStripButton
+        Me.btnProdEfetivado = New System.Windows.Forms.ToolStripButton
         Me.cmbTipoMovimento = New System.Windows.Forms.ToolStripComboBox
         Me.cmbStatus = New System.Windows.Forms.ToolStripComboBox
         Me.cmbFiltroValidacoes = New System.Windows.Forms.ToolStripComboBox
@@ -287,7 +299,7 @@ Partial Class frmNF
         '
         'Toolbar
         '
-        Me.Toolbar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnRefresh, Me.cmbTipoMovimento, Me.cmbStatus, Me.cmbFiltroValidacoes, Me.SeparatorbtnOpcoes, Me.opcGDFE, Me.opcGDFELight, Me.btbInformacoes})
+        Me.Toolbar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnRefresh, Me.btnNumero, Me.btnFiltroRazao, Me.btnChaveAcesso, Me.btnProdEfetivado, Me.cmbTipoMovimento, Me.cmbStatus, Me.cmbFiltroValidacoes, Me.SeparatorbtnOpcoes, Me.opcGDFE, Me.opcGDFELight, Me.btbInformacoes, Me.btnSair})
         Me.Toolbar.Name = "Toolbar"
         '
         'btnRefresh
@@ -295,6 +307,66 @@ Partial Class frmNF
         Me.btnRefresh.Name = "btnRefresh"
         Me.btnRefresh.Text = "Refresh"
         Me.btnRefresh.Text = "Refresh"
+        '
+        'btnSair
+        '
+        Me.btnSair.Name = "btnSair"
+        Me.btnSair.Text = "Sair"
+        '
+        'btnExcel
+        '
+        Me.btnExcel.Name = "btnExcel"
+        Me.btnExcel.Text = "Excel"
+        '
+        'btnExportarXML
+        '
+        Me.btnExportarXML.Name = "btnExportarXML"
+        Me.btnExportarXML.Text = "Exportar XML"
+        '
+        'btnGerarTicketTSPED
+        '
+        Me.btnGerarTicketTSPED.Name = "btnGerarTicketTSPED"
+        Me.btnGerarTicketTSPED.Text = "Gerar Ticket TSPED"
+        '
+        'mnuAusenciaFCI
+        '
+        Me.mnuAusenciaFCI.Name = "mnuAusenciaFCI"
+        Me.mnuAusenciaFCI.Text = "Ausência FCI"
+        '
+        'btnNFEInutilizadasPortalSefaz
+        '
+        Me.btnNFEInutilizadasPortalSefaz.Name = "btnNFEInutilizadasPortalSefaz"
+        Me.btnNFEInutilizadasPortalSefaz.Text = "Inutilizadas Portal SEFAZ"
+        '
+        'btnSalvarDataInutilizada
+        '
+        Me.btnSalvarDataInutilizada.Name = "btnSalvarDataInutilizada"
+        Me.btnSalvarDataInutilizada.Text = "Salvar Data Inutilizada"
+        '
+        'btnPlanilhaManifestImportar
+        '
+        Me.btnPlanilhaManifestImportar.Name = "btnPlanilhaManifestImportar"
+        Me.btnPlanilhaManifestImportar.Text = "Importar"
+        '
+        'btnNumero
+        '
+        Me.btnNumero.Name = "btnNumero"
+        Me.btnNumero.Text = "Número"
+        '
+        'btnFiltroRazao
+        '
+        Me.btnFiltroRazao.Name = "btnFiltroRazao"
+        Me.btnFiltroRazao.Text = "Razão Social"
+        '
+        'btnChaveAcesso
+        '
+        Me.btnChaveAcesso.Name = "btnChaveAcesso"
+        Me.btnChaveAcesso.Text = "Chave de Acesso"
+        '
+        'btnProdEfetivado
+        '
+        Me.btnProdEfetivado.Name = "btnProdEfetivado"
+        Me.btnProdEfetivado.Text = "Produto Efetivado"
         '
         'cmbTipoMovimento
         '
@@ -314,7 +386,7 @@ Partial Class frmNF
         '
         'opcGDFE
         '
-        Me.opcGDFE.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnVisualizarXMLNFE, Me.btnNumeroNFInexistentes, Me.btnRelatorioGrid, Me.btnValidarAutenticar, Me.sepOpcoesParaSped, Me.btnStatusX, Me.btnAplicarProdutoEmitentePendente, Me.sepBuscarEventosSefaz, Me.btnBuscarEventosSefaz, Me.btnDANFE2, Me.btnSalvarComoMod1, Me.btnMarcarReimportarSPED, Me.btnVisualizarXMLCadEmit, Me.sepSalvarComoMod1, Me.mnuNumerosInutilizados, Me.btnCalcularGNRE, Me.btnConsultaEmitente})
+        Me.opcGDFE.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnVisualizarXMLNFE, Me.btnNumeroNFInexistentes, Me.btnRelatorioGrid, Me.btnValidarAutenticar, Me.sepOpcoesParaSped, Me.btnStatusX, Me.btnAplicarProdutoEmitentePendente, Me.sepBuscarEventosSefaz, Me.btnBuscarEventosSefaz, Me.btnDANFE2, Me.btnSalvarComoMod1, Me.btnMarcarReimportarSPED, Me.btnVisualizarXMLCadEmit, Me.sepSalvarComoMod1, Me.mnuNumerosInutilizados, Me.btnCalcularGNRE, Me.btnConsultaEmitente, Me.btnExcel, Me.btnExportarXML, Me.btnGerarTicketTSPED, Me.mnuAusenciaFCI, Me.btnNFEInutilizadasPortalSefaz, Me.btnSalvarDataInutilizada})
         Me.opcGDFE.Name = "opcGDFE"
         Me.opcGDFE.Text = "Opções"
         '
@@ -1879,7 +1951,7 @@ Partial Class frmNF
         '
         'TooBarManifestacao
         '
-        Me.TooBarManifestacao.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnPlanilhaManifestGerar, Me.btnPlanilhaManifestGerarGrid, Me.btnPlanilhaManifestValidar, Me.btnPlanilhaManifestAplicarFiltro, Me.btnPlanilhaManifestSalvar, Me.lblSeparador, Me.txtProtocoloSefaz})
+        Me.TooBarManifestacao.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnPlanilhaManifestGerar, Me.btnPlanilhaManifestGerarGrid, Me.btnPlanilhaManifestImportar, Me.btnPlanilhaManifestValidar, Me.btnPlanilhaManifestAplicarFiltro, Me.btnPlanilhaManifestSalvar, Me.lblSeparador, Me.txtProtocoloSefaz})
         Me.TooBarManifestacao.Name = "TooBarManifestacao"
         '
         'btnPlanilhaManifestGerar
