@@ -143,22 +143,87 @@ Public Class Arquivos
         Return True
     End Function
 
-    ' No code names the table or procedure that saves the audit, assumes an error, rewrites the
-    ' E02/E12/E13 records or sets an ECF's maintenance status: these report the failure.
+    ' No code names the table or procedure that saves the audit: this reports the failure.
     Public Function SalvarAuditoria(ByVal WorkStation As String, ByVal Ano As String, ByVal Mes As String) As Boolean
         MsgBox(SemOrigem & "SalvarAuditoria", MsgBoxStyle.Critical, "MENSAGEM")
         Return False
     End Function
 
+    ''' <summary>
+    ''' Marks the audit error as assumed correct for SPED on the ECF file (Identificacao,
+    ''' DataMovimento, NroFabricacao, SeqRecepcao) by adding "(code)" to its LogAuditoriaJust, the
+    ''' column the SPED listing reads for "(11"; a code already there is not added again. False
+    ''' after the error message.
+    ''' </summary>
     Public Function AssumirErro(ByVal WorkStation As String, ByVal Ano As String, ByVal Mes As String, ByVal Dia As String, ByVal Erro As String) As Boolean
-        MsgBox(SemOrigem & "AssumirErro", MsgBoxStyle.Critical, "MENSAGEM")
-        Return False
+        Try
+            Dim DB As New OleDbConnection(My.Settings.ConnectionStringDB)
+            Dim cmd As New OleDbCommand
+            Try
+                DB.Open()
+                cmd.Connection = DB
+                cmd.CommandText = "update RFDArquivos set LogAuditoriaJust = isnull(LogAuditoriaJust, '') + ? where Identificacao = ? and modelo = 'ECF' and NroFabricacao = ? and DataMovimento = ? and SeqRecepcao = ? and charindex(?, isnull(LogAuditoriaJust, '')) = 0"
+                For Each Valor As Object In New Object() {"(" & Erro & ")", Identificacao, NroFabricacao, Format(CDate(DataMovimento), "yyyy/MM/dd"), SeqRecepcao, "(" & Erro}
+                    cmd.Parameters.AddWithValue("?", Valor)
+                Next
+                cmd.ExecuteNonQuery()
+            Finally
+                If DB.State = ConnectionState.Open Then DB.Close()
+            End Try
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+            Return False
+        End Try
+        Return True
     End Function
 
+    ''' <summary>
+    ''' Puts the lines of Linha ("|"-separated) in RFDRegistros as the file's records of type
+    ''' Registro (E02, E12 or E13) in place of the old ones: right after the records of the types
+    ''' before it, with the later records moved to follow them, so SeqRegistro keeps the file's
+    ''' order. Errors go to the caller.
+    ''' </summary>
     Public Sub SalvarE021213(ByVal Linha As String, ByVal Registro As String, ByVal WorkStation As String, ByVal Usuario As String)
-        Throw New NotImplementedException(SemOrigem & "SalvarE021213")
+        Dim DB As New OleDbConnection(My.Settings.ConnectionStringDB)
+        Dim cmd As New OleDbCommand
+        Dim Chave As String = " from RFDRegistros where identificacao = ? and Modelo = ? and NroFabricacao = ? and DataMovimento = ? and DataMovimentoAte = ? and SeqRecepcao = ? and substring(Registro, 1, 3) "
+        Dim Linhas() As String = Linha.Split("|")
+        Try
+            DB.Open()
+            cmd.Connection = DB
+            Dim Antes As Integer = CInt(Executar(cmd, "select isnull(max(SeqRegistro), 0)" & Chave & "< ?", Nothing, Registro))
+            Executar(cmd, "delete" & Chave & "= ?", Nothing, Registro)
+            Dim Depois As Object = Executar(cmd, "select min(SeqRegistro)" & Chave & "> ?", Nothing, Registro)
+            If Not IsDBNull(Depois) Then
+                Executar(cmd, "update RFDRegistros set SeqRegistro = SeqRegistro + ?" & Chave & "> ?", Antes + Linhas.Length + 1 - CInt(Depois), Registro)
+            End If
+            For i As Integer = 0 To Linhas.Length - 1
+                Executar(cmd, "insert into RFDRegistros (identificacao, Modelo, NroFabricacao, DataMovimento, DataMovimentoAte, SeqRecepcao, SeqRegistro, Registro) values (?, ?, ?, ?, ?, ?, ?, ?)", Nothing, Antes + i + 1, Linhas(i))
+            Next
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs SQL with Primeiro (unless Nothing), the file's key and the values in Resto as its
+    ''' parameters, in that order, and returns its first value.
+    ''' </summary>
+    Private Function Executar(ByVal cmd As OleDbCommand, ByVal SQL As String, ByVal Primeiro As Object, ByVal ParamArray Resto() As Object) As Object
+        cmd.CommandText = SQL
+        cmd.Parameters.Clear()
+        If Primeiro IsNot Nothing Then cmd.Parameters.AddWithValue("?", Primeiro)
+        For Each Valor As Object In New Object() {Identificacao, Modelo, NroFabricacao, Format(CDate(DataMovimento), "yyyy/MM/dd"), Format(CDate(DataMovimentoAte), "yyyy/MM/dd"), SeqRecepcao}
+            cmd.Parameters.AddWithValue("?", Valor)
+        Next
+        For Each Valor As Object In Resto
+            cmd.Parameters.AddWithValue("?", Valor)
+        Next
+        Return cmd.ExecuteScalar
+    End Function
+
+    ' No code names the table or procedure that holds an ECF's maintenance, reserve or no-movement
+    ' day status: this reports the failure.
     Public Function ManutencaoECF(ByVal Status As String) As Boolean
         MsgBox(SemOrigem & "ManutencaoECF", MsgBoxStyle.Critical, "MENSAGEM")
         Return False
