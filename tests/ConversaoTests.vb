@@ -14,20 +14,9 @@ Public Class ConversaoTests
 
         ' The CFOP lists and rule names come from the database; Mono has no OleDb, so the
         ' program's own message box (caption MENSAGEM) comes up: the timer notes and closes it.
-        Dim mensagens As New List(Of String)
-        Dim fecha As New Timer With {.Interval = 200}
-        AddHandler fecha.Tick, Sub()
-                                   For Each aberto As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frm).ToList()
-                                       mensagens.Add(aberto.Text)
-                                       aberto.Close()
-                                   Next
-                               End Sub
-        fecha.Start()
-        frm.Show()
-        Application.DoEvents()
-        fecha.Stop()
+        Dim caixas = Mensagens.Durante(frm, AddressOf frm.Show)
         Try
-            Assert.Contains("MENSAGEM", mensagens)
+            Assert.Contains("MENSAGEM", caixas)
 
             ' Two rule lines as PopulaGridCFOPConvSintegra's "Cadastro" query returns them.
             Dim regras As New DataTable

@@ -9,21 +9,9 @@ Public Class FilasTests
     Public Sub GerarCadastroDireto_RodaOPassoAoAbrir()
         Dim frm As New MideFen.frmProdutoGerarCadastro()
         frm.ExecutarPassoGeracaoCadastroDireto = True
-        Dim mensagens As New List(Of String)
-        Dim fecha As New Timer With {.Interval = 200}
-        AddHandler fecha.Tick, Sub()
-                                   For Each aberto As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frm).ToList()
-                                       mensagens.Add(aberto.Text)
-                                       aberto.Close()
-                                   Next
-                               End Sub
-        fecha.Start()
         Try
-            frm.Show()
-            Application.DoEvents()
-            Assert.Equal({"MENSAGEM"}, mensagens)
+            Assert.Equal({"MENSAGEM"}, Mensagens.Durante(frm, AddressOf frm.Show))
         Finally
-            fecha.Stop()
             frm.Close()
         End Try
     End Sub

@@ -25,21 +25,9 @@ Public Class JuncoesTests
             Grade.Rows(0).Selected = True
             Dim Opcoes As ToolStripDropDownItem = CType(Form.Controls.Find("Toolbar", True)(0), ToolStrip).Items("opcGDFE")
             ' The program's message box is noted (its text fields) and closed by the timer.
-            Dim Mensagens As New List(Of String)
-            Dim Fecha As New Timer With {.Interval = 200}
-            AddHandler Fecha.Tick, Sub()
-                                       For Each Aberto As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Form).ToList()
-                                           Mensagens.AddRange(Aberto.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(Aberto))))
-                                           Aberto.Close()
-                                       Next
-                                   End Sub
-            Fecha.Start()
-            Try
-                GetType(ToolStripItem).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Opcoes.DropDownItems("btnVisualizarXMLCadEmit"), {EventArgs.Empty})
-            Finally
-                Fecha.Stop()
-            End Try
-            Assert.Contains(Mensagens, Function(m) m IsNot Nothing AndAlso m.Contains("a partir de 05/07/2015"))
+            Dim Textos As New List(Of String)
+            Mensagens.Durante(Form, Sub() GetType(ToolStripItem).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Opcoes.DropDownItems("btnVisualizarXMLCadEmit"), {EventArgs.Empty}), Textos)
+            Assert.Contains(Textos, Function(m) m IsNot Nothing AndAlso m.Contains("a partir de 05/07/2015"))
         End Using
     End Sub
 

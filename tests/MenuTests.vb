@@ -15,20 +15,9 @@ Public Class MenuTests
 
         ' Load fills the group list from the database; Mono has no OleDb, so the program's own
         ' message box (caption MENSAGEM) comes up: the timer notes and closes it.
-        Dim mensagens As New List(Of String)
-        Dim fecha As New Timer With {.Interval = 200}
-        AddHandler fecha.Tick, Sub()
-                                   For Each aberto As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frm).ToList()
-                                       mensagens.Add(aberto.Text)
-                                       aberto.Close()
-                                   Next
-                               End Sub
-        fecha.Start()
-        frm.Show()
-        Application.DoEvents()
-        fecha.Stop()
+        Dim caixas = Mensagens.Durante(frm, AddressOf frm.Show)
         Try
-            Assert.Contains("MENSAGEM", mensagens)
+            Assert.Contains("MENSAGEM", caixas)
             Assert.True(frm.Visible)
             Assert.Equal(3, frm.MainMenuStrip.Items.Count)
             Dim itens As New Dictionary(Of String, ToolStripItem)

@@ -14,19 +14,9 @@ Public Class NFServicoEventosTests
         frm.TSPED = "N"
         frm.MySettingsEstaServidorHistorico = "N"
 
-        Dim mensagens As New List(Of String)
-        Dim fecha As New Timer With {.Interval = 200}
-        AddHandler fecha.Tick, Sub()
-                                   For Each aberto As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       mensagens.Add(aberto.Text)
-                                       aberto.Close()
-                                   Next
-                               End Sub
-        fecha.Start()
-        frm.btnAberturaWST.PerformClick()
-        fecha.Stop()
+        Dim caixas = Mensagens.Durante(frm, AddressOf frm.btnAberturaWST.PerformClick)
         Try
-            Assert.Equal({"MENSAGEM"}, mensagens)
+            Assert.Equal({"MENSAGEM"}, caixas)
             Assert.Equal(Cursors.Default, frm.Cursor)
         Finally
             frm.Dispose()
