@@ -37,6 +37,22 @@ Public Class MenuTests
         End Try
     End Sub
 
+    ' The toolbar's notifications button opens the user's notification list; its list comes from
+    ' the database, whose error ends in the program's message box.
+    <Fact>
+    Public Sub Notificacoes_AbreAListaDoUsuario()
+        Using frm As New RaldaTor.frmMenu
+            Mensagens.Durante(frm, AddressOf frm.Show)
+            Dim itens As New Dictionary(Of String, ToolStripItem)
+            For Each barra As ToolStrip In frm.Controls.OfType(Of ToolStrip)()
+                Junta(barra.Items, itens)
+            Next
+            Dim caixas = Mensagens.Durante(frm, AddressOf itens("btnNotificacoes").PerformClick)
+            Assert.Contains("Notificações ao Usuário", caixas)
+            Assert.Contains("MENSAGEM", caixas)
+        End Using
+    End Sub
+
     Private Shared Sub Junta(ByVal lista As ToolStripItemCollection, ByVal itens As Dictionary(Of String, ToolStripItem))
         For Each item As ToolStripItem In lista
             itens(item.Name) = item

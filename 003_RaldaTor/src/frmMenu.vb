@@ -124,6 +124,34 @@ Partial Public Class frmMenu
     End Sub
 
     ''' <summary>
+    ''' The user's notifications (system "G", as the base check reads them for this button), in the
+    ''' list that stays open (an Origem other than the login's). Opening it stops the blinking, as
+    ''' the product screen's notification button does.
+    ''' </summary>
+    Private Sub btnNotificacoes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNotificacoes.Click
+        tmrPiscarBotao.Stop()
+        btnNotificacoes.BackColor = Color.WhiteSmoke
+        Try
+            Dim frm As New MideFen.frmRFDNotificacoes
+            frm.MySettingsConnectionStringDB2 = My.Settings.ConnectionStringDB2
+            frm.MySettingsUsuarioLogin = My.Settings.UsuarioLogin.Trim
+            frm.Sistema = "G"
+            frm.Origem = "Menu"
+            frm.ShowDialog()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
+    End Sub
+
+    Private Sub tmrPiscarBotao_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPiscarBotao.Tick
+        If btnNotificacoes.BackColor = Color.Red Then
+            btnNotificacoes.BackColor = Color.WhiteSmoke
+        Else
+            btnNotificacoes.BackColor = Color.Red
+        End If
+    End Sub
+
+    ''' <summary>
     ''' The checks before a screen of one inbox opens, as the NF-e listing makes them: permission,
     ''' one specific inbox chosen, inbox not blocked.
     ''' </summary>
