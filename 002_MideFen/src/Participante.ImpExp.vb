@@ -77,40 +77,12 @@ Partial Public Class Participante
     ''' faults go into its InconsitImp cell.
     ''' </summary>
     Public Function ValidaImportacao(ByRef DataGridView1 As DataGridView, ByVal IndAtiv As String, ByVal RegimeTributario As String) As Boolean
-        Dim Valido As Boolean = True
         CriarEstruturaTabelaImpExp()
-        Dim Tabela As DataTable = DataSet.Tables(0)
-
-        Dim Erro As String = ""
-        For Each Coluna As DataColumn In Tabela.Columns
-            If Not DataGridView1.Columns.Cast(Of DataGridViewColumn).Any(Function(g) g.Name.ToUpper = Coluna.ColumnName.ToUpper) Then
-                Erro &= vbNewLine & Coluna.ColumnName & " -> não presente na importação"
-            End If
-        Next
-        If Not Erro.Trim.Length = 0 Then
-            MsgBox("Erro na Estrutura: " & Erro)
-            Return False
-        End If
-        If Not DataGridView1.Columns(DataGridView1.Columns.Count - 1).Name = "InconsitImp" Then
-            DataGridView1.Columns.Add("InconsitImp", "Inconsistência")
-        End If
-
-        For I As Integer = 0 To DataGridView1.Rows.Count - 1
-            Dim MSG As String = ""
-            For C As Integer = 0 To DataGridView1.Rows(I).Cells.Count - 2
-                Dim Nome As String = DataGridView1.Columns(C).Name
-                Dim Conteudo As String = DataGridView1.Rows(I).Cells(C).Value.ToString.Trim
-                If Tabela.Columns.Contains(Nome) AndAlso Conteudo.Length > Tabela.Columns(Nome).MaxLength Then
-                    MSG &= vbNewLine & "Conteúdo em [" & Nome & "] Maior que " & Tabela.Columns(Nome).MaxLength & " caracteres"
-                End If
-                If Nome.ToUpper = "CnpjCpf".ToUpper AndAlso (Conteudo.Length = 0 OrElse Not Funcoes.ValidaCNPJ_CPF(Conteudo)) Then
-                    MSG &= vbNewLine & "Conteúdo em [" & Nome & "] Inválido "
-                End If
-            Next
-            DataGridView1.Rows(I).Cells("InconsitImp").Value = MSG.Trim
-            If Not MSG.Trim.Length = 0 Then Valido = False
-        Next
-        Return Valido
+        Return ValidaGradeImportacao(DataGridView1, DataSet.Tables(0),
+            Function(Nome As String, Conteudo As String) As String
+                If Nome.ToUpper = "CNPJCPF" AndAlso (Conteudo.Length = 0 OrElse Not Funcoes.ValidaCNPJ_CPF(Conteudo)) Then Return vbNewLine & "Conteúdo em [" & Nome & "] Inválido "
+                Return ""
+            End Function)
     End Function
 
 End Class

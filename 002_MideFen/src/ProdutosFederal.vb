@@ -67,42 +67,13 @@ Public Class ProdutosFederal
     Public Function ValidaImportacao(ByRef DataGridView1 As DataGridView,
                                      ByVal IndAtiv As String,
                                      ByVal RegimeTributario As String) As Boolean
-        Dim Valido As Boolean = True
         CriarEstruturaTabela(IncluirCBeDescricao:=False)
-
-        Dim Estrutura As String = ""
-        For Each Coluna As DataColumn In DataSet.Tables(0).Columns
-            If Not DataGridView1.Columns.Cast(Of DataGridViewColumn).Any(Function(g) g.Name.ToUpper = Coluna.ColumnName.ToUpper) Then
-                Estrutura = Estrutura & vbNewLine & Coluna.ColumnName & " -> não presente na importação"
-            End If
-        Next
-        If Not Estrutura.Trim.Length = 0 Then
-            MsgBox("Erro na Estrutura: " & Estrutura)
-            Return False
-        End If
-        If DataGridView1.Columns(DataGridView1.Columns.Count - 1).Name <> "InconsitImp" Then
-            DataGridView1.Columns.Add("InconsitImp", "Inconsistência")
-        End If
-
-        For Linha As Integer = 0 To DataGridView1.Rows.Count - 1
-            Dim MsgImp As String = ""
-            For c As Integer = 0 To DataGridView1.Rows(Linha).Cells.Count - 2
-                Dim Nome As String = DataGridView1.Columns(c).Name
-                Dim Conteudo As String = DataGridView1.Rows(Linha).Cells(c).Value.ToString.Trim
-                If DataSet.Tables(0).Columns.Contains(Nome) AndAlso Conteudo.Length > DataSet.Tables(0).Columns(Nome).MaxLength Then
-                    MsgImp += vbNewLine & "Conteúdo em [" & Nome & "] Maior que " & DataSet.Tables(0).Columns(Nome).MaxLength & " caracteres"
-                End If
-                If Nome.ToUpper = "cnpjcpfMandatorio".ToUpper And Not Conteudo.Length = 0 And Not Conteudo = "99999999999999" Then
-                    If Not Funcoes.ValidaCNPJ_CPF(Conteudo) Then MsgImp += vbNewLine & "Conteúdo em [" & Nome & "] Inválido "
-                End If
-                If Nome.ToUpper = "Produto".ToUpper And Conteudo.Length = 0 Then
-                    MsgImp += vbNewLine & "Conteúdo em [" & Nome & "] Inválido "
-                End If
-            Next
-            DataGridView1.Rows(Linha).Cells("InconsitImp").Value = MsgImp.Trim
-            If MsgImp.Trim.Length > 0 Then Valido = False
-        Next
-        Return Valido
+        Return ValidaGradeImportacao(DataGridView1, DataSet.Tables(0),
+            Function(Nome As String, Conteudo As String) As String
+                If Nome.ToUpper = "CNPJCPFMANDATORIO" And Not Conteudo.Length = 0 And Not Conteudo = "99999999999999" AndAlso Not Funcoes.ValidaCNPJ_CPF(Conteudo) Then Return vbNewLine & "Conteúdo em [" & Nome & "] Inválido "
+                If Nome.ToUpper = "PRODUTO" And Conteudo.Length = 0 Then Return vbNewLine & "Conteúdo em [" & Nome & "] Inválido "
+                Return ""
+            End Function)
     End Function
 
     ''' <summary>
