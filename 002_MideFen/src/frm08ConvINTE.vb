@@ -10,13 +10,20 @@ Public Class frm08ConvINTE
     Public OptanteSimplesNacional As String = ""
     Public TSPED As String = ""
 
+    ''' <summary>
+    ''' A new ConversaoRegras for each action: its DataSet adds the rows it reads to those read before.
+    ''' </summary>
+    Private Function Regras() As ConversaoRegras
+        Return New ConversaoRegras(MySettingsConnectionStringDB2, MySettingsConnectionStringDB)
+    End Function
+
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
         Me.Close()
     End Sub
 
     Private Sub frm08ConvINTE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
-            Call (New ConversaoRegras(MySettingsConnectionStringDB2, MySettingsConnectionStringDB)).PopulaListaCFOPConversao(lstCFOP, lstCFOPDesc)
+            Call Regras().PopulaListaCFOPConversao(lstCFOP, lstCFOPDesc)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         End Try
@@ -26,7 +33,7 @@ Public Class frm08ConvINTE
     Private Sub cmbTipoImposto_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTipoImposto.SelectedIndexChanged
         DataGridView1.DataSource = Nothing
         Try
-            Call (New ConversaoRegras(MySettingsConnectionStringDB2, MySettingsConnectionStringDB)).CriaComboNomeRegra(Nothing, cmbNomeRegra, cmbTipoImposto.Text, True)
+            Call Regras().CriaComboNomeRegra(Nothing, cmbNomeRegra, cmbTipoImposto.Text, True)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         End Try
@@ -34,9 +41,8 @@ Public Class frm08ConvINTE
     End Sub
 
     Private Sub btnAtualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtualizar.Click
-        ' A new ConversaoRegras each time: its DataSet adds the rows it reads to those read before.
         Try
-            Call (New ConversaoRegras(MySettingsConnectionStringDB2, MySettingsConnectionStringDB)).PopulaGridCFOPConvSintegra(DataGridView1, cmbTipoImposto.Text, cmbNomeRegra.Text, "Cadastro")
+            Call Regras().PopulaGridCFOPConvSintegra(DataGridView1, cmbTipoImposto.Text, cmbNomeRegra.Text, "Cadastro")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         End Try
@@ -46,7 +52,7 @@ Public Class frm08ConvINTE
         DataGridView1.EndEdit()
         Try
             ' Reloaded after saving so the Original columns hold the saved keys and FlagSalvar is back to 'N'.
-            If (New ConversaoRegras(MySettingsConnectionStringDB2, MySettingsConnectionStringDB)).SalvaCFOPConversaoSintegra(DataGridView1, cmbTipoImposto.Text, cmbNomeRegra.Text, False, False, MySettingsUsuarioLogin) Then
+            If Regras().SalvaCFOPConversaoSintegra(DataGridView1, cmbTipoImposto.Text, cmbNomeRegra.Text, False, False, MySettingsUsuarioLogin) Then
                 Call btnAtualizar_Click(sender, e)
             End If
         Catch ex As Exception
@@ -60,7 +66,7 @@ Public Class frm08ConvINTE
         Try
             ' The stored line is found by its key as loaded.
             With DataGridView1.CurrentRow
-                If (New ConversaoRegras(MySettingsConnectionStringDB2, MySettingsConnectionStringDB)).ExcluiCFOPConversaoSintegra(cmbTipoImposto.Text, cmbNomeRegra.Text, .Cells("CFOPOriginal").Value.ToString.Trim, .Cells("CSTOriginal").Value.ToString.Trim, .Cells("AplicacaoOriginal").Value.ToString.Trim) Then
+                If Regras().ExcluiCFOPConversaoSintegra(cmbTipoImposto.Text, cmbNomeRegra.Text, .Cells("CFOPOriginal").Value.ToString.Trim, .Cells("CSTOriginal").Value.ToString.Trim, .Cells("AplicacaoOriginal").Value.ToString.Trim) Then
                     Call btnAtualizar_Click(sender, e)
                 End If
             End With
