@@ -175,9 +175,8 @@ Partial Public Class frmMenu
         End If
         '
         frm.Text = "RFDMonitor.NET Central - Auditoria dos Arquivos das ECFs - (" & cmbCaixaEntrada.Text.Trim & ")"
-        ' The full workstation label is passed uppercased here, whereas the certificate screen
-        ' strips the "Estação: " prefix.
-        frm.WorkStation = lblWorkstation.Text.Trim.ToUpper
+        ' The workstation's name without the label's "Estação: " prefix, uppercased.
+        frm.WorkStation = lblWorkstation.Text.Replace("Estação: ", "").Trim.ToUpper
         frm.Identificacao = Id
         frm.TSPED = TSPED
         frm.ShowDialog()

@@ -34,9 +34,29 @@ Partial Public Class frmMenu
 
 #Region "Formulário"
     ''' <summary>
-    ''' Fills the group list at start, the way the inbox screen refreshes it when it closes.
+    ''' At start: the status bar's workstation ("Estação: " + this computer's name, as its readers
+    ''' strip it) and centralizer name; the user's permissions from the centralizer base's user
+    ''' record (the config's values stand when it can't be read); then the group list, the way
+    ''' the inbox screen refreshes it when it closes.
     ''' </summary>
     Private Sub frmMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lblWorkstation.Text = "Estação: " & My.Computer.Name
+        lblCentralizador.Text = My.Settings.NomeCentralizador
+        Try
+            Dim Seguranca As New MideFen.Seguranca(My.Settings.UsuarioLogin)
+            If Seguranca.TrazerPermissoesUsuarioNaBaseCentralizador(My.Settings.ConnectionStringDB, My.Settings.UsuarioLogin, "") Then
+                My.Settings.ConvSintegra = Seguranca.ConvSintegra
+                My.Settings.SubirXMLAdHoc = Seguranca.SubirXMLAdHoc
+                My.Settings.ManifestacaoCiencia = Seguranca.ManifestacaoCiencia
+                My.Settings.ManifestacaoConfirmacao = Seguranca.ManifestacaoConfirmacao
+                My.Settings.ManifestacaoDestinatario = Seguranca.ManifestacaoDestinatario
+                My.Settings.RespeitaDataLimite = Seguranca.RespeitaDataLimite
+                My.Settings.TicketCompetenciaFechada = Seguranca.TicketCompetenciaFechada
+                My.Settings.PermNotaServico = Seguranca.PermNotaServico
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
         Try
             Dim CaixaEntrada As New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
             If Val(My.Settings.AdminUser) = 0 Then

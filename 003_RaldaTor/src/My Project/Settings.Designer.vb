@@ -101,22 +101,28 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
-        Public ReadOnly Property ConvSintegra() As String
+        Public Property ConvSintegra() As String
             Get
                 Return CType(Me("ConvSintegra"),String)
             End Get
+            Set
+                Me("ConvSintegra") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
-        Public ReadOnly Property PermNotaServico() As String
+        Public Property PermNotaServico() As String
             Get
                 Return CType(Me("PermNotaServico"),String)
             End Get
+            Set
+                Me("PermNotaServico") = value
+            End Set
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
@@ -173,31 +179,40 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
-        Public ReadOnly Property ManifestacaoCiencia() As String
+        Public Property ManifestacaoCiencia() As String
             Get
                 Return CType(Me("ManifestacaoCiencia"),String)
             End Get
+            Set
+                Me("ManifestacaoCiencia") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
-        Public ReadOnly Property ManifestacaoConfirmacao() As String
+        Public Property ManifestacaoConfirmacao() As String
             Get
                 Return CType(Me("ManifestacaoConfirmacao"),String)
             End Get
+            Set
+                Me("ManifestacaoConfirmacao") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
-        Public ReadOnly Property ManifestacaoDestinatario() As String
+        Public Property ManifestacaoDestinatario() As String
             Get
                 Return CType(Me("ManifestacaoDestinatario"),String)
             End Get
+            Set
+                Me("ManifestacaoDestinatario") = value
+            End Set
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
@@ -254,13 +269,16 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("S")>  _
-        Public ReadOnly Property RespeitaDataLimite() As String
+        Public Property RespeitaDataLimite() As String
             Get
                 Return CType(Me("RespeitaDataLimite"),String)
             End Get
+            Set
+                Me("RespeitaDataLimite") = value
+            End Set
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
@@ -299,22 +317,28 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
-        Public ReadOnly Property SubirXMLAdHoc() As String
+        Public Property SubirXMLAdHoc() As String
             Get
                 Return CType(Me("SubirXMLAdHoc"),String)
             End Get
+            Set
+                Me("SubirXMLAdHoc") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
-        Public ReadOnly Property TicketCompetenciaFechada() As String
+        Public Property TicketCompetenciaFechada() As String
             Get
                 Return CType(Me("TicketCompetenciaFechada"),String)
             End Get
+            Set
+                Me("TicketCompetenciaFechada") = value
+            End Set
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
