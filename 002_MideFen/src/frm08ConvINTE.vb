@@ -31,13 +31,18 @@ Public Class frm08ConvINTE
     End Sub
 
     Private Sub cmbTipoImposto_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTipoImposto.SelectedIndexChanged
-        DataGridView1.DataSource = Nothing
+        Call cmbNomeRegra_SelectedIndexChanged(sender, e)
         Try
             Call Regras().CriaComboNomeRegra(Nothing, cmbNomeRegra, cmbTipoImposto.Text, True)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         End Try
         If cmbNomeRegra.Items.Count > 0 Then cmbNomeRegra.SelectedIndex = 0
+    End Sub
+
+    Private Sub cmbNomeRegra_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbNomeRegra.SelectedIndexChanged
+        ' The grid belongs to the tax type and rule it was loaded for; Salvar and Excluir act on the ones shown.
+        DataGridView1.DataSource = Nothing
     End Sub
 
     Private Sub btnAtualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtualizar.Click
