@@ -4,9 +4,10 @@ Partial Public Class ArquivoNF1
 
     ''' <summary>
     ''' Rebuilds the item grid's columns for a grid that does not generate its own: one text
-    ''' column per TabItens column that PopulaDadosGeralNF adds for the same NFP and NF-e forms,
-    ''' and the two observation columns FormataDataGridItens formats, each column's Name equal to
-    ''' its DataPropertyName.
+    ''' column per TabItens column that PopulaDadosGeralNF adds for the same NFP and NF-e forms
+    ''' (for an NF-e, also the entry's effective product and conversion factor), the two
+    ''' observation columns FormataDataGridItens formats and the columns the GNRE calculation
+    ''' writes, each column's Name equal to its DataPropertyName.
     ''' </summary>
     Public Sub CriaColunasDataGridItens(ByRef DataGridItens As DataGridView, ByVal NFP As Boolean, ByVal NFe As Boolean)
         DataGridItens.DataSource = Nothing
@@ -28,7 +29,9 @@ Partial Public Class ArquivoNF1
         If Not NFP Then
             Colunas &= ",TributacaoPIS,PIS,vBCPis,ValorPIS,TributacaoCOFINS,COFINS,vBCCofins,ValorCOFINS,ISS,ValorISS,SitTribISSQN,CodigoServicoISS"
             Colunas &= ",RateioOutras,ValorBaseII,ValorDespAdu,ValorII,ValorIOFII,infAdProd,ValorFreteItem,ValorSeguroItem,ValorOutrasItem,DescontoItem,DadosDI,xPed,nItemPed,FCI,ObsLivreCont,ObsLivreFisco"
-            If NFe Then Colunas &= ",DadosMedicamento,indTot,vTotTrib,Tanques,Sequencial,UsoItem"
+            If NFe Then Colunas &= ",DadosMedicamento,indTot,vTotTrib,Tanques,Sequencial,UsoItem,CodigoProdutoEfetivado,FatorConvEstoque"
+            ' What TORROREXMonitorFuncoes.CalculaValorICMSSTComparaGNRE writes for each item.
+            If NFe Then Colunas &= ",ValorBaseICMSCalculado,ValorICMSCalculado,ValorBaseICMSSubsCalculado,ValorICMSSubsCalculado,ICMSReducOpeIntUsadoCalculo,ICMSAliqOpeIntUsadoCalculo,ICMSAliqFinalOpeIntUsadoCalculo,IVAAjustadoUsadoCalculo,IVAOpeIntUsadoCalculo,CSTUsadoCalculo,ICMSValorPautaOpeIntUsadoCalculo"
         End If
 
         For Each Coluna As String In Colunas.Split(",")

@@ -59,9 +59,14 @@ Partial Public Class frmMenu
         frmListagemNFES.Origem = "GDFE"
         frmListagemNFES.Documento = "NFE"
         frmListagemNFES.Text = "(NFe) - Listagem de NFes Recebidas"
-        ' BAK is passed on as the value that VerificaBloqueioPermissoes returned for the current
-        ' inbox.
+        ' BAK and the other inbox flags are passed on as VerificaBloqueioPermissoes returned them for
+        ' the current inbox, the SPED connection as DescobreConexaoSPEDCaixaEntrada found it.
         frmListagemNFES.BAK = BAK
+        frmListagemNFES.PRD = PRD : frmListagemNFES.INTE = INTE : frmListagemNFES.SPK = SPK : frmListagemNFES.INV = INV : frmListagemNFES.TSPED = TSPED : frmListagemNFES.WSProducaoPRD = WSProducaoPRD
+        frmListagemNFES.ConnectionStringSPED = ConnectionStringSPED : frmListagemNFES.NomeDatabaseSPED = NomeDatabaseSPED
+        frmListagemNFES.NomeIdentificacao = NomeCaixaEntradaSelecionada
+        frmListagemNFES.WorkStation = lblWorkstation.Text.Replace("Estação: ", "")
+        frmListagemNFES.MySettingsIDCentralizador = My.Settings.IDCentralizador : frmListagemNFES.MySettingsPathNFeXML = My.Settings.PathNFeXML : frmListagemNFES.MySettingsCertificadoSerial = My.Settings.CertificadoSerial
         '
         Me.Cursor = Cursors.WaitCursor
         ' DoEvents lets the wait cursor paint before the dialog's own loading starts.

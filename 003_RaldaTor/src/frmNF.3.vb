@@ -136,6 +136,9 @@ Partial Public Class frmNF
             tabTimeLine.Hide()
         End If
 
+        ' The registration query's layout version, as the other screens that consult the Sefaz register get it.
+        Funcoes.VersoesCorrentesWSSefaz("", MySettingsleiauteConsultaCadastro)
+
         CE = New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
         CE.Identificacao = Identificacao
         ' If the company record is not found, Load stops here. The flags below are not read, and
@@ -149,6 +152,11 @@ Partial Public Class frmNF
         ' The company flags are kept as "S"/"N" text rather than Boolean.
         Manifestacao = IIf(CE.Manifestacao, "S", "N")
         CodigoAcesso = CE.CodigoAcesso
+        ' What the validation, the GNRE calculation and the reports read of the inbox record.
+        vUF = CE.UF : IndAtiv = CE.IndAtiv : VinculaManifestacaoValidacao = CE.VinculaManifestacaoValidacao : vCaixaEntradaBaseRelacionaProduto = CE.CaixaEntradaBaseRelacionaProduto
+        LimiteDiasManifestValidEstadual = CE.LimiteDiasManifestValidEstadual : LimiteDiasManifestValidInterEstadual = CE.LimiteDiasManifestValidInterEstadual
+        RelacionarProdutosNaoCadastrados = CE.RelacionarProdutosNaoCadastrados : RevalidarNotasJaImportadasTSPED = CE.RevalidarNotasJaImportadasTSPED
+        FlagCod9999 = CE.FlagCod9999 : ObrigatorioProdutoValidacao = CE.ObrigatorioProdutoValidacao : ObrigatorioDigitarDataApuracao = CE.ObrigatorioDigitarDataApuracao
 
         ' Every option is hidden first, then shown again only when NFP is not set. Both paths
         ' therefore end in a known state whatever the designer had.

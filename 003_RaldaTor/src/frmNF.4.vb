@@ -74,6 +74,11 @@ Partial Public Class frmNF
             ' Every ArquivoNF property read after this line is expected to have been filled by
             ' this call.
             ArquivoNF.PopulaDadosGeralNF(Dados, DadosGridItens, DataGridFaturas, DadosGridFaturas, False, False, "S", Identificacao, "", "", "", "", "N")
+            ' The grid's columns that the load does not fill (those the GNRE calculation writes) are
+            ' added to its table, so the calculated values reach the table the GNRE screen shows.
+            For Each Coluna As DataGridViewColumn In DataGridItens.Columns
+                If Not DadosGridItens.Tables("TabItens").Columns.Contains(Coluna.DataPropertyName) Then DadosGridItens.Tables("TabItens").Columns.Add(Coluna.DataPropertyName)
+            Next
 
             DataGridItens.DataSource = DadosGridItens
             DataGridItens.DataMember = "TabItens"
@@ -626,7 +631,7 @@ Partial Public Class frmNF
             Exit Sub
         End If
         Dim Ocorrencias As String = ""
-        Funcoes.CalculaValorICMSSTComparaGNRE(ConnectionStringSPED, IndAtiv, txtDataEntradaSaida.Text, vUF, txtCnpjCpf.Text.Trim, cmbUF.Text.Trim, DataGridItens, Ocorrencias, False)
+        Funcoes.CalculaValorICMSSTComparaGNRE(ConnectionStringSPED, IndAtiv, txtDataEntradaSaida.Text, vUF, txtCNPJCPFEmitente.Text.Trim, txtUFEmitente.Text.Trim, DataGridItens, Ocorrencias, False)
         Dim frm As New frmRFDCalculoGNRE
         Dim ds As DataSet = DataGridItens.DataSource
         frm.Tabela = ds.Tables(DataGridItens.DataMember).Copy
@@ -635,9 +640,9 @@ Partial Public Class frmNF
         frm.CaixaEntrada = Identificacao
         frm.NomeCaixaEntrada = NomeIdentificacao
         frm.UFCaixaEntrada = vUF
-        frm.CNPJCPFEmitente = txtCnpjCpf.Text.Trim
-        frm.RazaoSocialEmitente = txtRazaoSocial.Text.Trim
-        frm.UFEmitente = cmbUF.Text.Trim
+        frm.CNPJCPFEmitente = txtCNPJCPFEmitente.Text.Trim
+        frm.RazaoSocialEmitente = txtRazaoSocialEmitente.Text.Trim
+        frm.UFEmitente = txtUFEmitente.Text.Trim
         frm.DataEmissaoNFE = txtDataEmissao.Text
         frm.DataEntradaSaidaApuracao = txtDataEntradaSaida.Text
         frm.Serie = txtSerie.Text.Trim
@@ -646,17 +651,18 @@ Partial Public Class frmNF
     End Sub
 
     ''' <summary>
-    ''' Queries the Sefaz events of each selected note, as the validation does for its note.
+    ''' Queries the Sefaz events of each selected note, as the validation does for its note: each
+    ''' note with its own search, so no note's events are applied to another.
     ''' </summary>
     Private Sub btnBuscarEventosSefazGDFELight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscarEventosSefazGDFELight.Click, btnBuscarEventosSefaz.Click
         If DataGridView1.SelectedRows.Count = 0 Then
             MsgBox("Nenhuma Nota Fiscal Selecionada", MsgBoxStyle.Information, "MENSAGEM")
             Exit Sub
         End If
-        Dim Eventos As New NFEEVE(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB, My.Settings.NotaFiscalSQL, Identificacao)
         Me.Cursor = Cursors.WaitCursor
         Try
             For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim Eventos As New NFEEVE(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB, My.Settings.NotaFiscalSQL, Identificacao)
                 Eventos.NovaConsultarEventosXML(Nothing, OpcaoCertificadoPublico, Linha.Cells("CNPJCPFEmitente").Value.ToString.Trim, Linha.Cells("Serie").Value.ToString.Trim, Linha.Cells("NumeroNFE").Value.ToString.Trim, Linha.Cells("ChaveAcessoNFE").Value.ToString.Trim, Mid(cmbStatus.Text, 1, 1), My.Settings.PathNFeWSDL, My.Settings.CertificadoSerial, My.Settings.PathNFeXML, My.Settings.ConnectionStringDB2, My.Settings.IDCentralizador, TSPED)
             Next
             MsgBox("Processamento Concluído Com Sucesso!", MsgBoxStyle.Exclamation, "MENSAGEM")

@@ -70,7 +70,7 @@ FimGeracao:
 
     ''' <summary>
     ''' Clears all four filter fields first, so no earlier filter is still set when the list
-    ''' reloads.
+    ''' reloads; the key is cleared after its one reload, so later refreshes list the period again.
     ''' </summary>
     Private Sub btnChaveAcesso_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChaveAcesso.Click
 
@@ -90,7 +90,7 @@ FimGeracao:
 
         btnRefresh_Click(sender, e)
 
-        NumeroEspecifico = ""
+        ChaveEspecifica = ""
 
         ' Repaints the grid before the modal message, so the empty list is visible behind it.
         If DataGridView1.Rows.Count = 0 Then

@@ -103,7 +103,24 @@ Partial Public Class frmNF
                     Case "Filtrar Manifest. Ciência" : SQL += " and exists (select 1" & Eventos & "('210210'))"
                     Case "Filtrar Manifest. Desconhecimento" : SQL += " and exists (select 1" & Eventos & "('210220'))"
                     Case "Filtrar Manifest. Não Realizada" : SQL += " and exists (select 1" & Eventos & "('210240'))"
+                    Case "Filtrar Sem Manifest. Estaduais", "Filtrar Sem Manifest. Interestaduais" : SQL += " and not exists (select 1" & Eventos & "('210210','210200','210220','210240'))"
+                    Case "Filtrar Sem Manifest. Validados" : SQL += " and isnull(e.StatusConsultaNFe,'N') = 'V' and not exists (select 1" & Eventos & "('210210','210200','210220','210240'))"
+                    Case "Filtrar Não Valid. Sem Manifest. Estaduais", "Filtrar Não Valid. Sem Manifest. Interestaduais" : SQL += " and isnull(e.StatusConsultaNFe,'N') = 'N' and not exists (select 1" & Eventos & "('210210','210200','210220','210240'))"
+                    Case "Filtrar Não Valid. Sem Manifest. Definitiva Estaduais", "Filtrar Não Valid. Sem Manifest. Definitiva Interestaduais" : SQL += " and isnull(e.StatusConsultaNFe,'N') = 'N' and not exists (select 1" & Eventos & "('210200','210220','210240'))"
+                    Case "Filtrar Emitentes Situação Cadastral Não Habilitado" : SQL += " and e.cSit = '0'"
+                    Case "Filtrar com Combustiveis p/ LMC"
+                        SQL += " and exists (select 1 from TORROREXNota1Item i with (nolock) where i.CaixaEntrada = n.CaixaEntrada"
+                        SQL += " and i.CNPJCPFEmitente = n.CNPJCPFEmitente and i.Serie = n.Serie and i.Numero = n.Numero and isnull(i.cProdANP,'') <> '')"
                 End Select
+                ' Estaduais are the notes whose emitter is in the inbox's state, as the validation
+                ' tells the manifestation limits apart.
+                If cmbFiltroValidacoes.Text.EndsWith(" Estaduais") Then
+                    SQL += " and e.UFEmitente = ?"
+                    Comando.Parameters.AddWithValue("@UF", vUF)
+                ElseIf cmbFiltroValidacoes.Text.EndsWith(" Interestaduais") Then
+                    SQL += " and e.UFEmitente <> ?"
+                    Comando.Parameters.AddWithValue("@UF", vUF)
+                End If
 
                 ' The manifestation sheet's filter lists only the keys the imported sheet holds.
                 If sender Is btnPlanilhaManifestAplicarFiltro Then

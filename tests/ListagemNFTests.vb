@@ -1,0 +1,47 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MideFen
+
+' The NF-e listing (frmNF, as the menu opens it): the access-key filter serves one refresh and is
+' then cleared, and the note's item grid carries every column the GNRE calculation reads and writes.
+Public Class ListagemNFTests
+
+    <Fact>
+    Public Sub FiltroChaveAcesso_DepoisDaListagem_FicaLimpo()
+        Using Tela As New RaldaTor.frmNF
+            Dim Botao As ToolStripItem = CType(Tela.Controls.Find("Toolbar", True)(0), ToolStrip).Items("btnChaveAcesso")
+            ' The key is typed into the program's input box; the listing's own message (the
+            ' database one, here) and the empty-list notice are noted and closed.
+            Dim Responde As New Timer With {.Interval = 20}
+            AddHandler Responde.Tick, Sub()
+                                          For Each Caixa As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Filtrar Chave de Acesso NFE").ToList()
+                                              Responde.Stop()
+                                              Caixa.Controls.OfType(Of TextBox)().First().Text = "35240111111111000111550010000001231000001234"
+                                              Caixa.DialogResult = DialogResult.OK
+                                          Next
+                                      End Sub
+            Dim Textos As New List(Of String)
+            Mensagens.Durante(Tela, Sub()
+                                        Responde.Start()
+                                        Botao.PerformClick()
+                                    End Sub, Textos)
+            Assert.Contains(Textos, Function(m) m IsNot Nothing AndAlso m.Contains("Não Há Registros"))
+            Assert.Equal("", GetType(RaldaTor.frmNF).GetField("ChaveEspecifica", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Tela))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GradeDeItensDaNFe_TemAsColunasDoCalculoGNRE()
+        ' Mono's OleDbConnection constructor throws, so ArquivoNF1's field initializers can't run
+        ' here; the method reads no field.
+        Dim ArquivoNF As ArquivoNF1 = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ArquivoNF1))
+        Dim Grade As New DataGridView With {.AutoGenerateColumns = False}
+        ArquivoNF.CriaColunasDataGridItens(Grade, False, True)
+        For Each Coluna As String In {"CodigoProdutoEfetivado", "FatorConvEstoque", "Qtde", "ValorICMSSubs", "ValTot", "DescontoItem", "ValorFreteItem", "ValorSeguroItem", "ValorOutrasItem", "ValorIPI", "ICMS", "CFOPItem", "NCM",
+                                      "ValorBaseICMSCalculado", "ValorICMSCalculado", "ValorBaseICMSSubsCalculado", "ValorICMSSubsCalculado", "ICMSReducOpeIntUsadoCalculo", "ICMSAliqOpeIntUsadoCalculo",
+                                      "ICMSAliqFinalOpeIntUsadoCalculo", "IVAAjustadoUsadoCalculo", "IVAOpeIntUsadoCalculo", "CSTUsadoCalculo", "ICMSValorPautaOpeIntUsadoCalculo"}
+            Assert.True(Grade.Columns.Contains(Coluna), Coluna)
+        Next
+    End Sub
+
+End Class
