@@ -59,7 +59,7 @@ Public Class frmPRD
 
         txtProcurar.Text = FiltroDesc
         ' An empty MySettingsPRD falls back to PRD. btnAlteraNCMCadProduto refuses to work unless
-        ' the resulting value is "S".
+        ' the resulting value is "S", and the product register opened here gets it as its PRD.
         If MySettingsPRD = "" Then
             MySettingsPRD = PRD
         End If
@@ -286,7 +286,7 @@ Public Class frmPRD
         frmProduto.CaixaEntrada = Identificacao
         frmProduto.ConnectionStringSPED = ConnectionStringSPED
         frmProduto.NomeDatabaseSPED = NomeDatabaseSPED
-        frmProduto.PRD = PRD
+        frmProduto.PRD = MySettingsPRD
         frmProduto.INTE = INTE
         frmProduto.INV = INV
         frmProduto.TSPED = TSPED

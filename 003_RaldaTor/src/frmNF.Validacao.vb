@@ -27,6 +27,7 @@ Partial Public Class frmNF
         frm.NomeCentralizador = My.Settings.NomeCentralizador
         frm.MySettingsUsuarioLogin = My.Settings.UsuarioLogin
         frm.MySettingsCertificadoSerial = MySettingsCertificadoSerial
+        frm.MySettingsPathNFeXML = MySettingsPathNFeXML
         frm.MySettingsNotaFiscalSQL = MySettingsNotaFiscalSQL
         frm.MySettingsTicketCompetenciaFechada = My.Settings.TicketCompetenciaFechada
         frm.VinculaManifestacaoValidacao = VinculaManifestacaoValidacao

@@ -533,10 +533,10 @@ Partial Public Class frmRFDMonitorValidacaoNova
     End Sub
     Private Sub chkFiltroEANTrib_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFiltroEANTrib.CheckedChanged
 
-        ' Both the EAN and the taxable EAN of the current item must be filled. Otherwise a filter
-        ' box is unchecked and nothing else changes.
+        ' Both the EAN and the taxable EAN of the current item must be filled. Otherwise the box
+        ' is unchecked and nothing else changes.
         If EANCorrente.Trim.Length = 0 Then
-            Me.chkFiltroEAN.Checked = False
+            Me.chkFiltroEANTrib.Checked = False
             Exit Sub
         End If
 

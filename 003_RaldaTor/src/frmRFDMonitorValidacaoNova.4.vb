@@ -1514,13 +1514,83 @@ RetornaZinho:
     End Function
 
     ''' <summary>
-    ''' Enter in the access key loads that note (model 57 is a CT-e, any other an NF-e); Escape
-    ''' closes the screen.
+    ''' What the program holds for the NF-e about to load, read before its items (whose installments
+    ''' come from its XML): the emitter and status of its XML record (RFDNFE, the row the save
+    ''' updates), its stored XML (NFEXML, also what "Salvar XML" writes), and the SEFAZ consultation
+    ''' of its key. The reply fills the message box and the events grid, and gives what the save
+    ''' writes: valid for an authorized note (100/150), invalid otherwise, and status C (cancelled,
+    ''' still without XML) for a cancellation (101/151/155) that came with no cancellation event, as
+    ''' NFEEVE moves such a note. Each part ends in its own message when it fails.
+    ''' </summary>
+    Private Sub ConsultarNFe()
+        Dim cn As OleDbConnection = Nothing
+        Dim cm As New OleDbCommand
+        Dim dr As OleDbDataReader
+        Dim ProtocoloXMLCancel As String = ""
+        Try
+            cn = New OleDbConnection(ConnectionStringDBCentralizador)
+            cm.Connection = cn
+            cn.Open()
+            cm.CommandText = "select RazaoSocialEmitente, UFEmitente, Status from RFDNFE with (nolock) where ChaveAcessoNFE = ? and CaixaEntrada = ? and SeqRecepcao = 1"
+            cm.Parameters.AddWithValue("?", txtChaveAcessoNFE.Text.Trim)
+            cm.Parameters.AddWithValue("?", Identificacao)
+            dr = cm.ExecuteReader
+            If dr.Read Then
+                txtRazaoSocialEmitente.Text = dr("RazaoSocialEmitente").ToString.Trim
+                txtUFEmitente.Text = dr("UFEmitente").ToString.Trim
+                txtStatus.Text = dr("Status").ToString.Trim
+            End If
+            dr.Close()
+            UF = txtUFEmitente.Text
+            UFEmitente = txtUFEmitente.Text
+            ' ARCHIVE_XMLNFE puts its own SQL, which takes no parameters, on the same command.
+            cm.Parameters.Clear()
+            Funcoes.ARCHIVE_XMLNFE(cm, txtChaveAcessoNFE.Text.Trim, ConteudoXML, ProtocoloXMLCancel)
+        Catch ex As OleDbException
+            MsgBox("Mensagem do Banco de Dados: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
+        End Try
+
+        Dim WServ As New MideFen.NFE
+        Try
+            WServ.Ambiente = "1"
+            WServ.NomeRespostaXML = MySettingsPathNFeXML & "\ConsultaNFe-rec.XML"
+            WServ.ExecutaWebServicesConsultaNFE(MySettingsIDCentralizador, Identificacao, txtChaveAcessoNFE.Text.Trim, OpcaoCertificadoPublico, MySettingsPathNFeXML)
+            If WServ.CodigoResposta.Trim = "-01" Then
+                Throw New Exception("Erro - Retorno da Verificação na SEFAZ da chave: " & txtChaveAcessoNFE.Text.Trim & " - " & WServ.CodigoResposta.Trim & " - " & WServ.MensagemResposta)
+            End If
+            txtMensagemResposta.Text = WServ.CodigoResposta.Trim & "-" & WServ.MensagemResposta.Trim
+            StatusConsultaNFe = IIf(WServ.CodigoResposta = "100" Or WServ.CodigoResposta = "150", "V", "I")
+            CodMsgSefaz = WServ.CodMsgSefaz
+            MsgSefaz = WServ.MsgSefaz
+            VirarStatusC = (WServ.CodigoResposta = "101" Or WServ.CodigoResposta = "151" Or WServ.CodigoResposta = "155") And Not WServ.HouveRespostaEventoDeCancelamento
+            Dim DSEventos As New DataSet
+            DSEventos.Tables.Add(WServ.TabelaEventos)
+            DataGridEventos.DataSource = DSEventos
+            DataGridEventos.DataMember = "TabelaEventos"
+            ' The reply XML is written to NomeRespostaXML only with the reply's protocol row.
+            If WServ.CodigoResposta.Length <> 0 Then
+                Dim doc As New XmlDocument
+                doc.Load(WServ.NomeRespostaXML)
+                NfeXMLInnerXml = doc.InnerXml.Trim
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Enter in the access key loads that note (model 57 is a CT-e, any other an NF-e, which is
+    ''' first consulted); Escape closes the screen.
     ''' </summary>
     Private Sub frmRFDMonitorValidacaoNova_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter And Me.ActiveControl Is txtChaveAcessoNFE Then
             LimparTela()
             TipoXML = IIf(Mid(txtChaveAcessoNFE.Text.Trim, 21, 2) = "57", "CTE", "NFE")
+            If TipoXML = "NFE" Then ConsultarNFe()
             CarregarGridItens()
         ElseIf e.KeyCode = Keys.Escape Then
             Me.Close()

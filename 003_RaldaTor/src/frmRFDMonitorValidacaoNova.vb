@@ -155,15 +155,17 @@ Partial Public Class frmRFDMonitorValidacaoNova
     End Sub
 
     Private Sub LimparTela()
-        ' Empties the note on screen, so the next access key starts from a clean form.
+        ' Empties the note on screen and what was read and consulted for it, so the next access key
+        ' starts from a clean form.
         txtSerie.Text = "" : txtNumero.Text = "" : txtCNPJCPFEmitente.Text = "" : txtRazaoSocialEmitente.Text = ""
-        txtUFEmitente.Text = "" : txtValorTotal.Text = "" : txtFaturas.Text = "" : txtMensagemResposta.Text = ""
+        txtUFEmitente.Text = "" : txtValorTotal.Text = "" : txtFaturas.Text = "" : txtMensagemResposta.Text = "" : txtStatus.Text = ""
+        StatusConsultaNFe = "" : CodMsgSefaz = "" : MsgSefaz = "" : NfeXMLInnerXml = "" : ConteudoXML = "" : UF = "" : UFEmitente = "" : VirarStatusC = False
         txtDataEntradaSaidaApuracao.Text = "" : txtDataEntradaSaida.Text = ""
         DataGridItens.DataSource = Nothing
         DataGridItens.Columns.Clear()
         DataGridFaturas.Columns.Clear()
         DataGridEventos.DataSource = Nothing
-        chkFiltroEAN.Checked = False : chkFiltroNCM.Checked = False : chkFiltroDesc.Checked = False
+        chkFiltroEAN.Checked = False : chkFiltroEANTrib.Checked = False : chkFiltroNCM.Checked = False : chkFiltroDesc.Checked = False
         LinhaCorrente = -1
     End Sub
 
@@ -181,7 +183,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
             DescricaoCorrente = Convert.ToString(.Cells("Descricao").Value).Trim
             UnidadeCorrente = Convert.ToString(.Cells("Unidade").Value).Trim
         End With
-        chkFiltroEAN.Checked = False : chkFiltroNCM.Checked = False : chkFiltroDesc.Checked = False
+        chkFiltroEAN.Checked = False : chkFiltroEANTrib.Checked = False : chkFiltroNCM.Checked = False : chkFiltroDesc.Checked = False
     End Sub
 
     ''' <summary>
