@@ -53,6 +53,12 @@ Partial Public Class frmMenu
                 My.Settings.RespeitaDataLimite = Seguranca.RespeitaDataLimite
                 My.Settings.TicketCompetenciaFechada = Seguranca.TicketCompetenciaFechada
                 My.Settings.PermNotaServico = Seguranca.PermNotaServico
+                My.Settings.DigitarProdutoRelacionado = Seguranca.DigitarProdutoRelacionado
+                My.Settings.PermCadastroProdutos = Seguranca.PermCadastroProdutos
+                My.Settings.PermSincronizacaoCad = Seguranca.PermSincronizacaoCad
+                My.Settings.ValidaNCM = Seguranca.ValidaNCM
+                My.Settings.BloqueioAplicacao = Seguranca.BloqueioAplicacao
+                My.Settings.CfopBloqueio = Seguranca.CfopBloqueio
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")

@@ -30,6 +30,12 @@ Partial Public Class frmNF
         frm.MySettingsPathNFeXML = MySettingsPathNFeXML
         frm.MySettingsNotaFiscalSQL = MySettingsNotaFiscalSQL
         frm.MySettingsTicketCompetenciaFechada = My.Settings.TicketCompetenciaFechada
+        frm.MySettingsDigitarProdutoRelacionado = My.Settings.DigitarProdutoRelacionado
+        frm.MySettingsPermCadastroProdutos = My.Settings.PermCadastroProdutos
+        frm.MySettingsPermSincronizacaoCad = My.Settings.PermSincronizacaoCad
+        frm.MySettingsValidaNCM = My.Settings.ValidaNCM
+        frm.MySettingsBloqueioAplicacao = My.Settings.BloqueioAplicacao
+        frm.MySettingsCfopBloqueio = My.Settings.CfopBloqueio
         frm.VinculaManifestacaoValidacao = VinculaManifestacaoValidacao
         frm.Manifestacao = Manifestacao
         frm.TSPED = TSPED

@@ -569,6 +569,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
         Combo.add("1–GNRE", "1")
         Combo.Bind(cmbC112_COD_DA)
         cmbModalidade.SelectedIndex = 0
+        UsarBaseFisicaSPED = Funcoes.UsarBaseFisicaSPED(MySettingsPRD, MySettingsINTE, MySettingsTSPED, NomeDatabaseSPED)
         LimparTela()
     End Sub
 

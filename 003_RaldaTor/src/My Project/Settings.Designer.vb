@@ -125,6 +125,78 @@ Namespace My
             End Set
         End Property
 
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
+        Public Property DigitarProdutoRelacionado() As String
+            Get
+                Return CType(Me("DigitarProdutoRelacionado"),String)
+            End Get
+            Set
+                Me("DigitarProdutoRelacionado") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
+        Public Property PermCadastroProdutos() As String
+            Get
+                Return CType(Me("PermCadastroProdutos"),String)
+            End Get
+            Set
+                Me("PermCadastroProdutos") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
+        Public Property PermSincronizacaoCad() As String
+            Get
+                Return CType(Me("PermSincronizacaoCad"),String)
+            End Get
+            Set
+                Me("PermSincronizacaoCad") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
+        Public Property ValidaNCM() As String
+            Get
+                Return CType(Me("ValidaNCM"),String)
+            End Get
+            Set
+                Me("ValidaNCM") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("N")>  _
+        Public Property BloqueioAplicacao() As String
+            Get
+                Return CType(Me("BloqueioAplicacao"),String)
+            End Get
+            Set
+                Me("BloqueioAplicacao") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property CfopBloqueio() As String
+            Get
+                Return CType(Me("CfopBloqueio"),String)
+            End Get
+            Set
+                Me("CfopBloqueio") = value
+            End Set
+        End Property
+
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("")>  _
