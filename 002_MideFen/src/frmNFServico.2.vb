@@ -62,7 +62,6 @@ Partial Public Class frmNFServico
     Dim NumeroEspecifico As String = ""
     Public PerguntarSalvar As Boolean = False
     Private IND_OPER As String = "0" '0-ENTRADA, 1-SAIDA
-    Dim CodigoGenericoNFServico As String = ""
     Public NomeCaixaEntrada As String = ""
     Public CpfResponsavel As String = ""
     Public NomeResponsavel As String = ""
@@ -71,6 +70,17 @@ Partial Public Class frmNFServico
     Public CodigoContribuinte As String = ""
     Public NatRendPadraoR4080 As String = ""
 #End Region
+
+    ''' <summary>
+    ''' The inbox's generic service code for the operation of the note on screen (cmbIND_OPER, which
+    ''' the imports set note by note): the provided-services code for "1", the contracted one
+    ''' otherwise.
+    ''' </summary>
+    Private ReadOnly Property CodigoGenericoNFServico As String
+        Get
+            Return IIf(Mid(cmbIND_OPER.Text, 1, 1) = "1", CodigoGenericoNFServicoPrestado, CodigoGenericoNFServicoContratado)
+        End Get
+    End Property
 
     ''' <summary>
     ''' The public fields keep their declared defaults after construction; only the controls are

@@ -216,8 +216,9 @@ Partial Public Class frmNFServico
         Cid.TSPED = Me.TSPED
         Cid.ConnectionStringSPED = ConnectionStringSPED
         Cid.ConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+        ' NFTS are notes of services taken, so they take the contracted-services generic code.
         If CodigoCidadeCaixaEntrada = "3550308" Then
-            Cid.ProcessaNFTS(Me, Me.CaixaEntrada, InscricaoMunicipal, IndAtiv, RegimeTributario, CodigoGenericoNFServico, IND_OPER)
+            Cid.ProcessaNFTS(Me, Me.CaixaEntrada, InscricaoMunicipal, IndAtiv, RegimeTributario, CodigoGenericoNFServicoContratado, IND_OPER)
         End If
 
 

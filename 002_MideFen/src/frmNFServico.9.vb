@@ -212,9 +212,10 @@ Partial Public Class frmNFServico
                 cmbCodContribuicao.SelectedIndex = 1
                 cmbCOD_ATIV_ECON.SelectedIndex = -1
 
-                ' When a generic service code is set and TipoServico is "P" or "T", every invoice
-                ' uses that one code. If the product lookup fails here, Exit Sub ends the whole
-                ' import, though rows saved so far stay saved and Finally still runs.
+                ' When the inbox has a generic service code for the note's operation (provided or
+                ' contracted) and TipoServico is "P" or "T", the invoice uses that code. If the
+                ' product lookup fails here, Exit Sub ends the whole import, though rows saved so
+                ' far stay saved and Finally still runs.
                 If Not CodigoGenericoNFServico.Trim.Length = 0 And (TipoServico = "P" Or TipoServico = "T") Then
                     CodServ = CodigoGenericoNFServico
                     Dim objServ As New NFServico(MySettingsConnectionStringMYGASGER,

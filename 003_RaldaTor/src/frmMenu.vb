@@ -76,7 +76,8 @@ Partial Public Class frmMenu
     ''' </summary>
     Private Sub btnNFServicos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNFServicos.Click, mnuNFServico.Click
         If Not CaixaEntradaLiberada(sender) Then Exit Sub
-        ' The prefeitura login, its responsible person and the REINF default income nature are
+        ' The prefeitura login, its responsible person, the municipal registration and city, the
+        ' generic service codes (provided and contracted) and the REINF default income nature are
         ' kept on the inbox record, read as the Sintegra conversion reads it.
         Dim cx As New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
         cx.Identificacao = CaixaEntradaSelecionada
@@ -89,6 +90,10 @@ Partial Public Class frmMenu
         frm.NomeResponsavel = cx.NomeResponsavel
         frm.EMailResponsavel = cx.EMailResponsavel
         frm.NatRendPadraoR4080 = cx.NatRendPadraoR4080
+        frm.InscricaoMunicipal = cx.InscricaoMunicipal
+        frm.CodigoCidadeCaixaEntrada = cx.CodigoCidadeCaixaEntrada
+        frm.CodigoGenericoNFServicoPrestado = cx.CodigoGenericoNFServico
+        frm.CodigoGenericoNFServicoContratado = cx.CodigoGenericoNFServicoContratado
         frm.CaixaEntrada = CaixaEntradaSelecionada
         frm.NomeCaixaEntrada = NomeCaixaEntradaSelecionada
         frm.MySettingsConnectionStringMYGASGER = My.Settings.ConnectionStringDB2
