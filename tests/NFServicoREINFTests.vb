@@ -67,4 +67,40 @@ Public Class NFServicoREINFTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ExportarServicosTomados_ArquivoDeLarguraFixa()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "servtomados_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim frm = TelaComoOMenuAbre()
+        frm.txtCompetencia.Value = New Date(2024, 3, 1)
+        ' Notes with the columns of NFServico.PopulaNFTS.
+        Dim Notas As New DataTable("Tabela")
+        For Each Coluna As String In {"InscricaoMunicipal", "Indicador", "Identificacao", "Nome", "DataInicio", "DataFim", "NUM_DOC", "COD_PART", "razaosocial", "IndicadorPart", "ISS_RET", "A170_DESCR_COMPL"}
+            Notas.Columns.Add(Coluna)
+        Next
+        Notas.Columns.Add("DT_DOC", GetType(Date))
+        Notas.Columns.Add("VL_DOC", GetType(Decimal))
+        Notas.Columns.Add("ISS_RETVal", GetType(Decimal))
+        Notas.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "15", "11111111000111", "PRESTADOR A", "2", "1", "Limpeza", New Date(2024, 3, 10), 1500.55D, 30.01D)
+        Notas.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "16", "22222222000122", "PRESTADOR B", "2", "2", "", New Date(2024, 3, 11), 200.25D, DBNull.Value)
+        frm.DataGridView1.DataSource = Notas
+        Dim Responde = RespondePasta(Pasta)
+        Try
+            Mensagens.Durante(frm, AddressOf frm.btnExportarServTomados.PerformClick)
+
+            Dim Linhas = File.ReadAllLines(Path.Combine(Pasta, Caixa & "_ServicosTomados_3_2024.Dat"), System.Text.Encoding.Default)
+            Assert.Equal(4, Linhas.Length)
+            Assert.Equal("1001" & "01234567" & "20240301" & "20240331", Linhas(0))
+            Assert.Equal(1370 + "Limpeza".Length, Linhas(1).Length)
+            Assert.Equal(1370, Linhas(2).Length)
+            Assert.StartsWith("2" & "00000015" & "20240310000000", Linhas(1))
+            Assert.Equal("00000000" & "2" & "11111111000111" & "PRESTADOR A".PadRight(75), Linhas(1).Substring(61, 98))
+            Assert.Equal("9" & "0000002" & "000000000170080" & "000000000000000" & "000000000003001" & "000000000000000", Linhas(3))
+        Finally
+            Responde.Stop()
+            frm.Dispose()
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
 End Class

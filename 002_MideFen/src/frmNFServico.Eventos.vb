@@ -327,7 +327,7 @@ Partial Public Class frmNFServico
                 NF.PopulaNFTS(Dados)
             End If
             Dim Grid As New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = Dados.Tables("Tabela")}
-            ExportaServTomados(fbd.SelectedPath & "\" & Me.CaixaEntrada & "_" & Tipo & "_" & txtCompetencia.Value.Month & "_" & txtCompetencia.Value.Year & ".txt", Grid)
+            ExportaServTomados(fbd.SelectedPath & "\" & Me.CaixaEntrada & "_" & Tipo & "_" & txtCompetencia.Value.Month & "_" & txtCompetencia.Value.Year & ".txt", Grid, IIf(Tipo = "NFSe", "1", "0"))
             MsgBox("Salvo com sucesso!", MsgBoxStyle.Information, "MENSAGEM")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
@@ -337,18 +337,49 @@ Partial Public Class frmNFServico
     End Sub
 
     ''' <summary>
-    ''' Grava as linhas da grid no arquivo, uma nota por linha, com os campos separados por ";".
+    ''' Grava as notas da grid no arquivo de largura fixa de serviços tomados, nos campos e larguras
+    ''' do arquivo da extração de NFS (TORROREXExtracaoNFS): registro 1 (inscrição municipal e
+    ''' período da primeira linha), um registro 2 por nota e o registro 9 (quantidade e totais). As
+    ''' colunas são as de NFServico.PopulaNFSe/PopulaNFTS (o tomador é a Caixa de Entrada:
+    ''' Indicador, Identificacao, InscricaoMunicipal); os campos que elas não trazem saem vazios, na
+    ''' sua largura. TipoRegistro "1" (serviços prestados) põe no cabeçalho a inscrição do
+    ''' participante.
     ''' </summary>
-    Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView)
+    Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView, Optional ByVal TipoRegistro As String = "0")
+        Dim SomaVL_DOC, SomaVL_DEDUCOES, SomaISS_RETVal As Decimal
         Using Arquivo As New IO.StreamWriter(NomeArquivo, False, System.Text.Encoding.Default)
+            Dim Primeira As DataGridViewRow = dgv.Rows(0)
+            Arquivo.Write("1" & "001" & CampoServTomados(Primeira, IIf(TipoRegistro = "0", "InscricaoMunicipal", "InscricaoMunicipalPart")).PadLeft(8, "0") & CampoServTomados(Primeira, "DataInicio") & CampoServTomados(Primeira, "DataFim") & vbNewLine)
             For Each Linha As DataGridViewRow In dgv.Rows
-                Dim Campos As New List(Of String)
-                For Each Celula As DataGridViewCell In Linha.Cells
-                    If Celula.OwningColumn.Visible Then Campos.Add((Celula.Value & "").ToString.Trim)
-                Next
-                Arquivo.WriteLine(String.Join(";", Campos))
+                Dim C = Function(Coluna As String) CampoServTomados(Linha, Coluna)
+                ' Valores sem separadores, com zeros à esquerda: "1.234,50" fica "000000000123450".
+                Dim Valor = Function(Coluna As String) C(Coluna).Replace(",", "").Replace(".", "").PadLeft(15, "0")
+                Dim Registro As String = "2" & C("NUM_DOC").PadLeft(8, "0") & Format(CDate(C("DT_DOC")), "yyyyMMdd").PadRight(14, "0") & Space(8) & "RPS".PadRight(5, " ") & Space(5) & "".PadRight(12, "0") & Space(8)
+                Registro &= C("InscricaoMunicipalPart").PadLeft(8, "0") & C("IndicadorPart") & C("COD_PART").PadLeft(14, "0") & C("razaosocial").PadRight(75, " ") & C("TipoEnderecoPart").PadRight(3, " ")
+                Registro &= C("EnderecoPart").PadRight(50, " ") & C("NroPart").PadRight(10, " ") & C("ComplementoPart").PadRight(30, " ") & C("BairroPart").PadRight(30, " ") & C("CidadePart").PadRight(50, " ") & C("UFPart").PadRight(2, " ") & C("CEPPart").PadLeft(8, "0") & C("emailPart").PadLeft(75, " ")
+                Registro &= "0" & "T" & Space(8) & "".PadLeft(12, "0") & Space(8) & Valor("VL_DOC") & Valor("VL_DEDUCOES") & C("Cod_Servico").Replace(".", "").PadLeft(5, "0") & C("Aliq_ISS").Replace(",", "").Replace(".", "").PadLeft(4, "0") & C("ISS_RETVal").PadLeft(15, "0") & "0".PadLeft(15, "0") & C("ISS_RET")
+                Registro &= C("Indicador").PadRight(1, "0") & C("Identificacao").PadRight(14, "0") & C("InscricaoMunicipal").PadLeft(8, "0") & "".PadLeft(12, "0") & C("Nome").PadRight(75, " ") & C("TipoEnderecoTomador").PadRight(3, " ")
+                Registro &= C("Endereco").PadRight(50, " ") & C("Nro").PadRight(10, " ") & C("Complemento").PadRight(30, " ") & C("Bairro").PadRight(30, " ") & C("Cidade").PadRight(50, " ") & C("UF").PadRight(2, " ") & C("CEP").PadLeft(8, "0") & C("email").PadLeft(75, " ")
+                ' Inscrição estadual do tomador, retenções, carga tributária, obra e encapsulamento
+                ' não vêm nas notas: seus campos saem em branco ou zerados.
+                Registro &= Space(8 + 15 + 15 + 1 + 14 + 8 + 75 + 15) & "".PadLeft(6 * 15 + 5, "0") & Space(10) & "".PadLeft(12 + 12 + 7, "0") & Space(30) & "".PadLeft(7, "0") & Space(161)
+                Registro &= C("A170_DESCR_COMPL").Replace(Chr(13) + Chr(10), " ").Replace(Chr(10), " ")
+                Arquivo.Write(Registro & vbNewLine)
+                If C("VL_DOC") <> "" Then SomaVL_DOC += CDec(C("VL_DOC"))
+                If C("VL_DEDUCOES") <> "" Then SomaVL_DEDUCOES += CDec(C("VL_DEDUCOES"))
+                If C("ISS_RETVal") <> "" Then SomaISS_RETVal += CDec(C("ISS_RETVal"))
             Next
+            Arquivo.Write("9" & dgv.Rows.Count.ToString.PadLeft(7, "0") & SomaVL_DOC.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & SomaVL_DEDUCOES.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & SomaISS_RETVal.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & "0".PadLeft(15, "0") & vbNewLine)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' O texto da célula, ou "" quando a grid não tem a coluna (a listagem e as tabelas de
+    ''' PopulaNFSe/PopulaNFTS têm colunas diferentes).
+    ''' </summary>
+    Private Function CampoServTomados(ByVal Linha As DataGridViewRow, ByVal Coluna As String) As String
+        If Not Linha.DataGridView.Columns.Contains(Coluna) Then Return ""
+        Return (Linha.Cells(Coluna).Value & "").ToString.Trim
+    End Function
 
 End Class
