@@ -336,6 +336,47 @@ Partial Public Class R4020Funcoes
 
     End Function
 
+    ''' <summary>
+    ''' The next event ID, made as R2010Funcoes.BuscaUltimoIDR2010 makes it: the last five digits of
+    ''' the highest ID in R4020REINF plus one, five digits wide; "00001" for an empty table.
+    ''' </summary>
+    Public Function BuscaUltimoIDR4020()
+
+        Try
+            BuscaUltimoIDR4020 = ""
+            If DB.State = ConnectionState.Closed Then
+                DB.ConnectionString = ConnectionStringCENTRALIZADOR
+                DB.Open()
+            End If
+
+            cmd.Connection = DB
+
+            SQL = "select top 1  RIGHT(isnull(ID,''), 5) + 1 as NovoID FROM R4020REINF order by ID desc "
+
+            cmd.CommandText = SQL
+            RS = cmd.ExecuteReader
+            While RS.Read
+                BuscaUltimoIDR4020 = CStr(RS("NovoID").ToString.PadLeft(5, "0"))
+            End While
+            RS.Close()
+            If BuscaUltimoIDR4020.ToString = "" Then
+                BuscaUltimoIDR4020 = "00001"
+            End If
+
+        Catch ex As OleDb.OleDbException
+            Throw New Exception("Mensagem do Banco de Dados: " & ex.Message)
+        Catch ex As Exception
+            Throw New Exception("Mensagem: " & ex.Message)
+        Finally
+
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
+
+        End Try
+
+    End Function
+
     Public Function SalvaGridR4020IdePgto(ByVal datagridview1 As DataGridView)
 
         Try

@@ -293,6 +293,44 @@ Public Class R4080Funcoes
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' The next event ID, made as R2010Funcoes.BuscaUltimoIDR2010 makes it: the last five digits of
+    ''' the highest ID in R4080REINF plus one, five digits wide; "00001" for an empty table.
+    ''' </summary>
+    Public Function BuscaUltimoIDR4080()
+
+        Try
+            BuscaUltimoIDR4080 = ""
+            If DB.State = ConnectionState.Closed Then
+                DB.ConnectionString = ConnectionStringCENTRALIZADOR
+                DB.Open()
+            End If
+
+            cmd.Connection = DB
+
+            SQL = "select top 1  RIGHT(isnull(ID,''), 5) + 1 as NovoID FROM R4080REINF order by ID desc "
+
+            cmd.CommandText = SQL
+            RS = cmd.ExecuteReader
+            While RS.Read
+                BuscaUltimoIDR4080 = CStr(RS("NovoID").ToString.PadLeft(5, "0"))
+            End While
+            RS.Close()
+            If BuscaUltimoIDR4080.ToString = "" Then
+                BuscaUltimoIDR4080 = "00001"
+            End If
+
+        Catch ex As OleDbException
+            Throw New Exception("Mensagem do Banco de Dados: " & ex.Message)
+        Catch ex As Exception
+            Throw New Exception("Mensagem: " & ex.Message)
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
+        End Try
+
+    End Function
+
     Public Function SalvaR4080()
 
         Try

@@ -305,6 +305,174 @@ Partial Public Class frmNFServico
     End Sub
 
     ''' <summary>
+    ''' Origem dos eventos do REINF feitos a partir de uma nota de serviço (R4020, R4080); a
+    ''' referência da origem é a chave da nota (ReferenciaNotaServico).
+    ''' </summary>
+    Const OrigemRegistroNotaServico As String = "NOTA_SERVICO"
+
+    ''' <summary>
+    ''' A chave da nota da listagem, como a exclusão a usa: IND_OPER, IND_EMIT, COD_PART, COD_SIT,
+    ''' SER, SUB e NUM_DOC, separados por "|".
+    ''' </summary>
+    Private Function ReferenciaNotaServico(ByVal Linha As DataGridViewRow) As String
+        Return String.Join("|", New String() {"IND_OPER", "IND_EMIT", "COD_PART", "COD_SIT", "SER", "SUB", "NUM_DOC_EXCLUIR"}.Select(Function(Coluna) Linha.Cells(Coluna).Value.ToString.Trim))
+    End Function
+
+    ''' <summary>
+    ''' Lança as notas selecionadas no R2010 do REINF (serviços tomados, retenção do INSS): cada nota
+    ''' é um item do evento do prestador na competência; sem evento, um novo recebe o próximo ID e o
+    ''' cabeçalho da Caixa de Entrada. Depois valida, salva o evento e refaz os totais.
+    ''' </summary>
+    Private Sub btnEnviarNotasR2010Reinf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviarNotasR2010Reinf.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Envio!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim R2010 As New R2010Funcoes
+                R2010.ConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+                R2010.ConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+                R2010.CaixaEntrada = CaixaEntrada
+                R2010.Ano = Format(txtCompetencia.Value.Year, "0000")
+                R2010.Mes = Format(txtCompetencia.Value.Month, "00")
+                R2010.TipoServico = "T"
+                R2010.cnpjPrestador = Linha.Cells("COD_PART").Value.ToString.Trim
+                R2010.BuscaRegistroIDR2010()
+                If R2010.ID = "" Then
+                    R2010.ID = R2010.BuscaUltimoIDR2010()
+                    R2010.indRetif = "1"
+                    R2010.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                    R2010.tpInsc = "1"
+                    R2010.nrInsc = CaixaEntrada
+                    R2010.tpInscEstab = "1"
+                    R2010.nrInscEstab = CaixaEntrada
+                    R2010.indObra = "0"
+                    R2010.indCPRB = "0"
+                End If
+                R2010.serie = Linha.Cells("SER").Value.ToString.Trim
+                R2010.numDocto = Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim
+                R2010.dtEmissaoNF = Linha.Cells("DT_DOC").Value.ToString.Trim
+                R2010.vlrBruto = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R2010.vlrBaseRet = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R2010.vlrRetencao = Linha.Cells("VL_INSS_RET").Value.ToString.Trim
+                R2010.SalvaR2010Itens()
+                If Not R2010.ValidaConteudo() Then
+                    MsgBox(R2010.MensagemErro, MsgBoxStyle.Exclamation, "MENSAGEM")
+                    Continue For
+                End If
+                R2010.Usuario = MySettingsUsuarioLogin
+                R2010.SalvaR2010()
+                R2010.CalculaTotais()
+            Next
+            MsgBox("Notas Enviadas Para o Registro R2010 do REINF!", MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lança cada nota selecionada num evento R4020 do REINF (pagamento ao beneficiário, o
+    ''' participante): o evento já feito desta nota ou um novo, com a natureza do rendimento da
+    ''' regra do código de serviço, o pagamento (data e valor da nota) e as retenções da nota.
+    ''' </summary>
+    Private Sub btnEnviarNotasR4020Reinf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviarNotasR4020Reinf.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Envio!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim R4020 As New R4020Funcoes
+                R4020.ConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+                R4020.ConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+                R4020.CaixaEntrada = CaixaEntrada
+                R4020.Ano = Format(txtCompetencia.Value.Year, "0000")
+                R4020.Mes = Format(txtCompetencia.Value.Month, "00")
+                R4020.cnpjBenef = Linha.Cells("COD_PART").Value.ToString.Trim
+                R4020.nmBenef = Linha.Cells("RazaoSocial").Value.ToString.Trim
+                R4020.OrigemRegistro = OrigemRegistroNotaServico
+                R4020.ReferenciaOrigemRegistro = ReferenciaNotaServico(Linha)
+                R4020.ID = R4020.EventoExistenteParaEstaNotaServicoContratado()
+                If R4020.ID = "" Then R4020.ID = R4020.BuscaUltimoIDR4020()
+                R4020.indRetif = "1"
+                R4020.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                R4020.tpInsc = "1"
+                R4020.nrInsc = CaixaEntrada
+                R4020.tpInscEstab = "1"
+                R4020.nrInscEstab = CaixaEntrada
+                R4020.Usuario = MySettingsUsuarioLogin
+                R4020.SalvaR4020()
+                Dim Regra As New TORROREXCodigoServicoCodigoRendimento(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, CaixaEntrada)
+                Regra.CodigoServico = Linha.Cells("Cod. Servico").Value.ToString.Trim
+                R4020.SalvaItemR4020IdePgto("1", Regra.SelecionarCodigoRendimentoPeloCodigoServico(), "")
+                R4020.SalvaItemR4020InfoPgto("1", "1", Linha.Cells("DT_DOC").Value.ToString.Trim, Linha.Cells("VL_DOC").Value.ToString.Trim, "", "", "", "", "")
+                R4020.retencoes_vlrBaseIR = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrIR = Linha.Cells("VL_IRRF_RET").Value.ToString.Trim
+                R4020.retencoes_vlrBaseCSLL = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrCSLL = Linha.Cells("VL_CSLL_RET").Value.ToString.Trim
+                R4020.retencoes_vlrBaseCofins = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrCofins = Linha.Cells("VL_COFINS_RET").Value.ToString.Trim
+                R4020.retencoes_vlrBasePP = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrPP = Linha.Cells("VL_PIS_RET").Value.ToString.Trim
+                R4020.SalvaR4020Retencoes("1", "1")
+            Next
+            MsgBox("Notas Enviadas Para o Registro R4020 do REINF!", MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lança cada nota selecionada num evento R4080 do REINF (serviço prestado, retenção na fonte
+    ''' pagadora, o participante): o evento já feito desta nota ou um novo, com a natureza do
+    ''' rendimento padrão da Caixa de Entrada e o recebimento (data, valor e IR retido da nota).
+    ''' </summary>
+    Private Sub btnEnviarNotasR4080Reinf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviarNotasR4080Reinf.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Envio!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim R4080 As New R4080Funcoes
+                R4080.ConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+                R4080.ConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+                R4080.CaixaEntrada = CaixaEntrada
+                R4080.Ano = Format(txtCompetencia.Value.Year, "0000")
+                R4080.Mes = Format(txtCompetencia.Value.Month, "00")
+                R4080.OrigemRegistro = OrigemRegistroNotaServico
+                R4080.ReferenciaOrigemRegistro = ReferenciaNotaServico(Linha)
+                R4080.ID = R4080.EventoExistenteParaEstaNotaServicoPrestado()
+                If R4080.ID = "" Then R4080.ID = R4080.BuscaUltimoIDR4080()
+                R4080.indRetif = "1"
+                R4080.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                R4080.tpInsc = "1"
+                R4080.nrInsc = CaixaEntrada
+                R4080.tpInscEstab = "1"
+                R4080.nrInscEstab = CaixaEntrada
+                R4080.cnpjFont = Linha.Cells("COD_PART").Value.ToString.Trim
+                R4080.Usuario = MySettingsUsuarioLogin
+                R4080.SalvaR4080()
+                R4080.SalvaItemR4080IdeRend("1", NatRendPadraoR4080, "")
+                R4080.SalvaItemR4080InfoRec("1", "1", Linha.Cells("DT_DOC").Value.ToString.Trim, Linha.Cells("VL_DOC").Value.ToString.Trim, Linha.Cells("VL_DOC").Value.ToString.Trim, Linha.Cells("VL_IRRF_RET").Value.ToString.Trim)
+            Next
+            MsgBox("Notas Enviadas Para o Registro R4080 do REINF!", MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Exporta para a pasta escolhida as notas da competência como NFServico as monta: NFSe, os
     ''' serviços prestados; NFTS, os serviços tomados das notas selecionadas na grid.
     ''' </summary>
