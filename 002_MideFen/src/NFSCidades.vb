@@ -1586,6 +1586,7 @@ Public Class NFSCidades
                     Form.btnSalvar_Click(Form.btnSalvar, e1)
                 End If
             Next
+            Form.modoBackground = False
 
         Catch ex As Exception
             ' Any error ends the whole import and reaches the caller as a new exception carrying

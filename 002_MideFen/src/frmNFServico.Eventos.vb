@@ -245,7 +245,7 @@ Partial Public Class frmNFServico
         frm.ShowDialog()
     End Sub
 
-    Private Sub mnuImportarConsinco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportarConsinco.Click
+    Private Sub mnuImportarConsinco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportarConsinco.Click, btnImportaViewConsinco.Click
         If MySettingsPermNotaServico <> "S" Then
             MsgBox("Voce Não Tem Permissão Para Manutenção de Notas de Serviço.", MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
