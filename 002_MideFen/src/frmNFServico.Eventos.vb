@@ -245,7 +245,7 @@ Partial Public Class frmNFServico
         frm.ShowDialog()
     End Sub
 
-    Private Sub mnuImportarConsinco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportarConsinco.Click
+    Private Sub mnuImportarConsinco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportarConsinco.Click, btnImportaViewConsinco.Click
         If MySettingsPermNotaServico <> "S" Then
             MsgBox("Voce Não Tem Permissão Para Manutenção de Notas de Serviço.", MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
@@ -305,6 +305,174 @@ Partial Public Class frmNFServico
     End Sub
 
     ''' <summary>
+    ''' Origem dos eventos do REINF feitos a partir de uma nota de serviço (R4020, R4080); a
+    ''' referência da origem é a chave da nota (ReferenciaNotaServico).
+    ''' </summary>
+    Const OrigemRegistroNotaServico As String = "NOTA_SERVICO"
+
+    ''' <summary>
+    ''' A chave da nota da listagem, como a exclusão a usa: IND_OPER, IND_EMIT, COD_PART, COD_SIT,
+    ''' SER, SUB e NUM_DOC, separados por "|".
+    ''' </summary>
+    Private Function ReferenciaNotaServico(ByVal Linha As DataGridViewRow) As String
+        Return String.Join("|", New String() {"IND_OPER", "IND_EMIT", "COD_PART", "COD_SIT", "SER", "SUB", "NUM_DOC_EXCLUIR"}.Select(Function(Coluna) Linha.Cells(Coluna).Value.ToString.Trim))
+    End Function
+
+    ''' <summary>
+    ''' Lança as notas selecionadas no R2010 do REINF (serviços tomados, retenção do INSS): cada nota
+    ''' é um item do evento do prestador na competência; sem evento, um novo recebe o próximo ID e o
+    ''' cabeçalho da Caixa de Entrada. Depois valida, salva o evento e refaz os totais.
+    ''' </summary>
+    Private Sub btnEnviarNotasR2010Reinf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviarNotasR2010Reinf.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Envio!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim R2010 As New R2010Funcoes
+                R2010.ConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+                R2010.ConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+                R2010.CaixaEntrada = CaixaEntrada
+                R2010.Ano = Format(txtCompetencia.Value.Year, "0000")
+                R2010.Mes = Format(txtCompetencia.Value.Month, "00")
+                R2010.TipoServico = "T"
+                R2010.cnpjPrestador = Linha.Cells("COD_PART").Value.ToString.Trim
+                R2010.BuscaRegistroIDR2010()
+                If R2010.ID = "" Then
+                    R2010.ID = R2010.BuscaUltimoIDR2010()
+                    R2010.indRetif = "1"
+                    R2010.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                    R2010.tpInsc = "1"
+                    R2010.nrInsc = CaixaEntrada
+                    R2010.tpInscEstab = "1"
+                    R2010.nrInscEstab = CaixaEntrada
+                    R2010.indObra = "0"
+                    R2010.indCPRB = "0"
+                End If
+                R2010.serie = Linha.Cells("SER").Value.ToString.Trim
+                R2010.numDocto = Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim
+                R2010.dtEmissaoNF = Linha.Cells("DT_DOC").Value.ToString.Trim
+                R2010.vlrBruto = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R2010.vlrBaseRet = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R2010.vlrRetencao = Linha.Cells("VL_INSS_RET").Value.ToString.Trim
+                R2010.SalvaR2010Itens()
+                If Not R2010.ValidaConteudo() Then
+                    MsgBox(R2010.MensagemErro, MsgBoxStyle.Exclamation, "MENSAGEM")
+                    Continue For
+                End If
+                R2010.Usuario = MySettingsUsuarioLogin
+                R2010.SalvaR2010()
+                R2010.CalculaTotais()
+            Next
+            MsgBox("Notas Enviadas Para o Registro R2010 do REINF!", MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lança cada nota selecionada num evento R4020 do REINF (pagamento ao beneficiário, o
+    ''' participante): o evento já feito desta nota ou um novo, com a natureza do rendimento da
+    ''' regra do código de serviço, o pagamento (data e valor da nota) e as retenções da nota.
+    ''' </summary>
+    Private Sub btnEnviarNotasR4020Reinf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviarNotasR4020Reinf.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Envio!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim R4020 As New R4020Funcoes
+                R4020.ConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+                R4020.ConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+                R4020.CaixaEntrada = CaixaEntrada
+                R4020.Ano = Format(txtCompetencia.Value.Year, "0000")
+                R4020.Mes = Format(txtCompetencia.Value.Month, "00")
+                R4020.cnpjBenef = Linha.Cells("COD_PART").Value.ToString.Trim
+                R4020.nmBenef = Linha.Cells("RazaoSocial").Value.ToString.Trim
+                R4020.OrigemRegistro = OrigemRegistroNotaServico
+                R4020.ReferenciaOrigemRegistro = ReferenciaNotaServico(Linha)
+                R4020.ID = R4020.EventoExistenteParaEstaNotaServicoContratado()
+                If R4020.ID = "" Then R4020.ID = R4020.BuscaUltimoIDR4020()
+                R4020.indRetif = "1"
+                R4020.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                R4020.tpInsc = "1"
+                R4020.nrInsc = CaixaEntrada
+                R4020.tpInscEstab = "1"
+                R4020.nrInscEstab = CaixaEntrada
+                R4020.Usuario = MySettingsUsuarioLogin
+                R4020.SalvaR4020()
+                Dim Regra As New TORROREXCodigoServicoCodigoRendimento(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, CaixaEntrada)
+                Regra.CodigoServico = Linha.Cells("Cod. Servico").Value.ToString.Trim
+                R4020.SalvaItemR4020IdePgto("1", Regra.SelecionarCodigoRendimentoPeloCodigoServico(), "")
+                R4020.SalvaItemR4020InfoPgto("1", "1", Linha.Cells("DT_DOC").Value.ToString.Trim, Linha.Cells("VL_DOC").Value.ToString.Trim, "", "", "", "", "")
+                R4020.retencoes_vlrBaseIR = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrIR = Linha.Cells("VL_IRRF_RET").Value.ToString.Trim
+                R4020.retencoes_vlrBaseCSLL = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrCSLL = Linha.Cells("VL_CSLL_RET").Value.ToString.Trim
+                R4020.retencoes_vlrBaseCofins = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrCofins = Linha.Cells("VL_COFINS_RET").Value.ToString.Trim
+                R4020.retencoes_vlrBasePP = Linha.Cells("VL_DOC").Value.ToString.Trim
+                R4020.retencoes_vlrPP = Linha.Cells("VL_PIS_RET").Value.ToString.Trim
+                R4020.SalvaR4020Retencoes("1", "1")
+            Next
+            MsgBox("Notas Enviadas Para o Registro R4020 do REINF!", MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lança cada nota selecionada num evento R4080 do REINF (serviço prestado, retenção na fonte
+    ''' pagadora, o participante): o evento já feito desta nota ou um novo, com a natureza do
+    ''' rendimento padrão da Caixa de Entrada e o recebimento (data, valor e IR retido da nota).
+    ''' </summary>
+    Private Sub btnEnviarNotasR4080Reinf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnviarNotasR4080Reinf.Click
+        If DataGridView1.SelectedRows.Count = 0 Then
+            MsgBox("Não Existem Nota Selecionadas Para Envio!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
+                Dim R4080 As New R4080Funcoes
+                R4080.ConnectionStringCENTRALIZADOR = MySettingsConnectionStringCENTRALIZADOR
+                R4080.ConnectionStringMYGASGER = MySettingsConnectionStringMYGASGER
+                R4080.CaixaEntrada = CaixaEntrada
+                R4080.Ano = Format(txtCompetencia.Value.Year, "0000")
+                R4080.Mes = Format(txtCompetencia.Value.Month, "00")
+                R4080.OrigemRegistro = OrigemRegistroNotaServico
+                R4080.ReferenciaOrigemRegistro = ReferenciaNotaServico(Linha)
+                R4080.ID = R4080.EventoExistenteParaEstaNotaServicoPrestado()
+                If R4080.ID = "" Then R4080.ID = R4080.BuscaUltimoIDR4080()
+                R4080.indRetif = "1"
+                R4080.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                R4080.tpInsc = "1"
+                R4080.nrInsc = CaixaEntrada
+                R4080.tpInscEstab = "1"
+                R4080.nrInscEstab = CaixaEntrada
+                R4080.cnpjFont = Linha.Cells("COD_PART").Value.ToString.Trim
+                R4080.Usuario = MySettingsUsuarioLogin
+                R4080.SalvaR4080()
+                R4080.SalvaItemR4080IdeRend("1", NatRendPadraoR4080, "")
+                R4080.SalvaItemR4080InfoRec("1", "1", Linha.Cells("DT_DOC").Value.ToString.Trim, Linha.Cells("VL_DOC").Value.ToString.Trim, Linha.Cells("VL_DOC").Value.ToString.Trim, Linha.Cells("VL_IRRF_RET").Value.ToString.Trim)
+            Next
+            MsgBox("Notas Enviadas Para o Registro R4080 do REINF!", MsgBoxStyle.Information, "MENSAGEM")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Exporta para a pasta escolhida as notas da competência como NFServico as monta: NFSe, os
     ''' serviços prestados; NFTS, os serviços tomados das notas selecionadas na grid.
     ''' </summary>
@@ -327,7 +495,7 @@ Partial Public Class frmNFServico
                 NF.PopulaNFTS(Dados)
             End If
             Dim Grid As New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = Dados.Tables("Tabela")}
-            ExportaServTomados(fbd.SelectedPath & "\" & Me.CaixaEntrada & "_" & Tipo & "_" & txtCompetencia.Value.Month & "_" & txtCompetencia.Value.Year & ".txt", Grid)
+            ExportaServTomados(fbd.SelectedPath & "\" & Me.CaixaEntrada & "_" & Tipo & "_" & txtCompetencia.Value.Month & "_" & txtCompetencia.Value.Year & ".txt", Grid, IIf(Tipo = "NFSe", "1", "0"))
             MsgBox("Salvo com sucesso!", MsgBoxStyle.Information, "MENSAGEM")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
@@ -337,18 +505,49 @@ Partial Public Class frmNFServico
     End Sub
 
     ''' <summary>
-    ''' Grava as linhas da grid no arquivo, uma nota por linha, com os campos separados por ";".
+    ''' Grava as notas da grid no arquivo de largura fixa de serviços tomados, nos campos e larguras
+    ''' do arquivo da extração de NFS (TORROREXExtracaoNFS): registro 1 (inscrição municipal e
+    ''' período da primeira linha), um registro 2 por nota e o registro 9 (quantidade e totais). As
+    ''' colunas são as de NFServico.PopulaNFSe/PopulaNFTS (o tomador é a Caixa de Entrada:
+    ''' Indicador, Identificacao, InscricaoMunicipal); os campos que elas não trazem saem vazios, na
+    ''' sua largura. TipoRegistro "1" (serviços prestados) põe no cabeçalho a inscrição do
+    ''' participante.
     ''' </summary>
-    Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView)
+    Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView, Optional ByVal TipoRegistro As String = "0")
+        Dim SomaVL_DOC, SomaVL_DEDUCOES, SomaISS_RETVal As Decimal
         Using Arquivo As New IO.StreamWriter(NomeArquivo, False, System.Text.Encoding.Default)
+            Dim Primeira As DataGridViewRow = dgv.Rows(0)
+            Arquivo.Write("1" & "001" & CampoServTomados(Primeira, IIf(TipoRegistro = "0", "InscricaoMunicipal", "InscricaoMunicipalPart")).PadLeft(8, "0") & CampoServTomados(Primeira, "DataInicio") & CampoServTomados(Primeira, "DataFim") & vbNewLine)
             For Each Linha As DataGridViewRow In dgv.Rows
-                Dim Campos As New List(Of String)
-                For Each Celula As DataGridViewCell In Linha.Cells
-                    If Celula.OwningColumn.Visible Then Campos.Add((Celula.Value & "").ToString.Trim)
-                Next
-                Arquivo.WriteLine(String.Join(";", Campos))
+                Dim C = Function(Coluna As String) CampoServTomados(Linha, Coluna)
+                ' Valores sem separadores, com zeros à esquerda: "1.234,50" fica "000000000123450".
+                Dim Valor = Function(Coluna As String) C(Coluna).Replace(",", "").Replace(".", "").PadLeft(15, "0")
+                Dim Registro As String = "2" & C("NUM_DOC").PadLeft(8, "0") & Format(CDate(C("DT_DOC")), "yyyyMMdd").PadRight(14, "0") & Space(8) & "RPS".PadRight(5, " ") & Space(5) & "".PadRight(12, "0") & Space(8)
+                Registro &= C("InscricaoMunicipalPart").PadLeft(8, "0") & C("IndicadorPart") & C("COD_PART").PadLeft(14, "0") & C("razaosocial").PadRight(75, " ") & C("TipoEnderecoPart").PadRight(3, " ")
+                Registro &= C("EnderecoPart").PadRight(50, " ") & C("NroPart").PadRight(10, " ") & C("ComplementoPart").PadRight(30, " ") & C("BairroPart").PadRight(30, " ") & C("CidadePart").PadRight(50, " ") & C("UFPart").PadRight(2, " ") & C("CEPPart").PadLeft(8, "0") & C("emailPart").PadLeft(75, " ")
+                Registro &= "0" & "T" & Space(8) & "".PadLeft(12, "0") & Space(8) & Valor("VL_DOC") & Valor("VL_DEDUCOES") & C("Cod_Servico").Replace(".", "").PadLeft(5, "0") & C("Aliq_ISS").Replace(",", "").Replace(".", "").PadLeft(4, "0") & C("ISS_RETVal").PadLeft(15, "0") & "0".PadLeft(15, "0") & C("ISS_RET")
+                Registro &= C("Indicador").PadRight(1, "0") & C("Identificacao").PadRight(14, "0") & C("InscricaoMunicipal").PadLeft(8, "0") & "".PadLeft(12, "0") & C("Nome").PadRight(75, " ") & C("TipoEnderecoTomador").PadRight(3, " ")
+                Registro &= C("Endereco").PadRight(50, " ") & C("Nro").PadRight(10, " ") & C("Complemento").PadRight(30, " ") & C("Bairro").PadRight(30, " ") & C("Cidade").PadRight(50, " ") & C("UF").PadRight(2, " ") & C("CEP").PadLeft(8, "0") & C("email").PadLeft(75, " ")
+                ' Inscrição estadual do tomador, retenções, carga tributária, obra e encapsulamento
+                ' não vêm nas notas: seus campos saem em branco ou zerados.
+                Registro &= Space(8 + 15 + 15 + 1 + 14 + 8 + 75 + 15) & "".PadLeft(6 * 15 + 5, "0") & Space(10) & "".PadLeft(12 + 12 + 7, "0") & Space(30) & "".PadLeft(7, "0") & Space(161)
+                Registro &= C("A170_DESCR_COMPL").Replace(Chr(13) + Chr(10), " ").Replace(Chr(10), " ")
+                Arquivo.Write(Registro & vbNewLine)
+                If C("VL_DOC") <> "" Then SomaVL_DOC += CDec(C("VL_DOC"))
+                If C("VL_DEDUCOES") <> "" Then SomaVL_DEDUCOES += CDec(C("VL_DEDUCOES"))
+                If C("ISS_RETVal") <> "" Then SomaISS_RETVal += CDec(C("ISS_RETVal"))
             Next
+            Arquivo.Write("9" & dgv.Rows.Count.ToString.PadLeft(7, "0") & SomaVL_DOC.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & SomaVL_DEDUCOES.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & SomaISS_RETVal.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & "0".PadLeft(15, "0") & vbNewLine)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' O texto da célula, ou "" quando a grid não tem a coluna (a listagem e as tabelas de
+    ''' PopulaNFSe/PopulaNFTS têm colunas diferentes).
+    ''' </summary>
+    Private Function CampoServTomados(ByVal Linha As DataGridViewRow, ByVal Coluna As String) As String
+        If Not Linha.DataGridView.Columns.Contains(Coluna) Then Return ""
+        Return (Linha.Cells(Coluna).Value & "").ToString.Trim
+    End Function
 
 End Class

@@ -1,0 +1,106 @@
+Imports System.Windows.Forms
+
+' frmNFServico as frmMenu opens it, with what frmMenu hands on from the inbox record.
+Public Class NFServicoREINFTests
+
+    Private Const Caixa As String = "12345678000100"
+
+    Private Function TelaComoOMenuAbre() As MideFen.frmNFServico
+        Dim frm As New MideFen.frmNFServico
+        frm.CaixaEntrada = Caixa
+        frm.TSPED = "N"
+        frm.MySettingsEstaServidorHistorico = "N"
+        frm.MySettingsPermNotaServico = "S"
+        frm.InscricaoMunicipal = "1234567"
+        frm.CodigoCidadeCaixaEntrada = "3509502"
+        frm.CodigoGenericoNFServicoPrestado = "SERVPREST"
+        frm.CodigoGenericoNFServicoContratado = "SERVCONTR"
+        Return frm
+    End Function
+
+    ' Mono's folder dialog is a form of its own: this timer answers it with OK on Pasta. Started
+    ' before Mensagens.Durante's timer, it ticks first in each pass, so the dialog is answered
+    ' before Durante closes what is open.
+    Private Function RespondePasta(ByVal Pasta As String) As Timer
+        Dim Responde As New Timer With {.Interval = 200}
+        AddHandler Responde.Tick, Sub()
+                                      For Each Aberto As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                          Dim Dono = Aberto.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(Aberto)
+                                          If TypeOf Dono Is FolderBrowserDialog Then
+                                              CType(Dono, FolderBrowserDialog).SelectedPath = Pasta
+                                              Aberto.DialogResult = DialogResult.OK
+                                          End If
+                                      Next
+                                  End Sub
+        Responde.Start()
+        Return Responde
+    End Function
+
+    <Fact>
+    Public Sub ImportacaoXMLGinfes_NotaPrestadaETomada_ChegaAoBancoDeDados()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "ginfes_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim Nota As String = "<CompNfse><Nfse><InfNfse><Numero>{0}</Numero><DataEmissao>2024-03-15T10:00:00</DataEmissao>" &
+            "<Servico><Valores><ValorServicos>100.00</ValorServicos></Valores><ItemListaServico>1.07</ItemListaServico></Servico>" &
+            "<PrestadorServico><IdentificacaoPrestador><Cnpj>{1}</Cnpj></IdentificacaoPrestador></PrestadorServico>" &
+            "<TomadorServico><IdentificacaoTomador><CpfCnpj><Cnpj>{2}</Cnpj></CpfCnpj></IdentificacaoTomador></TomadorServico>" &
+            "</InfNfse></Nfse></CompNfse>"
+        File.WriteAllText(Path.Combine(Pasta, "prestada.xml"), String.Format(Nota, "1", Caixa, "11111111000111"))
+        File.WriteAllText(Path.Combine(Pasta, "tomada.xml"), String.Format(Nota, "2", "11111111000111", Caixa))
+        Dim frm = TelaComoOMenuAbre()
+        ' Load fills the note's lists before its first database call, which Mono stops.
+        For Each Lista As ComboBox In {frm.cmbIND_OPER, frm.cmbIND_EMIT, frm.cmbCOD_SIT, frm.cmbIND_PGTO, frm.cmbCodContribuicao, frm.cmbCodCred}
+            Lista.Items.AddRange(New Object() {"0", "1"})
+        Next
+        Dim Textos As New List(Of String)
+        Dim Responde = RespondePasta(Pasta)
+        Try
+            Mensagens.Durante(frm, AddressOf frm.btnImportarArquivosXML.PerformClick, Textos)
+
+            Assert.Contains(Textos, Function(t) t IsNot Nothing AndAlso t.StartsWith("Importar os XMLs de NFSe"))
+            Assert.Contains(Textos, Function(t) t IsNot Nothing AndAlso t.Contains("OleDb"))
+            Assert.DoesNotContain(Textos, Function(t) t IsNot Nothing AndAlso (t.Contains("inscrição municipal") Or t.Contains("Código de Serviço")))
+        Finally
+            Responde.Stop()
+            frm.Dispose()
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportarServicosTomados_ArquivoDeLarguraFixa()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "servtomados_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim frm = TelaComoOMenuAbre()
+        frm.txtCompetencia.Value = New Date(2024, 3, 1)
+        ' Notes with the columns of NFServico.PopulaNFTS.
+        Dim Notas As New DataTable("Tabela")
+        For Each Coluna As String In {"InscricaoMunicipal", "Indicador", "Identificacao", "Nome", "DataInicio", "DataFim", "NUM_DOC", "COD_PART", "razaosocial", "IndicadorPart", "ISS_RET", "A170_DESCR_COMPL"}
+            Notas.Columns.Add(Coluna)
+        Next
+        Notas.Columns.Add("DT_DOC", GetType(Date))
+        Notas.Columns.Add("VL_DOC", GetType(Decimal))
+        Notas.Columns.Add("ISS_RETVal", GetType(Decimal))
+        Notas.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "15", "11111111000111", "PRESTADOR A", "2", "1", "Limpeza", New Date(2024, 3, 10), 1500.55D, 30.01D)
+        Notas.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "16", "22222222000122", "PRESTADOR B", "2", "2", "", New Date(2024, 3, 11), 200.25D, DBNull.Value)
+        frm.DataGridView1.DataSource = Notas
+        Dim Responde = RespondePasta(Pasta)
+        Try
+            Mensagens.Durante(frm, AddressOf frm.btnExportarServTomados.PerformClick)
+
+            Dim Linhas = File.ReadAllLines(Path.Combine(Pasta, Caixa & "_ServicosTomados_3_2024.Dat"), System.Text.Encoding.Default)
+            Assert.Equal(4, Linhas.Length)
+            Assert.Equal("1001" & "01234567" & "20240301" & "20240331", Linhas(0))
+            Assert.Equal(1370 + "Limpeza".Length, Linhas(1).Length)
+            Assert.Equal(1370, Linhas(2).Length)
+            Assert.StartsWith("2" & "00000015" & "20240310000000", Linhas(1))
+            Assert.Equal("00000000" & "2" & "11111111000111" & "PRESTADOR A".PadRight(75), Linhas(1).Substring(61, 98))
+            Assert.Equal("9" & "0000002" & "000000000170080" & "000000000000000" & "000000000003001" & "000000000000000", Linhas(3))
+        Finally
+            Responde.Stop()
+            frm.Dispose()
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
+End Class
