@@ -9,18 +9,20 @@ Public Class ValidacaoTests
             frm.Show()
             Dim C = Function(Nome As String) frm.Controls.Find(Nome, True)(0)
             Dim Grid As DataGridView = C("DataGridItens")
-            Dim EAN As CheckBox = C("chkFiltroEAN"), NCM As CheckBox = C("chkFiltroNCM"), Desc As CheckBox = C("chkFiltroDesc")
+            Dim EAN As CheckBox = C("chkFiltroEAN"), NCM As CheckBox = C("chkFiltroNCM"), Desc As CheckBox = C("chkFiltroDesc"), EANTrib As CheckBox = C("chkFiltroEANTrib")
             Dim Itens As New System.Data.DataTable("TabItens")
             For Each Coluna In {"EAN", "EANTRIB", "NCM", "Descricao", "Unidade"}
                 Itens.Columns.Add(Coluna)
             Next
             Itens.Rows.Add("", "", "27101259", "GASOLINA COMUM", "LT")
-            Itens.Rows.Add("7891000100103", "", "", "OLEO 1L", "UN")
+            Itens.Rows.Add("7891000100103", "17891000100100", "", "OLEO 1L", "UN")
             Grid.DataSource = Itens
 
             Grid.CurrentCell = Grid.Rows(0).Cells(0)
             EAN.Checked = True
             Assert.False(EAN.Checked)                ' the item has no EAN to search by
+            EANTrib.Checked = True
+            Assert.False(EANTrib.Checked)            ' nor a taxable EAN
             Desc.Checked = True
             Assert.Equal("GASOLINA COMUM", C("txtFiltroDesc").Text)
             Assert.False(EAN.Enabled)
@@ -31,6 +33,12 @@ Public Class ValidacaoTests
             Assert.True(EAN.Checked)
             Assert.False(NCM.Enabled)
             Assert.False(Desc.Enabled)
+            EAN.Checked = False
+            EANTrib.Checked = True
+            Assert.True(EANTrib.Checked)
+
+            Grid.CurrentCell = Grid.Rows(0).Cells(0)
+            Assert.False(EANTrib.Checked)            ' the taxable-EAN filter is cleared too
         End Using
     End Sub
 
