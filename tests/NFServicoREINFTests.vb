@@ -73,29 +73,27 @@ Public Class NFServicoREINFTests
         Directory.CreateDirectory(Pasta)
         Dim frm = TelaComoOMenuAbre()
         frm.txtCompetencia.Value = New Date(2024, 3, 1)
-        ' Notes with the columns of NFServico.PopulaNFTS.
+        ' The listing as RFDNFS.PopulaGridNotasA100 shows it: NFServico.MontaDataSet's columns.
         Dim Notas As New DataTable("Tabela")
-        For Each Coluna As String In {"InscricaoMunicipal", "Indicador", "Identificacao", "Nome", "DataInicio", "DataFim", "NUM_DOC", "COD_PART", "razaosocial", "IndicadorPart", "ISS_RET", "A170_DESCR_COMPL"}
+        For Each Coluna As String In {"IND_OPER", "COD_PART", "RazaoSocial", "endereco", "Nro", "Cod. Servico", "NUM_DOC_EXCLUIR"}
             Notas.Columns.Add(Coluna)
         Next
+        Notas.Columns.Add("NUM_DOC", GetType(Long))
         Notas.Columns.Add("DT_DOC", GetType(Date))
         Notas.Columns.Add("VL_DOC", GetType(Decimal))
-        Notas.Columns.Add("ISS_RETVal", GetType(Decimal))
-        Notas.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "15", "11111111000111", "PRESTADOR A", "2", "1", "Limpeza", New Date(2024, 3, 10), 1500.55D, 30.01D)
-        Notas.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "16", "22222222000122", "PRESTADOR B", "2", "2", "", New Date(2024, 3, 11), 200.25D, DBNull.Value)
-        frm.DataGridView1.DataSource = Notas
+        Notas.Columns.Add("ISS_RET", GetType(Decimal))
+        Notas.Rows.Add("0", "11111111000111", "PRESTADOR A", "RUA A", "10", "7.10", "15", 15, New Date(2024, 3, 10), 1500.55D, 30.01D)
+        Notas.Rows.Add("0", "22222222000122", "PRESTADOR B", "RUA B", "20", "7.10", "16", 16, New Date(2024, 3, 11), 200.25D, 0D)
+        frm.DataGridView1.DataSource = Notas.DefaultView
+        Dim Textos As New List(Of String)
         Dim Responde = RespondePasta(Pasta)
         Try
-            Mensagens.Durante(frm, AddressOf frm.btnExportarServTomados.PerformClick)
+            Mensagens.Durante(frm, AddressOf frm.btnExportarServTomados.PerformClick, Textos)
 
-            Dim Linhas = File.ReadAllLines(Path.Combine(Pasta, Caixa & "_ServicosTomados_3_2024.Dat"), System.Text.Encoding.Default)
-            Assert.Equal(4, Linhas.Length)
-            Assert.Equal("1001" & "01234567" & "20240301" & "20240331", Linhas(0))
-            Assert.Equal(1370 + "Limpeza".Length, Linhas(1).Length)
-            Assert.Equal(1370, Linhas(2).Length)
-            Assert.StartsWith("2" & "00000015" & "20240310000000", Linhas(1))
-            Assert.Equal("00000000" & "2" & "11111111000111" & "PRESTADOR A".PadRight(75), Linhas(1).Substring(61, 98))
-            Assert.Equal("9" & "0000002" & "000000000170080" & "000000000000000" & "000000000003001" & "000000000000000", Linhas(3))
+            ' The notes' data comes from NFServico.PopulaNFTS: Mono stops it at NFServico's database
+            ' connection, before a line of the file is written.
+            Assert.Contains(Textos, Function(t) t IsNot Nothing AndAlso t.Contains("OleDb") AndAlso t.Contains("MideFen.NFServico"))
+            Assert.False(File.Exists(Path.Combine(Pasta, Caixa & "_ServicosTomados_3_2024.Dat")))
         Finally
             Responde.Stop()
             frm.Dispose()

@@ -511,10 +511,18 @@ Partial Public Class frmNFServico
     ''' colunas são as de NFServico.PopulaNFSe/PopulaNFTS (o tomador é a Caixa de Entrada:
     ''' Indicador, Identificacao, InscricaoMunicipal); os campos que elas não trazem saem vazios, na
     ''' sua largura. TipoRegistro "1" (serviços prestados) põe no cabeçalho a inscrição do
-    ''' participante.
+    ''' participante. A listagem (DataGridView1, de NFServico.MontaDataSet) não tem essas colunas:
+    ''' os dados das suas notas, todas as linhas, vêm de PopulaNFTS, como na exportação NFTS.
     ''' </summary>
     Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView, Optional ByVal TipoRegistro As String = "0")
         Dim SomaVL_DOC, SomaVL_DEDUCOES, SomaISS_RETVal As Decimal
+        If dgv Is DataGridView1 Then
+            Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
+            NF.ListaDoctos = String.Join(",", DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(Linha) "'" & Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim.Replace("'", "''") & "'"))
+            Dim Dados As New DataSet
+            NF.PopulaNFTS(Dados)
+            dgv = New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = Dados.Tables("Tabela")}
+        End If
         Using Arquivo As New IO.StreamWriter(NomeArquivo, False, System.Text.Encoding.Default)
             Dim Primeira As DataGridViewRow = dgv.Rows(0)
             Arquivo.Write("1" & "001" & CampoServTomados(Primeira, IIf(TipoRegistro = "0", "InscricaoMunicipal", "InscricaoMunicipalPart")).PadLeft(8, "0") & CampoServTomados(Primeira, "DataInicio") & CampoServTomados(Primeira, "DataFim") & vbNewLine)
@@ -542,8 +550,8 @@ Partial Public Class frmNFServico
     End Sub
 
     ''' <summary>
-    ''' O texto da célula, ou "" quando a grid não tem a coluna (a listagem e as tabelas de
-    ''' PopulaNFSe/PopulaNFTS têm colunas diferentes).
+    ''' O texto da célula, ou "" quando a grid não tem a coluna (as tabelas de PopulaNFSe e de
+    ''' PopulaNFTS têm colunas diferentes).
     ''' </summary>
     Private Function CampoServTomados(ByVal Linha As DataGridViewRow, ByVal Coluna As String) As String
         If Not Linha.DataGridView.Columns.Contains(Coluna) Then Return ""
