@@ -339,10 +339,12 @@ Partial Public Class frmNFServico
                 R2010.Mes = Format(txtCompetencia.Value.Month, "00")
                 R2010.TipoServico = "T"
                 R2010.cnpjPrestador = Linha.Cells("COD_PART").Value.ToString.Trim
+                R2010.BuscaTipoServicoParticipante()
                 R2010.BuscaRegistroIDR2010()
                 If R2010.ID = "" Then
                     R2010.ID = R2010.BuscaUltimoIDR2010()
                     R2010.indRetif = "1"
+                    R2010.nrRecibo = ""
                     R2010.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
                     R2010.tpInsc = "1"
                     R2010.nrInsc = CaixaEntrada
@@ -398,13 +400,17 @@ Partial Public Class frmNFServico
                 R4020.OrigemRegistro = OrigemRegistroNotaServico
                 R4020.ReferenciaOrigemRegistro = ReferenciaNotaServico(Linha)
                 R4020.ID = R4020.EventoExistenteParaEstaNotaServicoContratado()
-                If R4020.ID = "" Then R4020.ID = R4020.BuscaUltimoIDR4020()
-                R4020.indRetif = "1"
-                R4020.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
-                R4020.tpInsc = "1"
-                R4020.nrInsc = CaixaEntrada
-                R4020.tpInscEstab = "1"
-                R4020.nrInscEstab = CaixaEntrada
+                If R4020.ID <> "" Then
+                    R4020.BuscaRegistroIDR4020()
+                Else
+                    R4020.ID = R4020.BuscaUltimoIDR4020()
+                    R4020.indRetif = "1"
+                    R4020.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                    R4020.tpInsc = "1"
+                    R4020.nrInsc = CaixaEntrada
+                    R4020.tpInscEstab = "1"
+                    R4020.nrInscEstab = CaixaEntrada
+                End If
                 R4020.Usuario = MySettingsUsuarioLogin
                 R4020.SalvaR4020()
                 Dim Regra As New TORROREXCodigoServicoCodigoRendimento(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, CaixaEntrada)
@@ -451,13 +457,17 @@ Partial Public Class frmNFServico
                 R4080.OrigemRegistro = OrigemRegistroNotaServico
                 R4080.ReferenciaOrigemRegistro = ReferenciaNotaServico(Linha)
                 R4080.ID = R4080.EventoExistenteParaEstaNotaServicoPrestado()
-                If R4080.ID = "" Then R4080.ID = R4080.BuscaUltimoIDR4080()
-                R4080.indRetif = "1"
-                R4080.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
-                R4080.tpInsc = "1"
-                R4080.nrInsc = CaixaEntrada
-                R4080.tpInscEstab = "1"
-                R4080.nrInscEstab = CaixaEntrada
+                If R4080.ID <> "" Then
+                    R4080.BuscaRegistroIDR4080()
+                Else
+                    R4080.ID = R4080.BuscaUltimoIDR4080()
+                    R4080.indRetif = "1"
+                    R4080.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+                    R4080.tpInsc = "1"
+                    R4080.nrInsc = CaixaEntrada
+                    R4080.tpInscEstab = "1"
+                    R4080.nrInscEstab = CaixaEntrada
+                End If
                 R4080.cnpjFont = Linha.Cells("COD_PART").Value.ToString.Trim
                 R4080.Usuario = MySettingsUsuarioLogin
                 R4080.SalvaR4080()
