@@ -244,6 +244,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
 
         Try
 
+            Dormenia = Funcoes.VerificaCaixaEntradaDormenia(ConnectionStringDB2, Identificacao)
             If MyCnDB1.State = ConnectionState.Closed Then
                 MyCnDB1.Open()
             End If
