@@ -62,4 +62,26 @@ Public Class ValidacaoTests
         IO.Directory.Delete(Pasta, True)
     End Sub
 
+    ' The E01 check of the validation reports a bad SB recording time once, under the time (c9), not the date (c8).
+    <Fact>
+    Public Sub Valida_E01HoraInvalidaDoSB()
+        Dim E01 As New System.Data.DataTable("E01")   ' as LerArquivoECF gives it: c1.., SeqRegistro
+        For c = 1 To 18
+            E01.Columns.Add("c" & c)
+        Next
+        E01.Columns.Add("SeqRegistro")
+        Dim Linha = E01.NewRow
+        Linha("c8") = "01/02/2023"
+        Linha("c9") = "25:61:00"
+        Linha("SeqRegistro") = "2"
+        E01.Rows.Add(Linha)
+        Dim Rel As System.Data.DataTable = Activator.CreateInstance(GetType(RaldaTor.frmValida).Assembly.GetType("RaldaTor.GDFE_Relatorios+GDFE_relatorioDataTable"))   ' the validation's report table
+        Using frm As New RaldaTor.frmValida
+            GetType(RaldaTor.frmValida).GetMethod("CriticarE01", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {E01, Rel, "01/02/2023"})
+        End Using
+        Dim Achados = Rel.Rows.Cast(Of System.Data.DataRow).Select(Function(r) r("obs1").ToString)
+        Assert.Equal(1, Achados.Count(Function(o) o = "9 - Hora da gravação do SB"))
+        Assert.DoesNotContain("8 - Data da gravação do SB", Achados)
+    End Sub
+
 End Class

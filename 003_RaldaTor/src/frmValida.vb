@@ -586,8 +586,8 @@ Public Class frmValida
             End If
 
             'Hora da Gravação SB
-            Hora = Tabela.Rows(0)("c8").ToString.Trim
-            If Not IsDate(Data) Then
+            Hora = Tabela.Rows(0)("c9").ToString.Trim
+            If Not IsDate(Hora) Then
                 'Monta um Dataset com os Erros
                 Dim DataRowRel As GDFE_Relatorios.GDFE_relatorioRow = DataTableRel.NewRow
                 DataRowRel.obs = Tabela.Rows(0)("SeqRegistro").ToString.Trim
