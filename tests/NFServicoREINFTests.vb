@@ -94,6 +94,29 @@ Public Class NFServicoREINFTests
             ' connection, before a line of the file is written.
             Assert.Contains(Textos, Function(t) t IsNot Nothing AndAlso t.Contains("OleDb") AndAlso t.Contains("MideFen.NFServico"))
             Assert.False(File.Exists(Path.Combine(Pasta, Caixa & "_ServicosTomados_3_2024.Dat")))
+
+            ' Handed PopulaNFTS's notes (a grid bound to its Tabela, as the exports bind it), the writer
+            ' puts each field in the layout's width.
+            Dim NFTS As New DataTable("Tabela")
+            For Each Coluna As String In {"InscricaoMunicipal", "Indicador", "Identificacao", "Nome", "DataInicio", "DataFim", "NUM_DOC", "COD_PART", "razaosocial", "IndicadorPart", "ISS_RET", "A170_DESCR_COMPL"}
+                NFTS.Columns.Add(Coluna)
+            Next
+            NFTS.Columns.Add("DT_DOC", GetType(Date))
+            NFTS.Columns.Add("VL_DOC", GetType(Decimal))
+            NFTS.Columns.Add("ISS_RETVal", GetType(Decimal))
+            NFTS.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "15", "11111111000111", "PRESTADOR A", "2", "1", "Limpeza", New Date(2024, 3, 10), 1500.55D, 30.01D)
+            NFTS.Rows.Add("1234567", "2", Caixa, "CAIXA LTDA", "20240301", "20240331", "16", "22222222000122", "PRESTADOR B", "2", "2", "", New Date(2024, 3, 11), 200.25D, DBNull.Value)
+            Dim Grid As New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = NFTS}
+            Dim Arquivo As String = Path.Combine(Pasta, "NFTS.txt")
+            GetType(MideFen.frmNFServico).GetMethod("ExportaServTomados", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {Arquivo, Grid, "0"})
+            Dim Linhas = File.ReadAllLines(Arquivo, System.Text.Encoding.Default)
+            Assert.Equal(4, Linhas.Length)
+            Assert.Equal("1001" & "01234567" & "20240301" & "20240331", Linhas(0))
+            Assert.Equal(1370 + "Limpeza".Length, Linhas(1).Length)
+            Assert.Equal(1370, Linhas(2).Length)
+            Assert.StartsWith("2" & "00000015" & "20240310000000", Linhas(1))
+            Assert.Equal("00000000" & "2" & "11111111000111" & "PRESTADOR A".PadRight(75), Linhas(1).Substring(61, 98))
+            Assert.Equal("9" & "0000002" & "000000000170080" & "000000000000000" & "000000000003001" & "000000000000000", Linhas(3))
         Finally
             Responde.Stop()
             frm.Dispose()

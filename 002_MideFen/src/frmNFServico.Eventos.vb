@@ -492,19 +492,7 @@ Partial Public Class frmNFServico
         If fbd.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Try
-            Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
-            Dim Dados As New DataSet
-            If Tipo = "NFSe" Then
-                NF.PopulaNFSe(Dados)
-            Else
-                Dim Doctos As New List(Of String)
-                For Each Linha As DataGridViewRow In DataGridView1.SelectedRows
-                    Doctos.Add("'" & Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim.Replace("'", "''") & "'")
-                Next
-                NF.ListaDoctos = String.Join(",", Doctos)
-                NF.PopulaNFTS(Dados)
-            End If
-            Dim Grid As New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = Dados.Tables("Tabela")}
+            Dim Grid As DataGridView = GridExportacao(IIf(Tipo = "NFSe", Nothing, DataGridView1.SelectedRows))
             ExportaServTomados(fbd.SelectedPath & "\" & Me.CaixaEntrada & "_" & Tipo & "_" & txtCompetencia.Value.Month & "_" & txtCompetencia.Value.Year & ".txt", Grid, IIf(Tipo = "NFSe", "1", "0"))
             MsgBox("Salvo com sucesso!", MsgBoxStyle.Information, "MENSAGEM")
         Catch ex As Exception
@@ -526,13 +514,7 @@ Partial Public Class frmNFServico
     ''' </summary>
     Private Sub ExportaServTomados(ByVal NomeArquivo As String, ByVal dgv As DataGridView, Optional ByVal TipoRegistro As String = "0")
         Dim SomaVL_DOC, SomaVL_DEDUCOES, SomaISS_RETVal As Decimal
-        If dgv Is DataGridView1 Then
-            Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
-            NF.ListaDoctos = String.Join(",", DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(Linha) "'" & Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim.Replace("'", "''") & "'"))
-            Dim Dados As New DataSet
-            NF.PopulaNFTS(Dados)
-            dgv = New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = Dados.Tables("Tabela")}
-        End If
+        If dgv Is DataGridView1 Then dgv = GridExportacao(DataGridView1.Rows)
         Using Arquivo As New IO.StreamWriter(NomeArquivo, False, System.Text.Encoding.Default)
             Dim Primeira As DataGridViewRow = dgv.Rows(0)
             Arquivo.Write("1" & "001" & CampoServTomados(Primeira, IIf(TipoRegistro = "0", "InscricaoMunicipal", "InscricaoMunicipalPart")).PadLeft(8, "0") & CampoServTomados(Primeira, "DataInicio") & CampoServTomados(Primeira, "DataFim") & vbNewLine)
@@ -558,6 +540,22 @@ Partial Public Class frmNFServico
             Arquivo.Write("9" & dgv.Rows.Count.ToString.PadLeft(7, "0") & SomaVL_DOC.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & SomaVL_DEDUCOES.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & SomaISS_RETVal.ToString.Replace(",", "").Replace(".", "").PadLeft(15, "0") & "0".PadLeft(15, "0") & vbNewLine)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' As notas para ExportaServTomados: as de NFServico.PopulaNFSe (Linhas Nothing) ou, de
+    ''' PopulaNFTS, as das linhas da listagem (ListaDoctos pelo NUM_DOC_EXCLUIR de cada uma).
+    ''' </summary>
+    Private Function GridExportacao(ByVal Linhas As IEnumerable) As DataGridView
+        Dim NF As New NFServico(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, txtCompetencia.Value.Year, txtCompetencia.Value.Month, CaixaEntrada, TSPED)
+        Dim Dados As New DataSet
+        If Linhas Is Nothing Then
+            NF.PopulaNFSe(Dados)
+        Else
+            NF.ListaDoctos = String.Join(",", Linhas.Cast(Of DataGridViewRow).Select(Function(Linha) "'" & Linha.Cells("NUM_DOC_EXCLUIR").Value.ToString.Trim.Replace("'", "''") & "'"))
+            NF.PopulaNFTS(Dados)
+        End If
+        Return New DataGridView With {.AllowUserToAddRows = False, .BindingContext = New BindingContext, .DataSource = Dados.Tables("Tabela")}
+    End Function
 
     ''' <summary>
     ''' O texto da célula, ou "" quando a grid não tem a coluna (as tabelas de PopulaNFSe e de
