@@ -319,6 +319,19 @@ Partial Public Class frmNFServico
     End Function
 
     ''' <summary>
+    ''' O cabeçalho de um evento REINF novo (R2010, R4020 ou R4080): original, do período da
+    ''' competência, com a Caixa de Entrada como contribuinte e estabelecimento.
+    ''' </summary>
+    Private Sub CabecalhoNovoEventoREINF(ByVal Evento As Object)
+        Evento.indRetif = "1"
+        Evento.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
+        Evento.tpInsc = "1"
+        Evento.nrInsc = CaixaEntrada
+        Evento.tpInscEstab = "1"
+        Evento.nrInscEstab = CaixaEntrada
+    End Sub
+
+    ''' <summary>
     ''' Lança as notas selecionadas no R2010 do REINF (serviços tomados, retenção do INSS): cada nota
     ''' é um item do evento do prestador na competência; sem evento, um novo recebe o próximo ID e o
     ''' cabeçalho da Caixa de Entrada. Depois valida, salva o evento e refaz os totais.
@@ -343,13 +356,8 @@ Partial Public Class frmNFServico
                 R2010.BuscaRegistroIDR2010()
                 If R2010.ID = "" Then
                     R2010.ID = R2010.BuscaUltimoIDR2010()
-                    R2010.indRetif = "1"
+                    CabecalhoNovoEventoREINF(R2010)
                     R2010.nrRecibo = ""
-                    R2010.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
-                    R2010.tpInsc = "1"
-                    R2010.nrInsc = CaixaEntrada
-                    R2010.tpInscEstab = "1"
-                    R2010.nrInscEstab = CaixaEntrada
                     R2010.indObra = "0"
                     R2010.indCPRB = "0"
                 End If
@@ -404,12 +412,7 @@ Partial Public Class frmNFServico
                     R4020.BuscaRegistroIDR4020()
                 Else
                     R4020.ID = R4020.BuscaUltimoIDR4020()
-                    R4020.indRetif = "1"
-                    R4020.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
-                    R4020.tpInsc = "1"
-                    R4020.nrInsc = CaixaEntrada
-                    R4020.tpInscEstab = "1"
-                    R4020.nrInscEstab = CaixaEntrada
+                    CabecalhoNovoEventoREINF(R4020)
                 End If
                 R4020.Usuario = MySettingsUsuarioLogin
                 R4020.SalvaR4020()
@@ -461,12 +464,7 @@ Partial Public Class frmNFServico
                     R4080.BuscaRegistroIDR4080()
                 Else
                     R4080.ID = R4080.BuscaUltimoIDR4080()
-                    R4080.indRetif = "1"
-                    R4080.perApur = DateSerial(txtCompetencia.Value.Year, txtCompetencia.Value.Month, 1).ToShortDateString
-                    R4080.tpInsc = "1"
-                    R4080.nrInsc = CaixaEntrada
-                    R4080.tpInscEstab = "1"
-                    R4080.nrInscEstab = CaixaEntrada
+                    CabecalhoNovoEventoREINF(R4080)
                 End If
                 R4080.cnpjFont = Linha.Cells("COD_PART").Value.ToString.Trim
                 R4080.Usuario = MySettingsUsuarioLogin
