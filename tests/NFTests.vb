@@ -19,4 +19,16 @@ Public Class NFTests
         Assert.Equal("Sequencial", Grade.Columns("Sequencial").DataPropertyName)
     End Sub
 
+    <Fact>
+    Public Sub ObservacaoIBPT_ItemSemIndApl_NaoInterrompeASoma()
+        ' GerarXML's observation sums the "Val.Aprox.Tributos R$" values of the items; an item
+        ' whose text has no "(Ind.Apl" after the value adds nothing.
+        Dim ArquivoNF As ArquivoNF1 = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ArquivoNF1))
+        Dim Itens As New System.Data.DataTable
+        Itens.Columns.Add("infAdProd")
+        Itens.Rows.Add("Val.Aprox.Tributos R$ 12,34 (Ind.Apl 1)")
+        Itens.Rows.Add("Val.Aprox.Tributos R$ 5,00")
+        Assert.Equal("Obs TOTAL APROX.TRIB.cf.Lei 12741/12 R$ " & Format(12.34, "#0.00") & " Fonte:IBPT ", ArquivoNF.RetornaObservacaoComTextoIBPT("Obs ", Itens))
+    End Sub
+
 End Class

@@ -1109,7 +1109,7 @@ Partial Public Class ArquivoNF1
 
                     End If
 
-                    If flagIndicaTanque And TipoEntrada Then
+                    If flagIndicaTanque And TipoEntrada And Not NFP Then
                         DR("UsoNFEntrada") = Funcoes.ParseCharXML(RS("UsoNFEntrada").ToString.Trim, Trocar)
                         ' A blank use takes DefaulUsoNFEntrada, the same default the rule joins
                         ' applied.
@@ -1176,15 +1176,18 @@ Partial Public Class ArquivoNF1
                         ' Rows taking this branch never get BaseCalculoPisCofins filled, skip the
                         ' CST "70" check and skip the RF_TomarCredito zeroing below. All of those
                         ' live in the Else branch.
-                        If Not OrigemMercadoria = "0" And UsoNFEntrada = "4" Then 'PLU
+                        If Not DR("OrigemMercadoria").ToString.Trim = "0" And UsoNFEntrada = "4" Then 'PLU
 
                             ' Use "4" (marked PLU) recomputes nothing from item values. It derives
                             ' the base back from the stored COFINS value: base = ValorCOFINS /
                             ' COFINS rate * 100. For example, 76.00 / 7.6 * 100 = 1000.00, and PIS
-                            ' at 1.65 then gives 16.50. The test reads the class-level
-                            ' OrigemMercadoria, not the row's value. A zero COFINS rate makes the
-                            ' Double division give Infinity or NaN instead of throwing.
-                            BaseCalculoPisCofins = Format(Val(DR("ValorCOFINS").ToString.Trim.Replace(",", ".")) / Val(AliqCOFINS.Trim.Replace(",", ".")) * 100.0, "00000000000.00").Replace(",", ".")
+                            ' at 1.65 then gives 16.50. The test reads the row's
+                            ' OrigemMercadoria. A zero COFINS rate gives a zero base.
+                            If Val(AliqCOFINS.Trim.Replace(",", ".")) = 0 Then
+                                BaseCalculoPisCofins = Format(0.0, "00000000000.00").Replace(",", ".")
+                            Else
+                                BaseCalculoPisCofins = Format(Val(DR("ValorCOFINS").ToString.Trim.Replace(",", ".")) / Val(AliqCOFINS.Trim.Replace(",", ".")) * 100.0, "00000000000.00").Replace(",", ".")
+                            End If
                             DR("PIS") = Format(Val(AliqPIS.Replace(",", ".")), "###########0.0000")
                             DR("ValorPIS") = Format(Val(BaseCalculoPisCofins.Trim.Replace(",", ".")) * Val(AliqPIS.Trim.Replace(",", ".")) / 100.0, "00000000000.00").Replace(",", ".")
 
@@ -1374,10 +1377,12 @@ Partial Public Class ArquivoNF1
                 Dim StrTemp As String = Mid(DataTableItens.Rows(x)("infAdProd").ToString, pos + 1, 100)
                 Dim wIbpt As String = StrTemp.Replace("Val.Aprox.Tributos R$", "")
                 ' The value is whatever precedes "(Ind.Apl". That text must lie within the 100
-                ' characters, otherwise IndexOf gives -1 and Mid throws. Example: " 12,34
+                ' characters, otherwise the item is skipped. Example: " 12,34
                 ' (Ind.Apl" gives 12.34.
-                wIbpt = Mid(wIbpt, 1, wIbpt.IndexOf("(Ind.Apl"))
-                wApurarAprox = Format(Val(wApurarAprox.Replace(",", ".")) + Val(wIbpt.TrimEnd.TrimStart.Replace(",", ".")), "#0.00")
+                If wIbpt.IndexOf("(Ind.Apl") >= 0 Then
+                    wIbpt = Mid(wIbpt, 1, wIbpt.IndexOf("(Ind.Apl"))
+                    wApurarAprox = Format(Val(wApurarAprox.Replace(",", ".")) + Val(wIbpt.TrimEnd.TrimStart.Replace(",", ".")), "#0.00")
+                End If
             End If
         Next
         If Not Val(wApurarAprox.Replace(",", ".")) = 0 Then Obs = "TOTAL APROX.TRIB.cf.Lei 12741/12 R$ " + wApurarAprox + " Fonte:IBPT "
@@ -1490,8 +1495,8 @@ Partial Public Class ArquivoNF1
                 ' This uses the class field CNPJCPFEmitente, so it must already be loaded.
                 If Not Mid(CNPJCPFEmitente, 1, 8) = Mid(Identificacao, 1, 8) Then
                     If Not CNPJCPFEmitente = Identificacao Then
-                        Dim ConteudoNovo As String = "<cProd>" + ProdOriginal
-                        Dim ConteudoAntigo As String = "<cProd>"
+                        Dim ConteudoNovo As String = "<cProd>" + ProdOriginal + "</cProd>"
+                        Dim ConteudoAntigo As String = "<cProd></cProd>"
                         ConteudoXMLEspecifico = ConteudoXMLEspecifico.Replace(ConteudoNovo, ConteudoAntigo)
                     End If
                 End If
