@@ -363,7 +363,7 @@ Partial Public Class ArquivoNFE
                     ChaveAcessoNFE = ChaveAcessoNFEMacete
                 Else
                     If ChaveAcessoNFEIntegracao.Trim.Length <> 0 Then
-                        ChaveAcessoNFE = ChaveAcessoNFEMacete
+                        ChaveAcessoNFE = ChaveAcessoNFEIntegracao
                     Else
                         ChaveAcessoNFE = X.GerarChaveAcessoNFE(CXUF.Trim, AF.DataEmissao, MySettingsCaixaEntradaCorrente, AF.Serie, Vnro, AF.Numero, TipoEmissao)
                     End If
@@ -1219,7 +1219,7 @@ Partial Public Class ArquivoNFE
                             wr.WriteElementString("orig", ItemOrigemMercadoria)
                             wr.WriteElementString("CSOSN", ItemTributacao)
                             wr.WriteElementString("vBCSTRet", ItemBaseSubst)
-                            wr.WriteElementString("vICMSSTRet", ItemICMSSubst)
+                            wr.WriteElementString("vICMSSTRet", ItemValorSubst)
                         End If
 
                         If ItemTributacao = "900" Then
@@ -1938,6 +1938,7 @@ Partial Public Class ArquivoNFE
             Throw New Exception("Mensagem do Processamento: " & ex.Message)
         Finally
             If DB.State = ConnectionState.Open Then DB.Close()
+            If wr IsNot Nothing AndAlso wr.WriteState <> WriteState.Closed Then wr.Close()
             wr = Nothing
         End Try
 
