@@ -182,9 +182,7 @@ Public Class C195
             COD_OBS = Mid(Observacao.ToString.Trim + Space(6), 1, 6)
             TXT_COMPL = Mid(Observacao.ToString.Trim, 8)
         End If
-        ' IncluirRegistroC197 reads this field but never sets it, so on one instance it carries
-        ' whatever the last IncluirRegistroC195 call looked up. Call the C195 insert first to get
-        ' the matching legal basis on the C197 line.
+        ' IncluirRegistroC197 sets this field from its own lookup in the same way.
         Me.FundamentacaoLegal = FundamentacaoLegalParaGIA
         Try
             If DB.State = ConnectionState.Closed Then DB.Open()
@@ -269,6 +267,7 @@ Public Class C195
         If Val(OrigemTela) > 0 Then
             ComplementoPadrao(COD_AJ_APUR, COD_AJ_APUR, DescricaoComplementar, Observacao, FundamentacaoLegalParaGIA, OrigemTela)
         End If
+        Me.FundamentacaoLegal = FundamentacaoLegalParaGIA
         If DescricaoComplementar.Trim.Length = 0 Then
             DescricaoComplementar = DESCR_COMPL_AJ
         Else
@@ -511,6 +510,7 @@ Public Class C195
             SQL += " AND OrigemTela=" & Parametro(cmd, OrigemTela)
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
@@ -551,6 +551,7 @@ Public Class C195
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
@@ -663,7 +664,7 @@ Public Class C195
             SQL += " From TORROREXCodAjusteE111 e"
             ' This method filters on the CaixaEntrada argument, not on the instance field.
             SQL += " Left join TORROREXCaixaEntrada r on  e.CodigoAjuste = COD_AJ_APUR_" & Val(OrigemTela) & "   and r.Identificacao =" & Parametro(cmd2, CaixaEntrada)
-            Me.SQL += " Where COD_AJ_APUR_" & Val(OrigemTela) & "  <>  '' or COD_AJ_APUR_" & Val(OrigemTela) & " is not null "
+            Me.SQL += " Where COD_AJ_APUR_" & Val(OrigemTela) & "  <>  '' and COD_AJ_APUR_" & Val(OrigemTela) & " is not null "
 
             Dim DS As New DataSet
             cmd2.CommandText = SQL

@@ -915,7 +915,7 @@ Public Class C855_895
             SQL += " From TORROREXCodAjusteE111 e"
             SQL += " Left join TORROREXCaixaEntrada r on  e.CodigoAjuste = COD_AJ_APUR_" & Val(OrigemTela) & "   and r.Identificacao =?"
             AdicionaParametro(cmd2, CaixaEntrada)
-            SQL += " Where COD_AJ_APUR_" & Val(OrigemTela) & "  <>  '' or COD_AJ_APUR_" & Val(OrigemTela) & " is not null "
+            SQL += " Where COD_AJ_APUR_" & Val(OrigemTela) & "  <>  '' and COD_AJ_APUR_" & Val(OrigemTela) & " is not null "
 
             Dim Dt As New DataSet
             cmd2.CommandText = SQL
