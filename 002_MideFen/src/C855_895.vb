@@ -689,8 +689,8 @@ Public Class C855_895
 
             cmd.CommandText = SQL
 
-            ' Fill adds to the "Tabela" table of the DataSet field, which persists between calls
-            ' on the same instance.
+            ' Fill loads the "Tabela" table of a new DataSet, so each call shows only its own rows.
+            DataSet = New DataSet
             dtAdapter.SelectCommand = cmd
             dtAdapter.Fill(DataSet, "Tabela")
 
@@ -745,6 +745,7 @@ Public Class C855_895
 
             cmd.CommandText = SQL
 
+            DataSet = New DataSet
             dtAdapter.SelectCommand = cmd
             dtAdapter.Fill(DataSet, "Tabela")
 
