@@ -70,7 +70,7 @@ Public Class CFOPCST
             SQL += "Origem  "
             SQL += ") VALUES ("
             SQL += Funcoes.aspas(IndAtiv) & ","
-            SQL += Funcoes.SQLDecimal(CFO) & ","
+            SQL += Funcoes.aspas(CFO) & ","
             SQL += Funcoes.aspas(CST) & ","
             SQL += Funcoes.aspas(Origem)
             SQL += ")"
