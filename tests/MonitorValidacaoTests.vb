@@ -22,4 +22,15 @@ Public Class MonitorValidacaoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub GravacaoDeEventosCTe_SemEventosNaoDaOCancelamentoPorGravado()
+        ' The ledger procedure runs only while HouveGravacaoRespostaEventoDeCancelamento is set.
+        Dim Eve As MideFen.CTEEVE = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.CTEEVE))
+        Eve.HouveGravacaoRespostaEventoDeCancelamento = True
+        Dim cmd As System.Data.OleDb.OleDbCommand = Nothing
+        Dim Eventos As New System.Data.DataTable
+        Eve.GravarEventosGeralCTE(cmd, Eventos)
+        Assert.False(Eve.HouveGravacaoRespostaEventoDeCancelamento)
+    End Sub
+
 End Class

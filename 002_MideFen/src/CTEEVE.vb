@@ -244,7 +244,7 @@ Public Class CTEEVE
     Public HouveRespostaEventoDeManfifestacaoCiencia As Boolean = False
     Public Function SelectRegistro() As Boolean
         Dim Txt_SQL As String = ""
-        Dim oDr As OleDbDataReader
+        Dim oDr As OleDbDataReader = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.Open()
@@ -320,6 +320,13 @@ Public Class CTEEVE
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
+        Finally
+            If Not oDr Is Nothing AndAlso Not oDr.IsClosed Then
+                oDr.Close()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
         Return True
     End Function
@@ -341,6 +348,7 @@ Public Class CTEEVE
                                      ByRef TabEventos As DataTable)
         Dim Txt_SQL As String = ""
         Dim oDr As OleDbDataReader
+        HouveGravacaoRespostaEventoDeCancelamento = False
         HouveRespostaEventoDeCancelamento = False
         HouveRespostaEventoDeManfifestacaoConfirmacao = False
         HouveRespostaEventoDeManfifestacaoCiencia = False
@@ -568,7 +576,7 @@ INICIO:
 
         Catch ex As Exception
             If DB.State = ConnectionState.Open Then
-                If Not objTran Is Nothing Then
+                If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then
                     objTran.Rollback()
                 End If
             End If
@@ -771,12 +779,12 @@ INICIO:
 
                 objTran.Commit()
             Catch exOleDb As OleDbException
-                If Not objTran Is Nothing Then
+                If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then
                     objTran.Rollback()
                 End If
                 Throw New System.Exception("Aviso do Banco de Dados: " & exOleDb.Message)
             Catch ex As Exception
-                If Not objTran Is Nothing Then
+                If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then
                     objTran.Rollback()
                 End If
                 Throw New System.Exception("Mensagem do Processamento: " & ex.Message)

@@ -622,8 +622,7 @@ Public Class NFCEEVE
     ''' </summary>
     Public Sub GravarEventosGeralNFE(ByRef cmd As OleDbCommand, ByRef TabEventos As DataTable, ByVal ChaveAcessoNFC As String)
 
-        ' HouveGravacaoRespostaEventoDeCancelamento is not reset here. Once a new cancellation row
-        ' has been inserted, it stays True for the life of this instance.
+        HouveGravacaoRespostaEventoDeCancelamento = False
         HouveRespostaEventoDeCancelamento = False
         HouveRespostaEventoDeManfifestacaoConfirmacao = False
         HouveRespostaEventoDeManfifestacaoCiencia = False
