@@ -75,4 +75,16 @@ Public Class LeitoresTests
         Assert.Equal({"Produto;Descricao", "'001;'Café """"Especial""""", "'002; "}, Linhas)
     End Sub
 
+    ' The tomador of a CT-e "outros" (toma4) may be a person: the CPF fills the tomador document.
+    <Fact>
+    Public Sub CTELido_TomadorOutrosComCPF()
+        Dim Conhecimento As New CTELido
+        Conhecimento.LeituraXML("",
+            "<cteProc><CTe><infCte Id=""CTe35240111222333000144570010000000451000000451"" versao=""4.00"">" &
+            "<ide><nCT>45</nCT><toma4><toma>4</toma><CPF>12345678909</CPF><xNome>FULANO DE TAL</xNome></toma4></ide>" &
+            "<emit><CNPJ>11222333000144</CNPJ></emit></infCte></CTe></cteProc>")
+        Assert.Equal("4", Conhecimento.cteHeader.PapelTomador)
+        Assert.Equal("12345678909", Conhecimento.cteHeader.CNPJCPFTomadorOutros)
+    End Sub
+
 End Class

@@ -195,6 +195,10 @@ Public Class CTELido
         cteHeader.ICMS = ""
         cteHeader.ValorICMS = ""
         cteHeader.ValorCreditoOutorgado = ""
+        cteHeader.pRedBCOutraUF = ""
+        cteHeader.vBCOutraUF = ""
+        cteHeader.pICMSOutraUF = ""
+        cteHeader.vICMSOutraUF = ""
 
         cteHeader.infAdFisco = ""
 
@@ -503,7 +507,7 @@ Public Class CTELido
                     If Bloco04 Then
                         If NomeTAGAtual = "toma".ToUpper Then
                             cteHeader.PapelTomador = ValorTAGAtual.Trim
-                        ElseIf NomeTAGAtual = "CNPJ".ToUpper Then
+                        ElseIf NomeTAGAtual = "CNPJ".ToUpper Or NomeTAGAtual = "CPF".ToUpper Then
                             cteHeader.CNPJCPFTomadorOutros = ValorTAGAtual.Trim
                         ElseIf NomeTAGAtual = "IE".ToUpper Then
                             cteHeader.IETomadorOutros = ValorTAGAtual.Trim
