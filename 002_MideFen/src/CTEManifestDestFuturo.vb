@@ -160,7 +160,7 @@ Public Class CTEManifestDestFuturo
 
                 End If
 
-                If FiltroChave.Trim.Length <> 0 Or FiltroChaveTodas.Length <> 0 Then
+                If FiltroChave.Trim.Length <> 0 Or FiltroChaveTodas.Trim.Length <> 0 Then
 
                     Dim vNFE As String = FiltroChave.Trim
 
