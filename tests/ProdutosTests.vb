@@ -18,4 +18,22 @@ Public Class ProdutosTests
         Assert.True(Abre)
     End Sub
 
+    ' Ctrl+V in the simplified product register: two lines of two tab-separated cells pasted
+    ' from the selected cell fill the block to its right and below, one value a cell.
+    <Fact>
+    Public Sub ColarNaGrade_CadaValorEmSuaCelula()
+        Dim c As CadProdTSPEDSimplificado = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(CadProdTSPEDSimplificado))
+        Using Grade As New System.Windows.Forms.DataGridView
+            Grade.AllowUserToAddRows = False
+            Grade.Columns.Add("Produto", "Produto")
+            Grade.Columns.Add("Descricao", "Descricao")
+            Grade.Rows.Add(2)
+            Grade.ClearSelection()
+            Grade.Rows(0).Cells(0).Selected = True
+            System.Windows.Forms.Clipboard.SetText("1001" & vbTab & "ARROZ" & Environment.NewLine & "1002" & vbTab & "FEIJAO" & Environment.NewLine)
+            c.PasteData(Grade)
+            Assert.Equal({"1001", "ARROZ", "1002", "FEIJAO"}, {Grade.Rows(0).Cells(0).Value, Grade.Rows(0).Cells(1).Value, Grade.Rows(1).Cells(0).Value, Grade.Rows(1).Cells(1).Value})
+        End Using
+    End Sub
+
 End Class

@@ -79,9 +79,9 @@ Public Class CadProdTSPEDSimplificado
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("?", Produto)
             RS = cmd.ExecuteReader
-            If RS.Read Then
+            While RS.Read
                 MostraProdutosCBRelacionados = MostraProdutosCBRelacionados & vbNewLine & RS("CB").ToString.Trim()
-            End If
+            End While
             RS.Close()
         Catch ex As OleDb.OleDbException
             MsgBox("Aviso do Banco de Dados: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
@@ -359,8 +359,8 @@ Public Class CadProdTSPEDSimplificado
                 SQL += "FatorConvComercial = " & Funcoes.SQLDecimal(1) & ","
                 SQL += "EX_IPI = " & Funcoes.aspas(DataGridView1.Rows(i).Cells("EX_IPI").Value.ToString.Trim) & ","
                 SQL += "DataCadastramento = GETDATE(),"
-                SQL += "DataCriacao = GETDATE(),"
-                SQL += "UsuarioCriacao = " & Funcoes.aspas(MySettingsUsuarioLogin) & ","
+                SQL += "DataCriacao = isnull(DataCriacao, GETDATE()),"
+                SQL += "UsuarioCriacao = isnull(UsuarioCriacao, " & Funcoes.aspas(MySettingsUsuarioLogin) & "),"
                 SQL += "UsuarioAlteracao = " & Funcoes.aspas(MySettingsUsuarioLogin) & ","
                 SQL += "ArmazemSped = " & Funcoes.aspas(DataGridView1.Rows(i).Cells("ArmazemSped").Value.ToString.Trim) & ","
                 SQL += "IndicadorPropriedade = " & Funcoes.aspas(DataGridView1.Rows(i).Cells("IndicadorPropriedade").Value.ToString.Trim) & ","
@@ -394,7 +394,11 @@ Public Class CadProdTSPEDSimplificado
                     SQL += "cnpjcpfMandatorio = " & Funcoes.aspas("99999999999999") & ","
                     SQL += "Produto = " & Funcoes.aspas(DataGridView1.Rows(i).Cells("Produto").Value.ToString.Trim) & ","
                     SQL += "UF = " & Funcoes.aspas(UFCaixaEntrada) & ","
-                    SQL += "VigenciaInicio = " & Funcoes.SQLDate(DataGridView1.Rows(i).Cells("VigenciaInicioSefaz").Value.ToString.Trim, "S", "DATE") & ","
+                    If DataGridView1.Rows(i).Cells("VigenciaInicioSefaz").Value.ToString.Length = 0 Then
+                        SQL += "VigenciaInicio = " & Funcoes.SQLDate("01-01-2010", "S", "DATE") & ","
+                    Else
+                        SQL += "VigenciaInicio = " & Funcoes.SQLDate(DataGridView1.Rows(i).Cells("VigenciaInicioSefaz").Value.ToString.Trim, "S", "DATE") & ","
+                    End If
                     If DataGridView1.Rows(i).Cells("VigenciaFinalSefaz").Value.ToString.Length = 0 Then
                         SQL += "VigenciaFinal = " & Funcoes.SQLDate("31-12-2050", "S", "DATE") & ","
                     Else
@@ -843,7 +847,6 @@ Public Class CadProdTSPEDSimplificado
         Dim lines() As String = s.Split(Environment.NewLine)
         Dim cells() As String
         Dim iRow, iCol, y As Integer
-        Dim dc As DataGridViewCell
 
         iRow = dgv.SelectedCells.Item(0).RowIndex
         iCol = dgv.SelectedCells.Item(0).ColumnIndex
@@ -860,9 +863,7 @@ Public Class CadProdTSPEDSimplificado
                     If iRow > dgv.Rows.Count - 1 Then
                         Exit Sub
                     End If
-                    For Each dc In dgv.SelectedCells
-                        dc.Value = cells(c).TrimStart
-                    Next
+                    dgv.Rows(iRow).Cells(y).Value = cells(c).TrimStart
                     y += 1
                 Next c
                 iRow += 1
