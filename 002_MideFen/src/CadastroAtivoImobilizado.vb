@@ -307,6 +307,7 @@ Public Class CadastroAtivoImobilizado
         Dim i As Integer
         Dim Existe As Boolean
 
+        objTran = Nothing
         Try
             DB.ConnectionString = ConnectionStringSPED
             If DB.State = ConnectionState.Closed Then DB.Open()
