@@ -17,6 +17,8 @@ Partial Public Class CaixaEntrada
     Public Function AtualizaEquipamentosSAT(ByRef DataGridView1 As DataGridView, ByVal IDInterventor As String) As Boolean
         Dim Retorno As Boolean = False
         Dim I As Integer, J As Integer, Existe As Boolean, ExCent As Boolean
+        objTran = Nothing
+        objTran2 = Nothing
 
         Try
             ' Verifica se o nro de Série do SAT não está nulo
@@ -116,8 +118,8 @@ Partial Public Class CaixaEntrada
                             RS.Close()
 
                             If Not Existe Then  'Se já não existir o nro de série
-                                SQL = "insert into TORROREXCaixaEntradaEquipamentos ("
-                                SQL = SQL & "Identificacao,"
+                                SQL = "insert into TORROREXCaixaEntradaEquipamentoSAT ("
+                                SQL = SQL & "CaixaEntrada,"
                                 SQL = SQL & "NSerieSAT,"
                                 SQL = SQL & "CodigoLocal,"
                                 SQL = SQL & "DigitoSAT,"
@@ -141,7 +143,9 @@ Partial Public Class CaixaEntrada
 
             ' Return True is reached only after both commits.
             objTran.Commit()
+            objTran = Nothing
             objTran2.Commit()
+            objTran2 = Nothing
 
             If DB.State = ConnectionState.Open Then DB.Close()
             If DB2.State = ConnectionState.Open Then DB2.Close()
@@ -149,23 +153,29 @@ Partial Public Class CaixaEntrada
         Catch ex As OleDb.OleDbException
             Dim msg As String
             msg = ex.Message
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
             If (Not (objTran Is Nothing)) Then
                 objTran.Rollback()
             End If
             If (Not (objTran2 Is Nothing)) Then
                 objTran2.Rollback()
             End If
+            If DB.State = ConnectionState.Open Then DB.Close()
+            If DB2.State = ConnectionState.Open Then DB2.Close()
             MsgBox("Aviso do Banco de Dados: " & msg, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
         Catch ex As Exception
             Dim msg As String
             msg = ex.Message
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
             If (Not (objTran Is Nothing)) Then
                 objTran.Rollback()
             End If
             If (Not (objTran2 Is Nothing)) Then
                 objTran2.Rollback()
             End If
+            If DB.State = ConnectionState.Open Then DB.Close()
+            If DB2.State = ConnectionState.Open Then DB2.Close()
             MsgBox(msg, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
         End Try
@@ -202,6 +212,8 @@ Partial Public Class CaixaEntrada
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Sub
 
@@ -210,7 +222,7 @@ Partial Public Class CaixaEntrada
         Try
             If DB.State = ConnectionState.Closed Then DB.Open()
 
-            SQL = "select * from TORROREXCaixaEntradaEquipamentosSAT (nolock)"
+            SQL = "select * from TORROREXCaixaEntradaEquipamentoSAT (nolock)"
             SQL = SQL & " where CaixaEntrada = ?"
             SQL = SQL & " and NSerieSAT = ?"
             cmd.CommandText = SQL
@@ -229,6 +241,9 @@ Partial Public Class CaixaEntrada
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
         Return Retorno
     End Function
