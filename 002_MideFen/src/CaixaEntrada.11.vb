@@ -74,14 +74,14 @@ Partial Public Class CaixaEntrada
 
             Dim ExceptionMSG As String = "", log As String = ""
 
-            ExceptionMSG = "" = SQL.Replace("update TORROREXCaixaEntrada set ", "")
+            ExceptionMSG = SQL.Replace("update TORROREXCaixaEntrada set ", "")
 
             log = ExceptionMSG & _
             "Usuario = " & MySettingsUsuarioLogin & MySettingsNomeUsuario & ","
 
             log += "DataAlteracao = " & Funcoes.aspas(Format(Now, "yyyy/MM/dd HH:mm"))
 
-            SQL &= "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|'" & Funcoes.aspas(log)
+            SQL &= "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|' + " & Funcoes.aspas(log)
 
             SQL &= " where Identificacao = " & Funcoes.aspas(CaixaEntrada)
 
@@ -143,14 +143,14 @@ Partial Public Class CaixaEntrada
 
             Dim ExceptionMSG As String = "", log As String = ""
 
-            ExceptionMSG = "" = SQL.Replace("update TORROREXCaixaEntrada set ", "")
+            ExceptionMSG = SQL.Replace("update TORROREXCaixaEntrada set ", "")
 
             log = ExceptionMSG & _
             "Usuario = " & MySettingsUsuarioLogin & MySettingsNomeUsuario & ","
 
             log += "DataAlteracao = " & Funcoes.aspas(Format(Now, "yyyy/MM/dd HH:mm"))
 
-            SQL &= "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|'" & Funcoes.aspas(log)
+            SQL &= "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|' + " & Funcoes.aspas(log)
 
             SQL &= " where Identificacao = " & Funcoes.aspas(CaixaEntrada)
 
