@@ -183,6 +183,8 @@ Partial Public Class CaixaEntrada
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If DB2.State = ConnectionState.Open Then DB2.Close()
         End Try
 
     End Sub
@@ -193,6 +195,8 @@ Partial Public Class CaixaEntrada
 
         Try
             If DB2.State = ConnectionState.Closed Then DB2.Open()
+            objTran2 = DB2.BeginTransaction()
+            cmd2.Transaction = objTran2
 
             For i As Integer = 0 To DataGridView1.Rows.Count - 1
 
@@ -219,25 +223,29 @@ Partial Public Class CaixaEntrada
 
             Next
 
+            objTran2.Commit()
+
             If DB2.State = ConnectionState.Open Then DB2.Close()
 
 
         Catch ex As OleDbException
 
             Dim ErroTela As String = ex.Message
-            If objTran IsNot Nothing Then objTran.Rollback()
-            If objTran2 IsNot Nothing Then objTran2.Rollback()
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+            If objTran2 IsNot Nothing AndAlso objTran2.Connection IsNot Nothing Then objTran2.Rollback()
             MsgBox("Aviso do Banco de Dados: " & ErroTela, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
 
         Catch ex As Exception
 
             Dim ErroTela As String = ex.Message
-            If objTran IsNot Nothing Then objTran.Rollback()
-            If objTran2 IsNot Nothing Then objTran2.Rollback()
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+            If objTran2 IsNot Nothing AndAlso objTran2.Connection IsNot Nothing Then objTran2.Rollback()
             MsgBox(ErroTela, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
 
+        Finally
+            If DB2.State = ConnectionState.Open Then DB2.Close()
         End Try
         Ret = True
         Return Ret
@@ -286,7 +294,7 @@ Partial Public Class CaixaEntrada
             LOGAO &= "Usuario = " & MySettingsUsuarioLogin & MySettingsNomeUsuario & ","
             LOGAO += "DataAlteracao = " & Funcoes.aspas(Format(Now(), "yyyy/MM/dd HH:mm"))
 
-            SQL &= "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|'" & Funcoes.aspas(LOGAO)
+            SQL &= "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|' + " & Funcoes.aspas(LOGAO)
             SQL &= " where Identificacao = " & Funcoes.aspas(Identificacao)
 
             cmd.CommandText = SQL
@@ -299,17 +307,19 @@ Partial Public Class CaixaEntrada
         Catch ex As OleDb.OleDbException
 
             Dim ErroTela As String = ex.Message
-            If objTran IsNot Nothing Then objTran.Rollback()
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
             MsgBox("Aviso do Banco de Dados: " & ErroTela, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
 
         Catch ex As Exception
 
             Dim ErroTela As String = ex.Message
-            If objTran IsNot Nothing Then objTran.Rollback()
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
             MsgBox(ErroTela, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
 
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
         Ret = True

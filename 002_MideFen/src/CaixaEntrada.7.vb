@@ -101,6 +101,8 @@ Partial Public Class CaixaEntrada
             MsgBox("Aviso do Banco de Dados: " & ex1.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Sub
 
@@ -139,6 +141,8 @@ Partial Public Class CaixaEntrada
             MsgBox("Aviso do Banco de Dados: " & ex1.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Sub
