@@ -150,7 +150,8 @@ Partial Public Class CaixaEntrada
         DataSet = New DataSet ' Cria um dataset que vai alimentar o dataGrid
 
         ' This method relies on the DB, cmd, dtAdapter and Funcoes fields being set beforehand. It
-        ' has no Try block, so database errors reach the caller.
+        ' has no Catch block, so database errors reach the caller.
+        Try
         If DB.State = ConnectionState.Closed Then
             DB.Open()
         End If
@@ -173,9 +174,14 @@ Partial Public Class CaixaEntrada
         dtAdapter.SelectCommand = cmd
         dtAdapter.Fill(DataSet, "Tabela")
 
-        If DB.State = ConnectionState.Open Then
-            DB.Close()
-        End If
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then
+                RS.Close()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
+        End Try
 
         ' The connection is already closed here; the DataSet holds the rows, so binding does not
         ' need it.
@@ -215,6 +221,10 @@ Partial Public Class CaixaEntrada
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
+        Finally
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
     End Sub
 
@@ -246,6 +256,13 @@ Partial Public Class CaixaEntrada
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then
+                RS.Close()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
     End Function
 
@@ -265,6 +282,9 @@ Partial Public Class CaixaEntrada
                     End If
                 End If
             Next
+
+            objTran = Nothing
+            objTran2 = Nothing
 
             If DB.State = ConnectionState.Closed Then
                 DB.Open()
@@ -349,14 +369,14 @@ Partial Public Class CaixaEntrada
                             Dim ExisteCadastro As Boolean = False
                             SQL = "select  CaixaEntrada, serie from TORROREXCaixaEntradaEquipamentoNFC  (nolock)"
                             SQL &= " where CaixaEntrada = " & Funcoes.aspas(Identificacao)
-                            SQL &= " and serie = " & Funcoes.aspas(DataGridView1.Rows(I).Cells("NSerieSAT").Value.ToString.Trim)
+                            SQL &= " and serie = " & Funcoes.aspas(DataGridView1.Rows(I).Cells("serie").Value.ToString.Trim)
                             cmd2.CommandText = SQL
                             RS = cmd2.ExecuteReader()
                             If RS.Read Then ExisteCadastro = True
                             RS.Close()
                             If Not ExisteCadastro Then
                                 SQL = "insert into TORROREXCaixaEntradaEquipamentoNFC ("
-                                SQL &= "Identificacao,"
+                                SQL &= "CaixaEntrada,"
                                 SQL &= "serie,"
 
                                 SQL &= "CodigoLocal,"
@@ -382,6 +402,7 @@ Partial Public Class CaixaEntrada
             ' Any exception before this point rolls back both databases, and the function returns
             ' False.
             objTran.Commit()
+            objTran = Nothing
             objTran2.Commit()
 
             If DB.State = ConnectionState.Open Then
@@ -420,6 +441,14 @@ Partial Public Class CaixaEntrada
 
             MsgBox(MsgErro, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
+        Finally
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
+
+            If DB2.State = ConnectionState.Open Then
+                DB2.Close()
+            End If
         End Try
 
         ' True is reached only after both transactions have committed.
