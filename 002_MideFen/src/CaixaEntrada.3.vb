@@ -91,7 +91,8 @@ Partial Public Class CaixaEntrada
             End If
             TrazerCNPJConsideradoMatriz = CNPJRetorno
         Catch erro As OleDbException
-            MsgBox("Aviso do Banco de Dados: " & erro.Message, MsgBoxStyle.Critical, "MENSAGEM")
+            If ModoSilencioso = False Then MsgBox("Aviso do Banco de Dados: " & erro.Message, MsgBoxStyle.Critical, "MENSAGEM")
+            Throw
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Finally
