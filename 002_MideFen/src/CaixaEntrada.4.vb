@@ -7,6 +7,8 @@ Partial Public Class CaixaEntrada
         IncluirRegistro = False
         Dim GDFELightCentralizador As String
         Dim CaixasCadastradas As String
+        objTran = Nothing
+        objTran2 = Nothing
 
         Try
 
@@ -560,7 +562,7 @@ Partial Public Class CaixaEntrada
             cmd.ExecuteNonQuery()
 
             ' **************** PREPARA O INCLUIR NO RFDSISTEMA ****************'
-            GDFELightCentralizador = False
+            GDFELightCentralizador = "0"
             SQL = "select GDFELight = isnull(GDFELight,0)"
             SQL = SQL & " from TORROREXCentralizador (NOLOCK)"
             SQL += " where Identificacao = " & aspas(MySettingsIDCentralizador)
@@ -798,6 +800,7 @@ Partial Public Class CaixaEntrada
             cmd2.ExecuteNonQuery()
 
             objTran.Commit()
+            objTran = Nothing
             objTran2.Commit()
 
             If DB.State = ConnectionState.Open Then DB.Close()
@@ -827,6 +830,10 @@ Partial Public Class CaixaEntrada
             End If
             MsgBox(msgerro, MsgBoxStyle.Critical, "MENSAGEM")
             GoTo fim
+        Finally
+            If Not (RS Is Nothing) AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
+            If DB2.State = ConnectionState.Open Then DB2.Close()
         End Try
         IncluirRegistro = True
 Fim:
