@@ -5,6 +5,8 @@ Partial Public Class CaixaEntrada
         AlterarRegistro = False
         Dim GDFELight As String, linha As String, i As Integer
         Dim trechoSenhaSefaz As String
+        objTran = Nothing
+        objTran2 = Nothing
         Try
             If DB.State = ConnectionState.Closed Then DB.Open()
             If DB2.State = ConnectionState.Closed Then DB2.Open()
@@ -284,7 +286,7 @@ Partial Public Class CaixaEntrada
             linha = linha &
                  "DataAlteracao = " & aspas(Format(Now(), "yyyy/MM/dd HH:mm"))
 
-            SQL = SQL & "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|'" & aspas(linha)
+            SQL = SQL & "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|' + " & aspas(linha)
 
             SQL = SQL & " where Identificacao = " & aspas(Identificacao)
             cmd.CommandText = SQL
@@ -362,6 +364,7 @@ Partial Public Class CaixaEntrada
             End If
 
             objTran.Commit()
+            objTran = Nothing
             objTran2.Commit()
             If DB.State = ConnectionState.Open Then DB.Close()
             If DB2.State = ConnectionState.Open Then DB2.Close()
@@ -380,6 +383,10 @@ Partial Public Class CaixaEntrada
             If objTran2 IsNot Nothing Then objTran2.Rollback()
             MsgBox(msg, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
+            If DB2.State = ConnectionState.Open Then DB2.Close()
         End Try
         AlterarRegistro = True
     End Function
