@@ -69,6 +69,10 @@ Partial Public Class CaixaEntrada
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
 
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
+
         End Try
     End Sub
 
@@ -125,6 +129,10 @@ Partial Public Class CaixaEntrada
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
 
         End Try
     End Sub
@@ -286,6 +294,10 @@ Partial Public Class CaixaEntrada
                 SQL += " and isnull(Ativo,'S') = 'S'"
             End If
 
+            If FechaSPED Then
+                SQL += " and SPED = 'S'"
+            End If
+
             SQL += " ORDER BY CASE WHEN Substring(Identificacao, 9, 4) = '0001' THEN 1 ELSE 2 END, e.Nome"
 
             cmd.CommandText = SQL
@@ -346,9 +358,12 @@ Partial Public Class CaixaEntrada
                 SQL += " and ee.Status = 'C' )"
             End If
 
-            If MySettingsUsuarioLogin.Trim.ToUpper <> "NSQP" And UCase(MySettingsUsuarioLogin.Trim.ToUpper) <> "SUPORTEGERAL" And Val(MySettingsAdminUser.Trim) = 6 Then
+            If MySettingsUsuarioLogin.Trim.ToUpper <> "NSQP" And UCase(MySettingsUsuarioLogin.Trim.ToUpper) <> "SUPORTEGERAL" And (Val(MySettingsAdminUser.Trim) = 6 Or Val(MySettingsAdminUser.Trim) = 0) Then
                 If Val(MySettingsAdminUser.Trim) = 0 Then
                     SQL += " and exists (select * from RFDUsuariosCaixaEntrada u (nolock) where u.identificacao = e.identificacao and u.usuario = " & Funcoes.aspas(MySettingsUsuarioLogin.Trim.ToUpper) & ")"
+                    If MySettingsCaixasEntradasRestritas.Trim.Length <> 0 Then
+                        SQL += "  and e.Identificacao in (" & ListaIdentificacoes(MySettingsCaixasEntradasRestritas) & ")"
+                    End If
                 Else
                     If MySettingsCaixasEntradasRestritas.Trim.Length <> 0 Then
                         SQL += "  and e.Identificacao in (" & ListaIdentificacoes(MySettingsCaixasEntradasRestritas) & ")"
@@ -388,6 +403,9 @@ Partial Public Class CaixaEntrada
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Sub
 
