@@ -11,6 +11,8 @@ Partial Public Class CaixaEntrada
     Public Function AtualizaEquipamentos(ByRef DataGridView1 As DataGridView, ByVal IDInterventor As String) As Boolean
         Dim retorno As Boolean = False
         Try
+            objTran = Nothing
+            objTran2 = Nothing
             For I As Integer = 0 To DataGridView1.Rows.Count - 1 Step 1
                 If Not DataGridView1.Rows(I).IsNewRow Then
                     If IsDBNull(DataGridView1.Rows(I).Cells("NroFabricacao").Value) Or DataGridView1.Rows(I).Cells("NroFabricacao").Value Is Nothing Then
@@ -186,6 +188,7 @@ Partial Public Class CaixaEntrada
             Next
 Fim:
             objTran.Commit()
+            objTran = Nothing
 
             objTran2.Commit()
 
@@ -198,22 +201,34 @@ Fim:
             End If
 
         Catch ex As OleDbException
-            Dim tratamento As String = IIf("" = ex.Message, True, False)
+            Dim tratamento As String = ex.Message
             If Not objTran Is Nothing Then
                 objTran.Rollback()
             End If
             If Not objTran2 Is Nothing Then
                 objTran2.Rollback()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
+            If DB2.State = ConnectionState.Open Then
+                DB2.Close()
             End If
             MsgBox("Aviso do Banco de Dados: " & tratamento, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
         Catch ex As Exception
-            Dim tratamento As String = IIf("" = ex.Message, True, False)
+            Dim tratamento As String = ex.Message
             If Not objTran Is Nothing Then
                 objTran.Rollback()
             End If
             If Not objTran2 Is Nothing Then
                 objTran2.Rollback()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
+            If DB2.State = ConnectionState.Open Then
+                DB2.Close()
             End If
             MsgBox(tratamento, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
@@ -247,6 +262,13 @@ Fim:
             MsgBox("Aviso do Banco de Dados: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then
+                RS.Close()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
         Return retorno
     End Function
@@ -279,6 +301,13 @@ Fim:
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then
+                RS.Close()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
     End Sub
 End Class
