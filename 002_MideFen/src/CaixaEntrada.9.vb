@@ -19,6 +19,7 @@ Partial Public Class CaixaEntrada
         Dim Linha As Integer
         'Inicializa a variável  
         AtualizaTotalizadores = False
+        objTran = Nothing
         Try
             If DB.State = ConnectionState.Closed Then DB.Open()
             '-------------------------------------------------------------------------------------------------------  
@@ -127,6 +128,8 @@ Partial Public Class CaixaEntrada
             MsgBox("Aviso do Banco de Dados: " & excecao.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Catch excecao As Exception
             MsgBox(excecao.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Sub
     '----------------------------------------------------------------------  
@@ -244,6 +247,9 @@ Partial Public Class CaixaEntrada
             MsgBox("Aviso do Banco de Dados: " & excecao.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Catch excecao As Exception
             MsgBox(excecao.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If Not RS Is Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB2.State = ConnectionState.Open Then DB2.Close()
         End Try
     End Function
     '----------------------------------------------------------------------  
@@ -323,25 +329,24 @@ Partial Public Class CaixaEntrada
                 SQL = SQL & "HistoricoCreditoPISCredDescApurAnt = " & Funcoes.aspas(HistoricoCreditoPISCredDescApurAnt) & ","
                 SQL = SQL & "ComplementoHistoricoPISCredDescApurAnt = " & Funcoes.aspas(ComplementoHistoricoPISCredDescApurAnt) & ","
             ElseIf TelaOrigem = "C" Then
-                SQL = SQL & "ContaContabilDebitoCOFINSCredDescApurPer = " & Funcoes.aspas(ContaContabilDebitoPISCredDescApurPer) & ","
-                SQL = SQL & "ContaContabilCreditoCOFINSCredDescApurPer = " & Funcoes.aspas(ContaContabilCreditoPISCredDescApurPer) & ","
-                SQL = SQL & "HistoricoCreditoCOFINSCredDescApurPer = " & Funcoes.aspas(HistoricoCreditoPISCredDescApurPer) & ","
-                SQL = SQL & "ComplementoHistoricoCOFINSCredDescApurPer = " & Funcoes.aspas(ComplementoHistoricoPISCredDescApurPer) & ","
-                SQL = SQL & "ContaContabilDebitoCOFINSCredDescApurAnt = " & Funcoes.aspas(ContaContabilDebitoPISCredDescApurAnt) & ","
-                SQL = SQL & "ContaContabilCreditoCOFINSCredDescApurAnt = " & Funcoes.aspas(ContaContabilCreditoPISCredDescApurAnt) & ","
-                SQL = SQL & "HistoricoCreditoCOFINSCredDescApurAnt = " & Funcoes.aspas(HistoricoCreditoPISCredDescApurAnt) & ","
-                SQL = SQL & "ComplementoHistoricoCOFINSCredDescApurAnt = " & Funcoes.aspas(ComplementoHistoricoPISCredDescApurAnt) & ","
+                SQL = SQL & "ContaContabilDebitoCOFINSCredDescApurPer = " & Funcoes.aspas(ContaContabilDebitoCOFINSCredDescApurPer) & ","
+                SQL = SQL & "ContaContabilCreditoCOFINSCredDescApurPer = " & Funcoes.aspas(ContaContabilCreditoCOFINSCredDescApurPer) & ","
+                SQL = SQL & "HistoricoCreditoCOFINSCredDescApurPer = " & Funcoes.aspas(HistoricoCreditoCOFINSCredDescApurPer) & ","
+                SQL = SQL & "ComplementoHistoricoCOFINSCredDescApurPer = " & Funcoes.aspas(ComplementoHistoricoCOFINSCredDescApurPer) & ","
+                SQL = SQL & "ContaContabilDebitoCOFINSCredDescApurAnt = " & Funcoes.aspas(ContaContabilDebitoCOFINSCredDescApurAnt) & ","
+                SQL = SQL & "ContaContabilCreditoCOFINSCredDescApurAnt = " & Funcoes.aspas(ContaContabilCreditoCOFINSCredDescApurAnt) & ","
+                SQL = SQL & "HistoricoCreditoCOFINSCredDescApurAnt = " & Funcoes.aspas(HistoricoCreditoCOFINSCredDescApurAnt) & ","
+                SQL = SQL & "ComplementoHistoricoCOFINSCredDescApurAnt = " & Funcoes.aspas(ComplementoHistoricoCOFINSCredDescApurAnt) & ","
             End If
-            ' Erro takes the text of a Boolean comparison, so the log entry starts with "True" or
-            ' "False" before the user and time are appended.
-            Erro = ("" = SQL.Replace("update TORROREXCaixaEntrada set ", ""))
+            ' Erro takes the list of changed fields, and the user and time are appended after it.
+            Erro = SQL.Replace("update TORROREXCaixaEntrada set ", "")
             'Início insere o campo de LogAlteracao  
             Erro = Erro & "Usuario = " & MySettingsUsuarioLogin & MySettingsNomeUsuario & ","
             ' The time is stamped in the pattern yyyy/MM/dd HH:mm from the local clock, to the
             ' minute.
             Erro += "DataAlteracao = " & Funcoes.aspas(Format(Now, "yyyy/MM/dd HH:mm"))
             'Insere na tabela  
-            SQL = SQL & "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|'" & Funcoes.aspas(Erro)
+            SQL = SQL & "LogAlteracao = ltrim(rtrim(isnull(LogAlteracao,''))) + '|' + " & Funcoes.aspas(Erro)
             ' Rows are matched on Identificacao alone; every row carrying that value is updated.
             SQL = SQL & " where Identificacao = " & Funcoes.aspas(CaixaEntrada)
             cmd.CommandText = SQL
