@@ -50,6 +50,9 @@ Public Class ConversaoRegras
             MsgBox("Aviso do Banco de Dados: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Catch excecao As Exception
             MsgBox(excecao.Message, MsgBoxStyle.Critical, "MENSAGEM")
+        Finally
+            If Not RS Is Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
 
@@ -81,6 +84,10 @@ Public Class ConversaoRegras
                 ElseIf TipoImposto.Trim = "IPI" Then
                     SQL += " ,RF_TomarCreditoIPI = ''"
                 End If
+                SQL += " ,AplicacaoComportamento = ''"
+                SQL += " ,CodContIntegracao = ''"
+                SQL += " ,CodContAux1 = ''"
+                SQL += " ,FlagSalvar = 'N'"
 
             ElseIf Modalidade = "Cadastro" Then
                 SQL = "select "
@@ -126,6 +133,7 @@ Public Class ConversaoRegras
 
                 Dim da As New OleDb.OleDbDataAdapter
                 da.SelectCommand = cmd
+                If DataSet.Tables.Contains("Tabela") Then DataSet.Tables("Tabela").Reset()
                 da.Fill(DataSet, "Tabela")
                 DataGridView1.DataSource = DataSet
                 DataGridView1.DataMember = "Tabela"
@@ -300,6 +308,8 @@ Public Class ConversaoRegras
             MsgBox(MensagemErro, MsgBoxStyle.Critical, "MENSAGEM")
 
             Exit Function
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
         SalvaCFOPConversaoSintegra = True
@@ -397,6 +407,8 @@ Public Class ConversaoRegras
             MsgBox(MensagemErro, MsgBoxStyle.Critical, "MENSAGEM")
 
             GoTo SaiFuncao
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
         ' Reached only when the delete ran without an exception. Both catch blocks jump past this
@@ -455,6 +467,7 @@ SaiFuncao:
             SQL += ")"
 
             cmd.CommandText = SQL
+            If DataSet.Tables.Contains("Tabela") Then DataSet.Tables("Tabela").Reset()
 
             Dim da As New OleDb.OleDbDataAdapter
             da.SelectCommand = cmd
@@ -570,6 +583,7 @@ SaiFuncao:
             SQL += " and	r.NomeRegra = " & Funcoes.aspas(NomeRegra) & ")"
 
             cmd.CommandText = SQL
+            If DataSet.Tables.Contains("Tabela") Then DataSet.Tables("Tabela").Reset()
 
             Dim da As New OleDb.OleDbDataAdapter
             da.SelectCommand = cmd

@@ -11,7 +11,7 @@ Public Class frm08ConvINTE
     Public TSPED As String = ""
 
     ''' <summary>
-    ''' A new ConversaoRegras for each action: its DataSet adds the rows it reads to those read before.
+    ''' A new ConversaoRegras for each action.
     ''' </summary>
     Private Function Regras() As ConversaoRegras
         Return New ConversaoRegras(MySettingsConnectionStringDB2, MySettingsConnectionStringDB)
