@@ -112,6 +112,8 @@ Public Class Customizacao
         Try
             DB.ConnectionString = ConnectionStringSPED
             If DB.State = ConnectionState.Closed Then DB.Open()
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
 
             ' Deleting first gives replace semantics. An empty value list then just removes the
             ' stored choice.
@@ -142,6 +144,7 @@ Public Class Customizacao
                 cmd.ExecuteNonQuery()
             End If
 
+            objTran.Commit()
             MsgBox("Dados Salvos Com Sucesso!", MsgBoxStyle.Information, "MENSAGEM")
             Return True
         Catch ex As OleDbException
@@ -149,6 +152,14 @@ Public Class Customizacao
         Catch ex As Exception
             MsgBox("Mensagem: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then
+                Try
+                    objTran.Rollback()
+                Catch
+                End Try
+            End If
+            cmd.Transaction = Nothing
+            objTran = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
         Return SalvarValoresReferencia
