@@ -31,4 +31,25 @@ Public Class SpedTests
         Assert.True(Funcoes.RegistroPertenceNFP("C100", "PROSOFT"))
     End Sub
 
+    <Fact>
+    Public Sub M500_M100_LinhaDeDadosComOrigem1SaiSemBaseEAliquotas()
+        ' IND_CRED_ORI "1" blanks the four base and rate fields for a data row as for a reader.
+        Dim t As New DataTable
+        For Each c In {"COD_CRED", "IND_CRED_ORI", "VL_BC_COFINS", "ALIQ_COFINS", "QUANT_BC_COFINS", "ALIQ_COFINS_QUANT",
+                       "VL_BC_PIS", "ALIQ_PIS", "QUANT_BC_PIS", "ALIQ_PIS_QUANT", "VL_CRED", "VL_AJUS_ACRES", "VL_AJUS_REDUC",
+                       "VL_CRED_DIFER", "VL_CRED_DIF", "VL_CRED_DISP", "IND_DESC_CRED", "VL_CRED_DESC", "SLD_CRED"}
+            t.Columns.Add(c)
+        Next
+        Dim r = t.NewRow()
+        r("COD_CRED") = "101" : r("IND_CRED_ORI") = "1"
+        r("VL_BC_COFINS") = "1000,00" : r("ALIQ_COFINS") = "7,6000" : r("QUANT_BC_COFINS") = "10" : r("ALIQ_COFINS_QUANT") = "0,5000"
+        r("VL_BC_PIS") = "1000,00" : r("ALIQ_PIS") = "1,6500" : r("QUANT_BC_PIS") = "10" : r("ALIQ_PIS_QUANT") = "0,5000"
+        r("VL_CRED") = "76,00" : r("VL_AJUS_ACRES") = "0" : r("VL_AJUS_REDUC") = "0" : r("VL_CRED_DIFER") = "0" : r("VL_CRED_DIF") = "0"
+        r("VL_CRED_DISP") = "76,00" : r("IND_DESC_CRED") = "0" : r("VL_CRED_DESC") = "76,00" : r("SLD_CRED") = "0"
+
+        Dim Registros As New TORROREXAppGerarTXTFederalRegistros
+        Assert.Equal("M500|101|1|||||76,00|0|0|0|76,00|0|76,00|0|", Registros.M500(r, Nothing))
+        Assert.Equal("M100|101|1|||||76,00|0|0|0|76,00|0|76,00|0|", Registros.M100(r, Nothing))
+    End Sub
+
 End Class

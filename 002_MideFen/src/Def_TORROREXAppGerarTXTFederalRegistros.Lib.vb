@@ -83,15 +83,22 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
         Else
             _STRING = _STRING & pipe(Registro("COD_CRED").ToString().Trim)
             _STRING = _STRING & pipe(Registro("IND_CRED_ORI").ToString().Trim)
-            _STRING = _STRING & pipe(Registro("VL_BC_COFINS").ToString().Trim)
-            _STRING = _STRING & pipe(Registro("ALIQ_COFINS").ToString().Trim)
-            _STRING = _STRING & pipe(Registro("QUANT_BC_COFINS").ToString().Trim)
-            ' The comma is swapped for a period before Val for the same reason as in the
-            ' reader branch. A zero, empty or null rate is written as an empty field.
-            If Val(Registro("ALIQ_COFINS_QUANT").ToString().Trim.Replace(",", ".")) <> 0 Then
-                _STRING = _STRING & pipe(Registro("ALIQ_COFINS_QUANT").ToString().Trim)
-            Else
+            If Registro("IND_CRED_ORI").ToString().Trim = "1" Then
                 _STRING = _STRING & pipe("")
+                _STRING = _STRING & pipe("")
+                _STRING = _STRING & pipe("")
+                _STRING = _STRING & pipe("")
+            Else
+                _STRING = _STRING & pipe(Registro("VL_BC_COFINS").ToString().Trim)
+                _STRING = _STRING & pipe(Registro("ALIQ_COFINS").ToString().Trim)
+                _STRING = _STRING & pipe(Registro("QUANT_BC_COFINS").ToString().Trim)
+                ' The comma is swapped for a period before Val for the same reason as in the
+                ' reader branch. A zero, empty or null rate is written as an empty field.
+                If Val(Registro("ALIQ_COFINS_QUANT").ToString().Trim.Replace(",", ".")) <> 0 Then
+                    _STRING = _STRING & pipe(Registro("ALIQ_COFINS_QUANT").ToString().Trim)
+                Else
+                    _STRING = _STRING & pipe("")
+                End If
             End If
             _STRING = _STRING & pipe(Registro("VL_CRED").ToString().Trim)
             _STRING = _STRING & pipe(Registro("VL_AJUS_ACRES").ToString().Trim)

@@ -118,9 +118,8 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
     End Function
 
     ''' <summary>
-    ''' The credit line has two shapes in the reader branch. The four base fields are blanked when
-    ''' the credit originates per IND_CRED_ORI = "1", and the quantity rate is blanked when it is
-    ''' zero.
+    ''' The credit line has two shapes. The four base fields are blanked when the credit
+    ''' originates per IND_CRED_ORI = "1", and the quantity rate is blanked when it is zero.
     ''' </summary>
     Public Function M100(ByRef Registro As DataRow, ByRef RS As OleDb.OleDbDataReader) As String
         Dim S As String = "M100"
@@ -156,19 +155,22 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
             S = S & pipe(RS("VL_CRED_DESC").ToString.Trim)
             S = S & pipe(RS("SLD_CRED").ToString.Trim)
         Else
-            ' The DataRow branch always writes the four base fields and does not apply the
-            ' IND_CRED_ORI = "1" blanking done above.
             S = S & pipe(Registro("COD_CRED").ToString.Trim)
             S = S & pipe(Registro("IND_CRED_ORI").ToString.Trim)
-            S = S & pipe(Registro("VL_BC_PIS").ToString.Trim)
-            S = S & pipe(Registro("ALIQ_PIS").ToString.Trim)
-            S = S & pipe(Registro("QUANT_BC_PIS").ToString.Trim)
-            ' The DataRow branch still blanks a zero ALIQ_PIS_QUANT, even though it skips the
-            ' IND_CRED_ORI rule.
-            If Val(Registro("ALIQ_PIS_QUANT").ToString.Trim.Replace(",", ".")) <> 0 Then
-                S = S & pipe(Registro("ALIQ_PIS_QUANT").ToString.Trim)
-            Else
+            If Registro("IND_CRED_ORI").ToString.Trim = "1" Then
                 S = S & pipe("")
+                S = S & pipe("")
+                S = S & pipe("")
+                S = S & pipe("")
+            Else
+                S = S & pipe(Registro("VL_BC_PIS").ToString.Trim)
+                S = S & pipe(Registro("ALIQ_PIS").ToString.Trim)
+                S = S & pipe(Registro("QUANT_BC_PIS").ToString.Trim)
+                If Val(Registro("ALIQ_PIS_QUANT").ToString.Trim.Replace(",", ".")) <> 0 Then
+                    S = S & pipe(Registro("ALIQ_PIS_QUANT").ToString.Trim)
+                Else
+                    S = S & pipe("")
+                End If
             End If
             S = S & pipe(Registro("VL_CRED").ToString.Trim)
             S = S & pipe(Registro("VL_AJUS_ACRES").ToString.Trim)
