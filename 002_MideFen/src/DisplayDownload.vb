@@ -121,12 +121,29 @@ Public Class DisplayDownload
         lblKBytesRestante.Text = Format((TotalKbytesRestante / 1024), "###,###,##0.0")
 
         ProgressBar1.Value = e.ProgressPercentage
-        ' DownloadOK becomes True only here.
+        ' DownloadOK becomes True here or when the download completes without error.
         If e.ProgressPercentage = 100 Then
             Me.DownloadOK = True
             Me.Close()
             Me.Dispose()
         End If
+    End Sub
+
+    Private Sub cliente_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles cliente.DownloadFileCompleted
+        If Me.Interrompeu Or Me.DownloadOK Or e.Cancelled Then Exit Sub
+        Timer1.Enabled = False
+        If e.Error Is Nothing Then
+            Me.DownloadOK = True
+        Else
+            Me.MensagemErro = e.Error.Message
+            If Me.MostrarMensagemNoErro = True Then
+                Dim Msg As String = "Erro ao Fazer o Download para o Arquivo " & Me.PathArquivoDestino
+                Msg &= vbNewLine & vbNewLine & "Mensagem Original do Erro: " & Me.MensagemErro
+                MsgBox(Msg, MsgBoxStyle.Critical, "MENSAGEM")
+            End If
+        End If
+        Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub DisplayDownload_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -156,13 +173,16 @@ Public Class DisplayDownload
         TempoDecorrido = TempoDecorrido.AddSeconds(SegundosDecorridos)
         lblTempoDecorrido.Text = "Tempo Decorrido: " & Format(TempoDecorrido, "HH:mm:ss")
 
-        If cliente.IsBusy = False Then
-            ' The timeout fires only while the client reports not busy and there has been no
+        If cliente.IsBusy = True Then
+            ' The timeout fires only while the client reports busy and there has been no
             ' progress for 30 seconds.
             If DateDiff(DateInterval.Second, Me.DataHoraInicioTimeOut, Now) >= 30 Then
                 Timer1.Enabled = False
                 Me.Interrompeu = True
-                MsgBox("Donwload parou de responder. Refaça a operação ou entre em contato com o Suporte Técnico!", MsgBoxStyle.Critical, "MENSAGEM")
+                cliente.CancelAsync()
+                If Me.MostrarMensagemNoErro = True Then
+                    MsgBox("Donwload parou de responder. Refaça a operação ou entre em contato com o Suporte Técnico!", MsgBoxStyle.Critical, "MENSAGEM")
+                End If
                 Me.Close()
                 Me.Dispose()
             End If
