@@ -34,4 +34,21 @@ Public Class DisplayExportExcelTests
         File.Delete(arquivo)
     End Sub
 
+    ' The grid's blank new-entry row is exported too: its empty cells must not stop the export.
+    <Fact>
+    Public Sub ExportaComALinhaNovaEmBrancoDaGrade()
+        Dim grid As New DataGridView
+        grid.Columns.Add("COD", "Código")
+        grid.Rows.Add("007")
+        Dim arquivo = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".XLS")
+
+        Dim frm As New DisplayExportExcelAtivado
+        frm.dgvName = grid
+        frm.Filename = arquivo
+        Mensagens.Durante(frm, Sub() frm.ShowDialog())
+
+        Assert.Equal({"Código", "007"}, File.ReadAllLines(arquivo))
+        File.Delete(arquivo)
+    End Sub
+
 End Class

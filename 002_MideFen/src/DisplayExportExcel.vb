@@ -40,7 +40,8 @@ Public Class DisplayExportExcel
                     ' ColumnCount includes hidden columns, so 50 rows with 4 columns show 200
                     ' cells even if only 3 columns are exported.
                     lblCelulas.Text = "(" & CStr(ProgressBar1.Maximum) & " linhas x " & dgvName.ColumnCount & " colunas = " & CStr(ProgressBar1.Maximum * dgvName.ColumnCount) & " Células)"
-                    For Each lin As DataGridViewRow In dgvName.SelectedRows
+                    For Each lin As DataGridViewRow In dgvName.Rows
+                        If Not lin.Selected Then Continue For
                         ProgressBar1.Value += 1
                         lblRegistros.Text = "Linha: " & ProgressBar1.Value & "/" & ProgressBar1.Maximum
                         ' Lets the progress bar repaint and lets KeyDown set Interrompeu while the
@@ -50,9 +51,8 @@ Public Class DisplayExportExcel
                             Dim col As Integer = 1
                             For Each celC As DataGridViewCell In lin.Cells
                                 If celC.Visible = True Then
-                                    ' A cell whose Value is Nothing makes GetType throw, which
-                                    ' ends the export through the Catch.
-                                    If celC.Value.GetType.Name.Trim.ToUpper = "DATETIME" Then
+                                    ' A cell whose Value is Nothing is written as an empty cell.
+                                    If TypeOf celC.Value Is DateTime Then
                                         ' NumberFormat is set on every cell of the sheet, not just
                                         ' the one being written.
                                         objSheet.Cells.NumberFormat = "@"
@@ -60,16 +60,20 @@ Public Class DisplayExportExcel
                                     Else
                                         ' Numeric-looking strings are stored as text so a value
                                         ' like "007" keeps its leading zeros.
-                                        If IsNumeric(celC.Value) And celC.Value.GetType.Name.Trim.ToUpper = "STRING" Then
+                                        If IsNumeric(celC.Value) And TypeOf celC.Value Is String Then
                                             objSheet.Cells.NumberFormat = "@"
                                         Else
                                             objSheet.Cells.NumberFormat = OldFormat
                                         End If
+                                        objSheet.Cells(LINHA, col) = celC.Value
                                     End If
-                                    objSheet.Cells(LINHA, col) = celC.Value
-                                    ' Escape leaves the loops without autofit, save or Quit, then
-                                    ' the cleanup below closes the form.
-                                    If Interrompeu = True Then Exit Try
+                                    ' Escape closes the workbook unsaved and quits Excel, then the
+                                    ' cleanup below closes the form.
+                                    If Interrompeu = True Then
+                                        objBook.Close(False)
+                                        ExcelApp.Quit()
+                                        Exit Try
+                                    End If
                                     col += 1
                                 End If
                             Next
@@ -90,22 +94,26 @@ Public Class DisplayExportExcel
                             Dim col As Integer = 1
                             For Each celC As DataGridViewCell In lin.Cells
                                 If celC.Visible = True Then
-                                    If celC.Value.GetType.Name.Trim.ToUpper = "DATETIME" Then
+                                    If TypeOf celC.Value Is DateTime Then
                                         objSheet.Cells.NumberFormat = "@"
                                         objSheet.Cells(LINHA, col) = Format(celC.Value, "dd/MM/yyyy")
                                     Else
-                                        If Not IsNumeric(celC.Value) And celC.Value.GetType.Name.Trim.ToUpper = "STRING" Then
+                                        If Not IsNumeric(celC.Value) And TypeOf celC.Value Is String Then
                                             objSheet.Cells.NumberFormat = "@"
                                         Else
-                                            If IsNumeric(celC.Value) And celC.Value.GetType.Name.Trim.ToUpper = "STRING" Then
+                                            If IsNumeric(celC.Value) And TypeOf celC.Value Is String Then
                                                 objSheet.Cells.NumberFormat = "@"
                                             Else
                                                 objSheet.Cells.NumberFormat = OldFormat
                                             End If
                                         End If
+                                        objSheet.Cells(LINHA, col) = celC.Value
                                     End If
-                                    objSheet.Cells(LINHA, col) = celC.Value
-                                    If Interrompeu = True Then Exit Try
+                                    If Interrompeu = True Then
+                                        objBook.Close(False)
+                                        ExcelApp.Quit()
+                                        Exit Try
+                                    End If
                                     col += 1
                                 End If
                             Next
@@ -117,9 +125,8 @@ Public Class DisplayExportExcel
                 ' Filename must be set before the form is shown; an empty name leaves Excel open
                 ' for the user instead of saving.
                 If Not Filename.Trim.Length = 0 Then
-                    ' The match is case-sensitive, so "dados.csv" is saved in the default workbook
-                    ' format.
-                    If Filename.Trim.IndexOf(".CSV") >= 0 Then
+                    ' The match ignores case, so "dados.csv" is also saved as CSV.
+                    If Filename.Trim.ToUpper.IndexOf(".CSV") >= 0 Then
                         objBook.SaveAs(Filename, Excel.XlFileFormat.xlCSV, , , , , Excel.XlSaveAsAccessMode.xlNoChange)
                     Else
                         objBook.SaveAs(Filename, , , , , , Excel.XlSaveAsAccessMode.xlNoChange)
@@ -131,6 +138,11 @@ Public Class DisplayExportExcel
                 End If
             Catch ex As Exception
                 MsgBox("Problema Não Identificado. Mensagem original:" & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+                Try
+                    If objBook IsNot Nothing Then objBook.Close(False)
+                Catch
+                End Try
+                ExcelApp.Quit()
             Finally
             End Try
             objSheet = Nothing

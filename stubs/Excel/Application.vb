@@ -86,7 +86,7 @@ Namespace Microsoft.Office.Interop.Excel
             Worksheets.Active.Save(CStr(Filename))
         End Sub
 
-        Public Sub Close()
+        Public Sub Close(Optional ByVal SaveChanges As Object = Nothing, Optional ByVal Filename As Object = Nothing, Optional ByVal RouteWorkbook As Object = Nothing)
         End Sub
     End Class
 
