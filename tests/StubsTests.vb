@@ -52,3 +52,19 @@ Public Class DisplayExportExcelTests
     End Sub
 
 End Class
+
+' DisplayExportExcel2 as TORROREXMonitorFuncoes.ExportToExcel opens it with the caller's file name.
+Public Class DisplayExportExcel2Tests
+
+    <Fact>
+    Public Sub TrocarParaCSV_MudaAExtensaoMinusculaDoArquivo()
+        Dim arquivo = Path.Combine(Path.GetTempPath(), "dados.xlsx")
+        Using frm As New DisplayExportExcel2
+            frm.Filename = arquivo
+            frm.Show()
+            CType(frm.Controls.Find("optCSV", True)(0), RadioButton).Checked = True
+            Assert.Equal(Path.Combine(Path.GetTempPath(), "dados.CSV"), frm.Controls.Find("lblFilename", True)(0).Text)
+        End Using
+    End Sub
+
+End Class

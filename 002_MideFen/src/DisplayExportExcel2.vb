@@ -93,13 +93,11 @@ Public Class DisplayExportExcel2
             sdlg.DefaultExt = "xlsx"
             sdlg.Filter = "Planilha Excel|*.XLS*"
         ElseIf Me.optCSV.Checked Then
-            sdlg.DefaultExt = "xlsb"
+            sdlg.DefaultExt = "csv"
             sdlg.Filter = "CSV Excel|*.CSV"
         End If
 
         If sdlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Upper case keeps the ".CSV"/".XLSX" swap in optFormatos_CheckedChanged working,
-            ' since Replace matches case by default.
             Me.lblFilename.Text = sdlg.FileName.ToUpper
         Else
             Me.lblFilename.Text = ""
@@ -109,9 +107,9 @@ Public Class DisplayExportExcel2
     End Sub
     Private Sub optFormatos_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optCSV.CheckedChanged, optXLS.CheckedChanged
         If Me.optXLS.Checked Then
-            Me.lblFilename.Text = Replace(Me.lblFilename.Text, ".CSV", ".XLSX")
+            Me.lblFilename.Text = Replace(Me.lblFilename.Text, ".CSV", ".XLSX", Compare:=CompareMethod.Text)
         ElseIf Me.optCSV.Checked Then
-            Me.lblFilename.Text = Replace(Me.lblFilename.Text, ".XLSX", ".CSV")
+            Me.lblFilename.Text = Replace(Me.lblFilename.Text, ".XLSX", ".CSV", Compare:=CompareMethod.Text)
         End If
     End Sub
 
