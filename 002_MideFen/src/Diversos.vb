@@ -100,6 +100,7 @@ Public Module Diversos
                 MensagensLidas = NomeArquivoMensagem
                 Funcoes.INIWrite(ArquivoINI, "RFDNOTIFICACOES", "MensagensLidas", MensagensLidas)
             End If
+            Mostra.Dispose()
             ' The flag is set even when no message was shown, so the check runs at most once per
             ' process.
             JaMostrouMsgComunicacaoHTMLLogin = True
