@@ -55,6 +55,7 @@ Partial Public Class E111
             cmd.CommandText = SQL
 
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
@@ -85,6 +86,7 @@ Partial Public Class E111
             SQL += " AND OrigemTela <> '18'"
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
@@ -111,6 +113,7 @@ Partial Public Class E111
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
@@ -139,6 +142,7 @@ Partial Public Class E111
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
@@ -201,7 +205,7 @@ Partial Public Class E111
                 Case 11 : SQL += " AND b.COD_AJ_APUR = a.CodigoAjuste"
                 Case 12 : SQL += " AND COD_AJ_APUR_ENTRADA = a.CodigoAjuste"
                 Case 13 : SQL += " AND COD_AJ_APUR_13 = a.CodigoAjuste"
-                Case 14 : SQL += " AND a.COD_AJ_APUR = " & Funcoes.aspas(OrigemTela)
+                Case 14 : SQL += " AND a.COD_AJ_APUR = " & Funcoes.aspas(CodigoAjuste)
                 Case 15 : SQL += " AND COD_AJ_APUR_15 = a.CodigoAjuste"
                 Case 16 : SQL += " AND COD_AJ_APUR_16 = a.CodigoAjuste"
                 Case 17 : SQL += " AND COD_AJ_APUR_17 = a.CodigoAjuste"
