@@ -164,12 +164,14 @@ Partial Public Class E111
                             RSSN.Close()
 
                             ' With no participant row or a null rate, AL_SN stays 0 and VL_AJ_ITEM
-                            ' is not assigned for this item.
+                            ' is set to 0 for this item.
                             If AL_SN <> 0 Then
                                 ' The adjustment is the item value times the participant's Simples
                                 ' Nacional rate, formatted to four decimals. For example, 1000 *
                                 ' (2.5 / 100) gives 25.0000.
                                 C112.VL_AJ_ITEM = Funcoes.MyVal(Format(RS("C170_VL_ITEM") * (AL_SN / 100), "#0.0000"))
+                            Else
+                                C112.VL_AJ_ITEM = 0
                             End If
 
                         End If
@@ -213,6 +215,7 @@ Partial Public Class E111
 
             Catch ex As Exception
                 MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation, "MENSAGEM")
+                Throw
             Finally
                 RS.Close()
             End Try
@@ -355,6 +358,7 @@ Partial Public Class E111
 
                 Catch ex As Exception
                     MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation, "MENSAGEM")
+                    Throw
                 Finally
                     RS.Close()
                 End Try
@@ -442,6 +446,7 @@ Partial Public Class E111
 
             Catch ex As Exception
                 MsgBox(ex.Message.Trim, MsgBoxStyle.Exclamation, "MENSAGEM")
+                Throw
             Finally
                 RS.Close()
             End Try
