@@ -40,6 +40,7 @@ Partial Public Class E111
                 ' Constants are given in alias form, so the column names match those read below
                 ' for both document kinds.
                 SQL += " IND_EMIT ='',"
+                SQL += " COD_SIT='',"
                 SQL += " IND_OPER='1',"
                 SQL += " COD_PART='',"
                 SQL += " COD_MOD ='59',"
@@ -73,6 +74,9 @@ Partial Public Class E111
             MsgBox("Erro No Banco de Dados: " & dbEx.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch ex1 As Exception
             MsgBox(ex1.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
         Return PesquisaNF
     End Function
@@ -119,6 +123,9 @@ Partial Public Class E111
             MsgBox("Erro No Banco de Dados: " & dbEx.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch ex1 As Exception
             MsgBox(ex1.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
         Return PesquisaItemNF
     End Function
