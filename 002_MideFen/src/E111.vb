@@ -112,10 +112,13 @@ Partial Public Class E111
 
     Public Function IncluirRegistroE113(ByVal OrigemTela As String) As Boolean
         Dim status As Boolean = False
+        Dim tr As OleDb.OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.Open()
             End If
+            tr = DB.BeginTransaction()
+            cmd.Transaction = tr
 
             SQL = "DELETE E113"
             SQL = SQL + " WHERE CaixaEntrada = " & Funcoes.aspas(CaixaEntrada)
@@ -197,12 +200,17 @@ Partial Public Class E111
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            tr.Commit()
             status = True
         Catch ex As OleDbException
             Throw New System.Exception("Erro No Banco de Dados: Inclusão Não Efetuada - " & ex.Message)
         Catch ex As Exception
             Throw New System.Exception(ex.Message)
         Finally
+            If Not status AndAlso tr IsNot Nothing AndAlso tr.Connection IsNot Nothing Then
+                tr.Rollback()
+            End If
+            cmd.Transaction = Nothing
             cmd.Parameters.Clear()
             If DB.State = ConnectionState.Open Then
                 DB.Close()
