@@ -72,7 +72,7 @@ Public Class LeitoresTests
         Csv.Salvar(Arquivo, Tabela)
         Dim Linhas() As String = File.ReadAllLines(Arquivo, System.Text.Encoding.GetEncoding("ISO-8859-1"))
         File.Delete(Arquivo)
-        Assert.Equal({"Produto;Descricao", "'001;'Café """"Especial""""", "'002; "}, Linhas)
+        Assert.Equal({"""Produto"";""Descricao""", """'001"";""'Café """"Especial""""""", """'002"";"" """}, Linhas)
     End Sub
 
     ' The tomador of a CT-e "outros" (toma4) may be a person: the CPF fills the tomador document.

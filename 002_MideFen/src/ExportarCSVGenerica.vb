@@ -69,10 +69,10 @@ Public Class ExportarCSVGenerica
                         If (tabelaEntrada.Columns.Count - 1) = contaLinha Then
                             'Significa ultima coluna
                             valorColuna = valorColuna.Replace(TextoQualificadores.ToString(), TextoQualificadores.ToString() & TextoQualificadores.ToString())
-                            CsvBuilder.Append(valorColuna)
+                            CsvBuilder.Append(TextoQualificadores & valorColuna & TextoQualificadores)
                         Else
                             valorColuna = valorColuna.Replace(TextoQualificadores.ToString(), TextoQualificadores.ToString() & TextoQualificadores.ToString())
-                            CsvBuilder.Append(valorColuna)
+                            CsvBuilder.Append(TextoQualificadores & valorColuna & TextoQualificadores)
                             CsvBuilder.Append(TextoDelimitador)
                         End If
                         contaLinha += 1
@@ -92,7 +92,7 @@ Public Class ExportarCSVGenerica
             For Each coluna As DataColumn In tabelaEntrada.Columns
                 Dim valor As String = coluna.ColumnName.ToString
                 valor = valor.Replace(TextoQualificadores.ToString(), TextoQualificadores.ToString() & TextoQualificadores.ToString())
-                CsvBuilder.Append(coluna.ColumnName)
+                CsvBuilder.Append(TextoQualificadores & valor & TextoQualificadores)
                 If (tabelaEntrada.Columns.Count - 1) = contaLinha Then
                     'Significa ultima coluna
                     CsvBuilder.AppendLine()
