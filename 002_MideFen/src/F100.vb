@@ -246,6 +246,13 @@ Public Class F100
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
             Exit Function
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then
+                RS.Close()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
         Return True
     End Function
@@ -521,6 +528,10 @@ Public Class F100
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
 
+        Finally
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
 
     End Sub
@@ -539,7 +550,7 @@ Public Class F100
             SQL += " COD_PART, "
             ' For rows with this description the grid shows a blank item code. COD_ITEM_Original
             ' keeps the stored code, which the key-based methods need.
-            SQL += " COD_ITEM = Case When DESC_DOC_OPER	= '*** despesas frt+seg+outda automatico ***' then '' else COD_ITEM end, "
+            SQL += " COD_ITEM = Case When DESC_DOC_OPER	= '*** frt+seg+outda automatico ***' then '' else COD_ITEM end, "
             SQL += " COD_ITEM_Original = COD_ITEM , "
             SQL += " DT_OPER, "
             ' VL_OPER is shown as text exactly as the database formats the decimal.
@@ -562,6 +573,7 @@ Public Class F100
             dtAdapter.SelectCommand = cmd
             ' The result goes into the shared DataSet under "Tabela", which the grid binds to
             ' below.
+            If DataSet.Tables.Contains("Tabela") Then DataSet.Tables("Tabela").Clear()
             dtAdapter.Fill(DataSet, "Tabela")
 
             If DB.State = ConnectionState.Open Then
@@ -577,6 +589,10 @@ Public Class F100
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
 
+        Finally
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
     End Sub
     ''' <summary>
@@ -680,6 +696,8 @@ Public Class F100
             cmd.CommandText = SQL
 
             dtAdapter.SelectCommand = cmd
+            If DataSet.Tables.Contains("Table") Then DataSet.Tables("Table").Clear()
+            If DataSet.Tables.Contains("Table1") Then DataSet.Tables("Table1").Clear()
             dtAdapter.Fill(DataSet)
 
             DatatableF100 = DataSet.Tables("Table")
@@ -693,6 +711,10 @@ Public Class F100
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
 
+        Finally
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
 
     End Sub
@@ -731,6 +753,13 @@ Public Class F100
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
 
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then
+                RS.Close()
+            End If
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
 
         Return Existe
