@@ -92,6 +92,9 @@ Public Class F600
         Catch excep As Exception
             MsgBox(excep.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
             Return False
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
         Return True
@@ -261,6 +264,7 @@ Public Class F600
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet.Clear()
             dtAdapter.Fill(DataSet, "Tabela")
 
             If DB.State = ConnectionState.Open Then DB.Close()
@@ -272,6 +276,8 @@ Public Class F600
             MsgBox("Erro No Banco de Dados: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch excep As Exception
             MsgBox(excep.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Sub
