@@ -22,4 +22,19 @@ Public Class ImpExpTests
         End Using
     End Sub
 
+    ' GLANDATA export of a grid that has its columns but no rows: nothing is written, and the
+    ' screen is left as it was, with its normal cursor.
+    <Fact>
+    Public Sub ExportarGLANDATA_GradeSemLinhas_VoltaAoCursorNormal()
+        Using Tela As New frmImpExp
+            Dim Grade As DataGridView = Tela.Controls.Find("DataGridView1", True)(0)
+            Grade.AllowUserToAddRows = False
+            Grade.Columns.Add("Produto", "Produto")
+            Dim Opcoes As ToolStripDropDownItem = CType(Tela.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items("btnOpcoes")
+            Dim Integracao As ToolStripDropDownItem = Opcoes.DropDownItems("btnIntegracao")
+            Mensagens.Durante(Tela, Sub() GetType(ToolStripItem).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Integracao.DropDownItems("btnGLANDATA"), {EventArgs.Empty}))
+            Assert.Equal(Cursors.Default, Tela.Cursor)
+        End Using
+    End Sub
+
 End Class

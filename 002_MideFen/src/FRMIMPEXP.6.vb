@@ -64,13 +64,14 @@ Partial Public Class frmImpExp
 
         Catch ex As Exception
             MsgBox("Erro ao excluir o arquivo ( " & vArquivo & " ). Verifique se o mesmo não se encontra aberto por outro programa/aplicativo", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Me.Cursor = Cursors.Default
             Exit Sub
         End Try
 
-        Me.ProgressBar1.Visible = False
+        Me.ProgressBar1.Visible = True
         ' The bar runs from 0 to the last row index, so Value = li stays in range. Each of the
         ' four loops restarts it from 0.
-        Me.ProgressBar1.Maximum = Me.DataGridView1.Rows.Count - 1
+        Me.ProgressBar1.Maximum = Math.Max(0, Me.DataGridView1.Rows.Count - 1)
 
         For li As Integer = 0 To Me.DataGridView1.Rows.Count - 1
 
@@ -218,7 +219,9 @@ Partial Public Class frmImpExp
         If System.IO.File.Exists(vArquivo & vArquivoFamilia) Then sArquivos &= "Familia.txt, "
 
         ' Drops the trailing ", " left by the last file name.
-        sArquivos = Mid(sArquivos, 1, sArquivos.Length - 2)
+        If sArquivos.Length > 0 Then sArquivos = Mid(sArquivos, 1, sArquivos.Length - 2)
+
+        Me.Cursor = Cursors.Default
 
         If sArquivos.Length > 0 Then
             MsgBox("Arquivo(s)" & sArquivos & " criados com sucesso em: " & vpath)
@@ -268,6 +271,7 @@ Partial Public Class frmImpExp
         Catch ex As Exception
             ' Every failure, including a DataSource that is not a DataSet, ends here with the same
             ' message.
+            Me.Cursor = Cursors.Default
             MsgBox("Planilha Não Foi Salva.", MsgBoxStyle.Critical, "MENSAGEM")
         End Try
 
