@@ -133,7 +133,7 @@ Public Class FrmCodigoServicoCodigoRendimento
         End If
 
         'não permite inserir mais de um Código de Rendimento para o mesmo Código de Serviço
-        If Acao = "I" Then
+        If Acao = "I" OrElse (Acao = "A" AndAlso (DataGridCodigos.CurrentRow Is Nothing OrElse Not txtCodigoServico.Text.Trim() = DataGridCodigos.CurrentRow.Cells("CodigoServico").Value.ToString().Trim())) Then
             Dim regras As New TORROREXCodigoServicoCodigoRendimento(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, CaixaEntrada)
             regras.CodigoServico = txtCodigoServico.Text.Trim()
             If Not regras.SelecionarCodigoRendimentoPeloCodigoServico() = "" Then
