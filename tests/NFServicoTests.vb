@@ -35,4 +35,30 @@ Public Class NFServicoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub RecebimentoDeRetencao_CentavosAcimaDoSaldo_ERecusado()
+        ' Mono's OleDbConnection constructor throws, so the screen's field initializers can't run
+        ' here; Consistencias stops at the value check, before any database call.
+        Dim Tipo As Type = GetType(MideFen.FrmRecebimentosRetencoesServicos)
+        Dim Tela As Object = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(Tipo)
+        GC.SuppressFinalize(Tela)
+        Dim Grade As New System.Windows.Forms.DataGridView With {.AllowUserToAddRows = False}
+        For Each Coluna As String In {"FlagSalvar", "Ano", "Mes", "ValorSaldo", "ValorReceber", "DataRecebimento", "NUM_DOC", "DT_DOC"}
+            Grade.Columns.Add(Coluna, Coluna)
+        Next
+        Grade.Rows.Add("S", "2024", "03", "100,50", "100,90", "", "123", "15/03/2024")
+        Dim Membros As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Tipo.GetProperty("DataGridRetencoes", Membros).SetValue(Tela, Grade)
+        Dim Textos As New List(Of String)
+        Dim Cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Try
+            Mensagens.Durante(Nothing, Sub() Assert.False(CBool(Tipo.GetMethod("Consistencias", Membros).Invoke(Tela, Nothing))), Textos)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Cultura
+        End Try
+
+        Assert.Contains(Textos, Function(t) t IsNot Nothing AndAlso t.Contains("maior que o Valor do Saldo"))
+    End Sub
+
 End Class

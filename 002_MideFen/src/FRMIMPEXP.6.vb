@@ -35,7 +35,7 @@ Partial Public Class frmImpExp
             Exit Sub
         End If
 
-        If MsgBox("Exportar dados da Grid para arquivo padrão GLANDATA ?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
+        If MsgBox("Exportar dados da Grid para arquivo padrão GLANDATA ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -245,7 +245,7 @@ Partial Public Class frmImpExp
             Exit Sub
         End If
 
-        If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbCrLf & vbCrLf & "Exportar Agora?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "MENSAGEM") = MsgBoxResult.No Then
+        If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbCrLf & vbCrLf & "Exportar Agora?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "MENSAGEM") = MsgBoxResult.No Then
             Exit Sub
         End If
 

@@ -233,7 +233,7 @@ Public Class FrmRecebimentosRetencoesServicos
                 ValorReceber = DataGridRetencoes.Rows.Item(ik).Cells("ValorReceber").Value.ToString.Trim
                 DataRecebimento = DataGridRetencoes.Rows.Item(ik).Cells("DataRecebimento").Value.ToString.Trim
 
-                If Val(ValorReceber) > 0 Then
+                If ValorNumerico(ValorReceber) > 0 Then
 
                     FrmRetencoesServicos = New TORROREXRecebimentosRetencoesServicos(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED, Me.CaixaEntrada)
                     FrmRetencoesServicos.CaixaEntrada = Me.CaixaEntrada
@@ -504,9 +504,9 @@ Mensagem:
 
                 DataEmissao = DataGridRetencoes.Rows.Item(ik).Cells("DT_DOC").Value.ToString.Trim
 
-                If Val(ValorRecebido) > 0 Then
+                If ValorNumerico(ValorRecebido) > 0 Then
 
-                    If Val(ValorRecebido) > Val(ValorSaldo) Then
+                    If ValorNumerico(ValorRecebido) > ValorNumerico(ValorSaldo) Then
                         MsgBox("Valor a Receber não pode ser maior que o Valor do Saldo. Verifique a informação da Linha " & ik + 1 & "!", MsgBoxStyle.Information, "MENSAGEM")
                         Consistencias = False
                         Exit Function
@@ -557,6 +557,14 @@ Mensagem:
             Consistencias = True
         End If
 
+    End Function
+
+    ''' <summary>
+    ''' Reads a value under the current culture, falling back to Val for text it cannot read.
+    ''' </summary>
+    Private Function ValorNumerico(ByVal Texto As String) As Double
+        If IsNumeric(Texto) Then Return CDbl(Texto)
+        Return Val(Texto)
     End Function
 
     Private Sub btnMarcarRecebidoAssumindoDataEmissaoComoDataRecebimento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMarcarRecebidoAssumindoDataEmissaoComoDataRecebimento.Click
@@ -650,7 +658,7 @@ Mensagem:
         If DataGridRetencoes.Rows.Count = 0 Then
             MsgBox("Não há Registros listados para Expotar", MsgBoxStyle.Information, "MENSAGEM")
         Else
-            If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbCrLf & vbCrLf & "Exportar?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
+            If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbCrLf & vbCrLf & "Exportar?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
             ' DoEvents lets the wait cursor appear before the export blocks the UI thread.
             Me.Cursor = Cursors.WaitCursor : Application.DoEvents()
             Funcoes.ExportToExcel(DataGridRetencoes, "", False, False)

@@ -116,7 +116,7 @@ Partial Public Class frmProduto
         End If
 
         If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbCrLf & vbCrLf & _
-                  "Exportar?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + vbCritical, "MENSAGEM") = vbNo Then Exit Sub
+                  "Exportar?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = vbNo Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
         ' DoEvents lets the wait cursor appear before the export holds the UI thread.

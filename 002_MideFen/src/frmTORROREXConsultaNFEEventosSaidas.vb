@@ -96,7 +96,7 @@ Public Class frmTORROREXConsultaNFEEventosSaidas
     Private Sub btnExcel_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExcel.Click
         ' Choosing No cancels the export.
         If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." _
-         & vbNewLine & vbNewLine & "Exportar?", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or _
+         & vbNewLine & vbNewLine & "Exportar?", MsgBoxStyle.YesNo Or _
             MsgBoxStyle.Question, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
 
         Funcoes.ExportToExcel(DataGridView1, "", False, False)

@@ -444,7 +444,7 @@ ZeraInutil:
     ''' </summary>
     Private Sub btnExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExcel.Click
         If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbNewLine & vbNewLine & "Exportar?", _
-            MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Return
+            MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Return
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         Funcoes.ExportToExcel(DataGridView1, "", False, False)

@@ -788,7 +788,7 @@ FimValidacao:
 
     Private Sub btnImprimirConteudoGrade_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImprimirConteudoGrade.Click
         If MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbNewLine & vbNewLine & "Exportar?", _
-       MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, "MENSAGEM") = MsgBoxResult.No Then Return
+       MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "MENSAGEM") = MsgBoxResult.No Then Return
 
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()

@@ -490,7 +490,7 @@ Public Class frmTORROREXImpGrama
     Private Sub btnExportarGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportarGrid.Click
         Dim RespMsgBox As MsgBoxResult
         RespMsgBox = MsgBox("Dependendo do Numero de Linhas x Colunas Esta Operação Pode Levar Algum Tempo." & vbCrLf & vbCrLf & "Exportar?" _
-                            , MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "MENSAGEM")
+                            , MsgBoxStyle.YesNo + MsgBoxStyle.Question, "MENSAGEM")
         If RespMsgBox = MsgBoxResult.No Then
             Exit Sub
         End If
