@@ -147,11 +147,11 @@ Partial Public Class Inventario
             ' zero.
             If Format(Val(DataGridView1.Rows(i).Cells("Qtde").Value.ToString.Replace(",", ".")), "#0.000") > 0 Then
 
-                ' The cell strings are divided with VB's implicit conversion, which follows the
-                ' current culture, so "1573,50" / "150,0000" gives 10.49 under a comma-decimal
-                ' culture. Rounding to 2 places means a unit value below 0.005, such as 0,40 /
+                ' The cell strings are read with Val after commas become periods, so
+                ' "1573,50" / "150,0000" gives 10.49, and blank or non-numeric text reads as 0.
+                ' Rounding to 2 places means a unit value below 0.005, such as 0,40 /
                 ' 100, becomes 0 and is flagged.
-                ValorUnitario = Math.Round(DataGridView1.Rows(i).Cells("ValorInformado").Value.ToString.Trim / DataGridView1.Rows(i).Cells("Qtde").Value.ToString.Trim, 2)
+                ValorUnitario = Math.Round(Val(DataGridView1.Rows(i).Cells("ValorInformado").Value.ToString.Trim.Replace(",", ".")) / Val(DataGridView1.Rows(i).Cells("Qtde").Value.ToString.Trim.Replace(",", ".")), 2)
 
                 If ValorUnitario <= 0 Then Mensagem = Mensagem & vbCrLf & "Valor Informado Dividido pela Qtde Menor ou Igual a 0"
 
@@ -178,6 +178,7 @@ Partial Public Class Inventario
         EstoqueZerado = True
 
         cmd.Connection = DB
+        If DB.State = ConnectionState.Open Then DB.Close()
         ' The SPED connection is used when set, and otherwise the centralizer connection.
         If ConnectionStringSPED <> "" Then
             DB.ConnectionString = ConnectionStringSPED
@@ -224,8 +225,8 @@ Partial Public Class Inventario
         ' The inventory account from the matching TORROREXCaixaEntrada row wins when it is not
         ' empty. An empty, null or unmatched value falls back to the product's
         ' ContaContabilEntradas.
-        SQL = SQL & " ContaContabilEntradas = case WHEN len(c.CContabilInventario) = 0 then isnull(p.ContaContabilEntradas,'') ELSE "
-        SQL = SQL & " isnull(isnull(c.CContabilInventario,p.ContaContabilEntradas),p.ContaContabilEntradas) END "
+        SQL = SQL & " ContaContabilEntradas = case WHEN len(c.CContabilInventario) = 0 then isnull(isnull(p.ContaContabilEntradas,p2.ContaContabilEntradas),'') ELSE "
+        SQL = SQL & " isnull(isnull(c.CContabilInventario,p.ContaContabilEntradas),p2.ContaContabilEntradas) END "
         SQL = SQL & " from #t "
 
         SQL = SQL & " Left Join Produtos p with (nolock) ON ( p.Produto = #t.Produto"
