@@ -57,6 +57,7 @@ Partial Public Class Inventario
             ' Only rows whose validity window contains the server's current date qualify. If none
             ' do, Fill adds no row and the caller gets an empty or unchanged table.
             SQL = SQL + " and Getdate () BETWEEN s.VigenciaInicio AND s.VigenciaFinal"
+            SQL = SQL + " and Getdate () BETWEEN f.VigenciaInicio AND f.VigenciaFinal"
             SQL = SQL + " and s.IndAtivProd = " & Funcoes.aspas(IndAtiv)
             SQL = SQL + " order by s.VigenciaFinal desc, f.VigenciaFinal desc"
             cmd.CommandText = SQL
@@ -180,7 +181,7 @@ Partial Public Class Inventario
             End If
             SQL = SQL + " and isnull(h010.UNID, '') = ''"
             SQL = SQL + " and p.Produto <> H010.COD_ITEM"
-            SQL = SQL + " and UNID <> p.UnidadeEstoque"
+            SQL = SQL + " and isnull(UNID, '') <> p.UnidadeEstoque"
             cmd.CommandText = SQL
             cmd.CommandTimeout = 0
             cmd.ExecuteNonQuery()
