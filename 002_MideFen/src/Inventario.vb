@@ -107,7 +107,7 @@ Partial Public Class Inventario
 
         Dim Bloqueado As Boolean = False
 
-        If Not Bloqueado Then
+        If Bloqueado Then
             Bloqueado = True
         Else
 
