@@ -289,6 +289,7 @@ Partial Public Class LMC2
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Finally
             cmd.Parameters.Clear()
+            If DB.State = System.Data.ConnectionState.Open Then DB.Close()
         End Try
     End Sub
 
@@ -331,6 +332,7 @@ Partial Public Class LMC2
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Finally
             cmd.Parameters.Clear()
+            If DB.State = System.Data.ConnectionState.Open Then DB.Close()
         End Try
     End Sub
 
