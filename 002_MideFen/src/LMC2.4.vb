@@ -210,11 +210,13 @@ Partial Public Class LMC2
 
             SQL = "DELETE RFDLacresLMC"
             SQL += " WHERE CaixaEntrada = " & Funcoes.aspas(CaixaEntrada)
-            ' Seals are deleted by number within CaixaEntrada, with no SERIE filter. The same
-            ' seal number under every series is removed.
+            ' Seals are deleted by number within CaixaEntrada and SERIE. The same seal number
+            ' under other series is kept.
+            SQL += " AND SERIE = ?"
             SQL += " AND NUM_LACRE = " & Funcoes.aspas(NUM_LACRE)
 
             cmd.CommandText = SQL
+            DefinirParametros(SERIE)
             cmd.ExecuteNonQuery()
 
             ExcluirRegistroRFDLacresLMC = True
@@ -223,6 +225,7 @@ Partial Public Class LMC2
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Finally
+            cmd.Parameters.Clear()
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
