@@ -399,6 +399,7 @@ Public Class LerArquivoECF
                                         If Len(Trim(Mascara)) = 0 Then
                                             vlrFormatado = Trim(Texto)
                                         Else
+                                            DivisorDecimal = 1
                                             Sarr = Split(Mascara, ".")
                                             If UBound(Sarr) > 0 Then
                                                 ' The divisor is 10 raised to the number of digits
@@ -477,6 +478,7 @@ AdicionaRegistroBanco:
                 '=== POSSIBILITA LEITURA DE ARQUIVOS COM CARACTERES ESPECIAIS | PROBLEMA ERA COM OS ACENTOS - 16/05/2014
                 Dim encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(1252)
                 Dim arquivo As New System.IO.StreamReader(ArquivoFonte, encoding)
+                Try
 
                 Dim ContaLinha As Long = 0
 
@@ -549,6 +551,7 @@ Reinicio:
                                             If Len(Trim(Mascara)) = 0 Then
                                                 vlrFormatado = Trim(Texto)
                                             Else
+                                                DivisorDecimal = 1
                                                 Sarr = Split(Mascara, ".")
                                                 If UBound(Sarr) > 0 Then
                                                     DivisorDecimal = 10
@@ -608,6 +611,9 @@ AdicionaRegistroArquivo:
                 End If
 
                 arquivo.Close()
+                Finally
+                    arquivo.Dispose()
+                End Try
 
             End If
 
@@ -714,6 +720,7 @@ AdicionaRegistroArquivo:
         ValorContabil = ""
         TotalISSBase = ""
         TotalISSValor = ""
+        FnTG = ""
 
         For i = 0 To 9
             Fn(i) = ""
@@ -821,8 +828,8 @@ AdicionaRegistroArquivo:
                 If TemESobrescreve Or Tx = "00,00" Then
                     For x = 0 To DataTableTotalizadoresExcessao.Rows.Count - 1
                         If DataTableTotalizadoresExcessao.Rows(x)("Totalizador").ToString.Trim = TotalizadorCNET_AE.Trim Then
-                            If Val(Tx) > 0 Then
-                                Tx = Format(Val(Tx), "00.00")
+                            If Val(Tx.Replace(",", ".")) > 0 Then
+                                Tx = Format(Val(Tx.Replace(",", ".")), "00.00")
                             Else
                                 Tx = Format(Val(DataTableTotalizadoresExcessao.Rows(x)("Aliquota").ToString.Replace(",", ".")), "00.00")
                             End If
@@ -1011,7 +1018,7 @@ AdicionaRegistroArquivo:
 
         If DataSet.Tables("E16").Rows.Count > 0 Then
             ' The COOs are compared numerically with Val, so a shorter E16 value can still win.
-            If Val(DataSet.Tables("E16").Rows(0)("c6").ToString.Trim) < Val(COOCuponsPrimeiro) Then
+            If Val(COOCuponsPrimeiro) = 0 Or Val(DataSet.Tables("E16").Rows(0)("c6").ToString.Trim) < Val(COOCuponsPrimeiro) Then
                 COOCuponsPrimeiro = DataSet.Tables("E16").Rows(0)("c6").ToString.Trim
             End If
         End If
