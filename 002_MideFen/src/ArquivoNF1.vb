@@ -482,7 +482,9 @@ Partial Public Class ArquivoNF1
                     DataEntradaSaida = "__/__/____"
                 End If
                 ' Entrada is checked first, so a row marked X in both columns counts only as
-                ' entrada. Neither flag is ever reset to False here.
+                ' entrada. Both flags are cleared first, so no value from an earlier load stays.
+                TipoEntrada = False
+                TipoSaida = False
                 If RS("TipoEntrada").ToString.Trim = "X" Then
                     TipoEntrada = True
                 ElseIf RS("TipoSaida").ToString.Trim = "X" Then

@@ -40,8 +40,10 @@ Partial Public Class NF1Entrada
                 End If
 
                 ' Entry is tested first, so a row marked "X" in both columns sets only
-                ' TipoEntrada. Neither flag is cleared here, so a value from an earlier load stays
-                ' in place.
+                ' TipoEntrada. Both flags are cleared first, so no value from an earlier load
+                ' stays in place.
+                TipoEntrada = False
+                TipoSaida = False
                 If RS("TipoEntrada").ToString.Trim = "X" Then
                     TipoEntrada = True
                 ElseIf RS("TipoSaida").ToString.Trim = "X" Then
