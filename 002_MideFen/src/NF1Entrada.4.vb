@@ -22,6 +22,16 @@ Partial Public Class NF1Entrada
             Ano = ""
             Mes = ""
             texto = ""
+
+            If DataEntradaSaida2.Trim <> "" Then
+
+                Dim dtEntradaSaida As DateTime = CType(DataEntradaSaida2, Date)
+
+                Ano = dtEntradaSaida.Year
+
+                Mes = dtEntradaSaida.Month
+
+            End If
             If Acao = "I" Or (Acao = "A" And Val(Numero) <> Val(NumeroAnterior)) Or Serie <> SerieAnterior Or CNPJCPFEmitente <> CNPJCPFEmitenteAnterior Then
 
                 Dim DataEntrada, Status As String
@@ -56,16 +66,6 @@ Partial Public Class NF1Entrada
                 Dim SPED As New TSPED
                 DataEntrada = ""
                 Status = ""
-            End If
-
-            If DataEntradaSaida2.Trim <> "" Then
-
-                Dim dtEntradaSaida As DateTime = CType(DataEntradaSaida2, Date)
-
-                Ano = dtEntradaSaida.Year
-
-                Mes = dtEntradaSaida.Month
-
             End If
 
             If Acao = "A" Then
@@ -173,6 +173,7 @@ Partial Public Class NF1Entrada
                 For Each line As String In msg.Split("|")
                     msg_lines += line + vbCrLf
                 Next
+                Throw New Exception(msg_lines)
 
             End If
 
@@ -523,13 +524,26 @@ Partial Public Class NF1Entrada
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            If Acao = "A" Then
+                cmd.Parameters.Clear()
+                cmd.CommandText = "delete from RFDNota1Item where CaixaEntrada = ? and Numero = ? and Serie = ? and CNPJCPFEmitente = ?"
+                cmd.Parameters.AddWithValue("@CaixaEntrada", CaixaEntrada)
+                cmd.Parameters.AddWithValue("@Numero", Val(NumeroAnterior.Trim))
+                cmd.Parameters.AddWithValue("@Serie", SerieAnterior.Trim)
+                cmd.Parameters.AddWithValue("@CNPJCPFEmitente", CNPJCPFEmitenteAnterior.Trim)
+                cmd.ExecuteNonQuery()
+                cmd.Parameters.Clear()
+            End If
+
             'INSERT ITENS
-            Dim ExistemItens As Boolean = True
+            Dim ExistemItens As Boolean = False
 
             For i As Integer = 0 To DataGridItens.Rows.Count - 1
                 If IsDBNull(DataGridItens.Rows(i).Cells("Descricao").Value) = True Or DataGridItens.Rows(i).Cells("Descricao").Value Is Nothing Then
                     Continue For
                 End If
+
+                ExistemItens = True
 
                 If ExistemItens Then
 
@@ -643,13 +657,13 @@ Partial Public Class NF1Entrada
 
         Catch ex As OleDbException
             Dim sError As String = ex.Message
-            If Not objTran Is Nothing Then
+            If Not objTran Is Nothing AndAlso objTran.Connection IsNot Nothing Then
                 objTran.Rollback()
             End If
             Throw New Exception("Aviso do Banco de Dados: " & sError)
         Catch ex As Exception
             Dim sError As String = ex.Message
-            If Not objTran Is Nothing Then
+            If Not objTran Is Nothing AndAlso objTran.Connection IsNot Nothing Then
                 objTran.Rollback()
             End If
             Throw New Exception("Mensagem do Processamento: " & sError)
