@@ -31,4 +31,17 @@ Public Class NFTests
         Assert.Equal("Obs TOTAL APROX.TRIB.cf.Lei 12741/12 R$ " & Format(12.34, "#0.00") & " Fonte:IBPT ", ArquivoNF.RetornaObservacaoComTextoIBPT("Obs ", Itens))
     End Sub
 
+    <Fact>
+    Public Sub ConsistenciasItens_ItemSemOrigem_DaAMensagem()
+        ' frmNF1Entrada's save checks the items first; a product row whose origin was never typed
+        ' gets the validation message. NF1Entrada's field initializers open OleDb, so they don't run.
+        Dim NF As NF1Entrada = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(NF1Entrada))
+        Dim Grade As New DataGridView With {.AllowUserToAddRows = False}
+        For Each Coluna As String In {"TipoItem", "OrigemMercadoria", "CodigoProduto"}
+            Grade.Columns.Add(Coluna, Coluna)
+        Next
+        Grade.Rows.Add("P", Nothing, "123")
+        Assert.Equal("Origem Mercadoria do Item: 01 Nao Informada|", NF.ConsistenciasItensGeral(Grade, "SP"))
+    End Sub
+
 End Class

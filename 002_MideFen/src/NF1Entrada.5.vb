@@ -296,10 +296,10 @@ Partial Public Class NF1Entrada
             For i = 0 To DataGridItens.Rows.Count - 1
                 ' Rows with no TipoItem value are skipped entirely and never reach any item check.
                 If Not IsDBNull(DataGridItens.Rows(i).Cells("TipoItem").Value) And Not DataGridItens.Rows(i).Cells("TipoItem").Value Is Nothing Then
-                    If DataGridItens.Rows(i).Cells("OrigemMercadoria").Value.ToString.Trim.Length = 0 Then
+                    If Convert.ToString(DataGridItens.Rows(i).Cells("OrigemMercadoria").Value).Trim.Length = 0 Then
                         retorno &= "Origem Mercadoria do Item: " & Format(i + 1, "00") & " Nao Informada|"
                         Return retorno
-                    ElseIf DataGridItens.Rows(i).Cells("CodigoProduto").Value.ToString.Trim.Length = 0 Then
+                    ElseIf Convert.ToString(DataGridItens.Rows(i).Cells("CodigoProduto").Value).Trim.Length = 0 Then
                         retorno &= " Codigo do Produto no Item: " & Format(i + 1, "00") & " Nao Informado|"
                         Return retorno
                     End If
@@ -360,7 +360,7 @@ Partial Public Class NF1Entrada
 
                     ' The zero-ICMS question applies only to products ("P"). Answering Yes lets
                     ' the item continue.
-                    If Val(DataGridItens.Rows(i).Cells("ICMS").Value.ToString) = 0 And DataGridItens.Rows(i).Cells("TipoItem").Value.ToString = "P" And VIEWNotas <> "1" Then
+                    If Val(DataGridItens.Rows(i).Cells("ICMS").Value.ToString.Replace(",", ".")) = 0 And DataGridItens.Rows(i).Cells("TipoItem").Value.ToString = "P" And VIEWNotas <> "1" Then
 
                         dado = "Aliq. ICMS do Item: " & Format(i + 1, "00") & " Nao Informada"
 

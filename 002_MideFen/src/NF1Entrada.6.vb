@@ -366,7 +366,7 @@ Partial Public Class NF1Entrada
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Finally
-
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
         End Try
 
     End Function
@@ -408,10 +408,10 @@ Partial Public Class NF1Entrada
             If Not IsDBNull(DataGridItens.Rows(L).Cells("TipoItem").Value) And DataGridItens.Rows(L).Cells("TipoItem").Value IsNot Nothing Then
 
                 'Validando O item
-                If DataGridItens.Rows(L).Cells("OrigemMercadoria").Value.ToString.Trim.Length = 0 Then
+                If Convert.ToString(DataGridItens.Rows(L).Cells("OrigemMercadoria").Value).Trim.Length = 0 Then
                     ConsistenciasItensGeralVIEW = ConsistenciasItensGeralVIEW & "Origem Mercadoria do Item: " & Format(L + 1, "00") & " Não Informada|"
                     Exit Function
-                ElseIf DataGridItens.Rows(L).Cells("CodigoProduto").Value.ToString.Trim.Length = 0 Then
+                ElseIf Convert.ToString(DataGridItens.Rows(L).Cells("CodigoProduto").Value).Trim.Length = 0 Then
                     ConsistenciasItensGeralVIEW = ConsistenciasItensGeralVIEW & " Código do Produto no Item: " & Format(L + 1, "00") & " Não Informado|"
                     Exit Function
                 ElseIf DataGridItens.Rows(L).Cells("NCM").Value.ToString.Trim.Length <> 2 And DataGridItens.Rows(L).Cells("NCM").Value.ToString.Trim.Length <> 8 Then
@@ -458,7 +458,7 @@ Partial Public Class NF1Entrada
 
                 ' A product item with a zero ICMS rate asks the user; Yes keeps validating, No
                 ' returns the message.
-                If Val(DataGridItens.Rows(L).Cells("ICMS").Value.ToString) = 0 And DataGridItens.Rows(L).Cells("TipoItem").Value.ToString = "P" Then
+                If Val(DataGridItens.Rows(L).Cells("ICMS").Value.ToString.Replace(",", ".")) = 0 And DataGridItens.Rows(L).Cells("TipoItem").Value.ToString = "P" Then
                     Msg = "Aliq. ICMS do Item: " & Format(L + 1, "00") & " Não Informada"
                     If MsgBox(Msg & ". Deseja Salvar Assim Mesmo?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then
                         ConsistenciasItensGeralVIEW = ConsistenciasItensGeralVIEW & Msg & "|"
