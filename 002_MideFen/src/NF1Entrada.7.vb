@@ -10,8 +10,8 @@ Partial Public Class NF1Entrada
 
         'Limpa a variável de retorno
         TipoItem = ""
-        ' EAN, NCM, Descricao, ICMS and the PIS and COFINS fields are not reset, so when a lookup
-        ' finds no row they keep the values of an earlier call.
+        ' EAN, NCM, Descricao, ICMS and the PIS and COFINS fields are not reset, so when the
+        ' product lookup finds no row they keep the values of an earlier call.
         CFOPItem = ""
         OrigemMercadoria = ""
         Tributacao = ""
@@ -100,6 +100,8 @@ Partial Public Class NF1Entrada
                     If Tributacao.Trim.Length = 0 Then Tributacao = RS("Tributacao").ToString.Trim
                     CodigoServicoISS = RS("CodigoServicoISS").ToString.Trim
                     SitTribISSQN = RS("SitTribISSQN").ToString.Trim
+                    CSTPis = RS("CSTPisSaida").ToString.Trim
+                    CSTCofins = RS("CSTCofinsSaida").ToString.Trim
                     ' The reader must be closed before the next ExecuteReader on this command,
                     ' because OleDb allows one open reader per connection.
                     RS.Close()
@@ -125,7 +127,7 @@ Partial Public Class NF1Entrada
             If True Then
 
                 ' Taxes are looked up only on the product-registry path. On the invoice-history
-                ' path the function returns True with ICMS, PIS, COFINS and their CSTs untouched.
+                ' path the function returns True with ICMS, PIS and COFINS untouched.
                 If PRD = "S" Then
 
                     SQL = "exec PrTORROREXRecuperaImpostos2 "
@@ -138,8 +140,8 @@ Partial Public Class NF1Entrada
 
                     cmd.CommandText = SQL
                     RS = cmd.ExecuteReader
-                    ' Without a row, Tributacao and ICMS keep their values, while ICMSReducOpeInt
-                    ' and ICMSAliqOpeInt stay empty from the reset.
+                    ' Without a row, Tributacao keeps its value and ICMS is cleared, while
+                    ' ICMSReducOpeInt and ICMSAliqOpeInt stay empty from the reset.
                     If RS.Read Then
 
                         Tributacao = RS("CST").ToString.Trim
@@ -155,6 +157,8 @@ Partial Public Class NF1Entrada
                         End If
                         ICMSAliqOpeInt = Format(Val(RS("ICMSAliqOpeInt").ToString.Trim.Replace(",", ".")), "#0.00")
 
+                    Else
+                        ICMS = ""
                     End If
                     RS.Close()
 
@@ -171,6 +175,9 @@ Partial Public Class NF1Entrada
                         CSTCofins = RS("CSTCofinsSaida").ToString.Trim
                         PIS = RS("LRealPISAliq").ToString.Trim
                         COFINS = RS("LRealCOFINSAliq").ToString.Trim
+                    Else
+                        PIS = ""
+                        COFINS = ""
                     End If
 
                     ' An empty item type from the product row makes the call return False, even
@@ -272,10 +279,11 @@ Partial Public Class NF1Entrada
             Me.SQL = Me.SQL & " TotalIPI = " & Funcoes.SQLDecimal(_TotalIPI) & ","
             Me.SQL = Me.SQL & " TotalPIS = " & Funcoes.SQLDecimal(_TotalPIS) & ","
             Me.SQL = Me.SQL & " TotalCOFINS = " & Funcoes.SQLDecimal(_TotalCOFINS) & ","
-            ' Both header totals take only the summed item value. Freight, insurance, other
-            ' charges, discount and IPI are saved in their own columns but are not added in here.
-            Me.SQL = Me.SQL & " ValorTotal = " & Funcoes.SQLDecimal(_TotalProduto) & ","
-            Me.SQL = Me.SQL & " ValorTotalManual = " & Funcoes.SQLDecimal(_TotalProduto)
+            ' Both header totals take the summed item value plus ICMS ST, freight, insurance,
+            ' other charges and IPI, less the discount, as the screen's total.
+            Dim _ValorTotal As String = CStr(CDbl(_ValorICMSSubs) + CDbl(_TotalProduto) + CDbl(_ValorFrete) + CDbl(_ValorSeguro) + CDbl(_ValorOutras) + CDbl(_TotalIPI) - CDbl(_Desconto))
+            Me.SQL = Me.SQL & " ValorTotal = " & Funcoes.SQLDecimal(_ValorTotal) & ","
+            Me.SQL = Me.SQL & " ValorTotalManual = " & Funcoes.SQLDecimal(_ValorTotal)
 
             Me.SQL = Me.SQL & " where CaixaEntrada = " & Funcoes.aspas(Me.CaixaEntrada)
             Me.SQL = Me.SQL & " and Numero  = " & Val(Me.Numero)

@@ -274,6 +274,8 @@ Partial Public Class NF1Entrada
                     If Tributacao.Trim.Length = 0 Then Tributacao = RS("Tributacao").ToString.Trim
                     CodigoServicoISS = RS("CodigoServicoISS").ToString.Trim
                     SitTribISSQN = RS("SitTribISSQN").ToString.Trim
+                    CSTPis = RS("CSTPisSaida").ToString.Trim
+                    CSTCofins = RS("CSTCofinsSaida").ToString.Trim
                     RS.Close()
                     Exit Do
                 End If
