@@ -183,6 +183,14 @@ Partial Public Class NF1Entrada
         SitTribISSQN = ""
         ICMSReducOpeInt = ""
         ICMSAliqOpeInt = ""
+        EAN = ""
+        Descricao = ""
+        NCM = ""
+        ICMS = ""
+        CSTPis = ""
+        CSTCofins = ""
+        PIS = ""
+        COFINS = ""
 
         Try
             Do While True
