@@ -602,6 +602,7 @@ Public Class NF3eLida
             Reader.Close()
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Public Sub EnviaSQLNF3eXML(ByVal ConnectionStringDBCentralizador As String, ByVal ConnectionStringMYGASGER As String, ByVal ConnectionStringArcXML As String, ByVal ArquivoLogOperacao As String, ByVal NomeArquivo As String, ByVal CaixaEntrada As String, ByRef NF3e As NF3eLida, ByVal ConteudoXML As String, ByRef ProblemaCelera As Boolean, ByVal Centralizador As String, ByVal TSPED As String, ByVal SomenteBaseSemXML As Boolean)
@@ -1252,6 +1253,7 @@ Public Class NF3eLida
                     Reader = cmd3.ExecuteReader
 
                     If Reader.Read = False Then
+                        Reader.Close()
                         Throw New Exception("Erro ao Certificar XML na Base ARCNFE")
                     End If
                     Reader.Close()
@@ -1296,6 +1298,8 @@ Public Class NF3eLida
                 If cn2.State = ConnectionState.Open Then tra2.Rollback()
                 If cn3.State = ConnectionState.Open Then tra3.Rollback()
                 If cn.State = ConnectionState.Open Then cn.Close()
+                If cn2.State = ConnectionState.Open Then cn2.Close()
+                If cn3.State = ConnectionState.Open Then cn3.Close()
 
                 If (InStr(Mensagem.ToUpper, "EXCEDIDO") <> 0) Or (InStr(Mensagem.ToUpper, "TEMPO") <> 0) Or (InStr(Mensagem.ToUpper, "TIMEOUT") <> 0) Or (InStr(Mensagem.ToUpper, "DEADLOCK") <> 0) Or (InStr(Mensagem, "BROKEN") <> 0) Or (InStr(Mensagem, "DBNETLIB") <> 0) Or (InStr(Mensagem, "SQLOLEDB") <> 0) Then
                     'Se for algum erro de concorrencia, se a primeira e unica tentativa, tenta uma segunda e ultima vez
