@@ -110,7 +110,9 @@ Public Class NFC
         ValidaSchemaXMLMensagens = ""
         Try
             settings.ValidationType = ValidationType.Schema
-            settings.Schemas.Add("http://www.portalfiscal.inf.br/nfe", XmlReader.Create(ArquivoXSD))
+            Using xsdReader As XmlReader = XmlReader.Create(ArquivoXSD)
+                settings.Schemas.Add("http://www.portalfiscal.inf.br/nfe", xsdReader)
+            End Using
 
             Using validXml As XmlReader = XmlReader.Create(ArquivoXML, settings)
                 ' Reading to the end drives validation. With a handler attached, schema errors are
@@ -225,7 +227,7 @@ Public Class NFC
 
             Dim Msgm As String = ""
             Dim result2Ds As New DataSet
-            ws.ConsultarNFC("a1b2c3d4e5f6g7", Centralizador, CaixaEntrada, AmbienteSobmetido, ChaveAcessoNFE, OpcaoCertificadoPublico, Msgm, result2Ds)
+            ws.ConsultarNFC("a1b2c3d4e5f6g7", Centralizador, CaixaEntrada, AmbienteSobmetido, ChaveAcessoNFC, OpcaoCertificadoPublico, Msgm, result2Ds)
 
             ' Any non-blank message from the service ends the query as an error.
             If Msgm.Trim.Length <> 0 Then

@@ -552,7 +552,9 @@ final:
 
             settings.ValidationType = System.Xml.ValidationType.Schema
 
-            settings.Schemas.Add("http://www.portalfiscal.inf.br/nfe", System.Xml.XmlReader.Create(ArquivoXSD))
+            Using xsdReader As System.Xml.XmlReader = System.Xml.XmlReader.Create(ArquivoXSD)
+                settings.Schemas.Add("http://www.portalfiscal.inf.br/nfe", xsdReader)
+            End Using
 
             Dim validator As Xml.XmlReader = Xml.XmlReader.Create(ArquivoXML, settings)
 
