@@ -175,7 +175,11 @@ Public Class NFCEEVE
                 Sql &= "ProtocoloSefaz,"
                 Sql &= "EventoXML"
 
-                Sql &= " from RFDNFCEVE (nolock)"
+                If MySettingsNotaFiscalSQL = "S" Then
+                    Sql &= " from RFDNFCEVE (nolock)"
+                Else
+                    Sql &= " from RFDNFCEVE "
+                End If
 
                 Sql &= " where ChaveAcessoNFC  = " & Funcoes.aspas(ChaveAcessoNFC)
 
@@ -225,6 +229,7 @@ Public Class NFCEEVE
         Dim Sql As String = ""
         Try
 
+            objTran = Nothing
             If DB.State = ConnectionState.Closed Then DB.Open()
 
             objTran = DB.BeginTransaction
@@ -522,7 +527,11 @@ Public Class NFCEEVE
 
             Sql = "select e.*, "
             Sql &= "n.Serie AS SerieNF,"
-            Sql &= "n.NumeroNFC AS NumeroDaNFE,"
+            If MySettingsNotaFiscalSQL = "S" Then
+                Sql &= "n.NumeroNFE AS NumeroDaNFE,"
+            Else
+                Sql &= "n.NumeroNFC AS NumeroDaNFE,"
+            End If
             Sql &= "n.DataEmissao,"
             Sql &= "n.RazaoSocialExpedidor as RazaoSocial,"
             Sql &= "n.EnderecoExpedidor as Endereco,"
@@ -546,7 +555,11 @@ Public Class NFCEEVE
             Sql &= " where e.ChaveAcessoNFC  = " & Funcoes.aspas(ChaveAcessoNFC)
             Sql &= " and e.tpEvento        = " & Funcoes.aspas(tpEvento)
             Sql &= " and e.nSeqEvento      = " & Val(nSeqEvento)
-            Sql &= " and e.ChaveAcessoNFC  = n.ChaveAcessoNFC"
+            If MySettingsNotaFiscalSQL = "S" Then
+                Sql &= " and e.ChaveAcessoNFC  = n.ChaveAcessoNFE"
+            Else
+                Sql &= " and e.ChaveAcessoNFC  = n.ChaveAcessoNFC"
+            End If
 
             If MySettingsNotaFiscalSQL = "S" Then
                 Sql &= " and n.CaixaEntrada = " & Funcoes.aspas(MySettingsCaixaEntradaCorrente)
@@ -607,6 +620,11 @@ Public Class NFCEEVE
         Catch ex As Exception
 
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "MENSAGEM")
+
+        Finally
+
+            If Not dr Is Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
 
         End Try
 
@@ -764,6 +782,7 @@ Public Class NFCEEVE
         Dim Sql As String = ""
         Try
 
+            objTran = Nothing
             If DB.State = ConnectionState.Closed Then DB.Open()
 
             ConsultaEquipamento.CodigoResposta = ""
@@ -882,6 +901,7 @@ Public Class NFCEEVE
 
                         LiberaGravaEventoNFCAutorizada = True
                         objTran.Commit()
+                        objTran = Nothing
 
                     End If
                 End If
