@@ -87,4 +87,19 @@ Public Class LeitoresTests
         Assert.Equal("12345678909", Conhecimento.cteHeader.CNPJCPFTomadorOutros)
     End Sub
 
+    ' vDesc and vOutro are optional in an NFCom item; an item without them is read, not refused.
+    <Fact>
+    Public Sub NFComLida_ItemSemDescontoNemOutros()
+        Dim Nota As New NFComLida
+        Nota.LeituraXML("",
+            "<nfcomProc><NFCom><infNFCom Id=""NFCom35240312345678000199620010000000011000000019"" versao=""1.00"">" &
+            "<ide><tpAmb>1</tpAmb><mod>62</mod><serie>1</serie><nNF>1</nNF><dhEmi>2024-03-01T10:00:00-03:00</dhEmi></ide>" &
+            "<emit><CNPJ>12345678000199</CNPJ><xNome>TELECOM TESTE</xNome><IE>111111111111</IE><CRT>3</CRT><enderEmit><UF>SP</UF></enderEmit></emit>" &
+            "<det nItem=""1""><prod><cProd>SRV01</cProd><xProd>ASSINATURA</xProd><cClass>0100101</cClass><uMed>1</uMed><qFaturada>1</qFaturada><vItem>99.90</vItem><vProd>99.90</vProd></prod><imposto></imposto></det>" &
+            "<total><vProd>99.90</vProd><vNF>99.90</vNF></total></infNFCom></NFCom></nfcomProc>")
+        Assert.Equal(1, Nota.DadosNFComLida.Itens.Count)
+        Assert.Equal("SRV01", Nota.DadosNFComLida.Itens(0).CodigoProduto)
+        Assert.Equal("99.90", Nota.DadosNFComLida.Itens(0).ValTot)
+    End Sub
+
 End Class

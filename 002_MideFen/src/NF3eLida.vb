@@ -660,6 +660,7 @@ Public Class NF3eLida
             cn3.ConnectionString = ConnectionStringArcXML
             cmd3.Connection = cn3
 
+            Try
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
                 cmd.CommandTimeout = 60
@@ -682,7 +683,6 @@ Public Class NF3eLida
             tra3 = cn3.BeginTransaction()
             cmd3.Transaction = tra3
 
-            Try
                 'Zera as Variaveis que guardarao o Status do NF3e dentro da Tabela RFDNF3E
                 CampoExiste = ""
                 VariavelTra = ""
@@ -1294,9 +1294,9 @@ Public Class NF3eLida
                 'Coloca a Mensagem de Erro (LOG) com o SQL completo
                 If ArquivoLogOperacao.Trim.Length <> 0 Then Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, MensagemLog, ArquivoLogOperacao)
 
-                If cn.State = ConnectionState.Open Then tra.Rollback()
-                If cn2.State = ConnectionState.Open Then tra2.Rollback()
-                If cn3.State = ConnectionState.Open Then tra3.Rollback()
+                If cn.State = ConnectionState.Open Then DesfazerTransacao(tra)
+                If cn2.State = ConnectionState.Open Then DesfazerTransacao(tra2)
+                If cn3.State = ConnectionState.Open Then DesfazerTransacao(tra3)
                 If cn.State = ConnectionState.Open Then cn.Close()
                 If cn2.State = ConnectionState.Open Then cn2.Close()
                 If cn3.State = ConnectionState.Open Then cn3.Close()
@@ -1317,6 +1317,13 @@ Public Class NF3eLida
             End Try
         End While
 
+    End Sub
+
+    Private Sub DesfazerTransacao(ByVal Transacao As OleDbTransaction)
+        Try
+            If Transacao IsNot Nothing Then Transacao.Rollback()
+        Catch
+        End Try
     End Sub
 
 

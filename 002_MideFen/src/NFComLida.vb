@@ -230,8 +230,8 @@ Public Class NFComLida
                 ItemAC.UnidadeMedida = det(i_det)("prod")("uMed").InnerText.Trim
                 ItemAC.QtdeFaturada = det(i_det)("prod")("qFaturada").InnerText.Trim
                 ItemAC.ValUni = det(i_det)("prod")("vItem").InnerText.Trim
-                ItemAC.ValDesconto = det(i_det)("prod")("vDesc").InnerText.Trim
-                ItemAC.ValOutro = det(i_det)("prod")("vOutro").InnerText.Trim
+                If Not det(i_det)("prod")("vDesc") Is Nothing Then : ItemAC.ValDesconto = det(i_det)("prod")("vDesc").InnerText.Trim : End If
+                If Not det(i_det)("prod")("vOutro") Is Nothing Then : ItemAC.ValOutro = det(i_det)("prod")("vOutro").InnerText.Trim : End If
                 ItemAC.ValTot = det(i_det)("prod")("vProd").InnerText.Trim
                 If Not det(i_det)("infAdProd") Is Nothing Then : ItemAC.infAdProd = det(i_det)("infAdProd").InnerText.Trim : End If
                 ' Tributo - ICMSTot
@@ -339,9 +339,9 @@ Public Class NFComLida
     End Sub
 
     Public Sub ARCHIVE_XMLNFCom(ByRef cmd As OleDb.OleDbCommand, ByVal ChaveAcessoNFCom As String, ByRef ConteudoXML As String)
+        Dim drLocal As OleDb.OleDbDataReader = Nothing
         Try
             ConteudoXML = ""
-            Dim drLocal As OleDb.OleDbDataReader
             Dim strSQL As String = ""
 
             ' Buscar o Conteúdo do XML da NFCom
@@ -357,7 +357,8 @@ Public Class NFComLida
             End With
 
         Catch ex As Exception
-
+            If drLocal IsNot Nothing AndAlso Not drLocal.IsClosed Then drLocal.Close()
+            Throw
         End Try
     End Sub
 
@@ -411,6 +412,7 @@ Public Class NFComLida
             ConexaoDB_ARCXML.ConnectionString = ConnectionStringArcXML
             cmd_ARCXML.Connection = ConexaoDB_ARCXML
 
+            Try
             ' Abertura do BD Local 
             If ConexaoDB_Local.State = ConnectionState.Closed Then
                 ConexaoDB_Local.Open()
@@ -439,7 +441,6 @@ Public Class NFComLida
             cmd_ARCXML.Transaction = TransacaoDB_ARCXML
 
             'Inicio da Transação na tabela XMLNFCom para Update ou Insert
-            Try
                 Dim ChaveAcessoSQL As String = ""
 
                 Acao = "I"
@@ -502,7 +503,7 @@ Public Class NFComLida
                     strSQL &= ",CNPJEmitenteNFReferenciada"
                     strSQL &= ",ModeloNFReferenciada"
                     strSQL &= ",SerieNFReferenciada"
-                    strSQL &= ",NumeroNF6eferenciada"
+                    strSQL &= ",NumeroNFReferenciada"
                     strSQL &= ",CompetenciaEmissaoNFReferenciada"
                     strSQL &= ",Hash115NFReferenciada"
                     strSQL &= ",MotivoSubstituicaoNFReferenciada"
@@ -989,6 +990,7 @@ Public Class NFComLida
                     cmd_ARCXML.CommandText = strSQL
                     dr = cmd_ARCXML.ExecuteReader
                     If dr.Read = False Then
+                        dr.Close()
                         Throw New Exception("Erro ao Certificar XML da NFCom na Base ARCNFE")
                     End If
 
@@ -1035,11 +1037,13 @@ Public Class NFComLida
                 If ArquivoLogOperacao.Trim.Length <> 0 Then : Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, NumeroMensagemEnviarBaseLocal, ArquivoLogOperacao) : End If
 
                 ' NÃO GRAVAR NA BASE NENHUM DADO DESTA TRANSAÇÃO.
-                If ConexaoDB_Local.State = ConnectionState.Open Then : TransacaoMaster.Rollback() : End If
-                If ConexaoDB_Ticket.State = ConnectionState.Open Then : TransacaoDBTicket.Rollback() : End If
-                If ConexaoDB_ARCXML.State = ConnectionState.Open Then : TransacaoDB_ARCXML.Rollback() : End If
+                If ConexaoDB_Local.State = ConnectionState.Open Then : DesfazerTransacao(TransacaoMaster) : End If
+                If ConexaoDB_Ticket.State = ConnectionState.Open Then : DesfazerTransacao(TransacaoDBTicket) : End If
+                If ConexaoDB_ARCXML.State = ConnectionState.Open Then : DesfazerTransacao(TransacaoDB_ARCXML) : End If
 
                 If ConexaoDB_Local.State = ConnectionState.Open Then : ConexaoDB_Local.Close() : End If
+                If ConexaoDB_Ticket.State = ConnectionState.Open Then : ConexaoDB_Ticket.Close() : End If
+                If ConexaoDB_ARCXML.State = ConnectionState.Open Then : ConexaoDB_ARCXML.Close() : End If
 
                 If InStr(NumeroMensagemErro.ToUpper(), "EXCEDIDO") <> 0 Or
                      InStr(NumeroMensagemErro.ToUpper(), "TEMPO") <> 0 Or
@@ -1073,6 +1077,13 @@ Public Class NFComLida
 
         Loop
 
+    End Sub
+
+    Private Sub DesfazerTransacao(ByVal Transacao As OleDb.OleDbTransaction)
+        Try
+            If Transacao IsNot Nothing Then Transacao.Rollback()
+        Catch
+        End Try
     End Sub
 
 #Region "Classe DadosNFCom"
