@@ -23,6 +23,19 @@ Public Class MonitorValidacaoTests
     End Sub
 
     <Fact>
+    Public Sub GravacaoDeEventosNFe_SemEventosNaoHerdaAManifestacaoAnterior()
+        ' The monitor reads the Houve flags after each GravarEventosGeralNFE. Mono's OleDbConnection
+        ' constructor throws, so NFEEVE's field initializers can't run here; an empty event table
+        ' reaches no field.
+        Dim Eve As MideFen.NFEEVE = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.NFEEVE))
+        Eve.HouveRespostaEventoDeManifestacaoCiencia = True
+        Dim cmd As System.Data.OleDb.OleDbCommand = Nothing
+        Dim Eventos As New System.Data.DataTable
+        Eve.GravarEventosGeralNFE(cmd, Eventos)
+        Assert.False(Eve.HouveRespostaEventoDeManifestacaoCiencia)
+    End Sub
+
+    <Fact>
     Public Sub GravacaoDeEventosCTe_SemEventosNaoDaOCancelamentoPorGravado()
         ' The ledger procedure runs only while HouveGravacaoRespostaEventoDeCancelamento is set.
         Dim Eve As MideFen.CTEEVE = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.CTEEVE))

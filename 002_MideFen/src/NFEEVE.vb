@@ -374,7 +374,7 @@ Public Class NFEEVE
     End Function
     Public Function SelectRegistro() As Boolean
 
-        Dim dr As OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Dim Retorno As Boolean = False
 
         Dim strSQL As String = ""
@@ -449,6 +449,9 @@ Public Class NFEEVE
             Throw New Exception("Aviso do Banco de Dados: " & ex.Message)
         Catch ex As Exception
             Throw New Exception(ex.Message)
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
         Retorno = True
         Return Retorno
@@ -850,7 +853,7 @@ Public Class NFEEVE
                     If ContTentativa < 5 Then
                         Continue While
                     End If
-                    Exit While
+                    Throw
                 End Try
             End While 'Apenas para controlar as tentativas de gravação
 
@@ -934,7 +937,7 @@ Public Class NFEEVE
                         tpEventoCodigo <> "210240" Then
                         Throw New Exception(WServ.CodigoResposta.Trim & "-" & WServ.MensagemResposta.Trim)
                     Else
-                        If ProtocoloSefazEvento.Trim.Length = 0 Then
+                        If WServ.ProtocoloSefaz.Trim.Length = 0 Then
                             Throw New Exception("Manifestação sem Protocolo SEFAZ. Resposta: " & WServ.CodigoResposta.Trim & "-" & WServ.MensagemResposta.Trim)
                         End If
                     End If
@@ -1155,7 +1158,7 @@ Public Class NFEEVE
                     If ContTentativa < 5 Then
                         Continue While
                     End If
-                    Exit While
+                    Throw
                 End Try
             End While 'Apenas para controlar as tentativas de gravação
 
@@ -1187,9 +1190,9 @@ Public Class NFEEVE
 
         HouveRespostaEventoDeCancelamento = False
         HouveRespostaEventoDeManifestacaoConfirmacao = False
-        DataHoraEnvioEventoDeManifestacaoCiencia = False
-        DataHoraEnvioEventoDeManifestacaoNaoRealizada = False
-        DataHoraEnvioEventoDeManifestacaoDesconhecimento = False
+        HouveRespostaEventoDeManifestacaoCiencia = False
+        HouveRespostaEventoDeManifestacaoNaoRealizada = False
+        HouveRespostaEventoDeManifestacaoDesconhecimento = False
 
         Dim dr As OleDb.OleDbDataReader
         Dim strSQL As String = ""
@@ -1518,7 +1521,7 @@ start:
             End If
             Return WServ.TabelaEventos.Rows.Count
         Catch ex As Exception
-            If DB.State = ConnectionState.Open Then If objTran IsNot Nothing Then objTran.Rollback()
+            If DB.State = ConnectionState.Open Then If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
             Throw New Exception("Processo Interrompido com Erro - " & ex.Message.Trim)
         Finally
             If DB.State = ConnectionState.Open Then DB.Close()
