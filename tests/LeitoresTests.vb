@@ -75,6 +75,24 @@ Public Class LeitoresTests
         Assert.Equal({"""Produto"";""Descricao""", """'001"";""'Café """"Especial""""""", """'002"";"" """}, Linhas)
     End Sub
 
+    ' An item with ICMS-ST carries modBC and modBCST: the ST modality goes to ModBCST, not over the base modality.
+    <Fact>
+    Public Sub NFELida_ModBCSTNaoSobrescreveModBC()
+        Dim Arquivo As String = Grava("-nfe.xml",
+            "<?xml version=""1.0"" encoding=""UTF-8""?><nfeProc versao=""4.00"" xmlns=""http://www.portalfiscal.inf.br/nfe""><NFe>" &
+            "<infNFe Id=""NFe35240112345678000199550010000012341000012345"" versao=""4.00"">" &
+            "<ide><mod>55</mod><nNF>1234</nNF></ide><emit><CNPJ>12345678000199</CNPJ></emit>" &
+            "<det nItem=""1""><prod><cProd>P001</cProd><xProd>PRODUTO UM</xProd><CFOP>5401</CFOP></prod>" &
+            "<imposto><ICMS><ICMS10><orig>0</orig><CST>10</CST><modBC>3</modBC><vBC>100.00</vBC><pICMS>18.00</pICMS><vICMS>18.00</vICMS>" &
+            "<modBCST>4</modBCST><pMVAST>40.00</pMVAST><vBCST>140.00</vBCST><pICMSST>18.00</pICMSST><vICMSST>7.20</vICMSST></ICMS10></ICMS></imposto></det>" &
+            "<total><ICMSTot><vNF>107.20</vNF></ICMSTot></total></infNFe></NFe></nfeProc>")
+        Dim Nota As New NFELida
+        Nota.LeituraXML(Arquivo, "")
+        File.Delete(Arquivo)
+        Assert.Equal("3", Nota.tabItens.Rows(1).Item("BaseCalculoICMS"))
+        Assert.Equal("4", Nota.tabItens.Rows(1).Item("ModBCST"))
+    End Sub
+
     ' The tomador of a CT-e "outros" (toma4) may be a person: the CPF fills the tomador document.
     <Fact>
     Public Sub CTELido_TomadorOutrosComCPF()

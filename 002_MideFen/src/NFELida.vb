@@ -1678,6 +1678,8 @@ continuaNTAg:
                             nfeHeader.Suframa = oElement.Trim
                         ElseIf oNodoPai = "IM".ToUpper Then
                             nfeHeader.IM = oElement.Trim
+                        ElseIf oNodoPai = "email".ToUpper Then
+                            nfeHeader.Email = oElement.Trim
                         End If
                     End If
 
@@ -2049,7 +2051,7 @@ continuaNTAg:
                         ElseIf oNodoPai = "pMVAST".ToUpper Then
                             dtrItem.Item("AliqIVA") = oElement.Trim
                         ElseIf oNodoPai = "modBCST".ToUpper Then
-                            dtrItem.Item("BaseCalculoICMS") = oElement.Trim
+                            dtrItem.Item("ModBCST") = oElement.Trim
                         ElseIf oNodoPai = "vBCST".ToUpper Then
                             dtrItem.Item("ValorBaseICMSSubs") = oElement.Trim
                         ElseIf oNodoPai = "pICMSST".ToUpper Then
