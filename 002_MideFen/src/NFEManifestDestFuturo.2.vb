@@ -71,19 +71,19 @@ Partial Public Class NFEManifestDestFuturo
             SQL = SQL + " and   d.ChaveAcessoNFE = " & Funcoes.aspas(ChaveAcessoNFE)
             cmd.CommandText = SQL
             RS = cmd.ExecuteReader
-            ' If no RFDNFE row matches, the left join returns nulls. These fields then become
-            ' empty strings and replace the values that were passed in.
+            ' If no RFDNFE row matches, the left join returns nulls. Null fields keep the
+            ' values that were passed in.
             If RS.Read Then
                 '
                 '   atualizar dados da NFE
                 '
-                CNPJCPFEmitente = RS("CNPJCPFEmitente").ToString.Trim
+                If Not IsDBNull(RS("CNPJCPFEmitente")) Then CNPJCPFEmitente = RS("CNPJCPFEmitente").ToString.Trim
                 StatusXMLGDFE = RS("Status").ToString.Trim
                 serie = RS("Serie").ToString.Trim
                 numerodanota = RS("Numero").ToString.Trim
-                ValorTotal = RS("ValorTotal").ToString.Trim
-                RazaoSocialEmitente = RS("RazaoSocialEmitente").ToString.Trim
-                IEEmitente = RS("IEEmitente").ToString.Trim
+                If Not IsDBNull(RS("ValorTotal")) Then ValorTotal = RS("ValorTotal").ToString.Trim
+                If Not IsDBNull(RS("RazaoSocialEmitente")) Then RazaoSocialEmitente = RS("RazaoSocialEmitente").ToString.Trim
+                If Not IsDBNull(RS("IEEmitente")) Then IEEmitente = RS("IEEmitente").ToString.Trim
 
                 If RS("DataHoraGravacao").ToString.Trim.Length <> 0 Then
                     ' CDate parses the stored text using the current culture. A value it
