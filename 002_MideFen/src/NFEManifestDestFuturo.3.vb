@@ -162,10 +162,11 @@ Partial Public Class NFEManifestDestFuturo
                     MensagemResposta = Lista(0).ChildNodes(nodo).InnerText.Trim
                 ElseIf Lista(0).ChildNodes(nodo).Name.ToUpper = "dhResp".ToUpper Then
 
-                    ' For example, "2015-03-10T14:22:05-03:00" becomes "2015-03-10 14:22:05". The
-                    ' date keeps the yyyy-MM-dd order, and only a "-" offset is removed. A value
+                    ' For example, "2015-03-10T14:22:05-03:00" becomes "10/03/2015 14:22:05". The
+                    ' date is reordered to dd/MM/yyyy, and only a "-" offset is removed. A value
                     ' with no "T" throws at index 1.
                     Dim Data As String = Lista(0).ChildNodes(nodo).InnerText.Trim.Split("T")(0)
+                    Data = Data.Split("-")(2) & "/" & Data.Split("-")(1) & "/" & Data.Split("-")(0)
 
                     Dim H As String = Lista(0).ChildNodes(nodo).InnerText.Trim.Split("T")(1)
                     DataHoraResposta = Data & " " & H.Split("-")(0)
