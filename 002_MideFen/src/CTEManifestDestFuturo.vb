@@ -605,6 +605,7 @@ while1:
 
                 For i As Integer = 0 To listaretDistDFeInt(0).ChildNodes.Count - 1
                     If listaretDistDFeInt(0).ChildNodes(i).Name.ToUpper = "tpAmb".ToUpper Then
+                        tpAmb = listaretDistDFeInt(0).ChildNodes(i).InnerText.Trim
                     ElseIf listaretDistDFeInt(0).ChildNodes(i).Name.ToUpper = "verAplic".ToUpper Then
                         verAplic = listaretDistDFeInt(0).ChildNodes(i).InnerText.Trim
                     ElseIf listaretDistDFeInt(0).ChildNodes(i).Name.ToUpper = "cStat".ToUpper Then
@@ -935,9 +936,8 @@ while1:
                     Else
 
                         ' Each procEventoCTe holds the event as its first child and the response
-                        ' as its second. Event fields are read from every node in turn, so with
-                        ' several nodes the last one wins. Response fields come from the first
-                        ' node only.
+                        ' as its second. Event and response fields are read from every node in
+                        ' turn, so with several nodes the last one wins.
                         For i1 As Integer = 0 To protCTe.Count - 1
                             Dim ChildItemProtCTe As XmlNode = protCTe(i1).ChildNodes(0)
                             TipoConteudo = ChildItemProtCTe.Name
@@ -991,7 +991,7 @@ while1:
                                     Next i3
                                 End If
                             Next i2
-                            Dim ChildItemProcEventoNFe As XmlNode = protCTe(0).ChildNodes(1)
+                            Dim ChildItemProcEventoNFe As XmlNode = protCTe(i1).ChildNodes(1)
                             For i2 As Integer = 0 To ChildItemProcEventoNFe.ChildNodes.Count - 1
                                 If ChildItemProcEventoNFe.ChildNodes(0).Name.ToUpper = "infEvento".ToUpper Then
                                     Dim ChildItemInfProtCTe As XmlNode = ChildItemProcEventoNFe.ChildNodes(0)

@@ -322,6 +322,7 @@ LacoULtNSURec:
                 For vOrdemDist As Integer = 0 To xmlRetDistDFeInt(0).ChildNodes.Count - 1
 
                     If xmlRetDistDFeInt(0).ChildNodes(vOrdemDist).Name.ToUpper = "tpAmb".ToUpper Then
+                        vTpAmbRet = xmlRetDistDFeInt(0).ChildNodes(vOrdemDist).InnerText.Trim
                     ElseIf xmlRetDistDFeInt(0).ChildNodes(vOrdemDist).Name.ToUpper = "verAplic".ToUpper Then
                         vverAplic = xmlRetDistDFeInt(0).ChildNodes(vOrdemDist).InnerText.Trim
                     ElseIf xmlRetDistDFeInt(0).ChildNodes(vOrdemDist).Name.ToUpper = "cStat".ToUpper Then
@@ -695,7 +696,7 @@ LacoULtNSURec:
                         'Obter os Dados de Retorno do Manifesto
                         ''---------------------------------------------------------
 
-                        xmlPrincipalRetEvento = xmlProcEventoNFE(0).ChildNodes(1)
+                        xmlPrincipalRetEvento = xmlProcEventoNFE(contaOcorrencias).ChildNodes(1)
 
                         For vOrdemRetEvento As Integer = 0 To xmlPrincipalRetEvento.ChildNodes.Count - 1
 

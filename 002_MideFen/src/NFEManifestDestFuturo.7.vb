@@ -202,6 +202,7 @@ Partial Public Class NFEManifestDestFuturo
                     loteDistDFeInt = ndsProtocoloNotas2(0).ChildNodes.Count
                     For LoopNodeProt As Integer = 0 To ndsProtocoloNotas2(0).ChildNodes.Count - 1
                         If ndsProtocoloNotas2(0).ChildNodes(LoopNodeProt).Name.ToUpper = "tpAmb".ToUpper Then
+                            tpAmb = ndsProtocoloNotas2(0).ChildNodes(LoopNodeProt).InnerText.Trim
                         ElseIf ndsProtocoloNotas2(0).ChildNodes(LoopNodeProt).Name.ToUpper = "verAplic".ToUpper Then
                             verAplic = ndsProtocoloNotas2(0).ChildNodes(LoopNodeProt).InnerText.Trim
                         ElseIf ndsProtocoloNotas2(0).ChildNodes(LoopNodeProt).Name.ToUpper = "cStat".ToUpper Then
@@ -695,7 +696,7 @@ AvancaPosicao:
                                     Next
 
                                     Dim EventNFeretEvento As XmlNode
-                                    EventNFeretEvento = ndsProtocoloEvento(0).ChildNodes(1)
+                                    EventNFeretEvento = ndsProtocoloEvento(LoopNodeProtNFeProc).ChildNodes(1)
 
                                     For lp2 As Integer = 0 To EventNFeretEvento.ChildNodes.Count - 1
                                         If EventNFeretEvento.ChildNodes(0).Name.ToUpper = "infEvento".ToUpper Then
