@@ -149,13 +149,12 @@ Public Class CTEManifestDestFuturo
                         If anyArray(i).Trim.Length <> 0 Then
                             ' Each non-blank entry goes through Val, so "12, 0034, ,x" yields
                             ' "12,34,0". A filter made only of commas leaves the list empty, and
-                            ' Mid then raises ArgumentException, reported as "Mensagem do
-                            ' Processamento".
+                            ' NULL then matches no row.
                             vNSU = vNSU & Val(anyArray(i).Trim) & ","
                         End If
                     Next i
 
-                    vNSU = Mid(vNSU, 1, vNSU.Length - 1)
+                    If vNSU.Length > 0 Then vNSU = Mid(vNSU, 1, vNSU.Length - 1) Else vNSU = "NULL"
                     SQL = SQL + " and d.LocalNsu in (" & vNSU & ")"
 
                 End If
@@ -175,7 +174,7 @@ Public Class CTEManifestDestFuturo
                         End If
                     Next i
 
-                    vNFe2 = Mid(vNFe2, 1, vNFe2.Length - 1)
+                    If vNFe2.Length > 0 Then vNFe2 = Mid(vNFe2, 1, vNFe2.Length - 1) Else vNFe2 = "NULL"
                     SQL = SQL + " and e.ChaveAcessoNFE in (" & vNFe2 & ")"
 
                 End If
@@ -192,7 +191,7 @@ Public Class CTEManifestDestFuturo
                         End If
                     Next i
 
-                    vNFE = Mid(vNFE, 1, vNFE.Length - 1)
+                    If vNFE.Length > 0 Then vNFE = Mid(vNFE, 1, vNFE.Length - 1) Else vNFE = "NULL"
                     SQL = SQL + " and NumeroCTE in (" & vNFE & ")"
 
                 End If

@@ -98,7 +98,7 @@ Partial Public Class NFEManifestDestFuturo
                 SQL += " when d.status = '8' then '-Ciência Duplicada'"
                 SQL += " end,"
 
-                SQL += "StatusAnt = d.StatusAnt + '-' + case"
+                SQL += "StatusAnt = d.StatusAnt + case"
                 SQL += " when d.StatusAnt = '1' then '-Não Manifestado'"
                 SQL += " when d.StatusAnt = '2' then '-Ciência da Operação'"
                 SQL += " when d.StatusAnt = '3' then '-Desconhecimento da Operação'"
@@ -313,7 +313,7 @@ Partial Public Class NFEManifestDestFuturo
                     Next
 
                     ' This removes the trailing comma left by the loop.
-                    Temp = Mid(Temp, 1, Temp.Length - 1)
+                    If Temp.Length > 0 Then Temp = Mid(Temp, 1, Temp.Length - 1) Else Temp = "NULL"
 
                     ' NSUs are matched through RFDNFEConsultaDestNSU.LocalNsu for the same inbox
                     ' and key, not through d.NSU.
@@ -327,7 +327,7 @@ Partial Public Class NFEManifestDestFuturo
 
                 ' FiltroChave takes precedence. FiltroChaveTodas is used only when FiltroChave is
                 ' blank.
-                If FiltroChave.Trim.Length <> 0 Or FiltroChaveTodas.Length <> 0 Then
+                If FiltroChave.Trim.Length <> 0 Or FiltroChaveTodas.Trim.Length <> 0 Then
                     Dim Temp As String
                     Dim vFiltro() As String
                     Dim i As Integer
@@ -346,7 +346,7 @@ Partial Public Class NFEManifestDestFuturo
                         If vFiltro(i).Trim.Length <> 0 Then Temp += Funcoes.aspas(vFiltro(i).Trim) & ","
                     Next
 
-                    Temp = Mid(Temp, 1, Temp.Length - 1)
+                    If Temp.Length > 0 Then Temp = Mid(Temp, 1, Temp.Length - 1) Else Temp = "NULL"
 
                     SQL += " and d.ChaveAcessoNFE in (" + Temp + ")"
 
@@ -369,7 +369,7 @@ Partial Public Class NFEManifestDestFuturo
                         If vFiltro(i).Trim.Length <> 0 AndAlso Long.TryParse(vFiltro(i).Trim(), Numero) Then Temp = Temp + Numero.ToString() + ","
                     Next
 
-                    Temp = Mid(Temp, 1, Temp.Length - 1)
+                    If Temp.Length > 0 Then Temp = Mid(Temp, 1, Temp.Length - 1) Else Temp = "NULL"
 
                     SQL += " and convert(int, substring(d.ChaveAcessoNFE,26,9)) in (" + Temp + ")"
                 End If
