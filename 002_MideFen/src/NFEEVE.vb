@@ -1725,7 +1725,7 @@ start:
             strSQL += " when isnull(e.Status,'') = '7' then '-Canceladas' "
             strSQL += " when isnull(e.Status,'') = 'X' then '-Impedidas para o SPED' "
             strSQL += " when isnull(e.Status,'') = 'C' then '-Canceladas ainda sem XML' "
-            strSQL += " when isnull(e.Status,'') = 'E' then '-Canceladas via Evento' end,"
+            strSQL += " when isnull(e.Status,'') = 'E' then '-Canceladas via Evento' else '' end,"
             strSQL += " DataHoraGravacaoXMLGDFE = e.DataHoraGravacao,"
 
             strSQL += " d.DataHoraDesconhecimento,"

@@ -121,6 +121,7 @@ Partial Public Class NFEManifestDestFuturo
                 SQL += " when isnull(e.Status,'') = 'X' then '-Impedidas para o SPED'"
                 SQL += " when isnull(e.Status,'') = 'C' then '-Canceladas ainda sem XML'"
                 SQL += " when isnull(e.Status,'') = 'E' then '-Canceladas via Evento'"
+                SQL += " else ''"
                 SQL += " end,"
 
                 SQL += "DataHoraGravacaoXMLGDFE = e.DataHoraGravacao,"

@@ -63,7 +63,7 @@ Partial Public Class NFEManifestDestFuturo
                 SQL = SQL & " when isnull(e.Status,'') = 'X' then '-Impedidas para o SPED'"
                 SQL = SQL & " when isnull(e.Status,'') = 'C' then '-Canceladas ainda sem XML'"
                 SQL = SQL & " when isnull(e.Status,'') = 'E' then '-Canceladas via Evento'"
-                SQL = SQL & " end"
+                SQL = SQL & " else '' end"
                 SQL = SQL & ", DataHoraGravacaoXMLGDFE = e.DataHoraGravacao"
                 SQL = SQL & ", CienciaNSU = isnull(CienciaNSU,0)"
 
@@ -101,7 +101,7 @@ Partial Public Class NFEManifestDestFuturo
                 If IgnorarDatas = False Then
                     SQL = SQL & " and d.DataEmissao >= " & Funcoes.aspas(Format(CDate(DataInicio), "yyyy/MM/dd"))
                     ' The time is appended so invoices issued on the final day are included.
-                    SQL = SQL & " and d.DataEmissao <= " & Funcoes.aspas(Format(CDate(DataFinal), "yyyy/MM/dd") + " 23:59")
+                    SQL = SQL & " and d.DataEmissao <= " & Funcoes.aspas(Format(CDate(DataFinal), "yyyy/MM/dd") + " 23:59:59")
                 End If
             ElseIf Status = "<elegivel para download>" Then
                 ' Eligible means no download response has been recorded yet and the status is
