@@ -351,8 +351,7 @@ Partial Public Class NFEManifestDestFuturo
                                 Dim ndsProtocoloEvento As XmlNodeList = arquivoXMLTemp.GetElementsByTagName("nfeProc")
 
                                 If ndsProtocoloEvento.Count = 0 Then
-                                    Status = "633"
-                                    motivo = "Rejeicao: NSU com Schema nfeProc sem o node nfeProc"
+                                    Funcoes.GravaLogOperacao("", Me.CaixaEntrada, "Rejeicao: NSU " & tagNSU & " com Schema nfeProc sem o node nfeProc", ArquivoLogOperacao)
                                     GoTo AvancaPosicaoFinalDoPrimeiro
                                 End If
 
@@ -476,9 +475,9 @@ Partial Public Class NFEManifestDestFuturo
                                 Dim CNPJ_CTe_Tomador_NFe As String = ""
                                 Dim RaizCNPJ_CTe_Tomador_NFe As String = ""
                                 Dim RaizCNPJCliente As String = ""
-                                ' Clearing the parameter also affects the contract-start test in
-                                ' the event branch, which is skipped while the value stays empty.
-                                DataInicioEnvioXML = ""
+                                ' Processing receives an empty contract-start date. The parameter
+                                ' itself is kept for the contract-start test below.
+                                Dim DataInicioEnvioXMLProcessar As String = ""
                                 Dim dhCancNFe As String = ""
                                 Dim tpCanc As String = ""
                                 Dim nProt As String = ""
@@ -497,7 +496,7 @@ Partial Public Class NFEManifestDestFuturo
                                 Try
                                     Dim Processar As ProcessarXML = New ProcessarXML
                                     Processar.ProcessaXMLNFe(PathXMLGravarConteudoCompletoGDFE, "", False, "", "", CodigoUF, RodandoLocalmenteTelveza, Msg, AvisoERRO, CFOPNatureza, EstadoNota, TagAno, TagMes, DataNF, Versao, chCTe, DataCTe, "",
-                                                        dhCont, xJust, Duplicado, CNPJDestino, CPFDestino, UFDestino, CodNFe, CNPJ_CTe_Tomador_NFe, RaizCNPJ_CTe_Tomador_NFe, RaizCNPJCliente, vUF, DataInicioEnvioXML,
+                                                        dhCont, xJust, Duplicado, CNPJDestino, CPFDestino, UFDestino, CodNFe, CNPJ_CTe_Tomador_NFe, RaizCNPJ_CTe_Tomador_NFe, RaizCNPJCliente, vUF, DataInicioEnvioXMLProcessar,
                                                         dhCancNFe, tpCanc, nProt, xJustCanc, DuplicadoEventoCancelamento, Extensao, TagAmbienteNFe, EhCTe, EhCTeCancelou,
                                                         False, TipoEventoCartaCorrecao, "N", False, IntegridadeXMLOK)
 
@@ -732,21 +731,21 @@ AvancaPosicao:
                             If Not ndsProtocoloEvento(0) Is Nothing Then
                                 StringXML = ndsProtocoloEvento(0).InnerXml.Trim
                             End If
+                        End If
 
-                            If novoUltNSU Then
-                                If IsDate(DataEmissao) Then
-                                    If DataInicioEnvioXML.Trim.Length <> 0 Then
-                                        ' yyyyMMdd strings sort in date order, so the string
-                                        ' comparison is a date comparison. For example, 20190101 <
-                                        ' 20190215.
-                                        If Format(CDate(DataEmissao), "yyyyMMdd") < Format(CDate(DataInicioEnvioXML), "yyyyMMdd") Then
-                                            ' Only documents with a 44-character key are counted
-                                            ' and skipped. Others continue to be recorded.
-                                            If chaveNFe.Trim.Length = 44 Then
-                                                'Somente para gerar LOG
-                                                numQtdeChavesRegistradasIgnoradas += 1
-                                                GoTo AvancaPosicaoFinalDoPrimeiro
-                                            End If
+                        If novoUltNSU Then
+                            If IsDate(DataEmissao) Then
+                                If DataInicioEnvioXML.Trim.Length <> 0 Then
+                                    ' yyyyMMdd strings sort in date order, so the string
+                                    ' comparison is a date comparison. For example, 20190101 <
+                                    ' 20190215.
+                                    If Format(CDate(DataEmissao), "yyyyMMdd") < Format(CDate(DataInicioEnvioXML), "yyyyMMdd") Then
+                                        ' Only documents with a 44-character key are counted
+                                        ' and skipped. Others continue to be recorded.
+                                        If chaveNFe.Trim.Length = 44 Then
+                                            'Somente para gerar LOG
+                                            numQtdeChavesRegistradasIgnoradas += 1
+                                            GoTo AvancaPosicaoFinalDoPrimeiro
                                         End If
                                     End If
                                 End If
