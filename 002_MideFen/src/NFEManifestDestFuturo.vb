@@ -133,7 +133,7 @@ Partial Public Class NFEManifestDestFuturo
                 Conteudo += Space(4) + "|"
 
                 Conteudo += Space(4) & IIf(Val(RS("CancelamentoNSU").ToString.Trim) <> 0, "X", Space(1))
-                Conteudo += Space(5) + "|"
+                Conteudo += Space(4) + "|"
 
                 Conteudo += RS("LocalSchema").ToString.Trim
 
