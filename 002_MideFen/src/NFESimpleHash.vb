@@ -42,6 +42,7 @@ Public Class NFESimpleHash
 
             ' Store non-zero pseudo-random values.
             rng.GetNonZeroBytes(saltBytesUsados)
+            rng.Dispose()
         Else
             saltBytesUsados = saltBytes
         End If
@@ -98,7 +99,8 @@ Public Class NFESimpleHash
         '-------------------------------
 
         ' Compute hash value of the plain text.
-        Dim hashBytes() As Byte = hash.ComputeHash(plainTextBytes)
+        Dim hashBytes() As Byte = hash.ComputeHash(If(saltBytes Is Nothing And Not AssumirSaltBytesDefault, plainTextBytes, plainTextWithSaltBytes))
+        hash.Dispose()
 
         ' Create an array which will hold hash value and original salt.
         Dim hashWithSaltBytes() As Byte = _
@@ -138,7 +140,7 @@ Public Class NFESimpleHash
             hashValue = Convert.ToBase64String(hashWithSaltBytes)
 
             For index = 0 To hashWithSaltBytes.Length - 1
-                hashValueHexa &= Hex(hashWithSaltBytes(index))
+                hashValueHexa &= Hex(hashWithSaltBytes(index)).PadLeft(2, "0"c)
             Next index
         End If
         ' Return the result.
@@ -336,13 +338,13 @@ Public Class NFESimpleHash
         ' Encriptando o texto
         textoCriptografadoBytes = RSA2.Encrypt(System.Text.Encoding.ASCII.GetBytes(strMensagem), False)
         ' Convertendo para string
-        textoCriptografado = System.Text.Encoding.ASCII.GetString(textoCriptografadoBytes)
+        textoCriptografado = Convert.ToBase64String(textoCriptografadoBytes)
         MsgBox("Texto original criptografado: " & strMensagem)
         ' Para desencriptação, vamos usar a chave privada
         Dim RSA3 As New System.Security.Cryptography.RSACryptoServiceProvider
         RSA3.FromXmlString(PrivKey)
         ' Desincriptando
-        textoCriptografadoBytes2 = RSA3.Decrypt(System.Text.Encoding.ASCII.GetBytes(textoCriptografado), False)
+        textoCriptografadoBytes2 = RSA3.Decrypt(Convert.FromBase64String(textoCriptografado), False)
         textoDescriptografado = System.Text.Encoding.ASCII.GetString(textoCriptografadoBytes2)
         ' Minha nossa, qual o gasto com memoria! Mas vamos exibir o resultado para enteder
         MsgBox("Texto criptografado / descriptografado: " & textoDescriptografado)
@@ -405,8 +407,8 @@ Public Class NFESimpleHash
         Dim vetor(3) As Byte
         vetor(0) = CStr("1")
         vetor(1) = CStr("3")
-        vetor(1) = CStr("4")
-        vetor(1) = CStr("5")
+        vetor(2) = CStr("4")
+        vetor(3) = CStr("5")
         Dim cHashQRCode As String = ComputeHash(key, "SHA1", True, vetor, False)
 
         Dim linkqrcode2 As String = ""
@@ -414,7 +416,7 @@ Public Class NFESimpleHash
         linkqrcode2 = linkqrcode2 & "?" & parametros
         linkqrcode2 = linkqrcode2 & "&cHashQRCode=" & cHashQRCode
 
-        Return d1
+        Return linkqrcode2
 
 
     End Function
