@@ -921,9 +921,8 @@ Public Class NFSCidades
                     End If
 
                 End If
-                ' CST and rates are reloaded only here. Otherwise they keep whatever an earlier
-                ' row left, or stay empty on the first row, because this method never resets them.
-                If Destinatario OrElse CDbl(_IND_OPER) = 1 Then
+                ' CST and rates are reloaded here for every row of either operation.
+                If Destinatario OrElse CDbl(_IND_OPER) = 1 OrElse CDbl(_IND_OPER) = 0 Then
                     If Not oProduto.BuscaDescricaoProdutos(IndAtiv, RegimeTributario, _IND_OPER, CodigoProduto, DescricaoProduto, CodigoST, AliquotaPIS, CodigoSTCOFINS, AliquotaCOFINS, ContaContabil, IIf(ConnectionStringSPED = "", False, True), Documento) Then
                         GravaLogOperacao(ArquivoLogOperacao, "Código do Produto (" & CodigoProduto & ") não encontrado no Cadastro de Produtos")
                         Continue For
@@ -1004,7 +1003,7 @@ Public Class NFSCidades
                 If (Form.DataGridView1.Columns.Contains("Razao Social")) Then
                     oParticipante.SalvarParticipante("PLANILHA_NFS", "", Form.txtCOD_PART.Text, Form.DataGridView1.Rows(j).Cells("Razao Social").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Endereco").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Numero").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Complemento").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Bairro").Value.ToString.Trim, "", Form.DataGridView1.Rows(j).Cells("Cidade").Value.ToString.Trim, "1058", "Brasil", Form.DataGridView1.Rows(j).Cells("CEP").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Estado").Value.ToString.Trim, "", "", Form.DataGridView1.Rows(j).Cells("Inscricao Estadual").Value.ToString.Trim, "", "", "", "", "N", "N", "", "N", "N", "N", "N", "N", "N", "N", "N", "", "", "", "", "", "", "", IIf(Me.TSPED = "S", "TSPED", "SPED") & " - Salvando Serv. " & IIf(CDbl(_IND_OPER) = 1, "Prest.", "Contr."), "", "", "", "", "N", "", "", "N", "N", "N")
                 Else
-                    oParticipante.SalvarParticipante("A", "PLANILHA_NFS", "", Form.txtCOD_PART.Text, Form.DataGridView1.Rows(j).Cells("RAZAOSOCIAL").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Endereco").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Numero").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Complemento").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Bairro").Value.ToString.Trim, "", Form.DataGridView1.Rows(j).Cells("Cidade").Value.ToString.Trim, "1058", "Brasil", Form.DataGridView1.Rows(j).Cells("CEP").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Estado").Value.ToString.Trim, "", "", Form.DataGridView1.Rows(j).Cells("INSCRICAOESTADUAL").Value.ToString.Trim, "", "", "", "", "N", "N", "", "N", "N", "N", "N", "N", "N", "N", "", "", "", "", "", "", "", IIf(Me.TSPED = "S", "TSPED", "SPED") & " - Salvando Serv. " & IIf(CDbl(_IND_OPER) = 1, "Prest.", "Contr."), "", "", "", "", "N", "", "", "N", "N", "N")
+                    oParticipante.SalvarParticipante("PLANILHA_NFS", "", Form.txtCOD_PART.Text, Form.DataGridView1.Rows(j).Cells("RAZAOSOCIAL").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Endereco").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Numero").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Complemento").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Bairro").Value.ToString.Trim, "", Form.DataGridView1.Rows(j).Cells("Cidade").Value.ToString.Trim, "1058", "Brasil", Form.DataGridView1.Rows(j).Cells("CEP").Value.ToString.Trim, Form.DataGridView1.Rows(j).Cells("Estado").Value.ToString.Trim, "", "", Form.DataGridView1.Rows(j).Cells("INSCRICAOESTADUAL").Value.ToString.Trim, "", "", "", "", "N", "N", "", "N", "N", "N", "N", "N", "N", "N", "N", "", "", "", "", "", "", "", IIf(Me.TSPED = "S", "TSPED", "SPED") & " - Salvando Serv. " & IIf(CDbl(_IND_OPER) = 1, "Prest.", "Contr."), "", "", "", "", "N", "", "", "N", "N", "N")
 
                 End If
 
@@ -1155,9 +1154,9 @@ Public Class NFSCidades
                         End If
                     End If
                     If Mid(linha, 1, 1) = "4" Then
-                        ' A "1" at position 496 means an 11-digit code at position 497. Any other
-                        ' value means 14 digits.
-                        Destinatario = IIf(Mid(linha, 496, 1) = "1", Mid(linha, 497, 11), Mid(linha, 497, 14)).ToString.Trim
+                        ' A "1" at position 496 means an 11-digit code in the last 11 positions of
+                        ' the 14-digit field at position 497. Any other value means 14 digits.
+                        Destinatario = IIf(Mid(linha, 496, 1) = "1", Mid(linha, 500, 11), Mid(linha, 497, 14)).ToString.Trim
                         RazaoSocial = Mid(linha, 519, 75).Trim
                         Endereco = Mid(linha, 594, 3).Trim.ToUpper & " " & Mid(linha, 597, 50).ToString.Trim
                         ' Blank number, complement and district are replaced by the placeholders
