@@ -174,6 +174,7 @@ Partial Public Class NFServico
             Else
                 ' Each buffer row becomes one item row. The header fields are overwritten on every
                 ' row, so after the loop they reflect the last row read.
+                Dim SomaDESC, SomaBC_PIS, SomaPIS, SomaBC_COFINS, SomaCOFINS As Double
                 While RS.Read
                     IND_OPER = RS("IND_OPER").ToString.Trim
                     IND_EMIT = RS("IND_EMIT").ToString.Trim
@@ -199,13 +200,18 @@ Partial Public Class NFServico
                     End If
                     VL_DOC = Format(RS("VL_DOC"), "###########0.00")
                     IND_PGTO = RS("IND_PGTO").ToString.Trim
-                    ' The header discount and PIS/COFINS amounts here come from the A170_-prefixed
-                    ' item columns of the current row.
-                    VL_DESC = Format(RS("A170_VL_DESC"), "###########0.00")
-                    VL_BC_PIS = Format(RS("A170_VL_BC_PIS"), "###########0.00")
-                    VL_PIS = Format(RS("A170_VL_PIS"), "###########0.00")
-                    VL_BC_COFINS = Format(RS("A170_VL_BC_COFINS"), "###########0.00")
-                    VL_COFINS = Format(RS("A170_VL_COFINS"), "###########0.00")
+                    ' The buffer has no header discount and PIS/COFINS columns, so these totals
+                    ' are summed from the A170_-prefixed item columns of the rows read so far.
+                    SomaDESC += Val(RS("A170_VL_DESC").ToString.Replace(",", "."))
+                    SomaBC_PIS += Val(RS("A170_VL_BC_PIS").ToString.Replace(",", "."))
+                    SomaPIS += Val(RS("A170_VL_PIS").ToString.Replace(",", "."))
+                    SomaBC_COFINS += Val(RS("A170_VL_BC_COFINS").ToString.Replace(",", "."))
+                    SomaCOFINS += Val(RS("A170_VL_COFINS").ToString.Replace(",", "."))
+                    VL_DESC = Format(SomaDESC, "###########0.00")
+                    VL_BC_PIS = Format(SomaBC_PIS, "###########0.00")
+                    VL_PIS = Format(SomaPIS, "###########0.00")
+                    VL_BC_COFINS = Format(SomaBC_COFINS, "###########0.00")
+                    VL_COFINS = Format(SomaCOFINS, "###########0.00")
 
                     VL_COFINS_RET = Format(RS("VL_COFINS_RET"), "###########0.00")
                     If IsDBNull(RS("VL_INSS_RET")) = False Then
