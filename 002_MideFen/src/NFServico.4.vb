@@ -75,16 +75,21 @@ Partial Public Class NFServico
         Catch ex1 As System.Data.OleDb.OleDbException
             Dim msg As String
             msg = ex1.Message
-            objTran.Rollback()
+            If objTran IsNot Nothing Then
+                objTran.Rollback()
+            End If
             Throw New System.Exception("Aviso do Banco de Dados: " & msg)
 
         Catch ex As Exception
             Dim msg As String
             msg = ex.Message
-            objTran.Rollback()
+            If objTran IsNot Nothing Then
+                objTran.Rollback()
+            End If
             Throw New System.Exception("Mensagem do Processamento: " & msg)
 
         Finally
+            objTran = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If

@@ -544,7 +544,7 @@ Partial Public Class NFServico
         Catch ex As OleDbException
             Dim Msg As String
             Msg = ex.Message
-            objTran.Rollback()
+            If objTran IsNot Nothing AndAlso DB.State = ConnectionState.Open Then objTran.Rollback()
             Throw New Exception("Aviso do Banco de Dados: " & Msg)
         Catch ex As Exception
             Dim Msg As String
