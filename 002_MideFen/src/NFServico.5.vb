@@ -414,7 +414,7 @@ Partial Public Class NFServico
                         SQL += SQLDecimal(DataGridItens.Rows(i).Cells("VL_DESC").Value.ToString()) & ","
                         If IND_OPER = "0" Then
                             SQL += aspas(Mid(DataGridItens.Rows(i).Cells("NAT_BC_CRED").Value.ToString().Trim(), 1, 2)) & ","
-                            If DataGridItens.Rows(i).Cells("IND_ORIG_CRED").Value <> Nothing Then
+                            If Not IsDBNull(DataGridItens.Rows(i).Cells("IND_ORIG_CRED").Value) AndAlso DataGridItens.Rows(i).Cells("IND_ORIG_CRED").Value IsNot Nothing Then
                                 SQL += aspas(Mid(DataGridItens.Rows(i).Cells("IND_ORIG_CRED").Value.ToString().Trim(), 1, 1)) & ","
                             Else
                                 SQL += aspas("") & ","
@@ -424,11 +424,11 @@ Partial Public Class NFServico
                             SQL += aspas("") & ","
                         End If
 
-                        SQL += aspas(DataGridItens.Rows(i).Cells("CST_PIS").Value.ToString().PadLeft(2, "0"c).Trim().Substring(0, 2)) & ","
+                        SQL += aspas(DataGridItens.Rows(i).Cells("CST_PIS").Value.ToString().Trim().PadLeft(2, "0"c).Substring(0, 2)) & ","
                         SQL += SQLDecimal(DataGridItens.Rows(i).Cells("VL_BC_PIS").Value.ToString()) & ","
                         SQL += SQLDecimal(DataGridItens.Rows(i).Cells("ALIQ_PIS").Value.ToString()) & ","
                         SQL += SQLDecimal(DataGridItens.Rows(i).Cells("VL_PIS").Value.ToString()) & ","
-                        SQL += aspas(DataGridItens.Rows(i).Cells("CST_COFINS").Value.ToString().PadLeft(2, "0"c).Trim().Substring(0, 2)) & ","
+                        SQL += aspas(DataGridItens.Rows(i).Cells("CST_COFINS").Value.ToString().Trim().PadLeft(2, "0"c).Substring(0, 2)) & ","
                         SQL += SQLDecimal(DataGridItens.Rows(i).Cells("VL_BC_COFINS").Value.ToString()) & ","
                         SQL += SQLDecimal(DataGridItens.Rows(i).Cells("ALIQ_COFINS").Value.ToString()) & ","
                         SQL += SQLDecimal(DataGridItens.Rows(i).Cells("VL_COFINS").Value.ToString()) & ","
@@ -535,7 +535,7 @@ Partial Public Class NFServico
                        "N",
                        "N")
             Catch ex As Exception
-                MsgBox(ex.Message.Trim(), MsgBoxStyle.Critical, "MENSAGEM")
+                Throw
 
             End Try
 
@@ -549,7 +549,8 @@ Partial Public Class NFServico
         Catch ex As Exception
             Dim Msg As String
             Msg = ex.Message
-            Throw New Exception(Msg)
+            If objTran IsNot Nothing AndAlso DB.State = ConnectionState.Open Then objTran.Rollback()
+            Throw
         Finally
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
