@@ -52,7 +52,7 @@ Partial Public Class NFServico
                 ' Val keeps only the leading numeric part and drops leading zeros. "0012" becomes
                 ' 12, "12AB" becomes 12 and "ABC" becomes 0, so the match is numeric rather than
                 ' the exact text of the first step.
-                SQL += " WHERE CodigoServico =" & Val(Codigo)
+                SQL += " WHERE CodigoServico =" & Val(Codigo).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 SQL += " AND TipoItem = '9'"
                 SQL += " and isnull(Desativado,'S') = 'N'"
                 cmd.CommandText = SQL
@@ -153,7 +153,7 @@ Partial Public Class NFServico
                 SQL = "SELECT Produto, Descricao," & coluna_PLU & " FROM Produtos WITH (NOLOCK)"
                 ' This fallback compares against the numeric value from Val with no wildcards.
                 ' "0012" searches for 12.
-                SQL += " WHERE " & coluna_PLU & " like " & Val(Codigo)
+                SQL += " WHERE " & coluna_PLU & " like " & Val(Codigo).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 SQL += " AND TipoItem = '9'"
                 If Not PRD = "N" Then
                     SQL += " and isnull(Desativado,'S') = 'N'"
@@ -219,7 +219,7 @@ Partial Public Class NFServico
             'BUSCA DO CODIGO DE SERVICO PRESTADOS
             If Not EncontrouProduto Then
                 SQL = "SELECT Produto, Descricao, CodigoServicoPrestados  FROM Produtos WITH (NOLOCK)"
-                SQL += " WHERE CodigoServicoPrestados =" & Val(Codigo)
+                SQL += " WHERE CodigoServicoPrestados =" & Val(Codigo).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 SQL += " AND TipoItem = " & 9
                 SQL += " and isnull(Desativado,'S') = 'N'"
                 cmd.CommandText = SQL
@@ -299,7 +299,7 @@ Partial Public Class NFServico
             'BUSCA DO CODIGO DE SERVICO PRESTADOS
             If Not EncontrouProduto Then
                 SQL = "SELECT Produto, Descricao, CodigoServico  FROM Produtos WITH (NOLOCK)"
-                SQL += " WHERE CodigoServicoPrestados =" & Val(Codigo)
+                SQL += " WHERE CodigoServicoPrestados =" & Val(Codigo).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 SQL += " AND TipoItem = " & 9
                 SQL += " and isnull(Desativado,'S') = 'N'"
                 cmd.CommandText = SQL
