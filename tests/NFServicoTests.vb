@@ -36,6 +36,20 @@ Public Class NFServicoTests
     End Sub
 
     <Fact>
+    Public Sub ConsistenciasItensGeral_ItemSemCodigo_AvisaQueOCodigoFalta()
+        ' Mono's OleDbConnection constructor throws, so NFServico's field initializers can't run
+        ' here; the method reads no field.
+        Dim NF As MideFen.NFServico = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.NFServico))
+        Dim Grade As New System.Windows.Forms.DataGridView With {.AllowUserToAddRows = False}
+        For Each Coluna As String In {"DESCR_COMPL", "COD_ITEM", "CST_PIS", "CST_COFINS", "VL_ITEM"}
+            Grade.Columns.Add(Coluna, Coluna)
+        Next
+        Grade.Rows.Add("SERVICO", Nothing, "01", "01", "100,00")
+
+        Assert.Equal(" Código do Produto no Item: 01 Não Informado|", NF.ConsistenciasItensGeral(Grade))
+    End Sub
+
+    <Fact>
     Public Sub RecebimentoDeRetencao_CentavosAcimaDoSaldo_ERecusado()
         ' Mono's OleDbConnection constructor throws, so the screen's field initializers can't run
         ' here; Consistencias stops at the value check, before any database call.

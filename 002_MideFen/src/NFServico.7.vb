@@ -180,17 +180,17 @@ Partial Public Class NFServico
 
     For i As Integer = 0 To DataGridItens.Rows.Count - 1
       If Not IsDBNull(DataGridItens.Rows.Item(i).Cells("DESCR_COMPL").Value) And Not (DataGridItens.Rows.Item(i).Cells("DESCR_COMPL").Value Is Nothing) Then
-        If DataGridItens.Rows.Item(i).Cells("COD_ITEM").Value.ToString.Trim.Length = 0 Then
+        If Convert.ToString(DataGridItens.Rows.Item(i).Cells("COD_ITEM").Value).Trim.Length = 0 Then
           ' The item number is 1-based and two digits, so row 0 reports as "01".
           ConsistenciasItensGeral += " Código do Produto no Item: " & Format(i + 1, "00") & " Não Informado|"
           Exit Function
-        ElseIf DataGridItens.Rows.Item(i).Cells("CST_PIS").Value.ToString.Trim.Length = 0 Then
+        ElseIf Convert.ToString(DataGridItens.Rows.Item(i).Cells("CST_PIS").Value).Trim.Length = 0 Then
           ConsistenciasItensGeral += "Tributação PIS do Item: " & Format(i + 1, "00") & " Não Informada|"
           Exit Function
-        ElseIf DataGridItens.Rows.Item(i).Cells("CST_COFINS").Value.ToString.Trim.Length = 0 Then
+        ElseIf Convert.ToString(DataGridItens.Rows.Item(i).Cells("CST_COFINS").Value).Trim.Length = 0 Then
           ConsistenciasItensGeral += "Tributação COFINS do Item: " & Format(i + 1, "00") & " Não Informada|"
           Exit Function
-        ElseIf Val(DataGridItens.Rows.Item(i).Cells("VL_ITEM").Value.ToString.Replace(",", ".")) = 0 Then
+        ElseIf Val(Convert.ToString(DataGridItens.Rows.Item(i).Cells("VL_ITEM").Value).Replace(",", ".")) = 0 Then
           ConsistenciasItensGeral += "Valor Unitário do Item: " & Format(i + 1, "00") & " Não Informado|"
           Exit Function
         End If
