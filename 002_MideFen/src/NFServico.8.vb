@@ -262,8 +262,8 @@ Partial Public Class NFServico
             Mensagem = Mensagem & vbNewLine
             Mensagem = Mensagem & vbNewLine
             ' Each error line is "IdentificadorNota - text". If the response carries no
-            ' Mensagens array, .Length throws and the error surfaces through the Catch below.
-            For i = 0 To retorno.Mensagens.Length - 1
+            ' Mensagens array, no error lines are added.
+            For i = 0 To If(retorno.Mensagens Is Nothing, -1, retorno.Mensagens.Length - 1)
                 Dim msg As New NFSPrefTaubateProd.out_decltomadosMensagemErro
                 msg = retorno.Mensagens(i)
                 Mensagem = Mensagem & CStr(msg.IdentificadorNota) & " - " & msg.Mensagem
