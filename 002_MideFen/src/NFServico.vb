@@ -204,17 +204,14 @@ Partial Public Class NFServico
             SQL += " DataInicio = '" & Format(CDate(("01" + "-" + MES + "-" + ANO)), "yyyyMMdd") & "', "
             Dim UltimoDiaMes As String = System.DateTime.DaysInMonth(ANO, MES).ToString & "-" & MES & "-" & ANO
             Dim UltimoDia As String = Format(CDate(("" & UltimoDiaMes & "")), "yyyyMMdd")
-            ' This builds today's day number against the period month and year. When today's day
-            ' is larger than the period month's length, such as day 31 against a 30-day month,
-            ' CDate rejects the string and the whole call fails.
-            Dim DataAtualFim As String = Format(CDate(("" & System.DateTime.Now.Day & "-" & MES & "-" & ANO & "")), "yyyyMMdd")
+            ' This is today's date, in the same yyyyMMdd form.
+            Dim DataAtualFim As String = Format(System.DateTime.Now, "yyyyMMdd")
 
             ' Both strings are fixed-width yyyyMMdd, so comparing them as text gives date order.
-            ' DataFim becomes today's day number inside the period month, unless that is the
-            ' month's last day or later. In a 30-day month with today being day 12, DataFim is day
-            ' 12 of that month.
+            ' DataFim becomes today's date while the period month has not yet ended, and the
+            ' month's last day otherwise.
             If UltimoDia > DataAtualFim Then
-                SQL += " DataFim = '" & Format(CDate(("" & System.DateTime.Now.Day & "-" & MES & "-" & ANO & "")), "yyyyMMdd") & "', "
+                SQL += " DataFim = '" & DataAtualFim & "', "
             Else
                 SQL += " DataFim = '" & Format(CDate(("" & System.DateTime.DaysInMonth(ANO, MES).ToString & "-" & MES & "-" & ANO & "")), "yyyyMMdd") & "', "
             End If
@@ -378,10 +375,10 @@ Partial Public Class NFServico
             SQL += " DataInicio = '" & Format(CDate(("01" + "-" + MES + "-" + ANO)), "yyyyMMdd") & "', "
             Dim UltimoDiaMes As String = System.DateTime.DaysInMonth(ANO, MES).ToString & "-" & MES & "-" & ANO
             Dim UltimoDia As String = Format(CDate(("" & UltimoDiaMes & "")), "yyyyMMdd")
-            Dim DataAtualFim As String = Format(CDate(("" & System.DateTime.Now.Day & "-" & MES & "-" & ANO & "")), "yyyyMMdd")
+            Dim DataAtualFim As String = Format(System.DateTime.Now, "yyyyMMdd")
 
             If UltimoDia > DataAtualFim Then
-                SQL += " DataFim = '" & Format(CDate(("" & System.DateTime.Now.Day & "-" & MES & "-" & ANO & "")), "yyyyMMdd") & "', "
+                SQL += " DataFim = '" & DataAtualFim & "', "
             Else
                 SQL += " DataFim = '" & Format(CDate(("" & System.DateTime.DaysInMonth(ANO, MES).ToString & "-" & MES & "-" & ANO & "")), "yyyyMMdd") & "', "
             End If
