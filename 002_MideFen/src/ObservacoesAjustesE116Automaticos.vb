@@ -183,7 +183,7 @@ Public Class ObservacoesAjustesE116Automaticos
             Return RetornaObservacaoPorOrigemTela
         Catch ex As Exception
             MsgBox("Erro ao Selecionar a Observação por Origem Tela: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
-            Return False
+            Return ""
         Finally
             cmd.Parameters.Clear()
             If DB.State = ConnectionState.Open Then DB.Close()
