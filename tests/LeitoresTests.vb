@@ -120,4 +120,16 @@ Public Class LeitoresTests
         Assert.Equal("99.90", Nota.DadosNFComLida.Itens(0).ValTot)
     End Sub
 
+    ' One reader reads a cancellation coupon, then a sale coupon: the sale is no cancellation.
+    <Fact>
+    Public Sub POC_SATLido_Protocolos_VendaDepoisDeCancelamento()
+        Dim Venda As String = "<CFe><infCFe Id=""CFe35240111222333000144590000123450000020001"" versao=""0.07""><ide><nCFe>000002</nCFe></ide></infCFe></CFe>"
+        Dim Leitor As New POC_SATLido_Protocolos
+        Leitor.LeituraXML("", "<CFeCanc><infCFe Id=""CFe35240111222333000144590000123450000030002"" chCanc=""CFe35240111222333000144590000123450000010003"" versao=""0.07""><ide><nCFe>000003</nCFe></ide></infCFe></CFeCanc>")
+        Leitor.LeituraXML("", Venda)
+        Assert.Equal("35240111222333000144590000123450000020001", Leitor.tabHeader.Rows(1).Item("ChaveAcessoNFE"))
+        Assert.Equal("", Leitor.tabHeader.Rows(1).Item("ChaveAcessoNFECanceladora"))
+        Assert.Equal(Venda, Leitor.nfeHeader.ConteudoXML)
+    End Sub
+
 End Class

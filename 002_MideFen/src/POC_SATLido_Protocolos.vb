@@ -112,8 +112,10 @@ Public Class POC_SATLido_Protocolos
         xmlRow = tabItens.NewRow()
         xmlRowNFE = tabHeader.NewRow()
 
-        ' Rows are cleared on each call, but nfeHeader is not reset. Fields missing from this
-        ' input keep the values from an earlier call, and so does Status once it is "7".
+        ' Rows are cleared on each call, and Status and the cancelling key are reset, but the rest
+        ' of nfeHeader is not. Fields missing from this input keep the values from an earlier call.
+        nfeHeader.Status = "4"
+        nfeHeader.ChaveAcessoNFECanceladora = ""
         tabItens.Rows.Clear()
         tabHeader.Rows.Clear()
 
