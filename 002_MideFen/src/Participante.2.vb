@@ -166,7 +166,7 @@ Partial Public Class Participante
                 End If
 
                 If DataSet1.Tables("Participante").Rows(X)("Bairro").ToString().Trim() <> Bairro.Trim() Then
-                    CamposAlterados = CamposAlterados & "Bairro = " & Funcoes.aspas(Bairro) & " | "
+                    CamposAlterados = CamposAlterados & "Bairro = " & Bairro & " | "
                 End If
 
                 If DataSet1.Tables("Participante").Rows(X)("CodigoCidade").ToString().Trim() <> CodigoCidade.Trim() Then
@@ -310,10 +310,6 @@ Partial Public Class Participante
                     End If
                 End If
 
-                If DataSet1.Tables("Participante").Rows(X)("email").ToString().Trim() <> email.Trim() Then
-                    CamposAlterados = CamposAlterados & "email = " & email & " | "
-                End If
-
                 If DataSet1.Tables("Participante").Rows(X)("FlagPossuiBenef36453_04").ToString().Trim() <> FlagPossuiBenef36453_04.Trim() Then
                     CamposAlterados = CamposAlterados & "FlagPossuiBenef36453_04 = " & FlagPossuiBenef36453_04 & " | "
                 End If
@@ -366,6 +362,10 @@ Partial Public Class Participante
             Throw New Exception("Mensagem do Banco de Dados: " & ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
+        Finally
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
         End Try
     End Function
 
