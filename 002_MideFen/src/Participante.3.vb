@@ -119,7 +119,7 @@ Partial Public Class Participante
                 If ds.Tables("Participante").Rows(Contador).Item("Endereco").ToString.Trim <> Endereco.Trim Then CamposSalvos &= "Endereco = " & Endereco & " | "
                 If ds.Tables("Participante").Rows(Contador).Item("Nro").ToString.Trim <> Nro.Trim Then CamposSalvos &= "Nro = " & Nro & " | "
                 If ds.Tables("Participante").Rows(Contador).Item("Complemento").ToString.Trim <> Complemento.Trim Then CamposSalvos &= "Complemento = " & Complemento & " | "
-                If ds.Tables("Participante").Rows(Contador).Item("Bairro").ToString.Trim <> Bairro.Trim Then CamposSalvos &= "Bairro = " & Funcoes.aspas(Bairro) & " | "
+                If ds.Tables("Participante").Rows(Contador).Item("Bairro").ToString.Trim <> Bairro.Trim Then CamposSalvos &= "Bairro = " & Bairro & " | "
                 If ds.Tables("Participante").Rows(Contador).Item("CodigoCidade").ToString.Trim <> CodigoCidade.Trim Then CamposSalvos &= "CodigoCidade = " & CodigoCidade & " | "
                 If ds.Tables("Participante").Rows(Contador).Item("Cidade").ToString.Trim <> Cidade.Trim Then CamposSalvos &= "Cidade = " & Cidade & " | "
                 If ds.Tables("Participante").Rows(Contador).Item("CodigoPais").ToString.Trim <> CodigoPais.Trim Then CamposSalvos &= "CodigoPais = " & CodigoPais & " | "
