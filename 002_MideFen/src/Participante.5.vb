@@ -134,9 +134,9 @@ Partial Public Class Participante
 
             RS.Close()
         Catch ex As OleDbException
-            MsgBox("Erro ao buscar dados do participante: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+            Throw New Exception("Erro ao buscar dados do participante: " & ex.Message)
         Catch ex As Exception
-            MsgBox("Erro ao buscar dados do participante: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+            Throw New Exception("Erro ao buscar dados do participante: " & ex.Message)
         Finally
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
