@@ -7,12 +7,16 @@ Imports System.Windows.Forms
 Partial Public Class Participante
     Public Function GravaImportacao(ByRef DataGridView1 As DataGridView, ByRef ProgressBar1 As ToolStripProgressBar, ByRef lblUltimoRegistro As ToolStripStatusLabel, ByVal Origem As String, ByVal AtualizarCompleto As Boolean) As Boolean
         Dim RetornoFuncao As Boolean = False
+        Dim Transacao As OleDbTransaction = Nothing
         Try
             DB.ConnectionString = ConnectionStringSPED
 
             If DB.State = ConnectionState.Closed Then
                 DB.Open()
             End If
+
+            Transacao = DB.BeginTransaction()
+            cmd.Transaction = Transacao
 
             ProgressBar1.Minimum = 0
             ProgressBar1.Value = 0
@@ -62,7 +66,7 @@ Partial Public Class Participante
                     If DataGridView1.Rows(i).Cells("ALIQ_SN").Value.ToString.Trim <> "" Then
                         LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "ALIQ_SN            = " & SQLDecimal(DataGridView1.Rows(i).Cells("ALIQ_SN").Value.ToString.Trim) & " | "
                     Else
-                        LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "ALIQ_SN            = " & "0.00,"
+                        LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "ALIQ_SN            = " & "0.00 | "
                     End If
                     LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "ContaContabil      = " & DataGridView1.Rows(i).Cells("ContaContabil").Value.ToString.Trim & " | "
                     LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "CodigoServico      = " & DataGridView1.Rows(i).Cells("CodigoServico").Value.ToString.Trim & " | "
@@ -196,7 +200,7 @@ Partial Public Class Participante
                             LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "RegimeTributario = " & DataGridView1.Rows(i).Cells("RegimeTributario").Value.ToString.Trim & " | "
                         End If
 
-                        If DtSet.Tables("Participante").Rows(x).Item("ALIQ_SN").ToString.Trim <> DataGridView1.Rows(i).Cells("ALIQ_SN").Value.ToString.Trim Then
+                        If Val(DtSet.Tables("Participante").Rows(x).Item("ALIQ_SN").ToString.Trim.Replace(",", ".")) <> Val(DataGridView1.Rows(i).Cells("ALIQ_SN").Value.ToString.Trim.Replace(",", ".")) Then
                             LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "ALIQ_SN = " & DataGridView1.Rows(i).Cells("ALIQ_SN").Value.ToString.Trim & " | "
                         End If
 
@@ -245,9 +249,6 @@ Partial Public Class Participante
                             LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "DeduzirICMSdePisConfinsParticipante = " & DataGridView1.Rows(i).Cells("DeduzirICMSdePisConfinsParticipante").Value.ToString.Trim & " | "
                         End If
 
-                        If DtSet.Tables("Participante").Rows(x).Item("email").ToString.Trim <> DataGridView1.Rows(i).Cells("email").Value.ToString.Trim Then
-                            LogCamposHistoricoAlteracoes = LogCamposHistoricoAlteracoes + "email = " & DataGridView1.Rows(i).Cells("email").Value.ToString.Trim & " | "
-                        End If
                     Next
 
 
@@ -423,12 +424,20 @@ Partial Public Class Participante
 
                 System.Windows.Forms.Application.DoEvents()
             Next
+            Transacao.Commit()
             RetornoFuncao = True
         Catch exc As OleDbException
             MsgBox("Mensagem do Banco de Dados: " & exc.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch ex As Exception
             MsgBox("Mensagem: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Finally
+            If Transacao IsNot Nothing AndAlso Not RetornoFuncao Then
+                Try
+                    Transacao.Rollback()
+                Catch
+                End Try
+            End If
+            If cmd IsNot Nothing Then cmd.Transaction = Nothing
             If cmd IsNot Nothing Then cmd.Parameters.Clear()
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
