@@ -154,7 +154,7 @@ Public Class PlanoContasReferencial
                     If Not Conteudo.Trim = "S" And Not Conteudo.Trim = "A" Then
                         Incons = Incons & vbNewLine & "Conteúdo em [" & DataGridView1.Columns(c).Name & "] Inválido "
                     End If
-                ElseIf Conteudo.Trim = "2" Then
+                ElseIf Conteudo.Trim = "2" AndAlso DataGridView1.Columns(c).Name.ToUpper = "CodigoBemPrincipal".ToUpper Then
                     'a principio não validar quando for bem
                     If DataGridView1.Rows(r).Cells("CodigoConta").Value.ToString.Trim.Length = 0 Then
                         Incons = Incons & vbNewLine & "Conteúdo em [" & DataGridView1.Columns("CodigoBemPrincipal").Name & "] Inválido "
