@@ -238,6 +238,8 @@ Reprocessamento:
                             Dim ConteudoCfeSat As String = ""
                             Dim TagIdCFE As String = ""
                             Dim ArquivoEspelho As String = ""
+                            Dim PastaEspelho As String = PathCaixaEntradaUpload
+                            If Not System.IO.Directory.Exists(PastaEspelho) Then PastaEspelho = System.IO.Path.GetDirectoryName(m_File)
                             ' If the batch has neither wrapper, TipoCFeSat stays empty and
                             ' GetElementsByTagName("") matches nothing. No item file is written,
                             ' and the batch file is still filed as a structure error.
@@ -263,21 +265,22 @@ Reprocessamento:
                                     ' The file is named after the Id attribute of the item's first
                                     ' child. Any failure here, such as no child or no Id
                                     ' attribute, falls back to CF_ plus the batch file's position
-                                    ' in the list.
+                                    ' in the list and the item's position in the batch.
                                     TagIdCFE = ListagemItens.Item(ItensSAT).ChildNodes(0).Attributes("Id").InnerText
                                     If TagIdCFE.IndexOfAny(System.IO.Path.GetInvalidFileNameChars()) >= 0 Then
-                                        ArquivoEspelho = PathCaixaEntradaUpload & "\CF_" & (i + 1) & ".xml"
+                                        ArquivoEspelho = PastaEspelho & "\CF_" & (i + 1) & "_" & (ItensSAT + 1) & ".xml"
                                     Else
-                                        ArquivoEspelho = PathCaixaEntradaUpload & "\" & TagIdCFE & ".xml"
+                                        ArquivoEspelho = PastaEspelho & "\" & TagIdCFE & ".xml"
                                     End If
                                 Catch ex As Exception
-                                    ArquivoEspelho = PathCaixaEntradaUpload & "\CF_" & (i + 1) & ".xml"
+                                    ArquivoEspelho = PastaEspelho & "\CF_" & (i + 1) & "_" & (ItensSAT + 1) & ".xml"
                                 End Try
 
                                 Call Funcoes.GravaLogOperacao(Path, CaixaEntrada, "Desmembrado Lote para Arquivo: " & ArquivoEspelho, ArquivoLogOperacao)
 
                                 Try
-                                    ' Written into the inbox root so the restart scan picks it up.
+                                    ' Written into the inbox root so the restart scan picks it up;
+                                    ' a single processed file has its items written to its folder.
                                     ' WriteAllText without an encoding writes UTF-8 without a
                                     ' byte-order mark, which matches the declaration added above.
                                     ' A failed write is only logged, and the batch file itself is
@@ -327,10 +330,17 @@ Reprocessamento:
                         If EncodingConvertido = True Then
                             Throw New Exception("Sem possibilidade de Conversão pra UTF-8")
                         End If
-                        ' ReadAllText honours a byte-order mark and otherwise decodes as UTF-8,
-                        ' and LoadXml on a string ignores the encoding named in the declaration.
-                        ' If this parse throws, the file on disk is not rewritten.
-                        Dim sXMLRaw As String = File.ReadAllText(m_File)
+                        ' ReadAllText honours a byte-order mark and otherwise decodes as UTF-8;
+                        ' bytes that are not valid UTF-8 are read as Latin-1 instead, so accented
+                        ' text keeps its characters. LoadXml on a string ignores the encoding
+                        ' named in the declaration. If this parse throws, the file on disk is not
+                        ' rewritten.
+                        Dim sXMLRaw As String
+                        Try
+                            sXMLRaw = File.ReadAllText(m_File, New UTF8Encoding(False, True))
+                        Catch exUTF8 As DecoderFallbackException
+                            sXMLRaw = File.ReadAllText(m_File, Encoding.GetEncoding("ISO-8859-1"))
+                        End Try
                         XDoc.LoadXml(sXMLRaw)
                         ' The inbox file is overwritten in place as UTF-8 with a byte-order mark.
                         ' Whichever folder it is later copied to receives these rewritten bytes,
@@ -1324,10 +1334,10 @@ ValidandoEmitenteCaixaEntrada:
                             xmlRetornado.LoadXml(respostaRetornada)
                             mensagemErroRFDWS = xmlRetornado.GetElementsByTagName("mensagemErro")(0).InnerText.Trim
                             If mensagemErroRFDWS.Trim.Length <> 0 Then
-                                ' A credential error at the emitter stage ends the file with
-                                ' CaixaEntradaValida still "S", so FimProcessamento backs the file
-                                ' up and deletes it.
+                                ' A credential error at the emitter stage keeps the file in the
+                                ' inbox as "C".
                                 If mensagemErroRFDWS.ToUpper.IndexOf("credencial".ToUpper) >= 0 Then
+                                    CaixaEntradaValida = "C"
                                     GoTo FimProcessamento
                                 Else
                                     Throw New System.Exception(mensagemErroRFDWS)
@@ -1559,9 +1569,9 @@ ValidandoEmitenteCaixaEntradaNF3e:
                             mensagemErroRFDWS = xmlRetornado.GetElementsByTagName("mensagemErro")(0).InnerText.Trim
                             If mensagemErroRFDWS.Trim.Length <> 0 Then
                                 If mensagemErroRFDWS.ToUpper.IndexOf("credencial".ToUpper) >= 0 Then
-                                    ' As with NF-e, a credential error at the emitter stage leaves
-                                    ' CaixaEntradaValida at "S", so the file is backed up and
-                                    ' deleted.
+                                    ' As with NF-e, a credential error at the emitter stage keeps
+                                    ' the file in the inbox as "C".
+                                    CaixaEntradaValida = "C"
                                     GoTo FimProcessamento
                                 Else
                                     Throw New System.Exception(mensagemErroRFDWS)
@@ -1788,9 +1798,9 @@ ValidandoEmitenteCaixaEntradaNFCom:
                             mensagemErroRFDWS = xmlRetornado.GetElementsByTagName("mensagemErro")(0).InnerText.Trim
                             If mensagemErroRFDWS.Trim.Length <> 0 Then
                                 If mensagemErroRFDWS.ToUpper.IndexOf("credencial".ToUpper) >= 0 Then
-                                    ' As with NF-e, a credential error at the emitter stage leaves
-                                    ' CaixaEntradaValida at "S", so the file is backed up and
-                                    ' deleted.
+                                    ' As with NF-e, a credential error at the emitter stage keeps
+                                    ' the file in the inbox as "C".
+                                    CaixaEntradaValida = "C"
                                     GoTo FimProcessamento
                                 Else
                                     Throw New System.Exception(mensagemErroRFDWS)
