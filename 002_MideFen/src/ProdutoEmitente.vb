@@ -360,10 +360,10 @@ Public Class ProdutoEmitente
                 End If
                 SQL += " from ProdutoEmitente e (nolock)"
                 If TelaOrigem = "SomenteExportarINTE" Then
-                    ' A link is returned once for each note in this CaixaEntrada from the same
-                    ' issuer, and CaixaEntrada comes from the note.
-                    SQL += " INNER JOIN TORROREXNota1 n ON ( n.CNPJCPFEmitente = e.CnpjCpf )"
-                    SQL += " LEFT JOIN TORROREXNota1Item p ON (e.Produto = p.CodigoProduto and n.Numero = p.Numero) "
+                    ' A link is returned once for each issuer with notes in this CaixaEntrada,
+                    ' and CaixaEntrada comes from the note.
+                    SQL += " INNER JOIN (select distinct CNPJCPFEmitente, CaixaEntrada from TORROREXNota1 (nolock)) n ON ( n.CNPJCPFEmitente = e.CnpjCpf )"
+                    SQL += " OUTER APPLY (select top 1 i.Descricao from TORROREXNota1Item i (nolock) where i.CaixaEntrada = n.CaixaEntrada and i.CNPJCPFEmitente = n.CNPJCPFEmitente and i.CodigoProduto = e.ProdutoEmitente) p "
                     SQL += " where n.CaixaEntrada = " + Funcoes.aspas(CaixaEntrada)
                 Else
                     SQL += " left join Produtos p (nolock)"
@@ -436,9 +436,9 @@ Public Class ProdutoEmitente
                 SQL = SQL + " and n.CNPJCPFEmitente <> " + Funcoes.aspas(CaixaEntrada)
 
                 If TelaOrigem = "SomenteExportarINTE" Then
-                    ' SUBSTRING with start 0 and length 8 returns the first 7 characters. For
-                    ' example, "12345678000199" gives "1234567".
-                    SQL += " and SUBSTRING(n.CNPJCPFEmitente,0,8) <> SUBSTRING(n.CaixaEntrada,0,8) "
+                    ' SUBSTRING with start 1 and length 8 returns the first 8 characters. For
+                    ' example, "12345678000199" gives "12345678".
+                    SQL += " and SUBSTRING(n.CNPJCPFEmitente,1,8) <> SUBSTRING(n.CaixaEntrada,1,8) "
                 End If
 
                 SQL += " Update #p set produto = p.produto "
@@ -519,7 +519,7 @@ Public Class ProdutoEmitente
                 ' no suppliers.
                 If Not IsDBNull(RS("CnpjCpf")) Then
                     DataRow = DataSet.Tables("TabProdutoEmitente").NewRow()
-                    If Not UsarBaseFisicaSPED Then
+                    If Not UsarBaseFisicaSPED And Not Me.TelaOrigem = "SomenteExportarINTE" Then
                         DataRow("CaixaEntrada") = RS("CaixaEntrada").ToString.Trim
                     End If
                     DataRow("CnpjCpf") = RS("CnpjCpf").ToString.Trim
@@ -527,9 +527,8 @@ Public Class ProdutoEmitente
                         DataRow("razaosocial") = RS("razaosocial").ToString.Trim
                     ElseIf Modalidade = "CadProduto" Then
                         DataRow("razaosocial") = RS("razaosocial").ToString.Trim
-                        DataRow("DataHoraRelacionamento") = RS("DataHoraRelacionamento").ToString.Trim
-                        If IsDate(DataRow("DataHoraRelacionamento")) Then
-                            DataRow("DataHoraRelacionamento") = CDate(DataRow("DataHoraRelacionamento"))
+                        If IsDate(RS("DataHoraRelacionamento").ToString.Trim) Then
+                            DataRow("DataHoraRelacionamento") = CDate(RS("DataHoraRelacionamento").ToString.Trim)
                         End If
                         DataRow("UltimoNFE") = RS("UltimoNFE").ToString.Trim
                         DataRow("Microcomputador") = RS("Microcomputador").ToString.Trim
