@@ -144,6 +144,8 @@ Partial Public Class Produtos
                     cmd.Parameters.AddWithValue("?", LikeInicio)
                     cmd.Parameters.AddWithValue("?", LikeFinal)
                 End If
+            Else
+                SQL &= " WHERE 1 = 1"
             End If
 
             If Me.SomenteAtivos Then
@@ -200,6 +202,12 @@ Partial Public Class Produtos
                         cmd.Parameters.AddWithValue("?", LikeInicio)
                         cmd.Parameters.AddWithValue("?", LikeFinal)
                     End If
+                Else
+                    SqlCNT &= " WHERE 1 = 1"
+                End If
+
+                If Me.SomenteAtivos Then
+                    SqlCNT &= " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If CapituloNCM.Trim.Length <> 0 Then

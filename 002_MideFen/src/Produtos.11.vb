@@ -167,7 +167,6 @@ Partial Public Class Produtos
                 End If
             End If
 
-            ' This filter is added only to the main select, not to the barcode select.
             If SomenteAtivos Then
                 SQL &= " and isnull(p.Desativado, 'N') = 'N'"
             End If
@@ -225,6 +224,10 @@ Partial Public Class Produtos
                         SQLADICIONALCB &= " WHERE p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
 
                     End If
+                End If
+
+                If SomenteAtivos Then
+                    SQLADICIONALCB &= " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If CapituloNCM.Trim.Length > 0 Then

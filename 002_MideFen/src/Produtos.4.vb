@@ -262,6 +262,8 @@ Partial Public Class Produtos
                 Else
                     SQL &= " WHERE p.Descricao LIKE '[" & LikeInicio & "-" & LikeFinal & "]%'"
                 End If
+            Else
+                SQL &= " WHERE 1 = 1"
             End If
 
             If Not CapituloNCM.Trim.Length = 0 Then
@@ -315,6 +317,12 @@ Partial Public Class Produtos
                     Else
                         SQLCB &= " WHERE p.Descricao LIKE '[" & LikeInicio & "-" & LikeFinal & "]%'"
                     End If
+                Else
+                    SQLCB &= " WHERE 1 = 1"
+                End If
+
+                If SomenteAtivos Then
+                    SQLCB &= " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If Not CapituloNCM.Trim.Length = 0 Then

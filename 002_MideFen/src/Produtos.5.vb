@@ -244,6 +244,8 @@ Partial Public Class Produtos
                 Else
                     SQL = SQL & " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                 End If
+            Else
+                SQL = SQL & " WHERE 1 = 1"
             End If
 
             'Capitulo e Item NCM -----------------------------
@@ -300,6 +302,13 @@ Partial Public Class Produtos
                     Else
                         Tabela_CB = Tabela_CB & " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                     End If
+                Else
+                    Tabela_CB = Tabela_CB & " WHERE 1 = 1"
+                End If
+
+                'APENAS ATIVOS ------------------------------------
+                If SomenteAtivos = True Then
+                    Tabela_CB &= " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 'Capitulo e Item NCM -----------------------------

@@ -135,7 +135,7 @@ Partial Public Class Produtos
             SQL += Funcoes.AjustaAtividade(IndAtiv, "s")
             SQL += " )"
 
-            ' An empty LikeInicio adds no WHERE. Equal bounds give a prefix match. Different
+            ' An empty LikeInicio adds WHERE 1 = 1. Equal bounds give a prefix match. Different
             ' bounds give a character range on the first letter: "A" and "C" make '[A-C]%', which
             ' matches descriptions starting with A, B or C.
             If LikeInicio.Trim.Length <> 0 Then
@@ -144,10 +144,11 @@ Partial Public Class Produtos
                 Else
                     SQL += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                 End If
+            Else
+                SQL += " WHERE 1 = 1"
             End If
 
-            ' This is joined with "and", so it relies on the WHERE opened by the description
-            ' filter above.
+            ' This is joined with "and", so it relies on the WHERE opened above.
             If SomenteAtivos Then
                 SQL += " and isnull(p.Desativado, 'N') = 'N'"
             End If
@@ -199,6 +200,12 @@ Partial Public Class Produtos
                     Else
                         SQLCB += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                     End If
+                Else
+                    SQLCB += " WHERE 1 = 1"
+                End If
+
+                If SomenteAtivos Then
+                    SQLCB += " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If CapituloNCM.Trim.Length <> 0 Then

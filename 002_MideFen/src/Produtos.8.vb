@@ -158,10 +158,11 @@ Partial Public Class Produtos
                 Else
                     SQL &= " WHERE " & "p.Descricao LIKE '" & "[" & LikeInicioSQL & "-" & LikeFinalSQL & "]%'"
                 End If
+            Else
+                SQL &= " WHERE 1 = 1"
             End If
 
-            ' This condition starts with AND, so it relies on the WHERE written by the description
-            ' filter above.
+            ' This condition starts with AND, so it relies on the WHERE written above.
             If SomenteAtivos = True Then
                 SQL &= " and isnull(p.Desativado, 'N') = 'N'"
             End If
@@ -217,6 +218,12 @@ Partial Public Class Produtos
                     Else
                         SQL_CB &= " WHERE " & "p.Descricao LIKE '" & "[" & LikeInicioSQL & "-" & LikeFinalSQL & "]%'"
                     End If
+                Else
+                    SQL_CB &= " WHERE 1 = 1"
+                End If
+
+                If SomenteAtivos = True Then
+                    SQL_CB &= " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If CapituloNCM.Trim.Length Then

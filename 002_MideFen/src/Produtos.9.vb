@@ -197,6 +197,8 @@ Partial Public Class Produtos
                 Else
                     SQL &= " WHERE p.Descricao LIKE '[" & Microsoft.VisualBasic.Strings.Replace(LikeInicio, "'", "''") & "-" & Microsoft.VisualBasic.Strings.Replace(LikeFinal, "'", "''") & "]%'"
                 End If
+            Else
+                SQL &= " WHERE 1 = 1"
             End If
             If SomenteAtivos Then
                 SQL &= " and isnull(p.Desativado, 'N') = 'N'"
@@ -251,6 +253,11 @@ Partial Public Class Produtos
                     Else
                         SQL_CB &= " WHERE p.Descricao LIKE '[" & Microsoft.VisualBasic.Strings.Replace(LikeInicio, "'", "''") & "-" & Microsoft.VisualBasic.Strings.Replace(LikeFinal, "'", "''") & "]%'"
                     End If
+                Else
+                    SQL_CB &= " WHERE 1 = 1"
+                End If
+                If SomenteAtivos Then
+                    SQL_CB &= " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If CapituloNCM.Trim.Length <> 0 Then
