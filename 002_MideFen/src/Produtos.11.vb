@@ -165,6 +165,8 @@ Partial Public Class Produtos
                     SQL &= " WHERE p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
 
                 End If
+            Else
+                SQL &= " where 1 = 1"
             End If
 
             If SomenteAtivos Then
@@ -224,6 +226,8 @@ Partial Public Class Produtos
                         SQLADICIONALCB &= " WHERE p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
 
                     End If
+                Else
+                    SQLADICIONALCB &= " where 1 = 1"
                 End If
 
                 If SomenteAtivos Then
