@@ -152,9 +152,11 @@ Partial Public Class Produtos
                     ' character.
                     SQL += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                 End If
+            Else
+                SQL += " WHERE 1 = 1"
             End If
 
-            ' This is appended with "and", so it joins the description condition above. A null
+            ' This is appended with "and", so it joins the WHERE clause opened above. A null
             ' Desativado counts as active.
             If (SomenteAtivos = True) Then
                 SQL += " and isnull(p.Desativado, 'N') = 'N'"
@@ -210,6 +212,12 @@ Partial Public Class Produtos
                     Else
                         SQL_UnionProdutosCB += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                     End If
+                Else
+                    SQL_UnionProdutosCB += " WHERE 1 = 1"
+                End If
+
+                If (SomenteAtivos = True) Then
+                    SQL_UnionProdutosCB += " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If (CapituloNCM.Trim.Length <> 0) Then
@@ -345,6 +353,8 @@ Partial Public Class Produtos
                 Else
                     SQL += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                 End If
+            Else
+                SQL += " WHERE 1 = 1"
             End If
 
             If (SomenteAtivos = True) Then
@@ -397,6 +407,12 @@ Partial Public Class Produtos
                     Else
                         SQL_UnionProdutosCB += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                     End If
+                Else
+                    SQL_UnionProdutosCB += " WHERE 1 = 1"
+                End If
+
+                If (SomenteAtivos = True) Then
+                    SQL_UnionProdutosCB += " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If (CapituloNCM.Trim.Length <> 0) Then
