@@ -19,6 +19,7 @@ Partial Public Class Produtos
                                            ByVal CaixaEntrada As String, _
                                            ByVal RegimeEspecialICMS2 As String) As String
         Dim Retorno As String = ""
+        If RegimeEspecialICMS2 = "S" Then RegimeEspecialICMS2 = "True"
         Try
 
             ' Columns are cleared so the grid rebuilds them from the new result instead of keeping
@@ -46,27 +47,27 @@ Partial Public Class Produtos
             ' The three parts are rate, CST and reduction, joined with no separator. '.00' is
             ' stripped only when it matches exactly. Rate 18.00, CST 20 and reduction 33.33 give
             ' '182033.33', while a rate of 7.50 stays '7.50'.
-            k &= "'ENT ICMS SUGERIDO'   =	   case  when 'True' = 'S' and s.SaidaICMSAliqECF = 4.5 then convert(varchar(1),'0') "
+            k &= "'ENT ICMS SUGERIDO'   =	   case  when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.SaidaICMSAliqECF = 4.5 then convert(varchar(1),'0') "
             k &= "when s.CSTInd in ('10','30','70') then replace(convert(varchar(5),s.ICMSAliqOpeInt),'.00','')  "
-            k &= "when '1' = 0 then replace(convert(varchar(5),ISNULL(s.ICMSAliqOpeInt,'0')),'.00','')  "
-            k &= "when '1' = 2 then replace(convert(varchar(5),ISNULL(s.ICMSAliqOpeIntAtc,'0')),'.00','')  "
-            k &= "when '1' = 1 then replace(convert(varchar(5),ISNULL(s.ICMSAliqOpeIntVar,'0')),'.00','') "
+            k &= "when " & Funcoes.aspas(IndAtiv) & " = 0 then replace(convert(varchar(5),ISNULL(s.ICMSAliqOpeInt,'0')),'.00','')  "
+            k &= "when " & Funcoes.aspas(IndAtiv) & " = 2 then replace(convert(varchar(5),ISNULL(s.ICMSAliqOpeIntAtc,'0')),'.00','')  "
+            k &= "when " & Funcoes.aspas(IndAtiv) & " = 1 then replace(convert(varchar(5),ISNULL(s.ICMSAliqOpeIntVar,'0')),'.00','') "
             k &= "else convert(varchar(1),'0')  "
             k &= "end  + '' +"
-            k &= "case  when 'True' = 'S' and s.SaidaICMSAliqECF = 4.5 then convert(varchar(2),'40')"
+            k &= "case  when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.SaidaICMSAliqECF = 4.5 then convert(varchar(2),'40')"
             k &= "else replace(convert(varchar(5),s.CSTInd),'.00','')  "
             k &= "end + '' +"
-            k &= "case  when 'True' = 'S' and s.SaidaICMSAliqECF = 4.5 then convert(varchar(1),'0')"
+            k &= "case  when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.SaidaICMSAliqECF = 4.5 then convert(varchar(1),'0')"
             k &= "when s.CSTInd in ('20','30','70') then replace(convert(varchar(6),s.ICMSReducOpeInt),'.00','')"
-            k &= "when '1' = 0 then replace(convert(varchar(6),ISNULL(s.ICMSReducOpeInt,'0')),'.00','')  "
-            k &= "when '1' = 2 then replace(convert(varchar(6),ISNULL(s.ICMSReducOpeIntAtc,'0')),'.00','')  "
-            k &= "when '1' = 1 then replace(convert(varchar(6),ISNULL(s.ICMSReducOpeIntVar,'0')),'.00','')  "
+            k &= "when " & Funcoes.aspas(IndAtiv) & " = 0 then replace(convert(varchar(6),ISNULL(s.ICMSReducOpeInt,'0')),'.00','')  "
+            k &= "when " & Funcoes.aspas(IndAtiv) & " = 2 then replace(convert(varchar(6),ISNULL(s.ICMSReducOpeIntAtc,'0')),'.00','')  "
+            k &= "when " & Funcoes.aspas(IndAtiv) & " = 1 then replace(convert(varchar(6),ISNULL(s.ICMSReducOpeIntVar,'0')),'.00','')  "
             k &= "else convert(varchar(1),'0')  "
             k &= "end, "
             k &= " 'ALIQ ICMS ENT SUGERIDO' = case "
 
             'se estado MG
-            k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'S' and s.SaidaICMSAliqECF = 4.5 then 0 "
+            k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.SaidaICMSAliqECF = 4.5 then 0 "
 
             ' CASE returns the first WHEN that matches. Substitution CSTs 10, 30 and 70 therefore
             ' take their rate before the IndAtiv choice is looked at.
@@ -83,7 +84,7 @@ Partial Public Class Produtos
             k &= " 'CST ICMS ENT SUGERIDO' = case "
 
             'se estado MG
-            k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'S' and s.SaidaICMSAliqECF = 4.5 then '40' "
+            k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.SaidaICMSAliqECF = 4.5 then '40' "
 
             k &= " else s.CSTInd "
             k &= " end,"
@@ -91,7 +92,7 @@ Partial Public Class Produtos
             k &= " 'REDUC BC ENT SUGERIDO' = case "
 
             'se estado MG
-            k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'S' and s.SaidaICMSAliqECF = 4.5 then 0 "
+            k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.SaidaICMSAliqECF = 4.5 then 0 "
 
             k &= " when s.CSTInd in ('20','30','70') then s.ICMSReducOpeInt"
             k &= " when " & Funcoes.aspas(IndAtiv) & " = 0 then ISNULL(s.ICMSReducOpeInt,0)"
@@ -124,9 +125,10 @@ Partial Public Class Produtos
             k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'False' and s.SaidaICMSAliqECF = 11 then  replace(convert(varchar(2),'20'),'.00','')  "
             k &= " else replace(convert(varchar(5),s.SaidaCST),'.00','')  "
             k &= " end) + '' +"
-            k &= " TRY_convert(varchar(5),case when s.ArtigoVar = '74' then replace(s.SaidaICMSAliqConsFinalReducao,'.00','') "
+            k &= " TRY_convert(varchar(5),case "
             'se estado MG
             k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.ArtigoVar = '74' then 0 "
+            k &= " when s.ArtigoVar = '74' then replace(s.SaidaICMSAliqConsFinalReducao,'.00','') "
             k &= " when s.CSTInd in ('30','70') then replace(s.ICMSReducOpeInt,'.00','')"
             k &= " when s.SaidaCSTECF = '40' then 0 "
             'se estado MG
@@ -154,9 +156,9 @@ Partial Public Class Produtos
             k &= " end,"
             k &= " 'REDUC BC  SAI' = '', "
             k &= " 'REDUC BC  SAI SUGERIDO'  =  case "
-            k &= " when s.ArtigoVar = '74' then s.SaidaICMSAliqConsFinalReducao "
             'se estado MG
             k &= " when " & Funcoes.aspas(RegimeEspecialICMS2) & " = 'True' and s.ArtigoVar = '74' then 0 "
+            k &= " when s.ArtigoVar = '74' then s.SaidaICMSAliqConsFinalReducao "
             k &= " when s.CSTInd in ('30','70') then s.ICMSReducOpeInt"
             k &= " when s.SaidaCSTECF = '40' then 0 "
             'se estado MG
@@ -227,6 +229,8 @@ Partial Public Class Produtos
                 Else
                     SQL &= " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
                 End If
+            Else
+                SQL &= " where 1 = 1"
             End If
             ' A NULL Desativado counts as active.
             If SomenteAtivos Then SQL &= " and isnull(p.Desativado, 'N') = 'N'"
