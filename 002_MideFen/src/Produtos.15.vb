@@ -259,20 +259,20 @@ Partial Public Class Produtos
 
             SQL += Funcoes.AjustaAtividade(IndAtiv, "s")
 
-            SQL += " )"
+            SQL += " ) WHERE 1=1"
 
 
             If LikeInicio.Trim.Length <> 0 Then
 
                 ' Equal bounds mean a plain prefix match.
                 If LikeInicio = LikeFinal Then
-                    SQL += " where p.Descricao LIKE '" & LikeInicio.Replace("'", "''") & "%'"
+                    SQL += " and p.Descricao LIKE '" & LikeInicio.Replace("'", "''") & "%'"
                 Else
                     ' Builds a character range. For example, "A" and "C" give LIKE '[A-C]%', which
                     ' matches descriptions starting with A, B or C. The range is only meaningful
                     ' with single characters. Doubling the quotes keeps the input inside the SQL
                     ' literal.
-                    SQL += " WHERE p.Descricao LIKE '[" + LikeInicio.Replace("'", "''") & "-" & If(LikeFinal, "").Replace("'", "''") & "]%'"
+                    SQL += " AND p.Descricao LIKE '[" + LikeInicio.Replace("'", "''") & "-" & If(LikeFinal, "").Replace("'", "''") & "]%'"
                 End If
 
             End If
@@ -335,7 +335,7 @@ Partial Public Class Produtos
     ''' </summary>
     Public Function GravaImportacao(ByRef DataGridView1 As DataGridView, ByRef ProgressBar1 As ToolStripProgressBar, ByRef lblUltimoRegistro As ToolStripStatusLabel, ByVal Origem As String, AtualizarCompleto As Boolean, PRD As String, INTE As String, TSPED As String, UsuarioAlteracao As String) As Boolean
 
-        GravaImportacao = True
+        GravaImportacao = False
         Try
             DB.ConnectionString = ConnectionStringSPED
             If DB.State = ConnectionState.Closed Then
