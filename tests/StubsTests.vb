@@ -34,4 +34,37 @@ Public Class DisplayExportExcelTests
         File.Delete(arquivo)
     End Sub
 
+    ' The grid's blank new-entry row is exported too: its empty cells must not stop the export.
+    <Fact>
+    Public Sub ExportaComALinhaNovaEmBrancoDaGrade()
+        Dim grid As New DataGridView
+        grid.Columns.Add("COD", "Código")
+        grid.Rows.Add("007")
+        Dim arquivo = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".XLS")
+
+        Dim frm As New DisplayExportExcelAtivado
+        frm.dgvName = grid
+        frm.Filename = arquivo
+        Mensagens.Durante(frm, Sub() frm.ShowDialog())
+
+        Assert.Equal({"Código", "007"}, File.ReadAllLines(arquivo))
+        File.Delete(arquivo)
+    End Sub
+
+End Class
+
+' DisplayExportExcel2 as TORROREXMonitorFuncoes.ExportToExcel opens it with the caller's file name.
+Public Class DisplayExportExcel2Tests
+
+    <Fact>
+    Public Sub TrocarParaCSV_MudaAExtensaoMinusculaDoArquivo()
+        Dim arquivo = Path.Combine(Path.GetTempPath(), "dados.xlsx")
+        Using frm As New DisplayExportExcel2
+            frm.Filename = arquivo
+            frm.Show()
+            CType(frm.Controls.Find("optCSV", True)(0), RadioButton).Checked = True
+            Assert.Equal(Path.Combine(Path.GetTempPath(), "dados.CSV"), frm.Controls.Find("lblFilename", True)(0).Text)
+        End Using
+    End Sub
+
 End Class

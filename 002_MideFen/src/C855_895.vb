@@ -689,8 +689,8 @@ Public Class C855_895
 
             cmd.CommandText = SQL
 
-            ' Fill adds to the "Tabela" table of the DataSet field, which persists between calls
-            ' on the same instance.
+            ' Fill loads the "Tabela" table of a new DataSet, so each call shows only its own rows.
+            DataSet = New DataSet
             dtAdapter.SelectCommand = cmd
             dtAdapter.Fill(DataSet, "Tabela")
 
@@ -745,6 +745,7 @@ Public Class C855_895
 
             cmd.CommandText = SQL
 
+            DataSet = New DataSet
             dtAdapter.SelectCommand = cmd
             dtAdapter.Fill(DataSet, "Tabela")
 
@@ -915,7 +916,7 @@ Public Class C855_895
             SQL += " From TORROREXCodAjusteE111 e"
             SQL += " Left join TORROREXCaixaEntrada r on  e.CodigoAjuste = COD_AJ_APUR_" & Val(OrigemTela) & "   and r.Identificacao =?"
             AdicionaParametro(cmd2, CaixaEntrada)
-            SQL += " Where COD_AJ_APUR_" & Val(OrigemTela) & "  <>  '' or COD_AJ_APUR_" & Val(OrigemTela) & " is not null "
+            SQL += " Where COD_AJ_APUR_" & Val(OrigemTela) & "  <>  '' and COD_AJ_APUR_" & Val(OrigemTela) & " is not null "
 
             Dim Dt As New DataSet
             cmd2.CommandText = SQL

@@ -149,18 +149,17 @@ Public Class CTEManifestDestFuturo
                         If anyArray(i).Trim.Length <> 0 Then
                             ' Each non-blank entry goes through Val, so "12, 0034, ,x" yields
                             ' "12,34,0". A filter made only of commas leaves the list empty, and
-                            ' Mid then raises ArgumentException, reported as "Mensagem do
-                            ' Processamento".
+                            ' NULL then matches no row.
                             vNSU = vNSU & Val(anyArray(i).Trim) & ","
                         End If
                     Next i
 
-                    vNSU = Mid(vNSU, 1, vNSU.Length - 1)
+                    If vNSU.Length > 0 Then vNSU = Mid(vNSU, 1, vNSU.Length - 1) Else vNSU = "NULL"
                     SQL = SQL + " and d.LocalNsu in (" & vNSU & ")"
 
                 End If
 
-                If FiltroChave.Trim.Length <> 0 Or FiltroChaveTodas.Length <> 0 Then
+                If FiltroChave.Trim.Length <> 0 Or FiltroChaveTodas.Trim.Length <> 0 Then
 
                     Dim vNFE As String = FiltroChave.Trim
 
@@ -175,7 +174,7 @@ Public Class CTEManifestDestFuturo
                         End If
                     Next i
 
-                    vNFe2 = Mid(vNFe2, 1, vNFe2.Length - 1)
+                    If vNFe2.Length > 0 Then vNFe2 = Mid(vNFe2, 1, vNFe2.Length - 1) Else vNFe2 = "NULL"
                     SQL = SQL + " and e.ChaveAcessoNFE in (" & vNFe2 & ")"
 
                 End If
@@ -192,7 +191,7 @@ Public Class CTEManifestDestFuturo
                         End If
                     Next i
 
-                    vNFE = Mid(vNFE, 1, vNFE.Length - 1)
+                    If vNFE.Length > 0 Then vNFE = Mid(vNFE, 1, vNFE.Length - 1) Else vNFE = "NULL"
                     SQL = SQL + " and NumeroCTE in (" & vNFE & ")"
 
                 End If
@@ -605,6 +604,7 @@ while1:
 
                 For i As Integer = 0 To listaretDistDFeInt(0).ChildNodes.Count - 1
                     If listaretDistDFeInt(0).ChildNodes(i).Name.ToUpper = "tpAmb".ToUpper Then
+                        tpAmb = listaretDistDFeInt(0).ChildNodes(i).InnerText.Trim
                     ElseIf listaretDistDFeInt(0).ChildNodes(i).Name.ToUpper = "verAplic".ToUpper Then
                         verAplic = listaretDistDFeInt(0).ChildNodes(i).InnerText.Trim
                     ElseIf listaretDistDFeInt(0).ChildNodes(i).Name.ToUpper = "cStat".ToUpper Then
@@ -935,9 +935,8 @@ while1:
                     Else
 
                         ' Each procEventoCTe holds the event as its first child and the response
-                        ' as its second. Event fields are read from every node in turn, so with
-                        ' several nodes the last one wins. Response fields come from the first
-                        ' node only.
+                        ' as its second. Event and response fields are read from every node in
+                        ' turn, so with several nodes the last one wins.
                         For i1 As Integer = 0 To protCTe.Count - 1
                             Dim ChildItemProtCTe As XmlNode = protCTe(i1).ChildNodes(0)
                             TipoConteudo = ChildItemProtCTe.Name
@@ -991,7 +990,7 @@ while1:
                                     Next i3
                                 End If
                             Next i2
-                            Dim ChildItemProcEventoNFe As XmlNode = protCTe(0).ChildNodes(1)
+                            Dim ChildItemProcEventoNFe As XmlNode = protCTe(i1).ChildNodes(1)
                             For i2 As Integer = 0 To ChildItemProcEventoNFe.ChildNodes.Count - 1
                                 If ChildItemProcEventoNFe.ChildNodes(0).Name.ToUpper = "infEvento".ToUpper Then
                                     Dim ChildItemInfProtCTe As XmlNode = ChildItemProcEventoNFe.ChildNodes(0)

@@ -183,6 +183,14 @@ Partial Public Class NF1Entrada
         SitTribISSQN = ""
         ICMSReducOpeInt = ""
         ICMSAliqOpeInt = ""
+        EAN = ""
+        Descricao = ""
+        NCM = ""
+        ICMS = ""
+        CSTPis = ""
+        CSTCofins = ""
+        PIS = ""
+        COFINS = ""
 
         Try
             Do While True
@@ -274,6 +282,8 @@ Partial Public Class NF1Entrada
                     If Tributacao.Trim.Length = 0 Then Tributacao = RS("Tributacao").ToString.Trim
                     CodigoServicoISS = RS("CodigoServicoISS").ToString.Trim
                     SitTribISSQN = RS("SitTribISSQN").ToString.Trim
+                    CSTPis = RS("CSTPisSaida").ToString.Trim
+                    CSTCofins = RS("CSTCofinsSaida").ToString.Trim
                     RS.Close()
                     Exit Do
                 End If

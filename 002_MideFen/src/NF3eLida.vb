@@ -602,6 +602,7 @@ Public Class NF3eLida
             Reader.Close()
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Public Sub EnviaSQLNF3eXML(ByVal ConnectionStringDBCentralizador As String, ByVal ConnectionStringMYGASGER As String, ByVal ConnectionStringArcXML As String, ByVal ArquivoLogOperacao As String, ByVal NomeArquivo As String, ByVal CaixaEntrada As String, ByRef NF3e As NF3eLida, ByVal ConteudoXML As String, ByRef ProblemaCelera As Boolean, ByVal Centralizador As String, ByVal TSPED As String, ByVal SomenteBaseSemXML As Boolean)
@@ -659,6 +660,7 @@ Public Class NF3eLida
             cn3.ConnectionString = ConnectionStringArcXML
             cmd3.Connection = cn3
 
+            Try
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
                 cmd.CommandTimeout = 60
@@ -681,7 +683,6 @@ Public Class NF3eLida
             tra3 = cn3.BeginTransaction()
             cmd3.Transaction = tra3
 
-            Try
                 'Zera as Variaveis que guardarao o Status do NF3e dentro da Tabela RFDNF3E
                 CampoExiste = ""
                 VariavelTra = ""
@@ -1252,6 +1253,7 @@ Public Class NF3eLida
                     Reader = cmd3.ExecuteReader
 
                     If Reader.Read = False Then
+                        Reader.Close()
                         Throw New Exception("Erro ao Certificar XML na Base ARCNFE")
                     End If
                     Reader.Close()
@@ -1292,10 +1294,12 @@ Public Class NF3eLida
                 'Coloca a Mensagem de Erro (LOG) com o SQL completo
                 If ArquivoLogOperacao.Trim.Length <> 0 Then Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, MensagemLog, ArquivoLogOperacao)
 
-                If cn.State = ConnectionState.Open Then tra.Rollback()
-                If cn2.State = ConnectionState.Open Then tra2.Rollback()
-                If cn3.State = ConnectionState.Open Then tra3.Rollback()
+                If cn.State = ConnectionState.Open Then DesfazerTransacao(tra)
+                If cn2.State = ConnectionState.Open Then DesfazerTransacao(tra2)
+                If cn3.State = ConnectionState.Open Then DesfazerTransacao(tra3)
                 If cn.State = ConnectionState.Open Then cn.Close()
+                If cn2.State = ConnectionState.Open Then cn2.Close()
+                If cn3.State = ConnectionState.Open Then cn3.Close()
 
                 If (InStr(Mensagem.ToUpper, "EXCEDIDO") <> 0) Or (InStr(Mensagem.ToUpper, "TEMPO") <> 0) Or (InStr(Mensagem.ToUpper, "TIMEOUT") <> 0) Or (InStr(Mensagem.ToUpper, "DEADLOCK") <> 0) Or (InStr(Mensagem, "BROKEN") <> 0) Or (InStr(Mensagem, "DBNETLIB") <> 0) Or (InStr(Mensagem, "SQLOLEDB") <> 0) Then
                     'Se for algum erro de concorrencia, se a primeira e unica tentativa, tenta uma segunda e ultima vez
@@ -1313,6 +1317,13 @@ Public Class NF3eLida
             End Try
         End While
 
+    End Sub
+
+    Private Sub DesfazerTransacao(ByVal Transacao As OleDbTransaction)
+        Try
+            If Transacao IsNot Nothing Then Transacao.Rollback()
+        Catch
+        End Try
     End Sub
 
 

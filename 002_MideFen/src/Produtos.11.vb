@@ -165,9 +165,10 @@ Partial Public Class Produtos
                     SQL &= " WHERE p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
 
                 End If
+            Else
+                SQL &= " where 1 = 1"
             End If
 
-            ' This filter is added only to the main select, not to the barcode select.
             If SomenteAtivos Then
                 SQL &= " and isnull(p.Desativado, 'N') = 'N'"
             End If
@@ -225,6 +226,12 @@ Partial Public Class Produtos
                         SQLADICIONALCB &= " WHERE p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
 
                     End If
+                Else
+                    SQLADICIONALCB &= " where 1 = 1"
+                End If
+
+                If SomenteAtivos Then
+                    SQLADICIONALCB &= " and isnull(p.Desativado, 'N') = 'N'"
                 End If
 
                 If CapituloNCM.Trim.Length > 0 Then
