@@ -1294,9 +1294,9 @@ Public Class NF3eLida
                 'Coloca a Mensagem de Erro (LOG) com o SQL completo
                 If ArquivoLogOperacao.Trim.Length <> 0 Then Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, MensagemLog, ArquivoLogOperacao)
 
-                If cn.State = ConnectionState.Open Then DesfazerTransacao(tra)
-                If cn2.State = ConnectionState.Open Then DesfazerTransacao(tra2)
-                If cn3.State = ConnectionState.Open Then DesfazerTransacao(tra3)
+                If cn.State = ConnectionState.Open AndAlso tra IsNot Nothing AndAlso tra.Connection IsNot Nothing Then tra.Rollback()
+                If cn2.State = ConnectionState.Open AndAlso tra2 IsNot Nothing AndAlso tra2.Connection IsNot Nothing Then tra2.Rollback()
+                If cn3.State = ConnectionState.Open AndAlso tra3 IsNot Nothing AndAlso tra3.Connection IsNot Nothing Then tra3.Rollback()
                 If cn.State = ConnectionState.Open Then cn.Close()
                 If cn2.State = ConnectionState.Open Then cn2.Close()
                 If cn3.State = ConnectionState.Open Then cn3.Close()
@@ -1317,13 +1317,6 @@ Public Class NF3eLida
             End Try
         End While
 
-    End Sub
-
-    Private Sub DesfazerTransacao(ByVal Transacao As OleDbTransaction)
-        Try
-            If Transacao IsNot Nothing Then Transacao.Rollback()
-        Catch
-        End Try
     End Sub
 
 

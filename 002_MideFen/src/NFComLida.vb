@@ -1037,9 +1037,9 @@ Public Class NFComLida
                 If ArquivoLogOperacao.Trim.Length <> 0 Then : Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, NumeroMensagemEnviarBaseLocal, ArquivoLogOperacao) : End If
 
                 ' NÃO GRAVAR NA BASE NENHUM DADO DESTA TRANSAÇÃO.
-                If ConexaoDB_Local.State = ConnectionState.Open Then : DesfazerTransacao(TransacaoMaster) : End If
-                If ConexaoDB_Ticket.State = ConnectionState.Open Then : DesfazerTransacao(TransacaoDBTicket) : End If
-                If ConexaoDB_ARCXML.State = ConnectionState.Open Then : DesfazerTransacao(TransacaoDB_ARCXML) : End If
+                If ConexaoDB_Local.State = ConnectionState.Open AndAlso TransacaoMaster IsNot Nothing AndAlso TransacaoMaster.Connection IsNot Nothing Then : TransacaoMaster.Rollback() : End If
+                If ConexaoDB_Ticket.State = ConnectionState.Open AndAlso TransacaoDBTicket IsNot Nothing AndAlso TransacaoDBTicket.Connection IsNot Nothing Then : TransacaoDBTicket.Rollback() : End If
+                If ConexaoDB_ARCXML.State = ConnectionState.Open AndAlso TransacaoDB_ARCXML IsNot Nothing AndAlso TransacaoDB_ARCXML.Connection IsNot Nothing Then : TransacaoDB_ARCXML.Rollback() : End If
 
                 If ConexaoDB_Local.State = ConnectionState.Open Then : ConexaoDB_Local.Close() : End If
                 If ConexaoDB_Ticket.State = ConnectionState.Open Then : ConexaoDB_Ticket.Close() : End If
@@ -1077,13 +1077,6 @@ Public Class NFComLida
 
         Loop
 
-    End Sub
-
-    Private Sub DesfazerTransacao(ByVal Transacao As OleDb.OleDbTransaction)
-        Try
-            If Transacao IsNot Nothing Then Transacao.Rollback()
-        Catch
-        End Try
     End Sub
 
 #Region "Classe DadosNFCom"
