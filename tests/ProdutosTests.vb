@@ -36,4 +36,21 @@ Public Class ProdutosTests
         End Using
     End Sub
 
+    ' Saving from the product screen: a factor typed with a decimal comma below one is valid,
+    ' and a blank SPED registration code is only a warning. Background mode collects the
+    ' messages instead of showing them.
+    <Fact>
+    Public Sub Consistencia_FatorComVirgulaECodigoSpedEmBrancoSoAvisam()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        For Each Campo In GetType(Produtos).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String))
+            Campo.SetValue(p, "")
+        Next
+        p.Produto = "1001" : p.Apelido = "ARROZ" : p.Descricao = "ARROZ TIPO 1" : p.DescricaoFiscal = "ARROZ"
+        p.TipoItem = "00" : p.UnidadeEstoque = "KG" : p.UnidadeComercial = "FD" : p.ArmazemSped = "01"
+        p.FatorConvComercial = "0,500000"
+        Dim Erros As String = ""
+        Mensagens.Durante(Nothing, Sub() p.Consistencia(True, Erros, Nothing, "N", "N", "N", Nothing, Nothing, Nothing, "N", "", "T"))
+        Assert.Equal("Produtos sem o Código de Escrituração SPED|", Erros)
+    End Sub
+
 End Class

@@ -192,9 +192,8 @@ Partial Public Class Produtos
             End If
         End If
 
-        ' The else branch also covers type "09" when OrigemConsistencia is "S". In that case a
-        ' non-zero CodigoServico is rejected even for a service item, while CodigoServicoPrestados
-        ' is never checked there.
+        ' Type "09" with OrigemConsistencia "S" is not checked here. Any other type rejects a
+        ' non-zero CodigoServico, while CodigoServicoPrestados is never checked there.
         If TipoItem = "09" And OrigemConsistencia <> "S" Then
             If Val(Me.CodigoServico) = 0 And Val(Me.CodigoServicoPrestados) = 0 Then
                 msgErro = "Código de Serviço não informado"
@@ -205,7 +204,7 @@ Partial Public Class Produtos
                     msgColecaoErros += msgErro & "|"
                 End If
             End If
-        Else
+        ElseIf TipoItem <> "09" Then
             If Val(Me.CodigoServico) <> 0 Then
                 msgErro = "Código de Serviço conforme Anexo I da Lei Compl. Federal no. 116/03 não pode ser informado para item do tipo diferente de serviço"
                 If Not modoBackground Then
@@ -260,9 +259,8 @@ Partial Public Class Produtos
             End If
         End If
 
-        ' Val reads only a leading number and stops at a comma, so "0,5" gives 0 and is rejected.
-        ' "2,5" gives 2 and passes. Blank or non-numeric text gives 0.
-        If Val(Me.FatorConvComercial) = 0 Then
+        ' The decimal comma is turned into a dot before conversion. A zero factor is rejected.
+        If Funcoes.MyVal(Me.FatorConvComercial.ToString.Replace(",", ".")) = 0 Then
             msgErro = "Fator de Conversão entre Unidade de Estoque e " &
                       "Unidade Comercial do Produto não informado ou inválido"
             If Not modoBackground Then
@@ -321,7 +319,7 @@ Partial Public Class Produtos
         End If
 
         'Para tratar a demissão do produto de escrituração SPED
-        If Me.Produto <> Me.ProdutoRegistroSped Then
+        If Me.Produto <> Me.ProdutoRegistroSped And Me.ProdutoRegistroSped.Trim.Length <> 0 Then
             Dim cclfg = ""
             Dim cclfg2 = ""
             ' A blank result from SelectItem counts as not registered. The two extra variables

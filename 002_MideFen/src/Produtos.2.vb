@@ -279,9 +279,9 @@ Partial Public Class Produtos
 
                     ' FatorConvComercial e sua verificação
                     If DataGridView1.Columns(Y).Name.ToUpper = "FatorConvComercial".ToUpper Then
-                        ' Val yields 0 for empty or non-numeric text, so the factor must be a
-                        ' non-zero number no greater than 9999.
-                        If Val(Valor) = 0 Or Val(Valor) > 9999 Then
+                        ' MyVal reads a decimal comma and yields 0 for empty or non-numeric text,
+                        ' so the factor must be a non-zero number no greater than 9999.
+                        If Funcoes.MyVal(Valor) = 0 Or Funcoes.MyVal(Valor) > 9999 Then
                             Mensagens += vbCrLf & "Conteúdo em [" & DataGridView1.Columns(Y).Name & "] Inválido "
                         End If
                     End If
