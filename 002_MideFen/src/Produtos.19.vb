@@ -93,8 +93,11 @@ Partial Public Class Produtos
 
             Me.cmd.CommandText = Me.SQL
             Me.RS = Me.cmd.ExecuteReader
+            Dim CabecalhoOutroPLU As Boolean = False
             Do While Me.RS.Read
-                Msg = "EAN Informado já existe cadastrado em outro PLU" & Msg & vbCrLf & "[*" & Me.RS("Produto").ToString.Trim & "*]"
+                If Not CabecalhoOutroPLU Then Msg = "EAN Informado já existe cadastrado em outro PLU" & Msg
+                CabecalhoOutroPLU = True
+                Msg = Msg & vbCrLf & "[*" & Me.RS("Produto").ToString.Trim & "*]"
             Loop
             Me.RS.Close()
 
