@@ -53,4 +53,29 @@ Public Class ProdutosTests
         Assert.Equal("Produtos sem o Código de Escrituração SPED|", Erros)
     End Sub
 
+    ' Importing the full product sheet: a non-numeric outgoing account is reported on its row.
+    <Fact>
+    Public Sub Importacao_ContaContabilSaidasNaoNumericaApontada()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        For Each Campo In GetType(Produtos).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String))
+            Campo.SetValue(p, "")
+        Next
+        Dim Estrutura As New System.Data.DataSet
+        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
+        GetType(Produtos).GetMethod("CriarEstruturaTabela", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, New Object() {"Importar"})
+        Using Grade As New System.Windows.Forms.DataGridView
+            Grade.AllowUserToAddRows = False
+            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
+                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
+            Next
+            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
+            Dim Valores As New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"ProdutoRegistroSped", "1001"}, {"ProdutoReferencialSPED", "12345678.999"}, {"ContaContabilSaidas", "CAIXA"}}
+            For Each v In Valores
+                Grade.Rows(0).Cells(v.Key).Value = v.Value
+            Next
+            Mensagens.Durante(Nothing, Sub() p.ValidaImportacao(Grade, "0", "1", "N", "N", "N", True))
+            Assert.Contains("Conteúdo em [ContaContabilSaidas] Inválido", CStr(Grade.Rows(0).Cells("InconsitImp").Value))
+        End Using
+    End Sub
+
 End Class

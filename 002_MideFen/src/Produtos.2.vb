@@ -422,7 +422,7 @@ Partial Public Class Produtos
                     End If
 
                     ' ContaContabil e sua verificação
-                    If DataGridView1.Columns(Y).Name.ToUpper = "ContaContabil".ToUpper Then
+                    If DataGridView1.Columns(Y).Name.ToUpper = "ContaContabilSaidas".ToUpper Then
                         If Not Valor.Trim.Length = 0 Then
                             If Not IsNumeric(Valor.Trim) = True Or Valor.Trim.Length = 0 Then
                                 Mensagens += vbCrLf & "Conteúdo em [" & DataGridView1.Columns(Y).Name & "] Inválido "
