@@ -301,7 +301,7 @@ Partial Public Class Produtos
                                 SQL &= Funcoes.aspas(Descricao) & ","
                                 SQL &= Funcoes.aspas(DescricaoAntiga) & ","
                                 If dtg0205.Rows.Count > 0 Then
-                                    If dtg0205.Rows(dtg0205.Rows.Count - 1).Cells("DESCRICAO_ANT").ToString.Trim <> "" Then
+                                    If Convert.ToString(dtg0205.Rows(dtg0205.Rows.Count - 1).Cells("DESCRICAO_ANT").Value).Trim <> "" Then
                                         Dim DtdtFinalantigo As Date
                                         DtdtFinalantigo = dtg0205.Rows(dtg0205.Rows.Count - 1).Cells("DT_FIM").Value.ToString.Trim
                                         SQL &= Funcoes.SQLDate(DtdtFinalantigo.Date.AddDays(1), "S", "Date") & ","
