@@ -9,6 +9,7 @@ Partial Public Class Produtos
 
         Try
 
+            objTran = Nothing
 
             DB.ConnectionString = ConnectionStringSPED
             If DB.State = ConnectionState.Closed Then
@@ -372,11 +373,11 @@ Partial Public Class Produtos
             SQL += " where not exists (select 1 from Produtos p  with (NOLOCK)"
             SQL += " where p.cnpjcpfMandatorio = r.cnpjcpfMandatorio"
             SQL += " and p.Produto = r.Produto"
+            SQL += " )"
             ' The CaixaEntrada condition is added only when the flag is exactly "S".
             If VincularCaixaEntradaProdutosCB = "S" Then
                 SQL += " and r.CaixaEntrada = " & Funcoes.aspas(CaixaEntrada)
             End If
-            SQL += " )"
             cmd.CommandText = SQL
 
             dataAdapter = New OleDbDataAdapter
