@@ -884,7 +884,7 @@ FazerCommit:
 
             msgErro = excpt.Message
 
-            If Not objTran.Connection Is Nothing Then
+            If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then
                 objTran.Rollback()
             End If
             Throw New Exception("Aviso do Banco de Dados: " & msgErro)
@@ -893,7 +893,7 @@ FazerCommit:
 
             msgErro = excpt.Message
 
-            If Not objTran.Connection Is Nothing Then
+            If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then
                 objTran.Rollback()
             End If
             Throw New Exception("Mensagem do Processamento: " & msgErro)

@@ -454,7 +454,7 @@ Partial Public Class Produtos
         Catch ex As Exception
             ' A finished transaction has no Connection, so this check skips Rollback when Commit
             ' has already run and the failure came after it.
-            If Not objTran.Connection Is Nothing Then objTran.Rollback()
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
             Throw New Exception(ex.Message)
         Finally
             If DB.State = ConnectionState.Open Then DB.Close()
@@ -500,7 +500,7 @@ Partial Public Class Produtos
             objTran.Commit()
             RetornoFuncao = True
         Catch ex As Exception
-            If Not objTran.Connection Is Nothing Then objTran.Rollback()
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
             Throw New Exception(ex.Message)
         Finally
             If DB.State = ConnectionState.Open Then DB.Close()

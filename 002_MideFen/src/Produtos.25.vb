@@ -255,7 +255,7 @@ Partial Public Class Produtos
                 End Try
             End If
         Catch ex As Exception
-            If Not Me.objTran.Connection Is Nothing Then Me.objTran.Rollback()
+            If Not Me.objTran Is Nothing AndAlso Not Me.objTran.Connection Is Nothing Then Me.objTran.Rollback()
             Throw New Exception("Mensagem do Database: " & ex.Message)
         Finally
             If Me.DB.State = ConnectionState.Open Then Me.DB.Close()

@@ -382,7 +382,7 @@ Partial Public Class Produtos
             objTran.Commit()
         Catch Ex1 As System.Data.OleDb.OleDbException
             Dim msg = Ex1.Message
-            If objTran.Connection IsNot Nothing Then
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then
                 objTran.Rollback()
             End If
 
@@ -391,7 +391,7 @@ Partial Public Class Produtos
         Catch Ex As Exception
             Dim msg = Ex.Message
 
-            If objTran.Connection IsNot Nothing Then
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then
                 objTran.Rollback()
             End If
 
