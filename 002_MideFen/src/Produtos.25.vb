@@ -89,6 +89,8 @@ Partial Public Class Produtos
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If Me.DB.State = ConnectionState.Open Then Me.DB.Close()
         End Try
     End Sub
 
@@ -130,7 +132,7 @@ Partial Public Class Produtos
 
                 Me.SQL = "insert into #p (Produto, Descricao) select Produto, Descricao from Produtos"
                 Me.SQL &= " where Produto IN (" & String.Join(",", Marcadores) & ")"
-                Me.SQL &= " AND (flagJaUsadoSPED = ISNULL('N','N') OR flagJaUsadoSPED = '')"
+                Me.SQL &= " AND (ISNULL(flagJaUsadoSPED,'N') = 'N' OR flagJaUsadoSPED = '')"
                 Me.cmd.CommandText = Me.SQL
                 Try
                     Me.cmd.ExecuteNonQuery()
