@@ -37,7 +37,7 @@ Partial Public Class Produtos
                 If DtgDePara.Rows(row).Cells(0).Value Is Nothing Then
                     Continue For
                 End If
-                SQL = "insert #DePara (de, para ) values (" & Funcoes.aspas(DtgDePara.Rows(row).Cells(0).Value.ToString.Trim) & "," & Funcoes.aspas(DtgDePara.Rows(row).Cells(1).Value.ToString.Trim) & ")"
+                SQL = "insert #DePara (de, para ) values (" & Funcoes.aspas(DtgDePara.Rows(row).Cells(0).Value.ToString.Trim) & "," & Funcoes.aspas(Convert.ToString(DtgDePara.Rows(row).Cells(1).Value).Trim) & ")"
                 cmd.CommandText = SQL
                 cmd.ExecuteNonQuery()
             Next
@@ -48,7 +48,7 @@ Partial Public Class Produtos
             SQL += " ProdutoReferencialSPED_Ant = convert(varchar(25),''),"
             SQL += " DataInicioMudancaLegalNCM = " & Funcoes.SQLDate(DataInicioMudancaLegalNCM, "S", "") & ","
             SQL += " capitulo = substring(ltrim(rtrim(p.ProdutoReferencialSPED)),1,4),"
-            SQL += " item = substring(p.ProdutoReferencialSPED,4,4),"
+            SQL += " item = substring(ltrim(rtrim(p.ProdutoReferencialSPED)),5,4),"
             SQL += " ProdutoReferencialSPED = p.ProdutoReferencialSPED,"
             SQL += " UsuarioOperacao = " & Funcoes.aspas(MySettingsUsuarioLogin) & ","
             SQL += " DataHoraOperacao = getdate()"
@@ -57,7 +57,7 @@ Partial Public Class Produtos
             SQL += " inner join Produtos p on p.produto = #Produtos.produto"
             SQL += " Update #insert"
             SQL += " set capitulo_Ant = substring(ltrim(rtrim(d.de)),1,4), "
-            SQL += " item_Ant = substring(d.de,4,4),"
+            SQL += " item_Ant = substring(ltrim(rtrim(d.de)),5,4),"
             SQL += " ProdutoReferencialSPED_Ant = d.de"
             SQL += " from #dePara d"
             SQL += " where ProdutoReferencialSPED = para"
@@ -194,11 +194,11 @@ Partial Public Class Produtos
             End If
         Catch OleDbEx As OleDbException
             Dim MsgDB As String = OleDbEx.Message
-            If Not objTran Is Nothing Then objTran.Rollback()
+            If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then objTran.Rollback()
             Throw (New Exception("Aviso do Banco de Dados: " + MsgDB))
         Catch ex As Exception
             Dim Msg = ex.Message
-            If Not objTran Is Nothing Then objTran.Rollback()
+            If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then objTran.Rollback()
             Throw (New Exception("Mensagem do Processamento: " + Msg))
         Finally
             If DB.State = ConnectionState.Open Then DB.Close()
