@@ -340,7 +340,7 @@ Partial Public Class Produtos
         dDicionario.Add("IVAAjustadoVar7InterEst", "IVA/MVA Ajustado Saída 7")
         dDicionario.Add("IVAReduzidoAjustadoVar7InterEst", "IVA/MVA Ajustado Reduzido Saída 7")
         dDicionario.Add("ArtigoVarInterEst", "Artigo Saída")
-        dDicionario.Add("CSTVarrInterEst", "CST Entrada")
+        dDicionario.Add("CSTVarInterEst", "CST Entrada")
         dDicionario.Add("CSTBenefEspEntradaVarInterEst", "CST Benef/Especial Entrada")
         dDicionario.Add("ICMSAliqOpeIntFCPVarInterEst", "Alíquota FCP Entrada")
         dDicionario.Add("ICMSReducBenefEspEntradaVarInterEst", "Redução BC Benef/Especial Entrada")
