@@ -300,6 +300,9 @@ Partial Public Class Produtos
         Catch ex As Exception
             MsgBox("Mensagem: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then
+                RS.Close()
+            End If
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
