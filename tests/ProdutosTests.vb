@@ -78,4 +78,29 @@ Public Class ProdutosTests
         End Using
     End Sub
 
+    ' Importing the reduced product sheet (the template carries both laws of the state rules):
+    ' a product not yet registered gets its state row inserted with the law of the Var block.
+    <Fact>
+    Public Sub ImportacaoSimplificada_ProdutoNovoGravaLeiDoBlocoVar()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        Dim Estrutura As New System.Data.DataSet
+        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
+        GetType(Produtos).GetMethod("CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Nothing)
+        Using Grade As New System.Windows.Forms.DataGridView
+            Grade.AllowUserToAddRows = False
+            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
+                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
+            Next
+            Grade.Columns.Add("LeiICMSOpetInt", "LeiICMSOpetInt")
+            Grade.Columns.Add("LeiICMSOpetIntVar", "LeiICMSOpetIntVar")
+            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
+            Dim Valores As New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"UF", "SP"}, {"SefazVigenciaInicio", "2024-01-01"}, {"SefazVigenciaFinal", "2099-12-31"}, {"LeiICMSOpetInt", "DECRETO 1/2024"}, {"LeiICMSOpetIntVar", "DECRETO 2/2024"}}
+            For Each v In Valores
+                Grade.Rows(0).Cells(v.Key).Value = v.Value
+            Next
+            Dim SQL As String = GetType(Produtos).GetMethod("GravaImportacaoProdutosSimplesClientesSemrevisao_ProdutosSefaz", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, New Object() {Grade, False, 0, "0"})
+            Assert.Contains("'DECRETO 2/2024'", SQL)
+        End Using
+    End Sub
+
 End Class
