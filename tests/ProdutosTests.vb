@@ -103,4 +103,27 @@ Public Class ProdutosTests
         End Using
     End Sub
 
+    ' Importing the reduced product sheet: a row whose entry CSTs of PIS and COFINS differ is
+    ' told so once, however many columns follow the two CST columns.
+    <Fact>
+    Public Sub ImportacaoSimplificada_CSTsDiferentesApontadosUmaVez()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        Dim Estrutura As New System.Data.DataSet
+        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
+        GetType(Produtos).GetMethod("CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Nothing)
+        Using Grade As New System.Windows.Forms.DataGridView
+            Grade.AllowUserToAddRows = False
+            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
+                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
+            Next
+            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
+            Dim Valores As New Dictionary(Of String, String) From {{"Produto", "1001"}, {"CSTPis", "50"}, {"CSTCofins", "51"}, {"CSTPisSaida", "01"}, {"CSTCofinsSaida", "01"}}
+            For Each v In Valores
+                Grade.Rows(0).Cells(v.Key).Value = v.Value
+            Next
+            Assert.False(p.ValidaImportacaoProdutosSimplesClientesSemrevisao(Grade, "0", "1"))
+            Assert.Equal("CSTs de Etranda do PIS e COFINS estão Diferentes e Inválido", Grade.Rows(0).Cells("InconsitImp").Value)
+        End Using
+    End Sub
+
 End Class

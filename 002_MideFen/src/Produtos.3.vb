@@ -83,6 +83,8 @@ Partial Public Class Produtos
         End While
         ' With no UF, the method returns False without marking any row.
         If CaixaEntradaUF = "" Then
+            ReaderMyGasGer.Close()
+            If ConexaoMyGasGer.State = ConnectionState.Open Then ConexaoMyGasGer.Close()
             Result = False
             Return Result
         End If
@@ -335,20 +337,19 @@ Pula:
                     End If
                 End If
 
-                ' Runs after every column once both codes are known, so it only takes effect after
-                ' the later of the two columns has been read.
-                If CSTPis.Trim.Length <> 0 And CSTCofins.Trim.Length <> 0 Then
-                    If CSTPis.Trim <> CSTCofins.Trim Then
-                        Valor = Valor & vbCrLf & "CSTs de Etranda do PIS e COFINS estão Diferentes e Inválido "
-                    End If
-                End If
-                If CSTPisSaida.Trim.Length <> 0 And CSTCofinsSaida.Trim.Length <> 0 Then
-                    If CSTPisSaida.Trim <> CSTCofinsSaida.Trim Then
-                        Valor = Valor & vbCrLf & "CSTs de Etranda do PIS e COFINS estão Diferentes e Inválido "
-                    End If
-                End If
-
             Next
+
+            ' Runs once per row, after all columns have been read, when both codes are known.
+            If CSTPis.Trim.Length <> 0 And CSTCofins.Trim.Length <> 0 Then
+                If CSTPis.Trim <> CSTCofins.Trim Then
+                    Valor = Valor & vbCrLf & "CSTs de Etranda do PIS e COFINS estão Diferentes e Inválido "
+                End If
+            End If
+            If CSTPisSaida.Trim.Length <> 0 And CSTCofinsSaida.Trim.Length <> 0 Then
+                If CSTPisSaida.Trim <> CSTCofinsSaida.Trim Then
+                    Valor = Valor & vbCrLf & "CSTs de Etranda do PIS e COFINS estão Diferentes e Inválido "
+                End If
+            End If
 
             If Valor.Trim.Length > 0 Then
                 ' Replaces the cell's content. An empty value on a valid row clears messages from
