@@ -260,7 +260,7 @@ Partial Public Class Produtos
             Dim DTA As New OleDbDataAdapter
             DTA.SelectCommand = cmd
 
-            DTA.Fill(DTSet3, "ID")
+            Return DTA.Fill(DTSet3, "ID") > 0
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
