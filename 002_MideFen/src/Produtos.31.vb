@@ -236,8 +236,8 @@ Partial Public Class Produtos
             If Left(pICMSUFDest.ToString.Trim, 1) = "X" Then
                 pICMSUFDest_Coringa = "S"
             End If
-            If Left(CSTOrig_Coringa.ToString.Trim, 1) = "X" Then
-                CSTOrig = "S"
+            If Left(CSTOrig.ToString.Trim, 1) = "X" Then
+                CSTOrig_Coringa = "S"
             End If
             If Left(cBeneOrig.ToString.Trim, 1) = "X" Then
                 cBeneOrig_Coringa = "S"
@@ -598,6 +598,7 @@ Partial Public Class Produtos
                     If rRS.Read Then
                         pICMS_Destino_Valor = rRS.Item("pICMS").ToString.Trim
                     End If
+                    rRS.Close()
                     If EmitAtiv = "0" Then
                         If pICMS_Destino_Valor = "12,00" Or pICMS_Destino_Valor = "12.00" Then
                             pICMS_Destino = "ICMSReducOpeInterIndAliq3InterEst"
@@ -643,7 +644,7 @@ Partial Public Class Produtos
                 Dim CodigoProd As String = ""
                 Dim Alíquota_Interestadual As String = ""
                 Dim AlíquotaMVA As String = ""
-                Dim rRS_Prot As OleDbDataReader
+                Dim rRS_Prot As DataTableReader
                 Dim cmd_Prot As New OleDbCommand
                 cmd_Prot.Connection = DB
                 sSQL = "SELECT pICMSST,"
@@ -652,11 +653,17 @@ Partial Public Class Produtos
                 sSQL &= vbLf & " pMVAST"
                 sSQL &= vbLf & " FROM #f with (NOLOCK)"
                 cmd_Prot.CommandText = sSQL
-                rRS_Prot = cmd_Prot.ExecuteReader
+                Dim dtProt As New DataTable
+                Using rRS_ProtDB As OleDbDataReader = cmd_Prot.ExecuteReader
+                    dtProt.Load(rRS_ProtDB)
+                End Using
+                rRS_Prot = dtProt.CreateDataReader
+                Dim pMVAST_ProtBase As String = pMVAST_Prot
                 Do While rRS_Prot.Read
                     CodigoProd = rRS_Prot.Item("Produto").ToString.Trim
                     Alíquota_Interestadual = rRS_Prot.Item("AliqInter").ToString.Trim
                     AlíquotaMVA = rRS_Prot.Item("pICMSST").ToString.Trim
+                    pMVAST_Prot = pMVAST_ProtBase
                     If pMVAST_Prot.Trim.Length = 0 Then
                         If Trib4Perc = "S" Then
                             If EmitAtiv = "0" Then
@@ -737,6 +744,7 @@ Partial Public Class Produtos
                     sSQL += vbLf & " AND" & vbTab & "imp.UFOrigem" & vbTab & "= " & Funcoes.aspas(UFOrigem)
                     sSQL += vbLf & " AND" & vbTab & "imp.UFDestino" & vbTab & "= " & Funcoes.aspas(UFDestino)
                     sSQL &= vbLf & " and imp.Produto = #f.Produto "
+                    sSQL += vbLf & " and #f.Produto = " & Funcoes.aspas(CodigoProd)
                     If EmitAtiv = "0" Then
                         sSQL &= vbLf & " and pu.Ind = 'S'"
                     ElseIf EmitAtiv = "2" Then
@@ -852,7 +860,7 @@ Partial Public Class Produtos
                     sSQL = " UPDATE #f SET"
                     sSQL &= vbLf & " cBenef = 'RS052999'"
                     cmd_RS.CommandText = sSQL
-                    rRS = cmd_RS.ExecuteReader
+                    cmd_RS.ExecuteNonQuery()
                 End If
             End If
 
@@ -864,7 +872,7 @@ Partial Public Class Produtos
                 sSQL = " UPDATE #f SET"
                 sSQL &= vbLf & " cBenef = 'DF890000'"
                 cmd_DF.CommandText = sSQL
-                rRS = cmd_DF.ExecuteReader
+                cmd_DF.ExecuteNonQuery()
             End If
 
             'GO
@@ -875,7 +883,7 @@ Partial Public Class Produtos
                 sSQL = " UPDATE #f SET"
                 sSQL &= vbLf & " cBenef = 'SEM CBENEF'"
                 cmd_GO.CommandText = sSQL
-                rRS = cmd_GO.ExecuteReader
+                cmd_GO.ExecuteNonQuery()
             End If
 
             sSQL = vbLf & " UPDATE #f"
@@ -1088,19 +1096,19 @@ Partial Public Class Produtos
                             sSQL &= vbLf & " WHEN CST = '10' then '6401|6402|6651|6652|6653'"
                             sSQL &= vbLf & " WHEN CST = '60' then '6401|6402|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '70' then '6401|6402|6651|6652|6653'"
-                            sSQL += vbLf & " WHEN CST = '00' AND " & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC' then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
+                            sSQL += vbLf & " WHEN CST = '00' AND (" & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC') then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '00' then '6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
-                            sSQL += vbLf & " WHEN CST = '20' AND " & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC' then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
+                            sSQL += vbLf & " WHEN CST = '20' AND (" & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC') then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '20' then '6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
-                            sSQL += vbLf & " WHEN CST = '30' AND " & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC' then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
+                            sSQL += vbLf & " WHEN CST = '30' AND (" & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC') then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '30' then '6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
-                            sSQL += vbLf & " WHEN CST = '40' AND " & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC' then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
+                            sSQL += vbLf & " WHEN CST = '40' AND (" & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC') then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '40' then '6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
-                            sSQL += vbLf & " WHEN CST = '41' AND " & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC' then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
+                            sSQL += vbLf & " WHEN CST = '41' AND (" & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC') then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '41' then '6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
-                            sSQL += vbLf & " WHEN CST = '50' AND " & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC' then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
+                            sSQL += vbLf & " WHEN CST = '50' AND (" & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC') then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '50' then '6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
-                            sSQL += vbLf & " WHEN CST = '51' AND " & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC' then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
+                            sSQL += vbLf & " WHEN CST = '51' AND (" & Funcoes.aspas(UFDestino) & " = 'AM' OR " & Funcoes.aspas(UFDestino) & " = 'AP' OR " & Funcoes.aspas(UFDestino) & " = 'RO' OR " & Funcoes.aspas(UFDestino) & " = 'RR' OR " & Funcoes.aspas(UFDestino) & " = 'AC') then '6109|6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " WHEN CST = '51' then '6101|6103|6105|6111|6113|6116|6118|6122|6124|6125|6651|6652|6653|6949'"
                             sSQL &= vbLf & " END"
                             Debug.Print(sSQL & vbNewLine)
@@ -1486,7 +1494,7 @@ Partial Public Class Produtos
                 sSQL &= vbLf & " set CST = '103'"
                 sSQL &= vbLf & " where CST = '40'"
                 sSQL &= vbLf & " update #f"
-                sSQL += vbLf & " set CST = case  when left(" & Funcoes.aspas(CodigoProduto) & ",8) in ('49011000','49019100','49019900','49021000','49029000','49030000') then '300' else '400' end"
+                sSQL += vbLf & " set CST = case  when left(Produto,8) in ('49011000','49019100','49019900','49021000','49029000','49030000') then '300' else '400' end"
                 sSQL &= vbLf & " where CST = '41'"
                 sSQL &= vbLf & " update #f"
                 sSQL &= vbLf & " set CST ='102'"
@@ -1601,7 +1609,7 @@ Partial Public Class Produtos
                 cCSTBeneOrig = rRS_CST.Item("cBenef").ToString.Trim
                 rRS_CST.Close()
                 If cCSTBeneOrig = "0" Then
-                    sSQL = " UPDATE #f SET cBenef = '' WHERE cBenef = 0"
+                    sSQL = " UPDATE #f SET cBenef = '' WHERE cBenef = '0'"
                     Debug.Print(sSQL & vbNewLine)
                     cmd.CommandText = sSQL
                     cmd.ExecuteNonQuery()
@@ -1737,6 +1745,7 @@ Partial Public Class Produtos
                 Dim rRS_LeiRBC As OleDbDataReader = cmd_LeiRBC.ExecuteReader
                 If rRS_LeiRBC.Read Then
                     CSTICMSInter = rRS_LeiRBC.Item("CST").ToString.Trim
+                    rRS_LeiRBC.Close()
                     If CSTICMSInter = "30" Or CSTICMSInter = "40" Or CSTICMSInter = "41" Or CSTICMSInter = "50" Or CSTICMSInter = "51" Or CSTICMSInter = "60" Then
                         sSQL = " UPDATE #F SET"
                         sSQL &= vbLf & " pRedBCEfetiva    = s.SaidaICMSAliqReducao0,"
