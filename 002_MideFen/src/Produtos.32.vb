@@ -69,10 +69,10 @@ Partial Public Class Produtos
             Dim MOCSTCofins As String = CSTCofins.Replace("o.", "s.").Replace("d.", "s.").Replace("x.", "")
             Dim MOCOFINSAliq As String = COFINSAliq.Replace("o.", "imp.").Replace("d.", "imp.").Replace("x.", "")
 
-            CSTPis = CSTPis.Replace("X.", "")
-            PISAliq = PISAliq.Replace("X.", "")
-            CSTCofins = CSTCofins.Replace("X.", "")
-            COFINSAliq = COFINSAliq.Replace("X.", "")
+            CSTPis = CSTPis.Replace("X.", "").Replace("x.", "")
+            PISAliq = PISAliq.Replace("X.", "").Replace("x.", "")
+            CSTCofins = CSTCofins.Replace("X.", "").Replace("x.", "")
+            COFINSAliq = COFINSAliq.Replace("X.", "").Replace("x.", "")
 
             SQLFiltro = "create table #p (ProdutoReferencialSPED char(25) NULL)"
             Debug.Print(SQLFiltro + vbNewLine)
@@ -295,7 +295,7 @@ Partial Public Class Produtos
             End If
 
             If Mid(AliqIPI, 1, 2) = "o." Or Mid(AliqIPI, 1, 2) = "d." Then
-                SQLFiltro += vbLf & Mid(AliqIPI, 1, 2) & "AliqIPI,"
+                SQLFiltro += vbLf & Mid(AliqIPI, 1, 2) & "AliqIPI"
             Else
                 SQLFiltro += vbLf & "o.AliqIPI"
             End If
