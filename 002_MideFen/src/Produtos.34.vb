@@ -692,7 +692,7 @@ Reselecionar:
                         ultraSQL &= "							when isnull(@IndAtiv,'1') = '2' and isnull(@RegimeBenefEspICMS,'N') = 'N'	then SaidaCST2"
                         ultraSQL &= "							when isnull(@IndAtiv,'1') = '2'	and isnull(@RegimeBenefEspICMS,'N') = 'S'	then CSTBenefEspSaida2"
                         ultraSQL &= "							end,"
-                        ultraSQL &= "SaidaLeiICMS		= case	when isnull(@IndAtiv,'1') = '0' and isnull(@RegimeEspecialICMS,'N') = 'N' and isnull(@RegimeEspecialICMSDePara,'N') = 'N' and isnull(@RegimeEspecialICMS2,'N') = 'N'	then SaidaLeiICMS0"
+                        ultraSQL &= "SaidaLeiICMS		= case	when isnull(@IndAtiv,'1') = '0' and isnull(@RegimeEspecialICMS,'N') = 'N' and isnull(@RegimeEspecialICMSDePara,'N') = 'N' and isnull(@RegimeEspecialICMS2,'N') = 'N' and isnull(@RegimeBenefEspICMS,'N') = 'N'	then SaidaLeiICMS0"
                         ultraSQL &= "							when isnull(@IndAtiv,'1') = '0'	and isnull(@RegimeBenefEspICMS,'N') = 'S'	then LeiBenefEspSaida0"
                         ultraSQL &= "							when isnull(@IndAtiv,'1') = '1' and isnull(@RegimeEspecialICMS,'N') = 'N' and isnull(@RegimeEspecialICMSDePara,'N') = 'N' and isnull(@RegimeEspecialICMSDePara,'N') = 'N' and isnull(@RegimeBenefEspICMS,'N') = 'N' and isnull(@RegimeEspecialICMS2,'N') = 'N'	then SaidaLeiICMS"
                         ' This follows the same value lists and order as SaidaICMSAliqECF. The law
