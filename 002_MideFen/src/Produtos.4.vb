@@ -309,6 +309,7 @@ Partial Public Class Produtos
                 SQLCB &= " and  s.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
                 SQLCB &= " and  s.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
                 SQLCB &= Funcoes.AjustaAtividade(IndAtiv, "s")
+                SQLCB &= " and  s.UF = " & Funcoes.aspas(CaixaEntradaUF)
                 SQLCB &= " )"
 
                 If Not LikeInicio.Trim.Length = 0 Then
