@@ -293,6 +293,7 @@ Partial Public Class Produtos
                 Tabela_CB = Tabela_CB & " and  s.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
                 Tabela_CB = Tabela_CB & " and  s.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
                 Tabela_CB = Tabela_CB & Funcoes.AjustaAtividade(IndAtiv, "s")
+                Tabela_CB = Tabela_CB & " and  s.UF = " & Funcoes.aspas(CaixaEntradaUF)
                 Tabela_CB &= " )"
 
                 'FILTRO
