@@ -45,7 +45,7 @@ Partial Public Class Participante
                 SQL += " from Participante (nolock)"
                 If Not LikeInicio.Trim.Length = 0 Then
                     SQL += " where RazaoSocial LIKE ?"
-                    cmd.Parameters.AddWithValue("@RazaoSocial", IIf(LikeInicio = LikeFinal, LikeInicio & "%", "[" & LikeInicio & "-" & LikeFinal & "]%"))
+                    cmd.Parameters.AddWithValue("@RazaoSocial", IIf(LikeInicio = LikeFinal, LikeInicio & "%", "[" & Mid(LikeInicio, 1, 1) & "-" & Mid(LikeFinal, 1, 1) & "]%"))
                 End If
                 SQL += " order by RazaoSocial"
                 cmd.CommandText = SQL

@@ -378,7 +378,7 @@ Public Class ProdutoEmitente
                             If LikeInicio = LikeFinal Then
                                 SQL = SQL + " where f.razaosocial LIKE '" + Replace(LikeInicio, "'", "''") + "%'"
                             Else
-                                SQL += " WHERE f.razaosocial LIKE '[" + Replace(LikeInicio, "'", "''") + "-" + Replace(LikeFinal, "'", "''") + "]%'"
+                                SQL += " WHERE f.razaosocial LIKE '[" + Replace(Mid(LikeInicio, 1, 1), "'", "''") + "-" + Replace(Mid(LikeFinal, 1, 1), "'", "''") + "]%'"
                             End If
                         End If
                     End If

@@ -141,8 +141,8 @@ Partial Public Class Produtos
                     cmd.Parameters.AddWithValue("?", LikeInicio)
                 Else
                     SQL &= " WHERE p.Descricao LIKE '[' + ? + '-' + ? + ']%'"
-                    cmd.Parameters.AddWithValue("?", LikeInicio)
-                    cmd.Parameters.AddWithValue("?", LikeFinal)
+                    cmd.Parameters.AddWithValue("?", Mid(LikeInicio, 1, 1))
+                    cmd.Parameters.AddWithValue("?", Mid(LikeFinal, 1, 1))
                 End If
             Else
                 SQL &= " WHERE 1 = 1"
@@ -199,8 +199,8 @@ Partial Public Class Produtos
                         cmd.Parameters.AddWithValue("?", LikeInicio)
                     Else
                         SqlCNT &= " WHERE p.Descricao LIKE '[' + ? + '-' + ? + ']%'"
-                        cmd.Parameters.AddWithValue("?", LikeInicio)
-                        cmd.Parameters.AddWithValue("?", LikeFinal)
+                        cmd.Parameters.AddWithValue("?", Mid(LikeInicio, 1, 1))
+                        cmd.Parameters.AddWithValue("?", Mid(LikeFinal, 1, 1))
                     End If
                 Else
                     SqlCNT &= " WHERE 1 = 1"

@@ -162,7 +162,7 @@ Partial Public Class Produtos
 
                 Else
 
-                    SQL &= " WHERE p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
+                    SQL &= " WHERE p.Descricao LIKE '[" & Mid(LikeInicio, 1, 1).Replace("'", "''") & "-" & Mid(LikeFinal, 1, 1).Replace("'", "''") & "]%'"
 
                 End If
             Else
@@ -223,7 +223,7 @@ Partial Public Class Produtos
 
                     Else
 
-                        SQLADICIONALCB &= " WHERE p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
+                        SQLADICIONALCB &= " WHERE p.Descricao LIKE '[" & Mid(LikeInicio, 1, 1).Replace("'", "''") & "-" & Mid(LikeFinal, 1, 1).Replace("'", "''") & "]%'"
 
                     End If
                 Else

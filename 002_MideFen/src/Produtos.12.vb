@@ -148,9 +148,9 @@ Partial Public Class Produtos
                 Else
                     ' When the bounds differ they form a bracket character range on the first
                     ' letter of the description. For example, "A" and "C" give '[A-C]%', which
-                    ' matches descriptions starting with A, B or C. Each bound should be a single
-                    ' character.
-                    SQL += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                    ' matches descriptions starting with A, B or C. Only the first character of
+                    ' each bound is used.
+                    SQL += " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 SQL += " WHERE 1 = 1"
@@ -210,7 +210,7 @@ Partial Public Class Produtos
                     If (LikeInicio = LikeFinal) Then
                         SQL_UnionProdutosCB += " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                     Else
-                        SQL_UnionProdutosCB += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                        SQL_UnionProdutosCB += " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                     End If
                 Else
                     SQL_UnionProdutosCB += " WHERE 1 = 1"
@@ -351,7 +351,7 @@ Partial Public Class Produtos
                 If (LikeInicio = LikeFinal) Then
                     SQL += " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                 Else
-                    SQL += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                    SQL += " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 SQL += " WHERE 1 = 1"
@@ -405,7 +405,7 @@ Partial Public Class Produtos
                     If (LikeInicio = LikeFinal) Then
                         SQL_UnionProdutosCB += " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                     Else
-                        SQL_UnionProdutosCB += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                        SQL_UnionProdutosCB += " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                     End If
                 Else
                     SQL_UnionProdutosCB += " WHERE 1 = 1"

@@ -102,7 +102,7 @@ Partial Public Class Produtos
                 Else
                     ' Different bounds become a LIKE character class. For example, "A" and "F"
                     ' match descriptions starting with A through F.
-                    SQL = SQL & " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                    SQL = SQL & " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 ' Lets the optional filters below always start with " and".

@@ -227,7 +227,7 @@ Partial Public Class Produtos
                 If LikeInicio = LikeFinal Then
                     SQL &= " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                 Else
-                    SQL &= " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                    SQL &= " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 SQL &= " where 1 = 1"

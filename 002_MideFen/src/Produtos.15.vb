@@ -269,10 +269,10 @@ Partial Public Class Produtos
                     SQL += " and p.Descricao LIKE '" & LikeInicio.Replace("'", "''") & "%'"
                 Else
                     ' Builds a character range. For example, "A" and "C" give LIKE '[A-C]%', which
-                    ' matches descriptions starting with A, B or C. The range is only meaningful
-                    ' with single characters. Doubling the quotes keeps the input inside the SQL
+                    ' matches descriptions starting with A, B or C. Only the first character of
+                    ' each bound is used. Doubling the quotes keeps the input inside the SQL
                     ' literal.
-                    SQL += " AND p.Descricao LIKE '[" + LikeInicio.Replace("'", "''") & "-" & If(LikeFinal, "").Replace("'", "''") & "]%'"
+                    SQL += " AND p.Descricao LIKE '[" + Mid(LikeInicio, 1, 1).Replace("'", "''") & "-" & Mid(If(LikeFinal, ""), 1, 1).Replace("'", "''") & "]%'"
                 End If
 
             End If

@@ -260,7 +260,7 @@ Partial Public Class Produtos
                 If LikeInicio = LikeFinal Then
                     SQL &= " where p.Descricao LIKE '" & LikeInicio & "%'"
                 Else
-                    SQL &= " WHERE p.Descricao LIKE '[" & LikeInicio & "-" & LikeFinal & "]%'"
+                    SQL &= " WHERE p.Descricao LIKE '[" & Mid(LikeInicio, 1, 1) & "-" & Mid(LikeFinal, 1, 1) & "]%'"
                 End If
             Else
                 SQL &= " WHERE 1 = 1"
@@ -316,7 +316,7 @@ Partial Public Class Produtos
                     If LikeInicio = LikeFinal Then
                         SQLCB &= " where p.Descricao LIKE '" & LikeInicio & "%'"
                     Else
-                        SQLCB &= " WHERE p.Descricao LIKE '[" & LikeInicio & "-" & LikeFinal & "]%'"
+                        SQLCB &= " WHERE p.Descricao LIKE '[" & Mid(LikeInicio, 1, 1) & "-" & Mid(LikeFinal, 1, 1) & "]%'"
                     End If
                 Else
                     SQLCB &= " WHERE 1 = 1"

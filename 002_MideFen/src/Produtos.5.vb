@@ -242,7 +242,7 @@ Partial Public Class Produtos
                 If LikeInicio = LikeFinal Then
                     SQL = SQL & " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                 Else
-                    SQL = SQL & " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                    SQL = SQL & " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 SQL = SQL & " WHERE 1 = 1"
@@ -301,7 +301,7 @@ Partial Public Class Produtos
                     If LikeInicio = LikeFinal Then
                         Tabela_CB = Tabela_CB & " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                     Else
-                        Tabela_CB = Tabela_CB & " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                        Tabela_CB = Tabela_CB & " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                     End If
                 Else
                     Tabela_CB = Tabela_CB & " WHERE 1 = 1"

@@ -175,8 +175,8 @@ Partial Public Class Produtos
                 ' its own has no effect.
                 If LikeInicio.Trim.Length <> 0 Then
 
-                    If LikeInicio = LikeFinal Then
-                        ' Equal bounds mean a plain prefix match, so "BOL" keeps "BOLA DE MEIA".
+                    If LikeInicio = LikeFinal OrElse LikeFinal.Trim.Length = 0 Then
+                        ' Equal bounds, or a blank end, mean a plain prefix match, so "BOL" keeps "BOLA DE MEIA".
                         SQL &= " AND p.Descricao LIKE ? + '%'"
                         cmd.Parameters.AddWithValue("@LikeInicio", LikeInicio)
                     Else
@@ -185,8 +185,8 @@ Partial Public Class Produtos
                         SQL &= " AND p.Descricao LIKE '[' + ? + '-' + ? + ']%'"
                         ' OleDb binds each ? by position and ignores the parameter name, so
                         ' parameters must be added in the same order as the placeholders.
-                        cmd.Parameters.AddWithValue("@LikeInicio", LikeInicio)
-                        cmd.Parameters.AddWithValue("@LikeFinal", LikeFinal)
+                        cmd.Parameters.AddWithValue("@LikeInicio", Mid(LikeInicio, 1, 1))
+                        cmd.Parameters.AddWithValue("@LikeFinal", Mid(LikeFinal, 1, 1))
                     End If
 
                 End If

@@ -142,7 +142,7 @@ Partial Public Class Produtos
                 If LikeInicio = LikeFinal Then
                     SQL += " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                 Else
-                    SQL += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                    SQL += " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 SQL += " WHERE 1 = 1"
@@ -198,7 +198,7 @@ Partial Public Class Produtos
                     If LikeInicio = LikeFinal Then
                         SQLCB += " where p.Descricao LIKE '" & Replace(LikeInicio, "'", "''") & "%'"
                     Else
-                        SQLCB += " WHERE p.Descricao LIKE '[" & Replace(LikeInicio, "'", "''") & "-" & Replace(LikeFinal, "'", "''") & "]%'"
+                        SQLCB += " WHERE p.Descricao LIKE '[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                     End If
                 Else
                     SQLCB += " WHERE 1 = 1"

@@ -156,7 +156,7 @@ Partial Public Class Produtos
                 If LikeInicio = LikeFinal Then
                     SQL &= " where p.Descricao LIKE '" & LikeInicioSQL & "%'"
                 Else
-                    SQL &= " WHERE " & "p.Descricao LIKE '" & "[" & LikeInicioSQL & "-" & LikeFinalSQL & "]%'"
+                    SQL &= " WHERE " & "p.Descricao LIKE '" & "[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 SQL &= " WHERE 1 = 1"
@@ -216,7 +216,7 @@ Partial Public Class Produtos
                     If LikeInicio = LikeFinal Then
                         SQL_CB &= " where p.Descricao LIKE '" & LikeInicioSQL & "%'"
                     Else
-                        SQL_CB &= " WHERE " & "p.Descricao LIKE '" & "[" & LikeInicioSQL & "-" & LikeFinalSQL & "]%'"
+                        SQL_CB &= " WHERE " & "p.Descricao LIKE '" & "[" & Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                     End If
                 Else
                     SQL_CB &= " WHERE 1 = 1"

@@ -195,7 +195,7 @@ Partial Public Class Produtos
                 If LikeInicio = LikeFinal Then
                     SQL &= " where p.Descricao LIKE '" & Microsoft.VisualBasic.Strings.Replace(LikeInicio, "'", "''") & "%'"
                 Else
-                    SQL &= " WHERE p.Descricao LIKE '[" & Microsoft.VisualBasic.Strings.Replace(LikeInicio, "'", "''") & "-" & Microsoft.VisualBasic.Strings.Replace(LikeFinal, "'", "''") & "]%'"
+                    SQL &= " WHERE p.Descricao LIKE '[" & Microsoft.VisualBasic.Strings.Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Microsoft.VisualBasic.Strings.Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                 End If
             Else
                 SQL &= " WHERE 1 = 1"
@@ -251,7 +251,7 @@ Partial Public Class Produtos
                     If LikeInicio = LikeFinal Then
                         SQL_CB &= " where p.Descricao LIKE '" & Microsoft.VisualBasic.Strings.Replace(LikeInicio, "'", "''") & "%'"
                     Else
-                        SQL_CB &= " WHERE p.Descricao LIKE '[" & Microsoft.VisualBasic.Strings.Replace(LikeInicio, "'", "''") & "-" & Microsoft.VisualBasic.Strings.Replace(LikeFinal, "'", "''") & "]%'"
+                        SQL_CB &= " WHERE p.Descricao LIKE '[" & Microsoft.VisualBasic.Strings.Replace(Mid(LikeInicio, 1, 1), "'", "''") & "-" & Microsoft.VisualBasic.Strings.Replace(Mid(LikeFinal, 1, 1), "'", "''") & "]%'"
                     End If
                 Else
                     SQL_CB &= " WHERE 1 = 1"

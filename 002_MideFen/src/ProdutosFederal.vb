@@ -125,7 +125,7 @@ Public Class ProdutosFederal
                 SQL = SQL & " where 1 = 1"
                 If Not LikeInicio.Trim.Length = 0 Then
                     SQL = SQL & " AND p.Descricao LIKE ?"
-                    cmd.Parameters.AddWithValue("@Descricao", IIf(LikeInicio = LikeFinal, LikeInicio & "%", "[" & LikeInicio & "-" & LikeFinal & "]%"))
+                    cmd.Parameters.AddWithValue("@Descricao", IIf(LikeInicio = LikeFinal, LikeInicio & "%", "[" & Mid(LikeInicio, 1, 1) & "-" & Mid(LikeFinal, 1, 1) & "]%"))
                 End If
                 If SomenteAtivos Then SQL = SQL & " and isnull(p.Desativado, 'N') = 'N'"
                 If Not CapituloNCM.Trim.Length = 0 Then

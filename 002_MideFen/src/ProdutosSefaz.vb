@@ -525,7 +525,7 @@ Public Class ProdutosSefaz
                     If LikeInicio = LikeFinal Then
                         SQL = SQL & " AND p.Descricao LIKE '" & LikeInicio.Replace("'", "''") & "%'"
                     Else
-                        SQL = SQL & " AND p.Descricao LIKE '[" & LikeInicio.Replace("'", "''") & "-" & LikeFinal.Replace("'", "''") & "]%'"
+                        SQL = SQL & " AND p.Descricao LIKE '[" & Mid(LikeInicio, 1, 1).Replace("'", "''") & "-" & Mid(LikeFinal, 1, 1).Replace("'", "''") & "]%'"
                     End If
                 End If
 
