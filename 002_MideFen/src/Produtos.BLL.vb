@@ -221,6 +221,8 @@ Partial Public Class Produtos
         If PLUCBDuplicado Then
             ' #duplicado is a session temp table. The SELECT below must run on this same open
             ' connection to see it.
+            cmd.CommandText = "IF OBJECT_ID('tempdb..#duplicado') IS NOT NULL DROP TABLE #duplicado"
+            cmd.ExecuteNonQuery()
             SQL = "select CB into #duplicado from Produtos (NOLOCK)"
             SQL += " where isnull(CB, '') <> ''"
             SQL += " and isnull(BloqueadoImpSped, 'N') <> 'S'"
