@@ -136,10 +136,10 @@ Public Class ProdutosEAN
                     End If
                 End If
                 If DataGridView1.Columns(icol).Name.ToUpper = "FatorConvComercial".ToUpper Then
-                    ' Val reads only the leading number and uses "." as the decimal separator.
-                    ' "1,000000" gives 1 and passes. "0,5" gives 0 and is rejected. "12000" is
-                    ' rejected for being over 9999.
-                    If Val(ConteudoGridView) = 0 Or Val(ConteudoGridView) > 9999 Then
+                    ' Val reads only the leading number and uses "." as the decimal separator, so
+                    ' a comma is turned into "." first. "1,000000" gives 1 and "0,5" gives 0.5;
+                    ' both pass. "12000" is rejected for being over 9999.
+                    If Val(ConteudoGridView.Replace(",", ".")) = 0 Or Val(ConteudoGridView.Replace(",", ".")) > 9999 Then
                         Msg1 = Msg1 & vbNewLine & "Conteúdo em [" & DataGridView1.Columns(icol).Name & "] Inválido "
                     End If
                 End If
@@ -149,7 +149,7 @@ Public Class ProdutosEAN
                         Msg1 = Msg1 & vbNewLine & "Conteúdo em [" & DataGridView1.Columns(icol).Name & "] Inválido "
                     End If
                 End If
-                If DataGridView1.Columns(icol).Name.ToUpper = "ProdutoCB".ToUpper Then
+                If DataGridView1.Columns(icol).Name.ToUpper = "CB".ToUpper Then
                     CB = ConteudoGridView.Trim
                     If ConteudoGridView.Trim.Length = 0 Or ConteudoGridView.Trim.Length > 25 Then
                         Msg1 = Msg1 & vbNewLine & "Conteúdo em [" & DataGridView1.Columns(icol).Name & "] Inválido "
