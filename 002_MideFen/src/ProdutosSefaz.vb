@@ -499,6 +499,26 @@ Public Class ProdutosSefaz
 
                 SQL = SQL & "i.CSTInd,"
 
+                SQL = SQL & "i.SaidaCSTInterEst,"
+                SQL = SQL & "i.CSTBenefEspSaidaInterEst,"
+                SQL = SQL & "i.ICMSReducOpeInterEst,"
+                SQL = SQL & "i.ICMSAliqOpeInterEst,"
+                SQL = SQL & "i.LeiICMSOpeInterEst,"
+                SQL = SQL & "i.AliqBenefEspSaidaInterEst,"
+                SQL = SQL & "i.LeiBenefEspSaidaInterEst,"
+                SQL = SQL & "i.ICMSReducOpeInterAliq1,"
+                SQL = SQL & "i.ICMSReducOpeInterReduc1,"
+                SQL = SQL & "i.ICMSReducOpeInterAliq2,"
+                SQL = SQL & "i.ICMSReducOpeInterReduc2,"
+                SQL = SQL & "i.ICMSReducOpeInterAliq3,"
+                SQL = SQL & "i.ICMSReducOpeInterReduc3,"
+                SQL = SQL & "i.ICMSReducOpeInterAliq4,"
+                SQL = SQL & "i.ICMSReducOpeInterReduc4,"
+                SQL = SQL & "i.ICMSReducOpeInterAliq5,"
+                SQL = SQL & "i.ICMSReducOpeInterReduc5,"
+                SQL = SQL & "i.ICMSReducOpeInterAliq6,"
+                SQL = SQL & "i.ICMSReducOpeInterReduc6,"
+
                 SQL = SQL & "i.ICMSAliqConfaz,"
                 SQL = SQL & "i.IVAConfaz,"
                 SQL = SQL & "i.LeiICMSConfaz,"
@@ -610,6 +630,25 @@ Public Class ProdutosSefaz
                 drow("CSTBenefEspEntradaAtc") = RS("CSTBenefEspEntradaAtc").ToString.Trim
                 drow("AliqBenefEspEntradaAtc") = RS("AliqBenefEspEntradaAtc").ToString.Trim
                 drow("LeiBenefEspEntradaAtc") = RS("LeiBenefEspEntradaAtc").ToString.Trim
+                drow("SaidaCSTInterEst") = RS("SaidaCSTInterEst").ToString.Trim
+                drow("CSTBenefEspSaidaInterEst") = RS("CSTBenefEspSaidaInterEst").ToString.Trim
+                drow("ICMSReducOpeInterEst") = RS("ICMSReducOpeInterEst").ToString.Trim
+                drow("ICMSAliqOpeInterEst") = RS("ICMSAliqOpeInterEst").ToString.Trim
+                drow("AliqBenefEspSaidaInterEst") = RS("AliqBenefEspSaidaInterEst").ToString.Trim
+                drow("LeiBenefEspSaidaInterEst") = RS("LeiBenefEspSaidaInterEst").ToString.Trim
+                drow("LeiICMSOpeInterEst") = RS("LeiICMSOpeInterEst").ToString.Trim
+                drow("ICMSReducOpeInterAliq1") = RS("ICMSReducOpeInterAliq1").ToString.Trim
+                drow("ICMSReducOpeInterReduc1") = RS("ICMSReducOpeInterReduc1").ToString.Trim
+                drow("ICMSReducOpeInterAliq2") = RS("ICMSReducOpeInterAliq2").ToString.Trim
+                drow("ICMSReducOpeInterReduc2") = RS("ICMSReducOpeInterReduc2").ToString.Trim
+                drow("ICMSReducOpeInterAliq3") = RS("ICMSReducOpeInterAliq3").ToString.Trim
+                drow("ICMSReducOpeInterReduc3") = RS("ICMSReducOpeInterReduc3").ToString.Trim
+                drow("ICMSReducOpeInterAliq4") = RS("ICMSReducOpeInterAliq4").ToString.Trim
+                drow("ICMSReducOpeInterReduc4") = RS("ICMSReducOpeInterReduc4").ToString.Trim
+                drow("ICMSReducOpeInterAliq5") = RS("ICMSReducOpeInterAliq5").ToString.Trim
+                drow("ICMSReducOpeInterReduc5") = RS("ICMSReducOpeInterReduc5").ToString.Trim
+                drow("ICMSReducOpeInterAliq6") = RS("ICMSReducOpeInterAliq6").ToString.Trim
+                drow("ICMSReducOpeInterReduc6") = RS("ICMSReducOpeInterReduc6").ToString.Trim
 
                 drow("ICMSAliqConfaz") = RS("ICMSAliqConfaz").ToString.Trim
                 drow("IVAConfaz") = RS("IVAConfaz").ToString.Trim
