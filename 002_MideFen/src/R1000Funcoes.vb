@@ -205,6 +205,8 @@ Public Class R1000Funcoes
             If DB.State = ConnectionState.Closed Then DB.Open()
 
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
 
             ' The delete and insert replace any row with the same ID, CaixaEntrada and period. The
             ' periods are written into the SQL text through Funcoes.SQLDate, not bound as
@@ -299,6 +301,7 @@ Public Class R1000Funcoes
             AdicionaParametro(Usuario)
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
+            objTran.Commit()
 
             ' Failures throw, so a normal return is always True.
             Return True
@@ -308,6 +311,9 @@ Public Class R1000Funcoes
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
             cmd.Parameters.Clear()
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+            cmd.Transaction = Nothing
+            objTran = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
@@ -320,8 +326,9 @@ Public Class R1000Funcoes
 
         GeraR1000XML = True
 
+        Dim tx As XmlTextWriter = Nothing
         Try
-            Dim tx As New XmlTextWriter(Path, Nothing)
+            tx = New XmlTextWriter(Path, Nothing)
 
             tx.WriteStartDocument()
 
@@ -466,6 +473,8 @@ Public Class R1000Funcoes
         Catch ex As Exception
             GeraR1000XML = False
             Throw New Exception("Mensagem: " & ex.Message)
+        Finally
+            If tx IsNot Nothing AndAlso tx.WriteState <> WriteState.Closed Then tx.Close()
         End Try
 
     End Function
