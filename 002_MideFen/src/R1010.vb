@@ -129,8 +129,10 @@ Public Class R1010
             End If
 
             ' Clears every row first, so the table never holds more than one registered process.
-            ' This delete and the insert are separate statements. If the insert fails, the table
-            ' is left empty and the function returns False.
+            ' This delete and the insert run in one transaction. If the insert fails, both are
+            ' rolled back and the function returns False.
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
             SQL = " Delete CadastroProcessosJudiciais"
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
@@ -161,13 +163,18 @@ Public Class R1010
 
             End If
 
+            objTran.Commit()
             InserirProcessoJudicial = True
         Catch excDB As OleDb.OleDbException
+            DesfazTransacao()
             MsgBox("Mensagem do Banco de Dados: " & excDB.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch exc As Exception
+            DesfazTransacao()
             MsgBox("Mensagem: " & exc.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
 
         Finally
+            cmd.Transaction = Nothing
+            objTran = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -175,6 +182,13 @@ Public Class R1010
         Return InserirProcessoJudicial
 
     End Function
+
+    Private Sub DesfazTransacao()
+        Try
+            If objTran IsNot Nothing Then objTran.Rollback()
+        Catch
+        End Try
+    End Sub
 
     Public Sub PopulaGridR1010(ByRef DataGridView1 As DataGridView, ByVal CaixaEntrada As String, ByVal Ano As String, ByVal Mes As String)
         Try
@@ -186,10 +200,12 @@ Public Class R1010
 
             SQL = "Select * "
             SQL += " from R1010"
-            ' Rows are filtered by year and month only. Every row of that month is shown.
+            ' Rows are filtered by company, year and month.
             SQL += " Where Ano = " & Funcoes.aspas(Ano)
+            SQL += " and CaixaEntradaMatriz = ?"
             SQL += " and Mes = " & Funcoes.aspas(Mes)
             cmd.CommandText = SQL
+            cmd.Parameters.AddWithValue("?", Mid(CaixaEntrada, 1, 8))
 
             Dim dtsConsulta As New DataSet
             Dim dtaAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter()
@@ -206,6 +222,7 @@ Public Class R1010
         Catch exc As Exception
             MsgBox("Mensagem do Processamento: " & exc.Message)
         Finally
+            cmd.Parameters.Clear()
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -226,7 +243,7 @@ Public Class R1010
             ' A row is deleted only when all five fields match. VigenciaFinal and DESC_DEC_JUD are
             ' not compared. Matching no row still returns True.
             SQL = " Delete CadastroProcessosJudiciais"
-            SQL += " where VigenciaInicio = " & Funcoes.aspas(VigenciaInicio)
+            SQL += " where VigenciaInicio = " & Funcoes.SQLDate(VigenciaInicio, "S", "smalldatetime")
             SQL += " and NUM_PROC = " & Funcoes.aspas(NUM_PROC)
             SQL += " and ID_SEC_JUD = " & Funcoes.aspas(ID_SEC_JUD)
             SQL += " and ID_VARA = " & Funcoes.aspas(ID_VARA)
