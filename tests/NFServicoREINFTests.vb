@@ -124,4 +124,35 @@ Public Class NFServicoREINFTests
         End Try
     End Sub
 
+    ' The R*Funcoes classes hold an OleDbConnection in a field, which Mono's constructor refuses: the
+    ' tests build them with GetUninitializedObject and set the fields the XML writers read. The
+    ' event file is written and closed before the signing step, which Mono stops at the database.
+    Private Function Evento(Of T)() As T
+        Return CType(System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(T)), T)
+    End Function
+
+    Private Function Pai(ByVal Arquivo As String, ByVal Elemento As String) As String
+        Return System.Xml.Linq.XDocument.Load(Arquivo).Descendants().First(Function(x) x.Name.LocalName = Elemento).Parent.Name.LocalName
+    End Function
+
+    Private Function Valores(ByVal Arquivo As String, ByVal Elemento As String) As List(Of String)
+        Return System.Xml.Linq.XDocument.Load(Arquivo).Descendants().Where(Function(x) x.Name.LocalName = Elemento).Select(Function(x) x.Value).ToList()
+    End Function
+
+    <Fact>
+    Public Sub R1050Alteracao_IdentificaOPeriodoAtualENaoONovo()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r1050_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R As MideFen.R1050Funcoes = Evento(Of MideFen.R1050Funcoes)()
+        R.CaixaEntrada = Caixa : R.ID = "00001" : R.IND = "A" : R.tpEntLig = "1" : R.cnpjLig = "11111111000111"
+        R.iniValid = "2018-03-01" : R.fimValid = "2018-12-01" : R.iniValidNova = "2018-05-01" : R.fimValidNova = "2019-12-01"
+        Try
+            Mensagens.Durante(Nothing, Sub() R.GeraR1050XML(Pasta, "", ""))
+
+            Assert.Equal({"2018-03", "2018-05"}, Valores(Pasta & "\Reinf_eve_R1050.xml", "iniValid"))
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
 End Class

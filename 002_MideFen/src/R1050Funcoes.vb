@@ -59,6 +59,8 @@ Public Class R1050Funcoes
             DB.ConnectionString = ConnectionStringCENTRALIZADOR
             If DB.State = ConnectionState.Closed Then DB.Open()
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
 
             ' Deleting first means saving an existing ID replaces its row for this CaixaEntrada
             ' instead of adding a second one.
@@ -110,6 +112,7 @@ Public Class R1050Funcoes
 
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
+            objTran.Commit()
 
             Return True
         Catch ex As OleDbException
@@ -117,19 +120,22 @@ Public Class R1050Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
 
 
     Sub GeraR1050XML(ByVal MySettingsPathNFeXML As String, ByVal GCD As String, ByVal Centralizador As String)
+        Dim myXML As System.Xml.XmlTextWriter = Nothing
         Try
             Dim CaminhoArquivoXML As String = MySettingsPathNFeXML & "\Reinf_eve_R1050.xml"
             ' Both paths name the same file, so signing overwrites the unsigned XML. XMLEvt is
             ' then read from that file.
             Dim CaminhoArquivoXMLAssinado As String = MySettingsPathNFeXML & "\Reinf_eve_R1050.xml"
 
-            Dim myXML As New System.Xml.XmlTextWriter(CaminhoArquivoXML, Nothing)
+            myXML = New System.Xml.XmlTextWriter(CaminhoArquivoXML, Nothing)
             myXML.WriteStartDocument()
             myXML.WriteStartElement("Reinf")
             myXML.WriteAttributeString("xmlns", "http://www.reinf.esocial.gov.br/schemas/evt1050TabLig/v2_01_02")
@@ -167,7 +173,7 @@ Public Class R1050Funcoes
                 myXML.WriteStartElement("ideEntLig")
                 myXML.WriteElementString("tpEntLig", tpEntLig)
                 myXML.WriteElementString("cnpjLig", cnpjLig)
-                myXML.WriteElementString("iniValid", Format(CDate(iniValidNova), "yyyy-MM"))
+                myXML.WriteElementString("iniValid", Format(CDate(iniValid), "yyyy-MM"))
                 myXML.WriteElementString("fimValid", Format(CDate(fimValid), "yyyy-MM"))
                 myXML.WriteEndElement() ' </ideEntLig>
                 myXML.WriteStartElement("novaValidade")
@@ -179,8 +185,8 @@ Public Class R1050Funcoes
                 myXML.WriteStartElement("exclusao")
                 myXML.WriteStartElement("ideEntLig")
                 myXML.WriteElementString("cnpjLig", cnpjLig)
-                myXML.WriteElementString("iniValid", iniValid)
-                myXML.WriteElementString("fimValid", fimValid)
+                myXML.WriteElementString("iniValid", Format(CDate(iniValid), "yyyy-MM"))
+                myXML.WriteElementString("fimValid", Format(CDate(fimValid), "yyyy-MM"))
                 myXML.WriteEndElement() ' </ideEntLig>
                 myXML.WriteEndElement() ' </exclusao>
             End If
@@ -200,6 +206,8 @@ Public Class R1050Funcoes
             ' Errors are only shown to the user and not rethrown, so on failure XMLEvt keeps its
             ' previous value.
             MsgBox(ex.Message)
+        Finally
+            If myXML IsNot Nothing Then myXML.Close()
         End Try
     End Sub
 
