@@ -155,4 +155,22 @@ Public Class NFServicoREINFTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub R1070Exclusao_PeriodoLidoDoBanco_VaiComoAnoMes()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r1070_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R As MideFen.R1070Funcoes = Evento(Of MideFen.R1070Funcoes)()
+        ' BuscaRegistroIDR1070 reads the periods from datetime columns into text.
+        R.CaixaEntrada = Caixa : R.ID = "00001" : R.IND = "E" : R.tpProc = "2" : R.nrProc = "12345"
+        R.PeriodoDe = CStr(New Date(2018, 3, 1)) : R.PeriodoAte = CStr(New Date(2018, 12, 1))
+        Try
+            Mensagens.Durante(Nothing, Sub() R.GeraR1070XML(Pasta, "", ""))
+
+            Assert.Equal({"2018-03"}, Valores(Pasta & "\Reinf_eve_R1070.xml", "iniValid"))
+            Assert.Equal({"2018-12"}, Valores(Pasta & "\Reinf_eve_R1070.xml", "fimValid"))
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
 End Class

@@ -112,6 +112,8 @@ Public Class R1070Funcoes
                 DB.Open()
             End If
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
 
             cmd.Parameters.Clear()
             ' Deleting first means saving the same ID and CaixaEntrada again replaces the row
@@ -162,6 +164,7 @@ Public Class R1070Funcoes
 
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
+            objTran.Commit()
 
             Return True
 
@@ -170,6 +173,8 @@ Public Class R1070Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -182,6 +187,7 @@ Public Class R1070Funcoes
                             ByVal GCD As String,
                             ByVal Centralizador As String)
 
+        Dim xmlEvento As XmlTextWriter = Nothing
         Try
 
             Dim arquivo As String = MySettingsPathNFeXML & "\Reinf_eve_R1070.xml"
@@ -189,7 +195,7 @@ Public Class R1070Funcoes
             ' signing call left at this path.
             Dim arquivoEnvio As String = MySettingsPathNFeXML & "\Reinf_eve_R1070.xml"
             ' A Nothing encoding makes the writer emit UTF-8.
-            Dim xmlEvento As New XmlTextWriter(arquivo, Nothing)
+            xmlEvento = New XmlTextWriter(arquivo, Nothing)
 
             xmlEvento.WriteStartDocument()
 
@@ -296,10 +302,9 @@ Public Class R1070Funcoes
 
                 xmlEvento.WriteElementString("tpProc", tpProc)
                 xmlEvento.WriteElementString("nrProc", nrProc)
-                ' Unlike the other branches, exclusion writes the stored period text unconverted.
-                ' It must already be in year-month form.
-                xmlEvento.WriteElementString("iniValid", PeriodoDe)
-                xmlEvento.WriteElementString("fimValid", PeriodoAte)
+                ' Like the other branches, exclusion converts the stored period to year-month form.
+                xmlEvento.WriteElementString("iniValid", Format(CDate(PeriodoDe), "yyyy-MM"))
+                xmlEvento.WriteElementString("fimValid", Format(CDate(PeriodoAte), "yyyy-MM"))
 
                 xmlEvento.WriteEndElement()
                 xmlEvento.WriteEndElement()
@@ -330,6 +335,8 @@ Public Class R1070Funcoes
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown. XMLEvt then keeps its previous value.
             MsgBox(ex.Message)
+        Finally
+            If xmlEvento IsNot Nothing Then xmlEvento.Close()
         End Try
     End Sub
 
