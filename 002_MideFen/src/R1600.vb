@@ -146,6 +146,7 @@ Public Class R1600
             Me.cmd.CommandText = SQL
 
             Me.dtAdapter.SelectCommand = cmd
+            Me.DataSet.Clear()
             ' The connection is already open, so Fill leaves it open for the totals reader
             ' below.
             Me.dtAdapter.Fill(Me.DataSet, "Tabela")
