@@ -240,6 +240,7 @@ Public Class R1600WS
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
@@ -278,6 +279,7 @@ Public Class R1600WS
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet = New DataSet
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
