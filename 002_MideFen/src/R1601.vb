@@ -140,6 +140,7 @@ Public Class R1601
             cmd.Parameters.AddWithValue("@MES", Me.MES)
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
+            DataSet.Clear()
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
