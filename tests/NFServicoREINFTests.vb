@@ -173,4 +173,22 @@ Public Class NFServicoREINFTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub R2020ComProcesso_ProcessoDentroDoTomador()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r2020_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R As MideFen.R2010Funcoes = Evento(Of MideFen.R2010Funcoes)()
+        R.CaixaEntrada = Caixa : R.ID = "00001" : R.indRetif = "1" : R.nrRecibo = "" : R.perApur = "2018-03-01"
+        R.nrInsc = Caixa : R.tpProcRetPrinc = "1" : R.nrProcRetPrinc = "12345" : R.tpProcRetAdic = ""
+        R.DataSetItens = New System.Data.DataSet
+        R.DataSetItens.Tables.Add("Itens")
+        Try
+            Assert.ThrowsAny(Of Exception)(Sub() R.GeraR2020XML(Pasta, "", ""))
+
+            Assert.Equal("ideTomador", Pai(Pasta & "\Reinf_eve_R2020.xml", "infoProcRetPr"))
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
 End Class

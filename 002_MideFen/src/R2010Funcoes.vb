@@ -450,6 +450,8 @@ Public Class R2010Funcoes
       DB.ConnectionString = ConnectionStringCENTRALIZADOR
       If DB.State = ConnectionState.Closed Then DB.Open()
       cmd.Connection = DB
+      objTran = DB.BeginTransaction()
+      cmd.Transaction = objTran
 
       ' A save replaces any record with the same CaixaEntrada prefix, provider, year and month,
       ' whatever its ID, so at most one header per provider and month remains. Items are keyed by
@@ -536,6 +538,8 @@ Public Class R2010Funcoes
       cmd.CommandText = SQL
       cmd.ExecuteNonQuery()
 
+      objTran.Commit()
+
       ' Returns True on success; every failure is rethrown and never returned as False.
       Return True
 
@@ -544,6 +548,9 @@ Public Class R2010Funcoes
     Catch ex As Exception
       Throw New Exception("Mensagem: " & ex.Message)
     Finally
+      cmd.Transaction = Nothing
+      If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+      objTran = Nothing
       If DB.State = ConnectionState.Open Then DB.Close()
     End Try
 
@@ -556,6 +563,8 @@ Public Class R2010Funcoes
       DB.ConnectionString = ConnectionStringCENTRALIZADOR
       If DB.State = ConnectionState.Closed Then DB.Open()
       cmd.Connection = DB
+      objTran = DB.BeginTransaction()
+      cmd.Transaction = objTran
 
       ' This uses the same replace rule as SalvaR2010: one header per CaixaEntrada prefix,
       ' provider, year and month, whatever its ID.
@@ -675,6 +684,8 @@ Public Class R2010Funcoes
       cmd.CommandText = SQL
       cmd.ExecuteNonQuery()
 
+      objTran.Commit()
+
       Return True
 
     Catch ex As OleDbException
@@ -682,6 +693,9 @@ Public Class R2010Funcoes
     Catch ex As Exception
       Throw New Exception("Mensagem: " & ex.Message)
     Finally
+      cmd.Transaction = Nothing
+      If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+      objTran = Nothing
       If DB.State = ConnectionState.Open Then DB.Close()
     End Try
 
@@ -697,9 +711,10 @@ Public Class R2010Funcoes
     Dim PathInput As String = MySettingsPathNFeXML & "\Reinf_eve_R2010.xml"
     ' The result is always True; failures surface only as exceptions.
     GeraR2010XML = True
+    Dim textWriter As XmlTextWriter = Nothing
     Try
 
-      Dim textWriter As New XmlTextWriter(Nome, Nothing)
+      textWriter = New XmlTextWriter(Nome, Nothing)
       textWriter.WriteStartDocument()
 
       textWriter.WriteStartElement("Reinf")
@@ -821,6 +836,8 @@ Public Class R2010Funcoes
 
     Catch ex As Exception
       Throw New Exception("Mensagem: " & ex.Message)
+    Finally
+      If textWriter IsNot Nothing Then textWriter.Close()
     End Try
 
   End Function
@@ -833,10 +850,11 @@ Public Class R2010Funcoes
     Dim PathInput As String = MySettingsPathNFeXML & "\Reinf_eve_R2020.xml"
 
     GeraR2020XML = True
+    Dim textWriter As XmlTextWriter = Nothing
 
     Try
 
-      Dim textWriter As New XmlTextWriter(Nome, Nothing)
+      textWriter = New XmlTextWriter(Nome, Nothing)
       textWriter.WriteStartDocument()
 
       textWriter.WriteStartElement("Reinf")
@@ -906,9 +924,8 @@ Public Class R2010Funcoes
         textWriter.WriteEndElement() 'nfs
       Next
 
-      ' This closes ideTomador right after the invoices, so the process blocks below land inside
-      ' ideEstabPrest, not beside the totals.
-      textWriter.WriteEndElement()
+      ' ideTomador stays open after the invoices, so the process blocks below land inside it,
+      ' beside the totals.
 
       If tpProcRetPrinc.Trim.Length <> 0 Then
         textWriter.WriteStartElement("infoProcRetPr")
@@ -928,7 +945,8 @@ Public Class R2010Funcoes
         textWriter.WriteEndElement()
       End If
 
-      ' The remaining four closes end ideEstabPrest, infoServPrest, evtServPrest and Reinf.
+      ' The remaining five closes end ideTomador, ideEstabPrest, infoServPrest, evtServPrest and Reinf.
+      textWriter.WriteEndElement()
       textWriter.WriteEndElement()
       textWriter.WriteEndElement()
       textWriter.WriteEndElement()
@@ -945,6 +963,8 @@ Public Class R2010Funcoes
     Catch ex As Exception
 
       Throw New Exception("Mensagem: " & ex.Message)
+    Finally
+      If textWriter IsNot Nothing Then textWriter.Close()
     End Try
 
   End Function
