@@ -226,6 +226,8 @@ Public Class R2055Funcoes
             DB.ConnectionString = ConnectionStringCENTRALIZADOR
             If DB.State = ConnectionState.Closed Then DB.Open()
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
             SQL = "delete R2055REINF "
             SQL = SQL & "where ID = ?"
             SQL = SQL & " and Ano = ?"
@@ -287,12 +289,14 @@ Public Class R2055Funcoes
             ' keeping both lists in step.
             DefineParametros(Ano, Mes, CaixaEntrada, ID, indRetif, nrRecibo, tpInsc, nrInsc, tpInscAdq, nrInscAdq, tpInscProd, nrInscProd, indOpcCP, detAquis, Usuario, XMLEvt)
             cmd.ExecuteNonQuery()
+            objTran.Commit()
             Return True
         Catch ex As OleDb.OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
@@ -305,8 +309,9 @@ Public Class R2055Funcoes
         Dim XMLData As String = MySettingsPathNFeXML & "\Reinf_eve_R2055.xml"
         Dim xPath As String = MySettingsPathNFeXML & "\Reinf_eve_R2055.xml"
         GeraR2055XML = True
+        Dim writer As XmlTextWriter = Nothing
         Try
-            Dim writer As New XmlTextWriter(XMLData, Nothing)
+            writer = New XmlTextWriter(XMLData, Nothing)
             writer.WriteStartDocument()
             'Grupo Reinf - XML - Documento Raiz
             writer.WriteStartElement("Reinf")
@@ -392,6 +397,8 @@ Public Class R2055Funcoes
             XMLEvt = File.ReadAllText(xPath)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
+        Finally
+            If writer IsNot Nothing Then writer.Close()
         End Try
     End Function
     ''' <summary>
@@ -453,6 +460,8 @@ Public Class R2055Funcoes
             DB.ConnectionString = ConnectionStringCENTRALIZADOR
             If DB.State = ConnectionState.Closed Then DB.Open()
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
             SQL = "delete R2055REINFProcessos "
             SQL = SQL & " where  SUBSTRING(CaixaEntrada,0,8) = ?"
             SQL = SQL & " and ID = ?"
@@ -461,10 +470,11 @@ Public Class R2055Funcoes
             cmd.CommandText = SQL
             DefineParametros(Mid(CaixaEntrada, 1, 7), ID, Ano, Mes)
             cmd.ExecuteNonQuery()
-            ' Every row counted here, including a new-row placeholder, needs cells named
-            ' nrProcJud, codSusp, vlrCPNRet, vlrRatNRet and vlrSenarNRet with a value. A cell
+            ' Every row counted here, except the new-row placeholder, which is skipped, needs cells
+            ' named nrProcJud, codSusp, vlrCPNRet, vlrRatNRet and vlrSenarNRet with a value. A cell
             ' whose Value is Nothing fails at ToString.
             For index As Integer = 0 To datagridview1.Rows.Count - 1
+                If datagridview1.Rows(index).IsNewRow Then Continue For
                 SQL = "insert into R2055REINFProcessos ("
                 SQL += "Ano,"
                 SQL += "Mes,"
@@ -495,12 +505,14 @@ Public Class R2055Funcoes
                 DefineParametros(Ano, Mes, CaixaEntrada, ID, datagridview1.Rows(index).Cells("nrProcJud").Value.ToString, datagridview1.Rows(index).Cells("codSusp").Value.ToString, Usuario)
                 cmd.ExecuteNonQuery()
             Next
+            objTran.Commit()
             Return True
         Catch ex As OleDb.OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
