@@ -215,6 +215,9 @@ Public Class R2060Funcoes
 
             cmd.Connection = DB
 
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
+
             SQL = "delete R2060REINF "
             SQL = SQL & "where ID = " & Funcoes.aspas(ID)
             SQL = SQL & " and Ano = " & Funcoes.aspas(Ano)
@@ -265,6 +268,9 @@ Public Class R2060Funcoes
 
             cmd.ExecuteNonQuery()
 
+            objTran.Commit()
+            objTran = Nothing
+
             Return True
 
         Catch exDB As System.Data.OleDb.OleDbException
@@ -272,6 +278,11 @@ Public Class R2060Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            cmd.Transaction = Nothing
+            If objTran IsNot Nothing Then
+                objTran.Rollback()
+                objTran = Nothing
+            End If
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -291,9 +302,11 @@ Public Class R2060Funcoes
         Dim ReturnValue As Object
         ReturnValue = True
 
+        Dim writer As XmlTextWriter = Nothing
+
         Try
 
-            Dim writer As New XmlTextWriter(strArquivoXML, Nothing)
+            writer = New XmlTextWriter(strArquivoXML, Nothing)
             writer.WriteStartDocument()
             writer.WriteStartElement("Reinf")
             writer.WriteAttributeString("xmlns", "http://www.reinf.esocial.gov.br/schemas/evtTomadorServicos/v2_01_02")
@@ -323,6 +336,10 @@ Public Class R2060Funcoes
             XMLEvt = IO.File.ReadAllText(XMLAssinado)
 
         Catch ex As Exception
+
+            If writer IsNot Nothing Then
+                writer.Close()
+            End If
 
             Throw New Exception("Mensagem: " & ex.Message)
 
@@ -570,7 +587,6 @@ Public Class R2060Funcoes
             SQL = SQL & " and CaixaEntrada = " & Funcoes.aspas(Me.CaixaEntrada)
             SQL = SQL & " and Ano = " & Funcoes.aspas(Ano)
             SQL = SQL & " and Mes = " & Funcoes.aspas(Mes)
-            SQL = SQL & " and codAtivEcon = " & Funcoes.aspas(codAtivEcon)
 
             cmd.CommandText = SQL
 
@@ -582,7 +598,6 @@ Public Class R2060Funcoes
             SQL = SQL & " and CaixaEntrada = " & Funcoes.aspas(Me.CaixaEntrada)
             SQL = SQL & " and Ano = " & Funcoes.aspas(Ano)
             SQL = SQL & " and Mes = " & Funcoes.aspas(Mes)
-            SQL = SQL & " and codAtivEcon = " & Funcoes.aspas(codAtivEcon)
 
             cmd.CommandText = SQL
 
@@ -650,7 +665,7 @@ Public Class R2060Funcoes
                 SQL += Funcoes.aspas(datagridview1.Rows(i).Cells("tpAjuste").Value.ToString) & ","
                 SQL += Funcoes.aspas(datagridview1.Rows(i).Cells("codAjuste").Value.ToString) & ","
                 SQL += Funcoes.SQLDecimal(datagridview1.Rows(i).Cells("vlrAjuste").Value.ToString) & ","
-                SQL += Funcoes.SQLDecimal(datagridview1.Rows(i).Cells("descAjuste").Value.ToString) & ","
+                SQL += Funcoes.aspas(datagridview1.Rows(i).Cells("descAjuste").Value.ToString) & ","
                 SQL += Funcoes.aspas(datagridview1.Rows(i).Cells("dtAjuste").Value.ToString) & ")"
 
                 cmd.CommandText = SQL
