@@ -191,4 +191,15 @@ Public Class NFServicoREINFTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub R2070PessoaFisica1889_ProcessoJudicialForaDoInfoRRA()
+        Dim R As MideFen.R2070Funcoes = Evento(Of MideFen.R2070Funcoes)()
+        R.ID = "r2070_" & Guid.NewGuid.ToString("N") : R.codPgto = "1889" : R.tpInscBenef = "2" : R.CodPagtoClass = ""
+        R.GeraR2070XML()
+
+        Dim Xml = System.Xml.Linq.XDocument.Parse(R.XMLEvt)
+        Assert.Equal("pgtoPF", Xml.Descendants("infoProcJud").Single().Parent.Name.LocalName)
+        Assert.Equal("pgtoPF", Xml.Descendants("infoRRA").Single().Parent.Name.LocalName)
+    End Sub
+
 End Class

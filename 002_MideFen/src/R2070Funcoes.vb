@@ -295,6 +295,8 @@ Public Class R2070Funcoes
             End If
 
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
 
             SQL = "delete R2070REINF "
             SQL = SQL & " where CaixaEntrada = " & Funcoes.aspas(CaixaEntrada)
@@ -302,6 +304,8 @@ Public Class R2070Funcoes
                 SQL = SQL & " and ((NumDocNFS = " & Funcoes.aspas(NumDocNFS)
                 SQL = SQL & " and codPgto = " & Funcoes.aspas(codPgto)
                 SQL = SQL & " ) or (ID = " & Funcoes.aspas(ID) & "))"
+            Else
+                SQL = SQL & " and ID = " & Funcoes.aspas(ID)
             End If
 
             cmd.CommandText = SQL
@@ -483,6 +487,8 @@ Public Class R2070Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            objTran.Commit()
+
             Return True
 
         Catch ex As OleDb.OleDbException
@@ -490,6 +496,10 @@ Public Class R2070Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then
+                objTran.Rollback()
+            End If
+            cmd.Transaction = Nothing
             If DB.State = System.Data.ConnectionState.Open Then
                 DB.Close()
             End If
@@ -602,6 +612,7 @@ Public Class R2070Funcoes
                         Arquivo.WriteElementString("vlrAdvogado", vlrAdvogadoCJ)
                         Arquivo.WriteEndElement()
 
+                        Arquivo.WriteEndElement()
                         Arquivo.WriteEndElement()
                     End If
 
