@@ -51,10 +51,12 @@ Public Class R2098Funcoes
             ' block closing DB is what lets the next call set it again.
             DB.ConnectionString = ConnectionStringCENTRALIZADOR
             If DB.State = ConnectionState.Closed Then DB.Open()
+            objTran = DB.BeginTransaction()
             cmd.Connection = DB
-            ' Deleting first makes the save replace any row with the same ID and CaixaEntrada. No
+            cmd.Transaction = objTran
+            ' Deleting first makes the save replace any row with the same ID and CaixaEntrada. A
             ' transaction wraps the two statements, so if the insert fails the earlier row is
-            ' already gone.
+            ' kept.
             SQL = "delete R2098REINF "
             SQL = SQL + "where ID = " & Funcoes.aspas(ID)
             SQL = SQL + " and CaixaEntrada = " & Funcoes.aspas(CaixaEntrada)
@@ -88,6 +90,7 @@ Public Class R2098Funcoes
             SQL = SQL & Funcoes.aspas(XMLEvt) & ")"
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
+            objTran.Commit()
 
             Return True
         Catch ex As OleDbException
@@ -97,6 +100,7 @@ Public Class R2098Funcoes
         Catch ex As System.Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
