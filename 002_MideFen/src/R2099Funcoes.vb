@@ -159,8 +159,8 @@ Public Class R2099Funcoes
                 evtCPRB = RS("evtCPRB")
                 evtAquis = RS("evtAquis")
                 evtPgtos = RS("evtPgtos")
-                compSemMovto = RS("compSemMovto")
-                ' ToString turns a NULL in XMLEvt, Ano or Mes into an empty string.
+                compSemMovto = RS("compSemMovto").ToString
+                ' ToString turns a NULL in compSemMovto, XMLEvt, Ano or Mes into an empty string.
                 XMLEvt = RS("XMLEvt").ToString
 
                 ' These Ano and Mes values are what SalvaR2099 writes back, unlike R2098Funcoes,
