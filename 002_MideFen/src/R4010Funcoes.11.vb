@@ -13,12 +13,13 @@ Partial Public Class R4010Funcoes
         ' once the signing call returns.
         Dim NomeArquivoXMLAssinado As String = MySettingsPathNFeXML + "\Reinf_eve_R4010.xml"
         GeraR4010XML = True
+        Dim writer As XmlTextWriter = Nothing
 
         Try
             '********************************************************
             ' Aqui começa a gravação do Arquivo XML
             '********************************************************
-            Dim writer As New XmlTextWriter(NomeArquivoXML, Nothing)
+            writer = New XmlTextWriter(NomeArquivoXML, Nothing)
 
             ' Escreve o documento xml
             writer.WriteStartDocument()
@@ -402,6 +403,7 @@ Partial Public Class R4010Funcoes
             ' The signed text is kept in memory for sending.
             XMLEvt = File.ReadAllText(NomeArquivoXMLAssinado)
         Catch ex As Exception
+            If writer IsNot Nothing Then writer.Close()
             ' Only the message text is carried on, with a "Mensagem: " prefix. The original
             ' exception type and stack trace are not kept.
             Throw New Exception("Mensagem: " & ex.Message)
