@@ -202,4 +202,21 @@ Public Class NFServicoREINFTests
         Assert.Equal("pgtoPF", Xml.Descendants("infoRRA").Single().Parent.Name.LocalName)
     End Sub
 
+    <Fact>
+    Public Sub ValidacaoR4010_PeriodoVazio_VaiParaAsMensagens()
+        Dim R4010 As MideFen.R4010Funcoes = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.R4010Funcoes))
+        R4010.ID = "00001"
+        R4010.Ano = "2024"
+        R4010.Mes = "03"
+        R4010.indRetif = "1"
+        R4010.nrRecibo = ""
+        R4010.perApur = ""
+        Try
+            R4010.ValidaConteudo()
+        Catch ex As Exception
+            ' the check of the natures of income that follows needs the database
+        End Try
+        Assert.Contains("Período da Apuração informado não é  mesmo da Competência selecionada.", R4010.MensagemErro)
+    End Sub
+
 End Class

@@ -21,9 +21,9 @@ Partial Public Class R4010Funcoes
 
         If indRetif.Trim.Length = 0 Then MensagemErro += "Informe [1] para arquivo original ou [2] para arquivo de retificação" & vbCrLf
         If indRetif.Trim() = "2" And nrRecibo.Trim.Length = 0 Then MensagemErro += "O preenchimento do número do recibo é obrigatório em casos de arquivo de retificação." & vbCrLf
-        ' CDate runs outside the Try, so an unparseable perApur throws directly rather than as the
-        ' wrapped message below.
-        If CDate(perApur).Year <> Funcoes.MyVal(Ano) Or CDate(perApur).Month <> Funcoes.MyVal(Mes) Then MensagemErro += "Período da Apuração informado não é  mesmo da Competência selecionada." & vbCrLf
+        ' An empty or unparseable perApur is reported with the same message as a period outside
+        ' the selected competence.
+        If Not IsDate(perApur) OrElse CDate(perApur).Year <> Funcoes.MyVal(Ano) OrElse CDate(perApur).Month <> Funcoes.MyVal(Mes) Then MensagemErro += "Período da Apuração informado não é  mesmo da Competência selecionada." & vbCrLf
 
         'se todos os códigos de natureza do rendimento existem e não estão duplicados
         'lerá a tabela R4010REINFIdePgto, verificando se existe algum cod. nat rendimento sem o respectivo Sequencial_idePgto nas infos
