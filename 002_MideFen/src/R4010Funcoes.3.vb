@@ -305,6 +305,7 @@ Partial Public Class R4010Funcoes
     ''' returns False.
     ''' </summary>
     Public Function SalvaR4010()
+        Dim trans As OleDbTransaction = Nothing
         Try
 
             If Not (DB.State = ConnectionState.Closed) Then
@@ -314,6 +315,8 @@ Partial Public Class R4010Funcoes
             End If
 
             cmd.Connection = DB
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             ' Matches only ID, Ano and Mes, not the inbox, so saving replaces the record for that
             ' period whatever inbox it came from.
             SQL = "delete R4010REINF "
@@ -378,6 +381,7 @@ Partial Public Class R4010Funcoes
             AdicionaParametro(XMLEvt)
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
+            trans.Commit()
 
             Return True
         Catch ex As OleDb.OleDbException
@@ -386,6 +390,10 @@ Partial Public Class R4010Funcoes
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
             cmd.Parameters.Clear()
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then
+                trans.Rollback()
+            End If
+            cmd.Transaction = Nothing
             If (DB.State = ConnectionState.Open) Then
 
                 DB.Close()
@@ -405,6 +413,7 @@ Partial Public Class R4010Funcoes
     ''' dependents. Returns True or throws.
     ''' </summary>
     Public Function SalvaGridR4010IdeDep(datagridview1 As Windows.Forms.DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
 
             If Not (DB.State = ConnectionState.Closed) Then
@@ -414,6 +423,8 @@ Partial Public Class R4010Funcoes
             End If
 
             cmd.Connection = DB
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4010REINFIdeDep "
             SQL = SQL & " where  ID = ?"
             SQL = SQL & " and SUBSTRING(CaixaEntrada,0,8) = ?"
@@ -457,12 +468,15 @@ Partial Public Class R4010Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
         Catch ex As OleDb.OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             cmd.Parameters.Clear()
             If (DB.State = ConnectionState.Open) Then
 
