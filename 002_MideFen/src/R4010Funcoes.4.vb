@@ -5,6 +5,7 @@ Imports System.Data.SqlClient
 Partial Public Class R4010Funcoes
 
     Public Function SalvaGridR4010IdePgto(ByVal datagridview1 As System.Windows.Forms.DataGridView)
+        Dim tr As System.Data.IDbTransaction = Nothing
         Try
 
             If DB.State = ConnectionState.Closed Then
@@ -15,6 +16,8 @@ Partial Public Class R4010Funcoes
             cmd.Connection = DB
 
             '---------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
+            tr = DB.BeginTransaction()
+            CType(cmd, System.Data.IDbCommand).Transaction = tr
             SQL = "delete R4010REINFIdePgto "
             SQL = SQL & " where  ID = " & Funcoes.aspas(ID)
             SQL = SQL & " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -24,6 +27,8 @@ Partial Public Class R4010Funcoes
             cmd.ExecuteNonQuery()
 
             For i = 0 To datagridview1.Rows.Count - 1
+
+                If datagridview1.Rows(i).IsNewRow Then Continue For
 
                 SQL = "insert into R4010REINFIdePgto ("
                 SQL = SQL & "CaixaEntrada,"
@@ -47,6 +52,7 @@ Partial Public Class R4010Funcoes
 
             Next
 
+            tr.Commit()
             Return True
 
         Catch OleDbEx As OleDbException
@@ -54,6 +60,10 @@ Partial Public Class R4010Funcoes
         Catch ex As Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If tr IsNot Nothing Then
+                tr.Dispose()
+                CType(cmd, System.Data.IDbCommand).Transaction = Nothing
+            End If
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -61,6 +71,7 @@ Partial Public Class R4010Funcoes
     End Function
 
     Public Function SalvaGridR4010InfoPgto(ByVal datagridview1 As System.Windows.Forms.DataGridView)
+        Dim tr As System.Data.IDbTransaction = Nothing
         Try
 
             If DB.State = ConnectionState.Closed Then
@@ -73,6 +84,8 @@ Partial Public Class R4010Funcoes
             Dim strSequencialIdePgto As String = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
 
             '---------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
+            tr = DB.BeginTransaction()
+            CType(cmd, System.Data.IDbCommand).Transaction = tr
             SQL = "delete R4010REINFInfoPgto "
             SQL = SQL & " where  ID = " & Funcoes.aspas(ID)
             SQL = SQL & " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -83,6 +96,8 @@ Partial Public Class R4010Funcoes
             cmd.ExecuteNonQuery()
 
             For i = 0 To datagridview1.Rows.Count - 1
+
+                If datagridview1.Rows(i).IsNewRow Then Continue For
 
                 SQL = "insert into R4010REINFInfoPgto ("
                 SQL = SQL & "CaixaEntrada,"
@@ -128,6 +143,7 @@ Partial Public Class R4010Funcoes
 
             Next
 
+            tr.Commit()
             Return True
 
         Catch OleDbEx As OleDbException
@@ -135,6 +151,10 @@ Partial Public Class R4010Funcoes
         Catch ex As Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If tr IsNot Nothing Then
+                tr.Dispose()
+                CType(cmd, System.Data.IDbCommand).Transaction = Nothing
+            End If
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -142,6 +162,7 @@ Partial Public Class R4010Funcoes
     End Function
 
     Public Function SalvaGridR4010DetDed(ByVal datagridview1 As System.Windows.Forms.DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
 
             If DB.State = ConnectionState.Closed Then
@@ -154,6 +175,8 @@ Partial Public Class R4010Funcoes
             Dim strSequencialIdePgto As String = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
             Dim strSequencialInfoPgto As String = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             '---------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
             SQL = "delete R4010REINFDetDed "
             SQL = SQL & " where  ID = " & Funcoes.aspas(ID)
@@ -199,6 +222,7 @@ Partial Public Class R4010Funcoes
 
             Next
 
+            trans.Commit()
             Return True
 
         Catch OleDbEx As OleDbException
@@ -206,6 +230,8 @@ Partial Public Class R4010Funcoes
         Catch ex As Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -213,6 +239,7 @@ Partial Public Class R4010Funcoes
     End Function
 
     Public Function SalvaGridR4010DetDedBenefPen(ByVal datagridview1 As System.Windows.Forms.DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
 
             If DB.State = ConnectionState.Closed Then
@@ -226,6 +253,8 @@ Partial Public Class R4010Funcoes
             Dim strSequencialInfoPgto As String = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
             Dim strSequencialDetDed As String = datagridview1.Rows(0).Cells("Sequencial_detDed").Value.ToString
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             '---------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
             SQL = "delete R4010REINFDetDedBenefPen "
             SQL = SQL & " where  ID = " & Funcoes.aspas(ID)
@@ -268,6 +297,7 @@ Partial Public Class R4010Funcoes
 
             Next
 
+            trans.Commit()
             Return True
 
         Catch OleDbEx As OleDbException
@@ -275,6 +305,8 @@ Partial Public Class R4010Funcoes
         Catch ex As Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
