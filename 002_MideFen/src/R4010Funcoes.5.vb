@@ -2,12 +2,15 @@ Imports System.Data.OleDb
 Partial Public Class R4010Funcoes
 
     Function SalvaGridR4010RendIsento(ByVal datagridview1 As DataGridView)
+        Dim tr As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
                 DB.Open()
             End If
             cmd.Connection = DB
+            tr = DB.BeginTransaction()
+            cmd.Transaction = tr
             Dim Sequencial_idePgto As String
             Dim Sequencial_infoPgto As String
             Sequencial_idePgto = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
@@ -54,17 +57,22 @@ Partial Public Class R4010Funcoes
                 cmd.CommandText = SQL
                 cmd.ExecuteNonQuery()
             Next
+            tr.Commit()
+            tr = Nothing
             Return True
         Catch ex1 As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex1.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If tr IsNot Nothing AndAlso tr.Connection IsNot Nothing Then tr.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
 
     Function SalvaGridR4010InfoProcRet(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -75,6 +83,8 @@ Partial Public Class R4010Funcoes
             Dim Sequencial_infoPgto As String
             Sequencial_idePgto = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
             Sequencial_infoPgto = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apaga todos os dados encontados no Banco de Dados
             SQL = "delete R4010REINFInfoProcRet "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -125,17 +135,21 @@ Partial Public Class R4010Funcoes
                 cmd.CommandText = SQL
                 cmd.ExecuteNonQuery()
             Next
+            trans.Commit()
             Return True
         Catch ex1 As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex1.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
 
     Function SalvaGridR4010DedSusp(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -148,6 +162,8 @@ Partial Public Class R4010Funcoes
             Sequencial_idePgto = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
             Sequencial_infoPgto = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
             Sequencial_infoProcRet = datagridview1.Rows(0).Cells("Sequencial_infoProcRet").Value.ToString
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apaga todos os dados encontados no Banco de Dados
             SQL = "delete R4010REINFDedSusp "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -188,17 +204,21 @@ Partial Public Class R4010Funcoes
                 cmd.CommandText = SQL
                 cmd.ExecuteNonQuery()
             Next
+            trans.Commit()
             Return True
         Catch ex1 As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex1.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
 
     Function SalvaGridR4010DedSuspBenefPen(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -213,6 +233,8 @@ Partial Public Class R4010Funcoes
             Sequencial_infoPgto = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
             Sequencial_infoProcRet = datagridview1.Rows(0).Cells("Sequencial_infoProcRet").Value.ToString
             Sequencial_dedSusp = datagridview1.Rows(0).Cells("Sequencial_dedSusp").Value.ToString
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apaga todos os dados encontados no Banco de Dados
             SQL = "delete R4010REINFDedSuspBenefPen "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -256,12 +278,15 @@ Partial Public Class R4010Funcoes
                 cmd.CommandText = SQL
                 cmd.ExecuteNonQuery()
             Next
+            trans.Commit()
             Return True
         Catch ex1 As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex1.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
