@@ -3,6 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class R4010Funcoes
 
     Public Function SalvaGridR4010InfoRRA(ByVal Sequencial_idePgto As String, ByVal Sequencial_infoPgto As String)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -13,6 +14,8 @@ Partial Public Class R4010Funcoes
 
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4010REINFInfoRRA "
 
             SQL += " where  ID = " & Funcoes.aspas(ID)
@@ -66,6 +69,7 @@ Partial Public Class R4010Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch myerror As OleDb.OleDbException
@@ -77,6 +81,8 @@ Partial Public Class R4010Funcoes
             Throw New System.Exception("Mensagem: " & ex.Message)
 
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
 
             If DB.State = ConnectionState.Open Then
 
@@ -90,6 +96,7 @@ Partial Public Class R4010Funcoes
 
     Public Function SalvaGridR4010InfoRRAIdeAdv(ByVal datagridview1 As DataGridView)
 
+        Dim transacao As OleDbTransaction = Nothing
         Dim Sequencial_idePgto As String
         Dim Sequencial_infoPgto As String
         Dim cont As Integer
@@ -107,6 +114,9 @@ Partial Public Class R4010Funcoes
             ' Pega a Informação da Primeira Linha para a Chave Primaria
             Sequencial_idePgto = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
             Sequencial_infoPgto = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
+
+            transacao = DB.BeginTransaction()
+            cmd.Transaction = transacao
 
             SQL = "delete R4010REINFInfoRRAIdeAdv "
 
@@ -160,17 +170,25 @@ Partial Public Class R4010Funcoes
 
             Loop
 
+            transacao.Commit()
+
             Return True
 
         Catch myerror As OleDb.OleDbException
+
+            If transacao IsNot Nothing AndAlso transacao.Connection IsNot Nothing Then transacao.Rollback()
 
             Throw New System.Exception("Mensagem do Banco de Dados: " & myerror.Message)
 
         Catch ex As Exception
 
+            If transacao IsNot Nothing AndAlso transacao.Connection IsNot Nothing Then transacao.Rollback()
+
             Throw New System.Exception("Mensagem: " & ex.Message)
 
         Finally
+
+            cmd.Transaction = Nothing
 
             If DB.State = ConnectionState.Open Then
 
@@ -183,6 +201,7 @@ Partial Public Class R4010Funcoes
     End Function
 
     Public Function SalvaGridR4010InfoProcJud(ByVal Sequencial_idePgto As String, ByVal Sequencial_infoPgto As String)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -193,6 +212,8 @@ Partial Public Class R4010Funcoes
 
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4010REINFInfoProcJud "
 
             SQL += " where  ID = " & Funcoes.aspas(ID)
@@ -242,6 +263,7 @@ Partial Public Class R4010Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch myerror As OleDb.OleDbException
@@ -253,6 +275,8 @@ Partial Public Class R4010Funcoes
             Throw New System.Exception("Mensagem: " & ex.Message)
 
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
 
             If DB.State = ConnectionState.Open Then
 
@@ -265,6 +289,7 @@ Partial Public Class R4010Funcoes
     End Function
 
     Public Function SalvaGridR4010InfoProcJudIdeAdv(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
 
         Dim Sequencial_idePgto As String
         Dim Sequencial_infoPgto As String
@@ -284,6 +309,8 @@ Partial Public Class R4010Funcoes
             Sequencial_idePgto = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
             Sequencial_infoPgto = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4010REINFInfoProcJudIdeAdv "
 
             SQL += " where  ID = " & Funcoes.aspas(ID)
@@ -336,6 +363,7 @@ Partial Public Class R4010Funcoes
 
             Loop
 
+            trans.Commit()
             Return True
 
         Catch myerror As OleDb.OleDbException
@@ -347,6 +375,8 @@ Partial Public Class R4010Funcoes
             Throw New System.Exception("Mensagem: " & ex.Message)
 
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
 
             If DB.State = ConnectionState.Open Then
 
