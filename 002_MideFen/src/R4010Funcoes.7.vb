@@ -7,12 +7,15 @@ Imports MideFen.TORROREXMonitorFuncoes.Globais
 Partial Public Class R4010Funcoes
 
     Public Function SalvaGridR4010InfoPgtoExt(ByVal Sequencial_idePgto As String, ByVal Sequencial_infoPgto As String)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
                 DB.Open()
             End If
             cmd.Connection = DB
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4010REINFInfoPgtoExt "
             SQL += " where  ID = " & Funcoes.aspas(ID)
             SQL += " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -63,12 +66,15 @@ Partial Public Class R4010Funcoes
             SQL += ")"
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
+            trans.Commit()
             Return True
         Catch ex As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " + ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " + ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -77,12 +83,15 @@ Partial Public Class R4010Funcoes
 
 
     Public Function SalvaGridR4010IdeOpSaude(ByVal datagridview1 As DataGridView)
+        Dim Trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
                 DB.Open()
             End If
             cmd.Connection = DB
+            Trans = DB.BeginTransaction()
+            cmd.Transaction = Trans
             SQL = "delete R4010REINFIdeOpSaude "
             SQL += " where  ID = " & Funcoes.aspas(ID)
             SQL += " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -116,12 +125,17 @@ Partial Public Class R4010Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            Trans.Commit()
             Return True
         Catch ex As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " + ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " + ex.Message)
         Finally
+            cmd.Transaction = Nothing
+            If Trans IsNot Nothing Then
+                Trans.Dispose()
+            End If
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -129,6 +143,7 @@ Partial Public Class R4010Funcoes
     End Function
 
     Public Function SalvaGridR4010InfoReemb(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -137,6 +152,8 @@ Partial Public Class R4010Funcoes
             cmd.Connection = DB
             Dim Sequencial_ideOpSaude As String
             Sequencial_ideOpSaude = datagridview1.Rows(0).Cells("Sequencial_ideOpSaude").Value.ToString
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4010REINFInfoReemb "
             SQL += " where  ID = " & Funcoes.aspas(ID)
             SQL += " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -175,18 +192,22 @@ Partial Public Class R4010Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
         Catch ex As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " + ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " + ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
         End Try
     End Function
     Public Function SalvaGridR4010InfoDependPl(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -195,6 +216,8 @@ Partial Public Class R4010Funcoes
             cmd.Connection = DB
             Dim Sequencial_ideOpSaude As String
             Sequencial_ideOpSaude = datagridview1.Rows(0).Cells("Sequencial_ideOpSaude").Value.ToString
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4010REINFInfoDependPl "
             SQL += " where  ID = " & Funcoes.aspas(ID)
             SQL += " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -229,12 +252,15 @@ Partial Public Class R4010Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
         Catch ex As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " + ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " + ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
