@@ -4,6 +4,8 @@ Partial Public Class R4010Funcoes
 
     Public Function SalvaGridR4010InfoReembDep(ByVal datagridview1 As System.Windows.Forms.DataGridView)
 
+        Dim tr As OleDbTransaction = Nothing
+
         Try
 
             If DB.State = ConnectionState.Closed Then
@@ -12,6 +14,8 @@ Partial Public Class R4010Funcoes
             End If
 
             cmd.Connection = DB
+            tr = DB.BeginTransaction()
+            cmd.Transaction = tr
 
             Dim Sequencial_ideOpSaude As String = datagridview1.Rows(0).Cells("Sequencial_ideOpSaude").Value.ToString()
             Dim Sequencial_infoDependPl As String = datagridview1.Rows(0).Cells("Sequencial_infoDependPl").Value.ToString()
@@ -29,6 +33,8 @@ Partial Public Class R4010Funcoes
             cmd.ExecuteNonQuery()
 
             For I As Integer = 0 To datagridview1.Rows.Count - 1
+
+                If datagridview1.Rows(I).IsNewRow Then Continue For
 
                 SQL = "insert into R4010REINFInfoReembDep ("
 
@@ -64,6 +70,8 @@ Partial Public Class R4010Funcoes
 
             Next
 
+            tr.Commit()
+
             Return True
 
         Catch ex As OleDbException
@@ -75,6 +83,11 @@ Partial Public Class R4010Funcoes
             Throw New Exception("Mensagem: " & ex.Message)
 
         Finally
+
+            If tr IsNot Nothing AndAlso tr.Connection IsNot Nothing Then
+                tr.Rollback()
+            End If
+            cmd.Transaction = Nothing
 
             If DB.State = ConnectionState.Open Then
                 DB.Close()
