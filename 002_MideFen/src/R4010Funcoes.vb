@@ -279,9 +279,23 @@ Partial Public Class R4010Funcoes
             cmd.Parameters.Clear()
             AdicionaParametro(ID)
             cmd.CommandText = SQL
+            indRetif = ""
+            nrRecibo = ""
+            perApur = ""
+            tpInsc = ""
+            nrInsc = ""
+            natJur = ""
+            tpInscEstab = ""
+            nrInscEstab = ""
+            cpfBenef = ""
+            nmBenef = ""
+            ideEvtAdic = ""
+            XMLEvt = ""
+            Ano = ""
+            Mes = ""
             RS = cmd.ExecuteReader
-            ' If no row matches, every header field keeps its previous value, and the child loads
-            ' below then filter with those older Ano and Mes.
+            ' If no row matches, every header field stays empty, and the child loads below then
+            ' filter with empty Ano and Mes.
             While RS.Read
                 ID = RS("ID")
                 indRetif = RS("indRetif").ToString
