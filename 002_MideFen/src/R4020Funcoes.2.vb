@@ -242,6 +242,8 @@ Partial Public Class R4020Funcoes
 
     Public Function SalvaR4020()
 
+        Dim trans As OleDbTransaction = Nothing
+
         Try
 
             If DB.State = ConnectionState.Closed Then
@@ -252,6 +254,9 @@ Partial Public Class R4020Funcoes
             End If
 
             cmd.Connection = DB
+
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
 
             SQL = "delete R4020REINF "
             SQL = SQL & "where ID = " & Funcoes.aspas(ID)
@@ -319,6 +324,8 @@ Partial Public Class R4020Funcoes
 
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
+
             Return True
 
         Catch ex As OleDb.OleDbException
@@ -326,6 +333,11 @@ Partial Public Class R4020Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then
+                trans.Rollback()
+            End If
+            cmd.Transaction = Nothing
 
             If DB.State = ConnectionState.Open Then
                 DB.Close()
@@ -379,6 +391,8 @@ Partial Public Class R4020Funcoes
 
     Public Function SalvaGridR4020IdePgto(ByVal datagridview1 As DataGridView)
 
+        Dim trans As OleDbTransaction = Nothing
+
         Try
 
             If DB.State = ConnectionState.Closed Then
@@ -389,6 +403,9 @@ Partial Public Class R4020Funcoes
             End If
 
             cmd.Connection = DB
+
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
 
             SQL = "delete R4020REINFIdePgto "
             SQL = SQL & " where  ID = " & Funcoes.aspas(ID)
@@ -431,6 +448,8 @@ Partial Public Class R4020Funcoes
 
             Next
 
+            trans.Commit()
+
             Return True
 
         Catch ex As OleDb.OleDbException
@@ -438,6 +457,11 @@ Partial Public Class R4020Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then
+                trans.Rollback()
+            End If
+            cmd.Transaction = Nothing
 
             If DB.State = ConnectionState.Open Then
                 DB.Close()

@@ -19,6 +19,7 @@ Partial Public Class R4020Funcoes
 
 
     Public Function SalvaItemR4020IdePgto(Sequencial As String, natRend As String, observ As String)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
             If DB.State = ConnectionState.Closed Then
@@ -29,6 +30,8 @@ Partial Public Class R4020Funcoes
             cmd.Connection = DB
 
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4020REINFIdePgto "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
             SQL &= " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -62,6 +65,7 @@ Partial Public Class R4020Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -69,12 +73,15 @@ Partial Public Class R4020Funcoes
         Catch ex As Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Function
 
     Public Function SalvaGridR4020InfoPgto(datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
             If DB.State = ConnectionState.Closed Then
@@ -87,6 +94,8 @@ Partial Public Class R4020Funcoes
             Dim Sequencial_idePgto As String = datagridview1.Rows.Item(0).Cells("Sequencial_idePgto").Value.ToString()
 
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4020REINFInfoPgto "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
             SQL &= " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -139,6 +148,7 @@ Partial Public Class R4020Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -146,12 +156,15 @@ Partial Public Class R4020Funcoes
         Catch ex As Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Function
 
     Public Function SalvaItemR4020InfoPgto(Sequencial_idePgto As String, Sequencial_infoPgto As String, dtFG As String, vlrBruto As String, indFciScp As String, nrInscFciScp As String, percSCP As String, indJud As String, paisResidExt As String)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
             If DB.State = ConnectionState.Closed Then
@@ -162,6 +175,8 @@ Partial Public Class R4020Funcoes
             cmd.Connection = DB
 
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4020REINFInfoPgto "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
             SQL &= " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -215,6 +230,7 @@ Partial Public Class R4020Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -222,6 +238,8 @@ Partial Public Class R4020Funcoes
         Catch ex As Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 

@@ -307,10 +307,10 @@ Public Class R4040Funcoes
         End Try
     End Sub
     ''' <summary>
-    ''' Returns True on success, and any error is thrown, so False is never returned. There is no
-    ''' transaction, so a failure after the delete leaves the header removed.
+    ''' Returns True on success, and any error is thrown, so False is never returned.
     ''' </summary>
     Public Function SalvaR4040()
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -319,6 +319,8 @@ Public Class R4040Funcoes
 
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             ' The header is replaced by delete-then-insert. Rows with this ID, Ano and Mes are
             ' removed whatever their inbox, and child tables are not touched here.
             SQL = "delete R4040REINF "
@@ -368,6 +370,7 @@ Public Class R4040Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -375,6 +378,8 @@ Public Class R4040Funcoes
         Catch ex As System.Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
@@ -382,6 +387,7 @@ Public Class R4040Funcoes
     ''' Replaces all ideNat rows of the record with the grid rows. It returns True or throws.
     ''' </summary>
     Public Function SalvaR4040IdeNat(datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -390,6 +396,8 @@ Public Class R4040Funcoes
 
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             ' Only ideNat rows are removed, and their payment and process rows stay. Sequencial
             ' values kept in the grid still link to those children.
             SQL = "delete R4040REINFIdeNat "
@@ -424,6 +432,7 @@ Public Class R4040Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -431,6 +440,8 @@ Public Class R4040Funcoes
         Catch ex As System.Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
@@ -438,6 +449,7 @@ Public Class R4040Funcoes
     ''' Replaces the payments of one ideNat with the grid rows. It returns True or throws.
     ''' </summary>
     Public Function SalvaR4040InfoPgto(datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -451,6 +463,8 @@ Public Class R4040Funcoes
             ' belong to the same ideNat.
             Dim Sequencial_ideNat As String = datagridview1.Rows(0).Cells("Sequencial_ideNat").Value.ToString
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4040REINFInfoPgto "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
             SQL &= " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -492,6 +506,7 @@ Public Class R4040Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -499,6 +514,8 @@ Public Class R4040Funcoes
         Catch ex As System.Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function
@@ -506,6 +523,7 @@ Public Class R4040Funcoes
     ''' Replaces the process rows of one payment with the grid rows. It returns True or throws.
     ''' </summary>
     Public Function SalvaR4040InfoProcRet(datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -519,6 +537,8 @@ Public Class R4040Funcoes
             Dim Sequencial_ideNat As String = datagridview1.Rows(0).Cells("Sequencial_ideNat").Value.ToString
             Dim Sequencial_infoPgto As String = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4040REINFInfoProcRet "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
             SQL &= " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -566,6 +586,7 @@ Public Class R4040Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -573,6 +594,8 @@ Public Class R4040Funcoes
         Catch ex As System.Exception
             Throw New System.Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Function

@@ -332,6 +332,7 @@ Public Class R4080Funcoes
     End Function
 
     Public Function SalvaR4080()
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -341,6 +342,8 @@ Public Class R4080Funcoes
             End If
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4080REINF "
             SQL &= "where ID = " & Funcoes.aspas(ID)
             SQL &= " and Ano = " & Funcoes.aspas(Ano)
@@ -388,6 +391,7 @@ Public Class R4080Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -395,12 +399,15 @@ Public Class R4080Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Function
 
     Public Function SalvaGridR4080IdeRend(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -410,6 +417,8 @@ Public Class R4080Funcoes
             End If
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apagando os dados existentes para que não haja duplicidades
             SQL = "delete R4080REINFIdeRend "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -444,6 +453,7 @@ Public Class R4080Funcoes
 
             Next
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -451,6 +461,8 @@ Public Class R4080Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
@@ -458,6 +470,7 @@ Public Class R4080Funcoes
     Public Function SalvaItemR4080IdeRend(ByVal Sequencial As String,
                                           ByVal natRend As String,
                                           ByVal observ As String)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -467,6 +480,8 @@ Public Class R4080Funcoes
             End If
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apagando os dados existentes para que não haja duplicidades
             SQL = "delete R4080REINFIdeRend "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -496,6 +511,7 @@ Public Class R4080Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -503,12 +519,15 @@ Public Class R4080Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Function
 
     Public Function SalvaGridR4080InfoRec(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -521,6 +540,8 @@ Public Class R4080Funcoes
             Dim _Sequencial_ideRend As String = datagridview1.Rows(0).Cells("Sequencial_ideRend").Value.ToString()
 
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apagando os dados existentes para que não haja duplicidades
             SQL = "delete R4080REINFInfoRec "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -562,6 +583,7 @@ Public Class R4080Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -569,6 +591,8 @@ Public Class R4080Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
@@ -579,6 +603,7 @@ Public Class R4080Funcoes
                                           ByVal vlrBruto As String,
                                           ByVal vlrBaseIR As String,
                                           ByVal vlrIR As String)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -588,6 +613,8 @@ Public Class R4080Funcoes
             End If
             cmd.Connection = DB
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apagando os dados existentes para que não haja duplicidades
             SQL = "delete R4080REINFInfoRec "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -625,6 +652,7 @@ Public Class R4080Funcoes
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -632,12 +660,15 @@ Public Class R4080Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Function
 
     Public Function SalvaGridR4080InfoProcRet(ByVal datagridview1 As DataGridView)
+        Dim trans As OleDbTransaction = Nothing
 
         Try
 
@@ -651,6 +682,8 @@ Public Class R4080Funcoes
             Dim _Sequencial_infoRec As String = datagridview1.Rows(0).Cells("Sequencial_infoRec").Value.ToString()
 
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             'Apagando os dados existentes para que não haja duplicidades
             SQL = "delete R4080REINFInfoProcRet "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -699,6 +732,7 @@ Public Class R4080Funcoes
 
             Next
 
+            trans.Commit()
             Return True
 
         Catch ex As OleDbException
@@ -706,6 +740,8 @@ Public Class R4080Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
