@@ -6,6 +6,7 @@ Partial Public Class R4020Funcoes
 #Region "Grava Itens dos Grids no Banco de Dados"
 
     Function SalvaGridR4020InfoProcRet(ByVal datagridview1 As System.Windows.Forms.DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -16,6 +17,9 @@ Partial Public Class R4020Funcoes
 
             Dim Sequencial_idePgto As String = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
             Dim Sequencial_infoPgto As String = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
+
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
 
             SQL = "delete R4020REINFInfoProcRet "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
@@ -80,6 +84,8 @@ Partial Public Class R4020Funcoes
                 cmd.ExecuteNonQuery()
             Next
 
+            trans.Commit()
+            trans = Nothing
 
             Return True
         Catch ex As OleDbException
@@ -87,6 +93,10 @@ Partial Public Class R4020Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing Then
+                trans.Rollback()
+            End If
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
@@ -131,6 +141,7 @@ Partial Public Class R4020Funcoes
 
 
     Function SalvaGridR4020InfoProcJudIdeAdv(ByVal datagridview1 As System.Windows.Forms.DataGridView)
+        Dim trans As OleDbTransaction = Nothing
         Try
             If DB.State = ConnectionState.Closed Then
                 DB.ConnectionString = ConnectionStringCENTRALIZADOR
@@ -142,6 +153,8 @@ Partial Public Class R4020Funcoes
             Dim Sequencial_idePgto As String = datagridview1.Rows(0).Cells("Sequencial_idePgto").Value.ToString
             Dim Sequencial_infoPgto As String = datagridview1.Rows(0).Cells("Sequencial_infoPgto").Value.ToString
 
+            trans = DB.BeginTransaction()
+            cmd.Transaction = trans
             SQL = "delete R4020REINFInfoProcJudIdeAdv "
             SQL &= " where  ID = " & Funcoes.aspas(ID)
             SQL &= " and SUBSTRING(CaixaEntrada,0,8) = " & Funcoes.aspas(Mid(CaixaEntrada, 1, 7))
@@ -182,12 +195,15 @@ Partial Public Class R4020Funcoes
             Next
 
 
+            trans.Commit()
             Return True
         Catch ex As OleDbException
             Throw New Exception("Mensagem do Banco de Dados: " & ex.Message)
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
