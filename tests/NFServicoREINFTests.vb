@@ -219,4 +219,24 @@ Public Class NFServicoREINFTests
         Assert.Contains("Período da Apuração informado não é  mesmo da Competência selecionada.", R4010.MensagemErro)
     End Sub
 
+    <Fact>
+    Public Sub GeracaoXMLR4020_ComErro_NaoPrendeOArquivoDoEvento()
+        ' Mono's OleDbConnection constructor throws, so R4020Funcoes' field initializers can't run
+        ' here; the event's period is read before any database call.
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r4020_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R4020 As MideFen.R4020Funcoes = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.R4020Funcoes))
+        R4020.ID = "00001"
+        R4020.indRetif = "1"
+        R4020.nrRecibo = ""
+        R4020.perApur = ""
+        Try
+            Assert.Throws(Of Exception)(Function() R4020.GeraR4020XML(Pasta, "", ""))
+            ' The next generation writes the same file.
+            File.WriteAllText(Path.Combine(Pasta, "Reinf_eve_R4020.xml"), "")
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
 End Class

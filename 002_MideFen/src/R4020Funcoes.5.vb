@@ -326,11 +326,12 @@ Partial Public Class R4020Funcoes
         MyFileNameAssinado = MySettingsPathNFeXML & "\Reinf_eve_R4020.xml"
 
         GeraR4020XML = True
+        Dim TextWriter As XmlTextWriter = Nothing
 
         Try
 
             'Inicia nova geração do arquivo XML
-            Dim TextWriter As New XmlTextWriter(MyFileName, Nothing)
+            TextWriter = New XmlTextWriter(MyFileName, Nothing)
 
             TextWriter.WriteStartDocument()
             TextWriter.WriteStartElement("Reinf")
@@ -575,7 +576,7 @@ Partial Public Class R4020Funcoes
 
                         TextWriter.WriteElementString("indNIF", Me.infoPgtoExt_indNIF)
 
-                        If infoPgtoExt_indNIF.Trim.Length > 0 Then
+                        If Not String.IsNullOrWhiteSpace(Me.infoPgtoExt_nifBenef) Then
                             TextWriter.WriteElementString("nifBenef", Me.infoPgtoExt_nifBenef)
                         End If
 
@@ -633,6 +634,10 @@ Partial Public Class R4020Funcoes
 
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
+        Finally
+            If TextWriter IsNot Nothing AndAlso TextWriter.WriteState <> WriteState.Closed Then
+                TextWriter.Close()
+            End If
         End Try
 
     End Function
