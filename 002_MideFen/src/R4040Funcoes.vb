@@ -825,10 +825,12 @@ Public Class R4040Funcoes
 
         GeraR4040XML = True
 
+        Dim writer As XmlTextWriter = Nothing
+
         Try
             ' With a Nothing encoding, XmlTextWriter writes UTF-8 and leaves the encoding
             ' attribute out of the declaration.
-            Dim writer As New XmlTextWriter(NomeArquivoXML, Nothing)
+            writer = New XmlTextWriter(NomeArquivoXML, Nothing)
 
             writer.WriteStartDocument()
 
@@ -958,6 +960,7 @@ Public Class R4040Funcoes
             Me.XMLEvt = File.ReadAllText(NomeArquivoXMLAssinado)
 
         Catch ex As System.Exception
+            If writer IsNot Nothing Then writer.Close()
             Throw New System.Exception("Mensagem: " & ex.Message)
 
         End Try
