@@ -957,10 +957,11 @@ Public Class R4080Funcoes
         Dim XMLEvento_sem_assinatura As String = MySettingsPathNFeXML & "\Reinf_eve_R4080.xml"
 
         GeraR4080XML = True
+        Dim writer As XmlTextWriter = Nothing
 
         Try
 
-            Dim writer As XmlTextWriter = New XmlTextWriter(NomeArquivoXML, Nothing)
+            writer = New XmlTextWriter(NomeArquivoXML, Nothing)
             writer.WriteStartDocument()
             writer.WriteStartElement("Reinf")
 
@@ -1067,6 +1068,7 @@ Public Class R4080Funcoes
             XMLEvt = System.IO.File.ReadAllText(XMLEvento_sem_assinatura)
 
         Catch ex As Exception
+            If writer IsNot Nothing AndAlso writer.WriteState <> WriteState.Closed Then writer.Close()
             Throw New Exception("Mensagem: " & ex.Message)
         End Try
 
