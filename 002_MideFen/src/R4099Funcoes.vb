@@ -262,6 +262,8 @@ Public Class R4099Funcoes
             DB.ConnectionString = ConnectionStringCENTRALIZADOR
             If DB.State = ConnectionState.Closed Then DB.Open()
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
 
             SQL = "delete R4099REINF "
             SQL += "where ID = " & Funcoes.aspas(ID)
@@ -304,6 +306,7 @@ Public Class R4099Funcoes
             SQL += Funcoes.aspas(XMLEvt) & ")"
             cmd.CommandText = SQL
             cmd.ExecuteNonQuery()
+            objTran.Commit()
 
             Return True
         Catch ex1 As OleDbException
@@ -311,6 +314,10 @@ Public Class R4099Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then
+                objTran.Rollback()
+            End If
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then
                 DB.Close()
             End If
