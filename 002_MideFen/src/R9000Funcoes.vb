@@ -128,6 +128,8 @@ Public Class R9000Funcoes
             DB.ConnectionString = ConnectionStringCENTRALIZADOR
             If DB.State = ConnectionState.Closed Then DB.Open()
             cmd.Connection = DB
+            objTran = DB.BeginTransaction()
+            cmd.Transaction = objTran
 
             ' Deleting first leaves one row per ID and inbox, so a repeated save replaces the
             ' earlier one.
@@ -185,6 +187,7 @@ Public Class R9000Funcoes
             cmd.Parameters.AddWithValue("?", If(Usuario, ""))
             cmd.Parameters.AddWithValue("?", If(XMLEvt, ""))
             cmd.ExecuteNonQuery()
+            objTran.Commit()
 
             SalvaR9000 = True
 
@@ -193,6 +196,9 @@ Public Class R9000Funcoes
         Catch ex As Exception
             Throw New Exception("Mensagem: " & ex.Message)
         Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection IsNot Nothing Then objTran.Rollback()
+            objTran = Nothing
+            cmd.Transaction = Nothing
             If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
