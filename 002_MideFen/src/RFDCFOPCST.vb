@@ -36,7 +36,7 @@ Public Class RFDCFOPCST
             Dim objCFOPCST As New CFOPCST(MySettingsConnectionStringSPED, CaixaEntrada)
             ' A True result lets the insert go ahead; False is reported as an already registered
             ' pair.
-            If objCFOPCST.SelectRegistro(cmbCFOP.Text.Split("-")(cmbCFOP.Text.Split("-").Length - 1).Trim, txtCST.Text.Trim, IndAtiv) Then
+            If objCFOPCST.SelectRegistro(cmbCFOP.Text.Split("-")(0).Trim, txtCST.Text.Trim, IndAtiv) Then
                 objCFOPCST.CFO = cmbCFOP.Text.Split("-")(0)
                 objCFOPCST.CST = txtCST.Text.Trim
                 objCFOPCST.IndAtiv = IndAtiv
