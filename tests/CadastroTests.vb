@@ -19,4 +19,19 @@ Public Class CadastroTests
         Assert.False(Funcoes.ValidaCNPJ_CPF("5299822472"))
     End Sub
 
+    ' The CFOP x UsoItem register takes a single digit 1 to 7: "1.5" is refused and cleared, not
+    ' stored. Mono's OleDbConnection constructor throws, so the screen's field initializers can't
+    ' run here; the check reads only its two boxes.
+    <Fact>
+    Public Sub CFOPUsoItem_UsoItemFracionarioERecusado()
+        Dim Tela As RFDCFOPUsoItem = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(RFDCFOPUsoItem))
+        Dim Campo = Function(Nome As String) GetType(RFDCFOPUsoItem).GetProperty(Nome, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        Dim UsoItem As New System.Windows.Forms.TextBox With {.Text = "1.5"}
+        Campo("txtUsoItem").SetValue(Tela, UsoItem)
+        Campo("lblDescUsoItem").SetValue(Tela, New System.Windows.Forms.Label)
+        Dim Valida = GetType(RFDCFOPUsoItem).GetMethod("TextBox2_TextChanged", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Mensagens.Durante(Nothing, Sub() Valida.Invoke(Tela, {UsoItem, EventArgs.Empty}))
+        Assert.Equal("", UsoItem.Text)
+    End Sub
+
 End Class

@@ -23,11 +23,11 @@ Public Class RFDCFOPUsoItem
 
     ''' <summary>
     ''' This runs on LostFocus, not on TextChanged. Val reads only the leading number, so text with
-    ''' no leading digits gives 0 and is rejected. Only 1 to 7 is accepted.
+    ''' no leading digits gives 0 and is rejected. Only a single digit 1 to 7 is accepted.
     ''' </summary>
     Private Sub TextBox2_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtUsoItem.LostFocus
         If txtUsoItem.Text <> "" Then
-            If Val(txtUsoItem.Text.Trim) <= 0 Or Val(txtUsoItem.Text.Trim) > 7 Then
+            If txtUsoItem.Text.Trim.Length <> 1 Or Val(txtUsoItem.Text.Trim) <= 0 Or Val(txtUsoItem.Text.Trim) > 7 Then
                 MsgBox("UsoItem Inválido.", MsgBoxStyle.Exclamation, "ERRO")
                 txtUsoItem.Text = ""
                 Return
@@ -59,6 +59,11 @@ Public Class RFDCFOPUsoItem
         Dim CaixaEntrada As String
         Dim NomeServidor As String
         Dim FlagErro As Boolean
+
+        If cmbCFOP.Text.Trim = "" Or txtUsoItem.Text.Trim = "" Then
+            MsgBox("Informe o CFOP e o UsoItem.", MsgBoxStyle.Exclamation, "ERRO")
+            Return
+        End If
 
         If MsgBox("Deseja Salvar os Dados?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Return
 
@@ -250,11 +255,12 @@ Public Class RFDCFOPUsoItem
                     Caixas_Temp += Funcoes.aspas(VetArray(linha).ToString.Trim) & ","
                 End If
             Next
-            ' This drops the trailing comma. If no entry matched, the length passed is -1, Mid
-            ' throws, and Load has no handler.
-            Caixas_Temp = Mid(Caixas_Temp, 1, Caixas_Temp.Length - 1)
+            ' This drops the trailing comma. If no entry matched, no bases are loaded.
+            If Caixas_Temp.Length > 0 Then
+                Caixas_Temp = Mid(Caixas_Temp, 1, Caixas_Temp.Length - 1)
 
-            Funcoes.PopulaTabelaBasesDormenia(MySettingsConnectionStringMYGASGER, Caixas_Temp, DataSet)
+                Funcoes.PopulaTabelaBasesDormenia(MySettingsConnectionStringMYGASGER, Caixas_Temp, DataSet)
+            End If
         End If
 
         For lin As Integer = 0 To DataSet.Tables("TabelaBasesSPED").Rows.Count - 1

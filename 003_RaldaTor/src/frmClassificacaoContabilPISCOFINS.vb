@@ -85,19 +85,20 @@ Public Class frmClassificacaoContabilPISCOFINS
                     CaixasFilhasdoDormenia += Funcoes.aspas(CaixasFilhas(II).ToString.Trim) & ","
                 End If
             Next
-            ' Drops the trailing comma. If no code was kept, the length is 0 and Mid is called
-            ' with length -1, which throws ArgumentException.
-            CaixasFilhasdoDormenia = Mid(CaixasFilhasdoDormenia, 1, CaixasFilhasdoDormenia.Length - 1)
-            Funcoes.PopulaTabelaBasesDormenia(MySettingsConnectionStringMYGASGER, CaixasFilhasdoDormenia, DataSet)
+            ' Drops the trailing comma. If no code was kept, no bases are listed.
+            If CaixasFilhasdoDormenia.Length > 0 Then
+                CaixasFilhasdoDormenia = Mid(CaixasFilhasdoDormenia, 1, CaixasFilhasdoDormenia.Length - 1)
+                Funcoes.PopulaTabelaBasesDormenia(MySettingsConnectionStringMYGASGER, CaixasFilhasdoDormenia, DataSet)
 
-            For III = 0 To DataSet.Tables("TabelaBasesSPED").Rows.Count - 1
-                If CaixaEntrada <> DataSet.Tables("TabelaBasesSPED").Rows(III).Item("CaixaEntrada").ToString Then
-                    ' List entries are the name padded or cut to 40 characters, "-", then the code
-                    ' padded or cut to 20. The current branch is left out. Save parses the code
-                    ' back from this layout.
-                    lstCaixasEntrada.Items.Add(Mid(DataSet.Tables("TabelaBasesSPED").Rows(III).Item("Nome").ToString & Space(40), 1, 40) & "-" & Mid(DataSet.Tables("TabelaBasesSPED").Rows(III).Item("CaixaEntrada").ToString & Space(20), 1, 20))
-                End If
-            Next
+                For III = 0 To DataSet.Tables("TabelaBasesSPED").Rows.Count - 1
+                    If CaixaEntrada <> DataSet.Tables("TabelaBasesSPED").Rows(III).Item("CaixaEntrada").ToString Then
+                        ' List entries are the name padded or cut to 40 characters, "-", then the
+                        ' code padded or cut to 20. The current branch is left out. Save parses the
+                        ' code back from this layout.
+                        lstCaixasEntrada.Items.Add(Mid(DataSet.Tables("TabelaBasesSPED").Rows(III).Item("Nome").ToString & Space(40), 1, 40) & "-" & Mid(DataSet.Tables("TabelaBasesSPED").Rows(III).Item("CaixaEntrada").ToString & Space(20), 1, 20))
+                    End If
+                Next
+            End If
         Else
             Dim DataEvento As Date, DataInicioVigenciaAnterior201012 As Date = CDate("2010-12-31")
             Funcoes.PopulaTabelaBasesSPEDFilhasComNome(MySettingsConnectionStringMYGASGER, CaixaEntrada, CaixaEntradaBaseRelacionaProduto, DataSet, DataInicioVigenciaAnterior201012, DataEvento)
