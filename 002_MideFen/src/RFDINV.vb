@@ -719,11 +719,11 @@ Public Class RFDINV
                 DB.Open()
             End If
 
-            ' Rows in SubGrupo are deleted first, matched on CodigoGrupo, and only then the
+            ' Rows in CadSubGrupo are deleted first, matched on CodigoGrupo, and only then the
             ' CadGrupo row, matched on Codigo. The caller must set both fields before calling. The
             ' two deletes run as separate statements with no transaction, so if the second fails
             ' the subgroup rows are already gone and the function returns False.
-            SQL = "DELETE SubGrupo"
+            SQL = "DELETE CadSubGrupo"
             SQL += " WHERE Grupo = ?"
             cmd.CommandText = SQL
             cmd.Parameters.Clear()
