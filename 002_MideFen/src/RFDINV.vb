@@ -825,7 +825,7 @@ Public Class RFDINV
 
 
     ''' <summary>
-    ''' Inserts Codigo and Descricao into CadSubGrupo.
+    ''' Inserts CodigoGrupo, Codigo and Descricao into CadSubGrupo.
     ''' </summary>
     Public Function IncluirRegistroSubGrupo() As Boolean
         IncluirRegistroSubGrupo = False
@@ -835,15 +835,18 @@ Public Class RFDINV
             End If
 
             SQL = "INSERT INTO CadSubGrupo ("
+            SQL += "Grupo,"
             SQL += "SubGrupo,"
             SQL += "Descricao"
             SQL += ") VALUES ("
+            SQL += "?,"
             SQL += "?,"
             SQL += "?"
             SQL += ")"
 
             cmd.CommandText = SQL
             cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@Grupo", CodigoGrupo)
             cmd.Parameters.AddWithValue("@SubGrupo", Codigo)
             cmd.Parameters.AddWithValue("@Descricao", Descricao.ToUpper)
 

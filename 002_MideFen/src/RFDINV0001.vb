@@ -105,9 +105,14 @@ Public Class RFDINV0001
             Dim EstaAtualizandoGridGrupo As Boolean = False
             If Not EstaAtualizandoGridGrupo Then
                 ' DefineControlesAcionados sets Tabela to "Grupo", so the nested refresh reloads
-                ' the group grid. The call on the next line after it restores "SubGrupo".
+                ' the group grid and clears the group fields, which are put back after it. The
+                ' DefineControlesAcionados call below restores "SubGrupo".
+                Dim CodigoGrupo As String = txtCodigoGrupo.Text
+                Dim DescricaoGrupo As String = txtDescricaoGrupo.Text
                 DefineControlesAcionados(btnGrupo, e)
                 btnRefresh_Click(sender, e)
+                txtCodigoGrupo.Text = CodigoGrupo
+                txtDescricaoGrupo.Text = DescricaoGrupo
                 EstaAtualizandoGridGrupo = True
             End If
             ' The group panel stays locked while a subgroup is being added, so only the subgroup
@@ -351,11 +356,16 @@ Public Class RFDINV0001
             End If
         ElseIf Tabela = "SubGrupo" Then
             ' While inserting a subgroup, the group grid is reloaded first. The nested refresh
-            ' runs with Tabela set to "Grupo", so it does not come back into this branch.
+            ' runs with Tabela set to "Grupo", so it does not come back into this branch; it
+            ' clears the group fields, which are put back so the subgroup grid keeps its group.
             If Acao = "I" Then
+                Dim CodigoGrupo As String = txtCodigoGrupo.Text
+                Dim DescricaoGrupo As String = txtDescricaoGrupo.Text
                 DefineControlesAcionados(btnGrupo, e)
                 btnRefresh_Click(sender, e)
                 DefineControlesAcionados(btnSubGrupo, e)
+                txtCodigoGrupo.Text = CodigoGrupo
+                txtDescricaoGrupo.Text = DescricaoGrupo
 
                 panGrupo.Enabled = False
                 lblGrupo.Text = ""
@@ -467,6 +477,8 @@ Public Class RFDINV0001
                 btnRefresh_Click(sender, e)
                 EstaAtualizandoGridSubGrupo = True
                 DefineControlesAcionados(btnGrupo, e)
+                Acao = "A"
+                panGrupo.Enabled = True
                 lblGrupo.Text = "editando..."
                 lblSubGrupo.Text = ""
                 txtDescricaoGrupo.Focus()
