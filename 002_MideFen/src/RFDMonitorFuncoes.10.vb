@@ -145,10 +145,10 @@ Partial Public Class TORROREXMonitorFuncoes
             sql += " VL_SLD_PERIODO = Convert(decimal(12,2),0) ,"
             sql += " VALOR = Convert(decimal(12,2),0)"
             sql += " FROM [" & BancoCentralizador & "]..R1400"
-            sql += " WHERE ANO                       =" & aspas(Ano)
-            ' Mes is converted to a number for the subtraction, so it must be numeric text. Ano is
-            ' not changed, so the carried balance is always looked up within the same year.
-            sql += " AND MES                         =" & aspas(Mes - 1)
+            sql += " WHERE ANO                       =" & aspas(If(CInt(Mes) = 1, CStr(Ano - 1), Ano))
+            ' Mes is converted to a number for the subtraction, so it must be numeric text. For
+            ' January the carried balance is looked up in December of the previous year.
+            sql += " AND MES                         =" & aspas(If(CInt(Mes) = 1, 12, Mes - 1))
             sql += " AND CaixaEntrada                =" & aspas(CaixaEntrada)
             sql += " AND Origem                      ='I'"
             sql += " AND MUN = 'P_RURAL'"
@@ -420,12 +420,12 @@ Partial Public Class TORROREXMonitorFuncoes
             Exit Sub
         End If
 
+        Dim connection As OleDbConnection = New OleDbConnection
+
         Try
 
             Dim tabela As New CIAPCreditosApropriarDataTable
             tabela.Namespace = "CIAPCreditosApropriar"
-
-            Dim connection As OleDbConnection = New OleDbConnection
             Dim command As OleDbCommand = New OleDbCommand
             Dim sql As String = ""
             Dim dataadapterDB As OleDbDataAdapter = New OleDbDataAdapter
@@ -468,7 +468,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 ' The G110 amount goes only on the first row, so the report shows it once. A value
                 ' of zero or less leaves it blank.
                 If inicio = True Then
-                    If Val(dr("ValorICMSApropriarG125").ToString.Trim) > 0 Then
+                    If Val(dr("ValorICMSApropriarG125").ToString.Trim.Replace(",", ".")) > 0 Then
                         ' Mes and Ano must be numeric; for example, Mes "3" prints as "03".
                         tabelaRow.PeriodoCreditoG125 = Strings.Format(CDbl(Mes), "00") & "/" & Strings.Format(CDbl(Ano), "0000")
                         ' Val reads only '.' as the decimal separator, so commas are replaced
@@ -516,6 +516,9 @@ Partial Public Class TORROREXMonitorFuncoes
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
             Exit Sub
         Finally
+            If connection.State = ConnectionState.Open Then
+                connection.Close()
+            End If
         End Try
 
     End Sub
