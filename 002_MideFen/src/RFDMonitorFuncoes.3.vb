@@ -1,5 +1,6 @@
 Imports System
 Imports System.IO
+Imports System.Security.AccessControl
 Imports System.Net.Mail
 Imports System.Data
 Imports System.Data.OleDb
@@ -201,7 +202,7 @@ Partial Public Class TORROREXMonitorFuncoes
             NomeArquivo += ".log"
             ' FileShare.ReadWrite lets other threads and processes append to the same file at the
             ' same time. The ThreadID in each line tells the writers apart.
-            Dim fs As New FileStream(NomeArquivo, FileMode.Append, FileAccess.Write, FileShare.ReadWrite)
+            Dim fs As New FileStream(NomeArquivo, FileMode.Append, FileSystemRights.AppendData, FileShare.ReadWrite, 4096, FileOptions.None)
             Dim sw As New StreamWriter(fs)
             sw.WriteLine(MensagemLog)
             sw.Flush()

@@ -277,7 +277,7 @@ Partial Public Class TORROREXMonitorFuncoes
             End If
 
             FileLog = DiretorioLogOperacao & "\" & ArquivoLogOperacao
-            fsDiretorioLogOperacao = New FileStream(FileLog, FileMode.Append, FileAccess.Write, FileShare.ReadWrite)
+            fsDiretorioLogOperacao = New FileStream(FileLog, FileMode.Append, System.Security.AccessControl.FileSystemRights.AppendData, FileShare.ReadWrite, 4096, FileOptions.None)
             sDiretorioLogOperacao = New StreamWriter(fsDiretorioLogOperacao)
 
             sDiretorioLogOperacao.WriteLine(DadosLog)
