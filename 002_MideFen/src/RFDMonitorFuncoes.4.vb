@@ -50,7 +50,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
         Dim Conn As New System.Data.OleDb.OleDbConnection
         Dim comm As New System.Data.OleDb.OleDbCommand
-        Dim dr As System.Data.OleDb.OleDbDataReader
+        Dim dr As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try
             Conn.ConnectionString = ConnectionStringMYGASGER
@@ -127,6 +127,11 @@ Partial Public Class TORROREXMonitorFuncoes
             If Silencioso = False Then
                 MsgBox(myerror, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
             End If
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            Conn.Close()
+            comm.Dispose()
+            Conn.Dispose()
         End Try
         Return retorno
     End Function
