@@ -30,10 +30,11 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim SQL As String = ""
         Dim Primeiro As Boolean = True
         Do
+            Dim SR As Object = Nothing
             Try
 
                 Dim Encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding(1252)
-                Dim SR As Object = New StreamReader(Arquivo, Encoding)
+                SR = New StreamReader(Arquivo, Encoding)
 
                 If ConnectionSQL.State = ConnectionState.Open Then ConnectionSQL.Close()
                 ConnectionSQL.ConnectionString = ConnectionStringDBCentralizador
@@ -200,6 +201,8 @@ Partial Public Class TORROREXMonitorFuncoes
                     ProblemaCelera = False
                     Throw New Exception(Str)
                 End If
+            Finally
+                If SR IsNot Nothing Then SR.Close()
             End Try
             Exit Do
         Loop
