@@ -316,7 +316,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
                     If UBound(vResultStatusSefaz) <= 1 Then
                         '// atualiza vaidacao com zero 
-                        Exit For
+                        Continue For
                     End If
 
                     Dim vMsgSefaz As String
