@@ -192,6 +192,10 @@ Partial Public Class TORROREXMonitorFuncoes
                 mySQL           = mySQL & " and e.NumeroNFE = n.NumeroNFE"
                 mySQL           = mySQL & " and e.ChaveAcessoNFE	= n.ChaveAcessoNFE"
                 mySQL           = mySQL & " and isnull(n.ModeloDocumento,'') <> ''"
+                mySQL           = mySQL & " and not exists (	select	1 from RFDNFEEVE v with (NOLOCK)"
+                mySQL           = mySQL & "                   where	v.CaixaEntrada = n.CaixaEntrada "
+                mySQL           = mySQL & "                   and v.ChaveAcessoNFE = n.ChaveAcessoNFE"
+                mySQL           = mySQL & "                   and v.tpEvento	in ('210240', '210220'))"
                 mySQL           = mySQL & " and e.Status			not in ('X', 'E', '5')"
 
                 If Contexto = "S" Then
@@ -241,6 +245,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 ' Entries here need e.Status '4' or 'W', or a note issued by the establishment
                 ' itself (emitter equal to CaixaEntrada).
                 mySQL           = mySQL & " and (e.Status           in ('4', 'W') or n.CNPJCPFEmitente = n.CaixaEntrada)"
+                mySQL           = mySQL & " and isnull(n.ModeloDocumento,'') = ''"
                 mySQL           = mySQL & " and		isnull(e.ChaveAcessoNFE,'') <> ''"
                 mySQL           = mySQL & " and n.DataHoraImpSPED	is null"
                 mySQL           = mySQL & " and isnull(n.UsuarioImpSPED,'') <> 'CANCELADA'"
@@ -388,6 +393,8 @@ Partial Public Class TORROREXMonitorFuncoes
                     mySQL       = mySQL & " where a.Identificacao = " & aspas(CaixaEntrada)
                 ElseIf Contexto = "F" Then
                     mySQL       = mySQL & " where substring(a.Identificacao, 1, 8) = " & aspas( Mid(CaixaEntrada, 1, 8) )
+                Else
+                    mySQL       = mySQL & " where 1 = 1"
                 End If
                 mySQL           = mySQL & " and a.DataMovimento >= " & aspas( Format( WDataInicial, "yyyy/MM/dd" ))
                 mySQL           = mySQL & " and a.DataMovimento <= " & aspas( Format( WDataFinal,   "yyyy/MM/dd" ))
@@ -413,6 +420,8 @@ Partial Public Class TORROREXMonitorFuncoes
                     mySQL       = mySQL & " where a.Identificacao = " & aspas(CaixaEntrada)
                 ElseIf Contexto = "F" Then
                     mySQL       = mySQL & " where substring(a.Identificacao, 1, 8) = " & aspas( Mid(CaixaEntrada, 1, 8) )
+                Else
+                    mySQL       = mySQL & " where 1 = 1"
                 End If
                 mySQL           = mySQL & " and a.DataMovimento >= " & aspas( Format( WDataInicial, "yyyy/MM/dd" ))
                 mySQL           = mySQL & " and a.DataMovimento <= " & aspas( Format( WDataFinal,   "yyyy/MM/dd" ))
