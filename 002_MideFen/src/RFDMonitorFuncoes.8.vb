@@ -368,6 +368,10 @@ Partial Public Class TORROREXMonitorFuncoes
             '
             Throw New Exception("Mensagem do Processamento: " & ex2.Message)
             '
+        Finally
+            '
+            If DBOnline.State = ConnectionState.Open Then DBOnline.Close()
+            '
         End Try
         '
         Return Sucesso
