@@ -51,6 +51,24 @@ Public Class DisplayExportExcelTests
         File.Delete(arquivo)
     End Sub
 
+    ' The clipboard export of two grids gives each grid back its own selection settings.
+    <Fact>
+    Public Sub ExportaDuasGrades_CadaGradeVoltaASuaSelecao()
+        Dim grid1 As New DataGridView With {.AllowUserToAddRows = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = True}
+        grid1.Columns.Add("COD", "Código")
+        grid1.Rows.Add("007")
+        Dim grid2 As New DataGridView With {.AllowUserToAddRows = False, .SelectionMode = DataGridViewSelectionMode.CellSelect, .MultiSelect = False}
+        grid2.Columns.Add("DESCR", "Descrição")
+        grid2.Rows.Add("Arroz")
+        Dim arquivo = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".XLS")
+
+        Mensagens.Durante(Nothing, Sub() Call New TORROREXMonitorFuncoes().ExportToExcel2Grids(grid1, grid2, arquivo, True, False))
+
+        Assert.Equal(DataGridViewSelectionMode.CellSelect, grid2.SelectionMode)
+        Assert.False(grid2.MultiSelect)
+        If File.Exists(arquivo) Then File.Delete(arquivo)
+    End Sub
+
 End Class
 
 ' DisplayExportExcel2 as TORROREXMonitorFuncoes.ExportToExcel opens it with the caller's file name.

@@ -305,6 +305,8 @@ Partial Public Class TORROREXMonitorFuncoes
             ' backup current SelectionMode and MultiSelect property values
             Dim priorSelectionMode As System.Windows.Forms.DataGridViewSelectionMode = dgvName1.SelectionMode
             Dim priorMultiSelect As Boolean = dgvName1.MultiSelect
+            Dim priorSelectionMode2 As System.Windows.Forms.DataGridViewSelectionMode = dgvName2.SelectionMode
+            Dim priorMultiSelect2 As Boolean = dgvName2.MultiSelect
 
             Try
 
@@ -412,6 +414,8 @@ Partial Public Class TORROREXMonitorFuncoes
                 ' Excel COM failures (COMException derives from ExternalException) land here.
                 ' Answering No leaves the method, and Finally still runs. Answering Yes sets the
                 ' flag so the cell-by-cell export below runs.
+                Excel_App.DisplayAlerts = False
+                Excel_App.Quit()
                 OpcaoManual = MsgBox("Operação via Clipboard não Foi Possível!" + vbCrLf + vbCrLf + "Deseja Exportar Célula por Célula?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No
                 If OpcaoManual = True Then Exit Sub
                 FlagExportavel = True
@@ -430,8 +434,8 @@ Partial Public Class TORROREXMonitorFuncoes
                 dgvName1.SelectionMode = priorSelectionMode
                 dgvName1.MultiSelect = priorMultiSelect
 
-                dgvName2.SelectionMode = priorSelectionMode
-                dgvName2.MultiSelect = priorMultiSelect
+                dgvName2.SelectionMode = priorSelectionMode2
+                dgvName2.MultiSelect = priorMultiSelect2
 
             End Try
 
@@ -461,6 +465,7 @@ Partial Public Class TORROREXMonitorFuncoes
             Finally
                 ' onto release the objects
                 '# release the Excel objects created
+                If Excel_App IsNot Nothing Then Excel_App.Quit()
                 Excel_wks = Nothing
                 Excel_wkb = Nothing
                 Excel_App = Nothing
@@ -502,62 +507,66 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim oRows As Excel.Range
         Dim oCells As Excel.Range
 
-        'Começa excel e pega Range.
-        oExcel.Workbooks.Open(p_FileName, 0, True, 5, "", "", True, Excel.XlPlatform.xlWindows, "\t", False, False, 0, True, 1, 0)
-        'Instancia o Datatable
-        Dim dtExcel As New DataTable("Excel")
-        Dim Linha As DataRow
-        Dim IsItera As Integer = 1
+        Try
+            'Começa excel e pega Range.
+            oExcel.Workbooks.Open(p_FileName, 0, True, 5, "", "", True, Excel.XlPlatform.xlWindows, "\t", False, False, 0, True, 1, 0)
+            'Instancia o Datatable
+            Dim dtExcel As New DataTable("Excel")
+            Dim Linha As DataRow
+            Dim IsItera As Integer = 1
 
-        ' The workbook just opened in this new Excel instance is item 1, and only its first
-        ' worksheet is read.
-        oBook = oExcel.Workbooks.Item(1)
-        oSheet = oBook.Worksheets(1)
-        'apos inicializar a oSheet 
-        'preciso criar as colunas do datatable de acordo com a descrição(nomes) 
+            ' The workbook just opened in this new Excel instance is item 1, and only its first
+            ' worksheet is read.
+            oBook = oExcel.Workbooks.Item(1)
+            oSheet = oBook.Worksheets(1)
+            'apos inicializar a oSheet 
+            'preciso criar as colunas do datatable de acordo com a descrição(nomes) 
 
-        For I As Integer = 1 To oSheet.Rows(1).Cells.Count
-            'percorro a primeira coluna verificando se nao esta nula 
-            If oSheet.Rows(1).Cells(I).Value = Nothing Then Exit For
-            'criando as colunas do dataTable 
-            dtExcel.Columns.Add(New DataColumn("", System.Type.GetType("System.String")))
-        Next
-        'agora com todas as colunas com suas devidas nomeçãoes, posso criar as linhas 
-        For Each oRows In oSheet.Rows
-            'se estiver vazio encerra
-            If oRows.Cells(1).Value = Nothing Then Exit For
-            ' Row 1 is the header and is skipped here. Data starts at row 2, and the loop ends at
-            ' the first row whose column A is empty.
-            If IsItera > 1 Then
-                'adiciono mais 1 linha ao Datarow 
-                Linha = dtExcel.NewRow
-                'preciso converter os dados do Range para String caso estaja nulo não pode ser convertido
-                For Idx As Integer = 1 To oSheet.Rows(1).Cells.Count
-                    ' The `=` comparison against Nothing is also true for a cell holding 0 or an
-                    ' empty string, so such a cell ends the row, and the remaining columns stay
-                    ' DBNull.
-                    If oRows.Cells(Idx).Value = Nothing Then Exit For
-                    ' Data rows must not have filled cells beyond the header width. The loop runs
-                    ' to the full sheet width, but the table only has one column per header cell,
-                    ' so an extra index fails.
-                    Linha(Idx - 1) = oRows.Cells(Idx).Value.ToString
-                Next
-                dtExcel.Rows.Add(Linha)
-            End If
-            'aonde iterou
-            'sempre add +1 pois não random acess não pode ser usada com excel valida
-            IsItera += 1
+            For I As Integer = 1 To oSheet.Rows(1).Cells.Count
+                'percorro a primeira coluna verificando se nao esta nula 
+                If oSheet.Rows(1).Cells(I).Value = Nothing Then Exit For
+                'criando as colunas do dataTable 
+                dtExcel.Columns.Add(New DataColumn("", System.Type.GetType("System.String")))
+            Next
+            'agora com todas as colunas com suas devidas nomeçãoes, posso criar as linhas 
+            For Each oRows In oSheet.Rows
+                'se estiver vazio encerra
+                If oRows.Cells(1).Value = Nothing Then Exit For
+                ' Row 1 is the header and is skipped here. Data starts at row 2, and the loop ends at
+                ' the first row whose column A is empty.
+                If IsItera > 1 Then
+                    'adiciono mais 1 linha ao Datarow 
+                    Linha = dtExcel.NewRow
+                    'preciso converter os dados do Range para String caso estaja nulo não pode ser convertido
+                    For Idx As Integer = 1 To oSheet.Rows(1).Cells.Count
+                        ' The `=` comparison against Nothing is also true for a cell holding 0 or an
+                        ' empty string, so such a cell ends the row, and the remaining columns stay
+                        ' DBNull.
+                        If oRows.Cells(Idx).Value = Nothing Then Exit For
+                        ' Data rows must not have filled cells beyond the header width. The loop runs
+                        ' to the full sheet width, but the table only has one column per header cell,
+                        ' so an extra index fails.
+                        Linha(Idx - 1) = oRows.Cells(Idx).Value.ToString
+                    Next
+                    dtExcel.Rows.Add(Linha)
+                End If
+                'aonde iterou
+                'sempre add +1 pois não random acess não pode ser usada com excel valida
+                IsItera += 1
 
-        Next
+            Next
 
-        oSheet = Nothing
+            Return dtExcel
 
-        oBook.Close()
-        oBook = Nothing
+        Finally
+            oSheet = Nothing
 
-        oExcel = Nothing
+            If oBook IsNot Nothing Then oBook.Close()
+            oBook = Nothing
 
-        Return dtExcel
+            oExcel.Quit()
+            oExcel = Nothing
+        End Try
 
 
     End Function
