@@ -168,6 +168,8 @@ Public Module TORROREXMonitorValidaCaixaEntrada
                 MsgErro = "Desculpe! A Base de Dados do Centralizador " & Dr1("NomeCentralizador").ToString.Trim & " onde Caixa de Entrada é encontrada, se encontra neste momento em Manutenção/Upgrade. Tente conexão em alguns minutos ou entre em contato com o Departamento de Suporte para previsão de conclusão dos trabalhos de Manutenção/Upgrade!"
                 Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, "Erro - Validação Caixa de Entrada: " & MsgErro, ArquivoLogOperacao)
                 Funcoes.GravaLogOperacao(NomeArquivo, CaixaEntrada, "Erro - A operação e o Programa estão sendo encerrados!", ArquivoLogOperacao)
+                Dr1.Close()
+                Conn1.Close()
                 Exit Function
 
             ElseIf Dr1("StatusCentralizador") = "T" Then
