@@ -217,6 +217,7 @@ Public Class SAT
                         If Not lblStatus Is Nothing Then
                             Throw New Exception(ex.Message)
                         End If
+                        If Lote Is Nothing Then GoTo ProximoDia
                     End Try
 
                     LogProcessamento += vbCrLf & "Qtde de Lotes Retornados: " & Lote.Count
@@ -673,7 +674,7 @@ ProximoDia:
                         SQLString += " DataEmissao = ?,"
                         AdicionarParametro(cm, Funcoes.SQLDate(CDate(POC_SATLido_Protocolos.tabHeader.Rows(i).Item("DataEmissao").ToString), "smalldatetime", "").Replace("#", ""))
                         SQLString += " HoraEmissao = ?,"
-                        AdicionarParametro(cm, POC_SATLido_Protocolos.nfeHeader.HoraEmissao)
+                        AdicionarParametro(cm, POC_SATLido_Protocolos.tabHeader.Rows(i).Item("HoraEmissao").ToString)
                         SQLString += " ValorTotal = " + Funcoes.SQLDecimal(POC_SATLido_Protocolos.tabHeader.Rows(i).Item("ValorTotal").ToString) + ","
                         SQLString += " ReciboSefaz = ?,"
                         AdicionarParametro(cm, NomeArquivo.Split("\")(NomeArquivo.Split("\").Length - 1).Substring(0, NomeArquivo.Split("\")(NomeArquivo.Split("\").Length - 1).Length - 4))
@@ -689,7 +690,7 @@ ProximoDia:
                         SQLString += " where CaixaEntrada = ?"
                         AdicionarParametro(cm, CaixaEntrada)
                         SQLString += " and ChaveAcessoNFE = ?)"
-                        AdicionarParametro(cm, POC_SATLido_Protocolos.tabHeader.Rows(i).Item("ChaveAcessoNFE").ToString)
+                        AdicionarParametro(cm, If(POC_SATLido_Protocolos.tabHeader.Rows(i).Item("ChaveAcessoNFECanceladora").ToString = "", POC_SATLido_Protocolos.tabHeader.Rows(i).Item("ChaveAcessoNFE").ToString, POC_SATLido_Protocolos.tabHeader.Rows(i).Item("ChaveAcessoNFECanceladora").ToString))
                         cm.CommandText = SQLString
                         cm.ExecuteNonQuery()
 
