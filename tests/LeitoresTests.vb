@@ -132,4 +132,21 @@ Public Class LeitoresTests
         Assert.Equal(Venda, Leitor.nfeHeader.ConteudoXML)
     End Sub
 
+    ' A coupon with services: the subtotal discount and the tax-law total follow ISSQNtot and
+    ' still reach the header, in both SAT readers.
+    <Fact>
+    Public Sub SATLido_TotaisDepoisDoISSQNtot()
+        Dim Cupom As String = "<CFe><infCFe Id=""CFe35240111222333000144590000123450000020001"" versao=""0.07""><ide><nCFe>000002</nCFe></ide>" &
+            "<total><ICMSTot><vProd>10.00</vProd></ICMSTot><vCFe>24.00</vCFe><ISSQNtot><vBC>15.00</vBC><vISS>0.75</vISS></ISSQNtot>" &
+            "<DescAcrEntr><vDescSubtot>1.00</vDescSubtot></DescAcrEntr><vCFeLei12741>3.10</vCFeLei12741></total></infCFe></CFe>"
+        Dim Leitor As New SATLido
+        Leitor.LeituraXML("", Cupom)
+        Assert.Equal("1.00", Leitor.nfeHeader.vDescSubtot)
+        Assert.Equal("3.10", Leitor.nfeHeader.vCFeLei12741)
+        Dim Protocolos As New POC_SATLido_Protocolos
+        Protocolos.LeituraXML("", Cupom)
+        Assert.Equal("1.00", Protocolos.nfeHeader.vDescSubtot)
+        Assert.Equal("3.10", Protocolos.nfeHeader.vCFeLei12741)
+    End Sub
+
 End Class

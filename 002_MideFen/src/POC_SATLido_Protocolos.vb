@@ -438,6 +438,12 @@ Public Class POC_SATLido_Protocolos
                             nfeHeader.TotalPISServicosST = vConteudo.Trim
                         ElseIf vElemento = "vCOFINSST".ToUpper Then
                             nfeHeader.TotalCOFINSServicosST = vConteudo.Trim
+                        ElseIf vElemento = "vDescSubtot".ToUpper Then
+                            nfeHeader.vDescSubtot = vConteudo.Trim
+                        ElseIf vElemento = "vAcresSubtot".ToUpper Then
+                            nfeHeader.vAcresSubtot = vConteudo.Trim
+                        ElseIf vElemento = "vCFeLei12741".ToUpper Then
+                            nfeHeader.vCFeLei12741 = vConteudo.Trim
                         End If
                     End If
 

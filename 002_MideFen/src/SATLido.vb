@@ -382,6 +382,12 @@ Public Class SATLido
                             nfeHeader.TotalPISServicosST = conteudoNo.Trim
                         ElseIf itemRefer = "vCOFINSST".ToUpper Then
                             nfeHeader.TotalCOFINSServicosST = conteudoNo.Trim
+                        ElseIf itemRefer = "vDescSubtot".ToUpper Then
+                            nfeHeader.vDescSubtot = conteudoNo.Trim
+                        ElseIf itemRefer = "vAcresSubtot".ToUpper Then
+                            nfeHeader.vAcresSubtot = conteudoNo.Trim
+                        ElseIf itemRefer = "vCFeLei12741".ToUpper Then
+                            nfeHeader.vCFeLei12741 = conteudoNo.Trim
                         End If
                     End If
                     '=========================================================================
