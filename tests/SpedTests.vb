@@ -52,4 +52,21 @@ Public Class SpedTests
         Assert.Equal("M100|101|1|||||76,00|0|0|0|76,00|0|76,00|0|", Registros.M100(r, Nothing))
     End Sub
 
+    <Fact>
+    Public Sub A120_DatasDePagamentoSaemSemSeparador()
+        Dim t As New DataTable
+        For Each c In {"VL_TOT_SERV", "VL_BC_PIS", "VL_PIS_IMP", "VL_BC_COFINS", "VL_COFINS_IMP", "LOC_EXE_SERV"}
+            t.Columns.Add(c)
+        Next
+        t.Columns.Add("DT_PAG_PIS", GetType(Date))
+        t.Columns.Add("DT_PAG_COFINS", GetType(Date))
+        Dim r = t.NewRow()
+        r("VL_TOT_SERV") = "1000,00" : r("VL_BC_PIS") = "1000,00" : r("VL_PIS_IMP") = "16,50"
+        r("VL_BC_COFINS") = "1000,00" : r("VL_COFINS_IMP") = "76,00" : r("LOC_EXE_SERV") = "0"
+        r("DT_PAG_PIS") = New Date(2024, 2, 10) : r("DT_PAG_COFINS") = New Date(2024, 2, 10)
+
+        Dim Registros As New TORROREXAppGerarTXTFederalRegistros
+        Assert.Equal("A120|1000,00|1000,00|16,50|10022024|1000,00|76,00|10022024|0|", Registros.A120(r, Nothing))
+    End Sub
+
 End Class

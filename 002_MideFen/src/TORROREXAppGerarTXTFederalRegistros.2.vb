@@ -38,22 +38,21 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
             sSQL &= pipe(RS("VL_TOT_SERV").ToString.Trim)
             sSQL &= pipe(RS("VL_BC_PIS").ToString.Trim)
             sSQL &= pipe(RS("VL_PIS_IMP").ToString.Trim)
-            sSQL &= pipe(RS("DT_PAG_PIS").ToString.Trim)
+            sSQL &= pipe(Format(RS("DT_PAG_PIS"), "ddMMyyyy"))
             sSQL &= pipe(RS("VL_BC_COFINS").ToString.Trim)
             sSQL &= pipe(RS("VL_COFINS_IMP").ToString.Trim)
-            ' DT_PAG_COFINS is formatted as ddMMyyyy, while DT_PAG_PIS above is written as its
-            ' stored text.
+            ' DT_PAG_COFINS is formatted as ddMMyyyy, like DT_PAG_PIS above.
             sSQL &= pipe(Format(RS("DT_PAG_COFINS"), "ddMMyyyy"))
             sSQL &= pipe(RS("LOC_EXE_SERV").ToString.Trim)
         Else
             sSQL &= pipe(Registro("VL_TOT_SERV").ToString.Trim)
             sSQL &= pipe(Registro("VL_BC_PIS").ToString.Trim)
             sSQL &= pipe(Registro("VL_PIS_IMP").ToString.Trim)
-            sSQL &= pipe(Registro("DT_PAG_PIS").ToString.Trim)
+            sSQL &= pipe(Format(Registro("DT_PAG_PIS"), "ddMMyyyy"))
             sSQL &= pipe(Registro("VL_BC_COFINS").ToString.Trim)
             sSQL &= pipe(Registro("VL_COFINS_IMP").ToString.Trim)
-            ' This is the same date handling as the reader branch: only DT_PAG_COFINS goes through
-            ' Format.
+            ' This is the same date handling as the reader branch: DT_PAG_PIS and DT_PAG_COFINS go
+            ' through Format.
             sSQL &= pipe(Format(Registro("DT_PAG_COFINS"), "ddMMyyyy"))
             sSQL &= pipe(Registro("LOC_EXE_SERV").ToString.Trim)
         End If

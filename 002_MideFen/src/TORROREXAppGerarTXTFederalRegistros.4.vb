@@ -484,9 +484,8 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
             ' a null column gives an empty field in that position.
             RetLinha &= pipe(RS("QTD_CONS").ToString.Trim)
             RetLinha &= pipe(RS("QTD_CANC").ToString.Trim)
-            ' DT_DOC is written as the column's own text with no ddMMyyyy formatting, unlike
-            ' DT_DOC in C500 and C800. The stored form is what appears in the file.
-            RetLinha &= pipe(RS("DT_DOC").ToString.Trim)
+            ' DT_DOC is formatted as ddMMyyyy, like DT_DOC in C500 and C800.
+            RetLinha &= pipe(Format(RS("DT_DOC"), "ddMMyyyy"))
             RetLinha &= pipe(RS("VL_DOC").ToString.Trim)
             RetLinha &= pipe(RS("VL_DESC").ToString.Trim)
             RetLinha &= pipe(RS("CONS").ToString.Trim)
@@ -510,7 +509,7 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
             RetLinha &= pipe(Registro("COD_CONS").ToString.Trim)
             RetLinha &= pipe(Registro("QTD_CONS").ToString.Trim)
             RetLinha &= pipe(Registro("QTD_CANC").ToString.Trim)
-            RetLinha &= pipe(Registro("DT_DOC").ToString.Trim)
+            RetLinha &= pipe(Format(Registro("DT_DOC"), "ddMMyyyy"))
             RetLinha &= pipe(Registro("VL_DOC").ToString.Trim)
             RetLinha &= pipe(Registro("VL_DESC").ToString.Trim)
             RetLinha &= pipe(Registro("CONS").ToString.Trim)
