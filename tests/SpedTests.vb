@@ -69,4 +69,15 @@ Public Class SpedTests
         Assert.Equal("A120|1000,00|1000,00|16,50|10022024|1000,00|76,00|10022024|0|", Registros.A120(r, Nothing))
     End Sub
 
+    <Fact>
+    Public Sub C509_LevaONumeroDoProcesso()
+        Dim t As New DataTable
+        t.Columns.Add("NUM_PROC") : t.Columns.Add("IND_PROC")
+        Dim r = t.NewRow()
+        r("NUM_PROC") = "0001234-56.2024.4.03.6100" : r("IND_PROC") = "1"
+
+        Dim Registros As New TORROREXAppGerarTXTFederalRegistros
+        Assert.Equal("C509|0001234-56.2024.4.03.6100|1|", Registros.C509(r, Nothing))
+    End Sub
+
 End Class

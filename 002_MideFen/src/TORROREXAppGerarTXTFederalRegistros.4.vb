@@ -454,11 +454,11 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
 
         If Not RS Is Nothing Then
 
-            RetLinha &= pipe(RS("NUM_DOC").ToString.Trim)
+            RetLinha &= pipe(RS("NUM_PROC").ToString.Trim)
             RetLinha &= pipe(RS("IND_PROC").ToString.Trim)
 
         Else
-            RetLinha &= pipe(Registro("NUM_DOC").ToString.Trim)
+            RetLinha &= pipe(Registro("NUM_PROC").ToString.Trim)
             RetLinha &= pipe(Registro("IND_PROC").ToString.Trim)
 
         End If
