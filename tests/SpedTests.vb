@@ -80,4 +80,20 @@ Public Class SpedTests
         Assert.Equal("C509|0001234-56.2024.4.03.6100|1|", Registros.C509(r, Nothing))
     End Sub
 
+    <Fact>
+    Public Sub D350F_LinhaComecaPeloRegistroD350()
+        Dim t As New DataTable
+        For Each c In {"COD_MOD", "ECF_MOD", "ECF_FAB", "CRO", "CRZ", "NUM_COO_FIN", "GT_FIN", "VL_BRT", "CST_PIS", "VL_BC_PIS", "ALIQ_PIS",
+                       "QUANT_BC_PIS", "ALIQ_PIS_QUANT", "VL_PIS", "CST_COFINS", "VL_BC_COFINS", "ALIQ_COFINS", "QUANT_BC_COFINS",
+                       "ALIQ_COFINS_QUANT", "VL_COFINS", "COD_CTA"}
+            t.Columns.Add(c)
+        Next
+        t.Columns.Add("DT_DOC", GetType(Date))
+        Dim r = t.NewRow()
+        r("COD_MOD") = "2D" : r("DT_DOC") = New Date(2024, 1, 31)
+
+        Dim Registros As New TORROREXAppGerarTXTFederalRegistros
+        Assert.StartsWith("D350|2D|||31012024|", Registros.D350F(r, Nothing))
+    End Sub
+
 End Class

@@ -471,7 +471,7 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
         ByRef Registro As DataRow, _
         ByRef RS As OleDb.OleDbDataReader _
         ) As String
-    Dim Regs As String = "D350F"
+    Dim Regs As String = "D350"
 
     If RS IsNot Nothing Then
       Regs += pipe(RS("COD_MOD").ToString.Trim)
