@@ -96,4 +96,20 @@ Public Class SpedTests
         Assert.StartsWith("D350|2D|||31012024|", Registros.D350F(r, Nothing))
     End Sub
 
+    <Fact>
+    Public Sub D600F_LinhaComecaPeloRegistroD600()
+        Dim t As New DataTable
+        For Each c In {"COD_MOD", "COD_MUN", "SER", "SUB", "IND_REC", "QTD_CONS", "VL_DOC", "VL_DESC", "VL_SERV", "VL_SERV_NT", "VL_TERC",
+                       "VL_DA", "VL_BC_ICMS", "VL_ICMS", "VL_PIS", "VL_COFINS"}
+            t.Columns.Add(c)
+        Next
+        t.Columns.Add("DT_DOC_INI", GetType(Date))
+        t.Columns.Add("DT_DOC_FIN", GetType(Date))
+        Dim r = t.NewRow()
+        r("COD_MOD") = "21" : r("DT_DOC_INI") = New Date(2024, 1, 1) : r("DT_DOC_FIN") = New Date(2024, 1, 31)
+
+        Dim Registros As New TORROREXAppGerarTXTFederalRegistros
+        Assert.StartsWith("D600|21|", Registros.D600F(r, Nothing))
+    End Sub
+
 End Class

@@ -12,7 +12,7 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
         ' reader's current row and ignores Registro. Registro is read only when RS is Nothing, and
         ' passing both as Nothing raises a NullReferenceException at the first field. The caller
         ' must already have positioned the reader on a row.
-        Dim Texto As String = "D600F"
+        Dim Texto As String = "D600"
         ' Both branches must list the same columns in the same order, because a field's position
         ' in the line is what identifies it. Editing only one branch makes the output depend on
         ' which source was passed.
