@@ -347,8 +347,10 @@ Partial Public Class TORROREXMonitorFuncoes
 
         Catch excDB As System.Data.OleDb.OleDbException
             MsgBox("Aviso do Banco de Dados: " & excDB.Message, MsgBoxStyle.Critical, "MENSAGEM")
+            Throw
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+            Throw
         Finally
         End Try
     End Sub
