@@ -11,4 +11,10 @@ Public Class FuncoesTests
         Assert.Equal("", Funcoes.CodigoUFCodigo(" 35"))
     End Sub
 
+    <Fact>
+    Public Sub CalculaDigitoEAN_EAN8ComZeroInicial()
+        Dim Funcoes As New TORROREXMonitorFuncoes
+        Assert.Equal("5", Funcoes.CalculaDigitoEAN("01234565"))
+    End Sub
+
 End Class

@@ -235,7 +235,7 @@ Partial Public Class TORROREXMonitorFuncoes
     ''' </summary>
     Public Function CalculaDigitoEAN(ByVal EAN As String) As String
         'Retorna X para erro
-        If Val(EAN) = 0 Or (Val(EAN).ToString.Trim.Length < 8) Then
+        If Val(EAN) = 0 OrElse (EAN.Trim.Length < 8) Then
             Return "X"
         End If
         If Val(EAN).ToString.Trim.Length > 14 Then
