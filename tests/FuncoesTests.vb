@@ -17,4 +17,12 @@ Public Class FuncoesTests
         Assert.Equal("5", Funcoes.CalculaDigitoEAN("01234565"))
     End Sub
 
+    <Fact>
+    Public Sub RetornaProviderExcel_OpcoesDoExcelEmExtendedProperties()
+        Dim Funcoes As New TORROREXMonitorFuncoes
+        Dim Conexao As New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = Funcoes.RetornaProviderExcel("C:\Planilhas\Plan.xlsx ")}
+        Assert.Equal("Excel 12.0;HDR=YES", Conexao("Extended Properties"))
+        Assert.Equal("C:\Planilhas\Plan.xlsx", Conexao("Data Source"))
+    End Sub
+
 End Class

@@ -216,7 +216,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
     Public Function RetornaProviderExcel(ByVal PathNomePlanilha As String) As String
 
-        Return "Provider=Microsoft.ACE.OLEDB.12.0;Excel 12.0;HDR=YES;Data Source=" + PathNomePlanilha.Trim() + ";"
+        Return "Provider=Microsoft.ACE.OLEDB.12.0;Extended Properties=""Excel 12.0;HDR=YES"";Data Source=" + PathNomePlanilha.Trim() + ";"
 
     End Function
 
@@ -358,7 +358,7 @@ Partial Public Class TORROREXMonitorFuncoes
             Dim ipHostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(System.Net.Dns.GetHostName())
             Dim aHostName As String() = ipHostEntry.HostName.Split(".")
             NOMEHOSTTemp = aHostName(0).Trim() + " (" + UsuarioLogin.Trim() + ")"
-            RetornaProviderDatabaseTOTALCONTROL += "Workstation ID=" + NOMEHOSTTemp
+            If RetornaProviderDatabaseTOTALCONTROL.Length <> 0 Then RetornaProviderDatabaseTOTALCONTROL += "Workstation ID=" + NOMEHOSTTemp
 
             Exit Sub
 
