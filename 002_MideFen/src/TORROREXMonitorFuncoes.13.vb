@@ -309,17 +309,17 @@ Partial Public Class TORROREXMonitorFuncoes
             If PathNomeArquivoXLS.IndexOf(".xlsb") = -1 Then
                 PathNomeArquivoXLS = PathNomeArquivoXLS.Replace(".xls", ".xlsb")
             End If
-            ' PathNomeArquivoCSV is lower-cased here, so the path handed back on return can differ
-            ' in case and extension from the file the driver wrote.
-            PathNomeArquivoCSV = PathNomeArquivoXLS.ToLower().Replace(".xlsb", ".xls")
+            ' PathNomeArquivoCSV takes the path of the file the driver writes, and is handed back
+            ' on return.
+            PathNomeArquivoCSV = PathNomeArquivoXLS
         Else
             PathNomeArquivoCSV = PathNomeArquivoXLS.Trim()
         End If
         ' A delete failure, typically the workbook still open in Excel, is rethrown with a message
         ' for the user.
-        If System.IO.File.Exists(SaveDialog1.FileName) Then
+        If System.IO.File.Exists(PathNomeArquivoXLS) Then
             Try
-                System.IO.File.Delete(SaveDialog1.FileName)
+                System.IO.File.Delete(PathNomeArquivoXLS)
             Catch ex As Exception
                 Throw New Exception("Erro ao Excluir a Planilha Ja Existente. Verifique se a mesma não se Encontra Aberta no Excel")
             End Try
@@ -341,6 +341,8 @@ Partial Public Class TORROREXMonitorFuncoes
         End If
         CMD2.Connection = DB2
         If Not CSV Then
+            Dim dr As OleDbDataReader = Nothing
+            Try
             Dim ConnectionStringXLSB As Object = "Driver={Microsoft Excel Driver (*.xls, *.xlsx, *.xlsm, *.xlsb)};DBQ=" & PathNomeArquivoXLS & ";FIL=Excel 12.0;Mode=ReadWrite;ReadOnly=false;Extended Properties=HDR=YES)"
             DBOBDC.ConnectionString = ConnectionStringXLSB
             ' An open failure here is reported as a driver or version mismatch, replacing the
@@ -352,7 +354,7 @@ Partial Public Class TORROREXMonitorFuncoes
             End Try
             CMD2.CommandTimeout = 0
             CMD2.CommandText = strSelectSQL
-            Dim dr As OleDbDataReader = CMD2.ExecuteReader()
+            dr = CMD2.ExecuteReader()
 
             Dim Client As String = ""
             Dim Address As String = ""
@@ -417,8 +419,11 @@ Partial Public Class TORROREXMonitorFuncoes
             dr.Close()
 
             TUDO_CERTO = True
-            If DBOBDC.State = ConnectionState.Open Then DBOBDC.Close()
-            If DB2.State = ConnectionState.Open Then DB2.Close()
+            Finally
+                If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+                If DBOBDC.State = ConnectionState.Open Then DBOBDC.Close()
+                If DB2.State = ConnectionState.Open Then DB2.Close()
+            End Try
         Else
             ' The CSV branch loads the whole result into memory before ExportarCSVGenerica.Salvar
             ' writes it. DA.Fill opens and closes a closed connection on its own, so a caller's
@@ -428,9 +433,14 @@ Partial Public Class TORROREXMonitorFuncoes
             Dim DA As New OleDbDataAdapter
             CMD2.CommandText = strSelectSQL
             DA.SelectCommand = CMD2
+            Try
             DA.Fill(DS, "Tabela")
             Dim ExportarCSV As New ExportarCSVGenerica
             ExportarCSV.Salvar(PathNomeArquivoCSV, DS.Tables(0))
+            TUDO_CERTO = True
+            Finally
+                If DB Is Nothing AndAlso DB2.State = ConnectionState.Open Then DB2.Close()
+            End Try
 
 
         End If
