@@ -1845,7 +1845,7 @@ start:
             rpt = Report
             rpt.SetDataSource(ds)
             rpt.DataDefinition.FormulaFields("Title").Text = "'" & Descricao & "'"
-            rpt.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntradaNome & " (" & CaixaEntrada & ") '"
+            rpt.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntradaNome.Replace("'", "''") & " (" & CaixaEntrada & ") '"
             rpt.DataDefinition.FormulaFields("Competencia").Text = "'" & Mes & " a " & Ano & "'"
 
             Dim Arquivo As String

@@ -1549,7 +1549,7 @@ Public Class R2010Funcoes
       rptDocument.SetDataSource(DS)
       ' Crystal formula text must be a valid formula, so the values are wrapped in single quotes
       ' to form string literals.
-      rptDocument.DataDefinition.FormulaFields("CNPJ").Text = "'" & MySettingsCentralizador & " - " & MySettingsNomeCentralizador & "'"
+      rptDocument.DataDefinition.FormulaFields("CNPJ").Text = "'" & MySettingsCentralizador & " - " & MySettingsNomeCentralizador.Replace("'", "''") & "'"
       rptDocument.DataDefinition.FormulaFields("Periodo").Text = "'" & Mes & "/" & Ano & "'"
       Dim Extrato As New rptViewer
       Extrato.rptDocument = rptDocument

@@ -341,7 +341,7 @@ Partial Public Class R4020Funcoes
 
             ' Crystal formula text needs a string literal, so the value is wrapped in single
             ' quotes.
-            rpt.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & MySettingsCentralizador & " - " & MySettingsNomeCentralizador & "'"
+            rpt.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & MySettingsCentralizador & " - " & MySettingsNomeCentralizador.Replace("'", "''") & "'"
             ' Mes and Ano are shown as 'Mes/Ano', for example Mes "07" and Ano "2024" become
             ' '07/2024'.
             rpt.DataDefinition.FormulaFields("Periodo").Text = "'" & Mes & "/" & Ano & "'"

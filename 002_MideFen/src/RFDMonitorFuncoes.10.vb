@@ -496,8 +496,8 @@ Partial Public Class TORROREXMonitorFuncoes
             Relatorio.SetDataSource(ds)
             ' Formula texts are Crystal string literals, so each value is wrapped in single
             ' quotes.
-            Relatorio.DataDefinition.FormulaFields("Title").Text = "'" & Titulo & "'"
-            Relatorio.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntradaNome & "'"
+            Relatorio.DataDefinition.FormulaFields("Title").Text = "'" & Titulo.Replace("'", "''") & "'"
+            Relatorio.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntradaNome.Replace("'", "''") & "'"
             Relatorio.DataDefinition.FormulaFields("Competencia").Text = "'" & Strings.Format(CDbl(Mes), "00") & "/" & Strings.Format(CDbl(Ano), "0000") & "'"
 
             ' The table is empty only when no G110 row matches the period.

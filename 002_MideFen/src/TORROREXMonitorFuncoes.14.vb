@@ -115,7 +115,7 @@ ByVal CaixaEntrada As String, ByVal NomeCaixaEntrada As String, ByVal Titulo As 
                 For j = 0 To R3.Rows.Count - 1
                     If R3.Rows(j)("RazaoSocial").ToString.Trim.ToUpper = dgv.Rows(i).Cells("RazaoSocial").Value.ToString.Trim.ToUpper And _
                         R3.Rows(j)("Numero").ToString.Trim = dgv.Rows(i).Cells("Numero").Value.ToString.Trim And _
-                        R3.Rows(j)("IVAUsadoCalculo").ToString.Trim = strIVAUsadoCalculo And R3.Rows(j)("ValorPauta").ToString.Trim = dgv.Rows(i).Cells("ValorPauta").Value.ToString.Trim Then
+                        R3.Rows(j)("IVAUsadoCalculo").ToString.Trim = strIVAUsadoCalculo And R3.Rows(j)("ValorPauta").ToString.Trim = If(dgv.Rows(i).Cells("ValorPauta").Value.ToString.Trim = "", "0", dgv.Rows(i).Cells("ValorPauta").Value.ToString.Trim) Then
 
                         R3.Rows(j)("ValorBaseICMSCalculado") = MyVal(R3.Rows(j)("ValorBaseICMSCalculado")) + MyVal(Format(Val(dgv.Rows(i).Cells("ValorBaseICMSCalculado").Value.ToString().Replace(",", ".")), "#0.00"))
                         R3.Rows(j)("ValorICMSCalculado") = MyVal(R3.Rows(j)("ValorICMSCalculado")) + MyVal(Format(Val(dgv.Rows(i).Cells("ValorICMSCalculado").Value.ToString().Replace(",", ".")), "#0.00"))
@@ -197,18 +197,21 @@ proximo:
                 ' appears only when no row was produced.
                 Rpt.DataDefinition.FormulaFields("SubMensagem").Text = "'Não Houve Informação para Impressão'"
             End If
-            Rpt.DataDefinition.FormulaFields("CaixaEntrada").Text = "'( " & CaixaEntrada & " ) - " & NomeCaixaEntrada & "'"
-            Rpt.DataDefinition.FormulaFields("Periodo").Text = "'Período de Emissão: " & txtDe & " até " & txtAte & "'"
+            Rpt.DataDefinition.FormulaFields("CaixaEntrada").Text = "'( " & CaixaEntrada.Replace("'", "''") & " ) - " & NomeCaixaEntrada.Replace("'", "''") & "'"
+            Rpt.DataDefinition.FormulaFields("Periodo").Text = "'Período de Emissão: " & txtDe.Replace("'", "''") & " até " & txtAte.Replace("'", "''") & "'"
             ' SubMensagem is passed as formula text unchanged, so the caller must supply its own
             ' quotes.
             Rpt.DataDefinition.FormulaFields("HEADER").Text = SubMensagem
-            Rpt.DataDefinition.FormulaFields("Title").Text = "'" & Titulo & "'"
+            Rpt.DataDefinition.FormulaFields("Title").Text = "'" & Titulo.Replace("'", "''") & "'"
 
             Viewer = New rptViewer
             Viewer.rptDocument = Rpt
 
             ' Modal call that blocks until the viewer is closed.
             Viewer.ShowDialog()
+            Viewer.Dispose()
+            Rpt.Close()
+            Rpt.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)

@@ -105,9 +105,9 @@ Partial Public Class TORROREXMonitorFuncoes
             relatorio1.SetDataSource(ds3)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
             relatorio1.DataDefinition.FormulaFields("colunaAjuste").Text = aspas(ColunaAjusteAliquota)
-            ' Values are wrapped in single quotes to form formula string literals, so the names
-            ' must not contain a single quote.
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            ' Values are wrapped in single quotes to form formula string literals, and a single
+            ' quote in a name is doubled.
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'Período de Emissão: " & txtDe & " até " & txtAte & "'"
 
             If CaixaEntradaUF = "SP" Then
@@ -206,7 +206,7 @@ Partial Public Class TORROREXMonitorFuncoes
             relatorio1.SetDataSource(ds3)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
 
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'Período de Emissão: " & txtDe & " até " & txtAte & "'"
             ' HEADER gets SubMensagem as raw formula text, without the quoting used for the other
             ' fields, so a caller passing text must supply its own quotes.
@@ -262,7 +262,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
             relatorio1.SetDataSource(ds3)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             ' Unlike the other reports, the period is printed without the emission-period prefix.
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'" & txtDe & " até " & txtAte & "'"
 
@@ -324,7 +324,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
             relatorio1.SetDataSource(ds4)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'" & txtDe & " até " & txtAte & "'"
 
             Dim rpt2 As New rptViewer

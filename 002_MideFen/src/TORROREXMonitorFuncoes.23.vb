@@ -117,9 +117,9 @@ Partial Public Class TORROREXMonitorFuncoes
             '------------------------------------------------------------------------------------------------------------------ 
             Rp.SetDataSource(Ds)
             ' Crystal formula text must be a string literal, so each value is wrapped in single
-            ' quotes; the values passed here must not contain a single quote themselves.
-            Rp.DataDefinition.FormulaFields.Item("Title").Text = "'" & wTitle & "'"
-            Rp.DataDefinition.FormulaFields.Item("CaixaEntrada").Text = "'" & CaixaEntradaNome & " (" & CaixaEntrada & ") '"
+            ' quotes, and a single quote inside a value is doubled.
+            Rp.DataDefinition.FormulaFields.Item("Title").Text = "'" & wTitle.Replace("'", "''") & "'"
+            Rp.DataDefinition.FormulaFields.Item("CaixaEntrada").Text = "'" & CaixaEntradaNome.Replace("'", "''") & " (" & CaixaEntrada & ") '"
             Rp.DataDefinition.FormulaFields.Item("Competencia").Text = "'" & Mes & " a " & Ano & "'"
             ' An empty grid still produces a report; only then is SubMensagem set to say there was
             ' nothing to print.
@@ -316,7 +316,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
             ' Here the code comes first and the name in parentheses, the reverse of the refusal
             ' report.
-            Rp.DataDefinition.FormulaFields.Item("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            Rp.DataDefinition.FormulaFields.Item("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             Rp.DataDefinition.FormulaFields.Item("Competencia").Text = "'" & txtDe & " até " & txtAte & "'"
 
             '-----------------------------------------------------------------

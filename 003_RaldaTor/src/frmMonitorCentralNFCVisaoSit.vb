@@ -362,7 +362,7 @@ Public Class frmMonitorCentralNFCVisaoSit
       r = rep
       r.SetDataSource(ds)
       r.DataDefinition.FormulaFields("Data").Text = "'" & Me.txtCompetencia.Text.Trim & "'"
-      r.DataDefinition.FormulaFields("NomeEmpresa").Text = "'( " & Me.Identificacao & " ) - " & NomeCaixaEntrada & "              Filtro/Critério: " & Me.cmbFiltros.Text & "'"
+      r.DataDefinition.FormulaFields("NomeEmpresa").Text = "'( " & Me.Identificacao & " ) - " & NomeCaixaEntrada.Replace("'", "''") & "              Filtro/Critério: " & Me.cmbFiltros.Text & "'"
 
       Dim frmrptView As New rptViewer
       frmrptView.rptDocument = r

@@ -419,7 +419,7 @@ Public Class frmValida
 
         ' Preenche os Parâmetros do Crystal com o que está sendo passado para cá
         Relatorio.DataDefinition.FormulaFields("Centralizador").Text = "'" & frmMenu.lblCentralizador.Text & "'"
-        Relatorio.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & frmMenu.cmbCaixaEntrada.Text & "'"
+        Relatorio.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & frmMenu.cmbCaixaEntrada.Text.Replace("'", "''") & "'"
 
         ' Exibe o Relatorio
         Dim rptFrm As rptViewer = New rptViewer

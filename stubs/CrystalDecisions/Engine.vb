@@ -15,6 +15,10 @@ Namespace CrystalDecisions.CrystalReports.Engine
         ' No printer engine here: nothing is printed.
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
         End Sub
+
+        ' No renderer here: there is no print job to release.
+        Public Sub Close()
+        End Sub
     End Class
 
     Public Class ReportClass
