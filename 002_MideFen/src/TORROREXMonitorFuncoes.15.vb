@@ -99,7 +99,6 @@ Partial Public Class TORROREXMonitorFuncoes
             ds3 = New DataSet
             ds3.Tables.Add(Tabela3)
 
-            relatorio1 = New ReportClass
             rpt1 = New rpt_Diverge_ItensNF_InterestaduaisUso345_ComTotais
             relatorio1 = rpt1
             relatorio1.SetDataSource(ds3)
@@ -123,6 +122,9 @@ Partial Public Class TORROREXMonitorFuncoes
             rpt2 = New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            rpt1.Close()
+            rpt1.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
@@ -192,7 +194,6 @@ Partial Public Class TORROREXMonitorFuncoes
             ds3 = New DataSet
             ds3.Tables.Add(Tabela3)
 
-            relatorio1 = New ReportClass
             rpt1 = New rptNFe_AnaliseICMSProprio
             rpt3 = New rptNFe_AnaliseICMSProprio_COM_OBS
             rpt4 = New rptNFe_AnaliseICMSProprio_COM_Agrupado_OBS
@@ -219,6 +220,13 @@ Partial Public Class TORROREXMonitorFuncoes
             rpt2 = New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            rpt1.Close()
+            rpt1.Dispose()
+            rpt3.Close()
+            rpt3.Dispose()
+            rpt4.Close()
+            rpt4.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
@@ -269,6 +277,9 @@ Partial Public Class TORROREXMonitorFuncoes
             Dim rpt2 As New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            relatorio1.Close()
+            relatorio1.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
@@ -330,6 +341,9 @@ Partial Public Class TORROREXMonitorFuncoes
             Dim rpt2 As New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            relatorio1.Close()
+            relatorio1.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
