@@ -162,7 +162,7 @@ Partial Public Class TORROREXMonitorFuncoes
                             Sql += aspas(Left(CaixaEntrada, 8)) & ","
                             Sql += aspas(CaixaEntrada) & ","
                             Sql += aspas(Serie) & ","
-                            Sql += aspas(Serie) & ","
+                            Sql += aspas(CStr(SomaNota)) & ","
                             Sql += aspas("") & ","
                             Sql += aspas(Serie) & ","
                             Sql += aspas(CStr(SomaNota)) & ","
