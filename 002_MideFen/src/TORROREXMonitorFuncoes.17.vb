@@ -182,7 +182,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
                     Dim NumTanque As String = Tabela.Rows(Registro)("NUM_TANQUE").ToString.Trim
 
-                    If TanquesJaAnalisados.Trim.IndexOf(NumTanque) = -1 Then
+                    If ("|" & TanquesJaAnalisados.Trim).IndexOf("|" & NumTanque & "|") = -1 Then
 
                         DataAbertura = ""
 
@@ -192,12 +192,12 @@ Partial Public Class TORROREXMonitorFuncoes
                         Cm.CommandText = SQL
                         DtUltimoFechVenc = Cm.ExecuteReader()
                         If DtUltimoFechVenc.Read Then
-                            DataAbertura = Format(DtUltimoFechVenc("DataAbertura"), "dd/MM/yyyy")
+                            If Not IsDBNull(DtUltimoFechVenc("DataAbertura")) Then DataAbertura = Format(DtUltimoFechVenc("DataAbertura"), "dd/MM/yyyy")
                         End If
                         DtUltimoFechVenc.Close()
 
                         'Verifica se a data de abertura do tanque dentro do livro é superior a data de fechamento informada no TXT
-                        If Format(CDate(Tabela.Rows(Registro)("DT_FECH").ToString.Trim), "yyyyMMdd") < Format(CDate(DataAbertura), "yyyyMMdd") Then
+                        If DataAbertura.Length > 0 AndAlso Format(CDate(Tabela.Rows(Registro)("DT_FECH").ToString.Trim), "yyyyMMdd") < Format(CDate(DataAbertura), "yyyyMMdd") Then
                             Problema1 += vbCrLf & "Tanque: " & NumTanque & " - Data: " & DataAbertura
                         End If
 
@@ -288,9 +288,10 @@ Partial Public Class TORROREXMonitorFuncoes
             Next
 
             Transacao.Commit()
+            Transacao = Nothing
 
             Ok = True
-            If TelaOrigem.ToUpper = "frmTORROREXMonitorLMC1310" Then
+            If TelaOrigem.ToUpper = "FRMTORROREXMONITORLMC1310" Then
                 Throw New Exception("Registro(s) salvo(s) com sucesso!")
             End If
 
