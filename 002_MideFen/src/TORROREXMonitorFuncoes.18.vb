@@ -50,7 +50,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
                 ' Only the first row seen for each tank is checked against the opening date. Later
                 ' rows of that tank are not compared again.
-                If Tanques.Trim.IndexOf(NumeroTanque) = -1 Then
+                If ("|" & Tanques.Trim).IndexOf("|" & NumeroTanque & "|") = -1 Then
                     Dim DT_ABERT As String = ""
                     SQL = "SELECT DataAbertura = MIN(DataAbertura) FROM TORROREXTanquesLMC WITH (NOLOCK)"
                     SQL += " WHERE CaixaEntrada = ?"
@@ -64,14 +64,14 @@ Partial Public Class TORROREXMonitorFuncoes
                     Reader = Comando.ExecuteReader
                     ' MIN without GROUP BY always returns one row, so Read succeeds even when the
                     ' tank has no opening date on file.
-                    If Reader.Read Then
+                    If Reader.Read AndAlso Not IsDBNull(Reader("DataAbertura")) Then
                         DT_ABERT = Format(Reader("DataAbertura"), "dd/MM/yyyy")
                     End If
                     Reader.Close()
 
                     ' Both dates become yyyyMMdd text, so string order equals date order, e.g.
                     ' "20240131" < "20240201".
-                    If Format(CDate(Tabela.Rows(Conta)("DT_FECH").ToString.Trim), "yyyyMMdd") < Format(CDate(DT_ABERT), "yyyyMMdd") Then
+                    If DT_ABERT.Length > 0 AndAlso Format(CDate(Tabela.Rows(Conta)("DT_FECH").ToString.Trim), "yyyyMMdd") < Format(CDate(DT_ABERT), "yyyyMMdd") Then
                         MensagemTanque += vbNewLine & "Tanque: " & NumeroTanque & " - Data: " & DT_ABERT
                     End If
                     Tanques = Tanques & NumeroTanque.Trim & "|"
@@ -434,7 +434,10 @@ Partial Public Class TORROREXMonitorFuncoes
                 ' item remains.
                 If Codigo.Length > 0 Then
                     SQL = "SELECT SubGrupo, Descricao FROM CadSubGrupo with (NOLOCK)"
+                    SQL += " WHERE Grupo = ?"
                     Comando.CommandText = SQL
+                    Comando.Parameters.Clear()
+                    Comando.Parameters.AddWithValue("@Grupo", Codigo)
                     Reader = Comando.ExecuteReader
 
                     Do While Reader.Read
