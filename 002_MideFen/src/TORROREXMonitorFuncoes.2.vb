@@ -19,12 +19,15 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim RelatorioDANFE As New rptDANFE2
         Dim RelatorioDANFEP As New rptDANFEP2
         'Selecionando o modelo de relatório a ser usado (paisagem ou retrato)
+        Relatorio.Dispose()
         If MySettingsModeloDANFE = "R" Then
             ' Only "R" selects rptDANFE2. Any other value, including an empty one, selects
             ' rptDANFEP2.
             Relatorio = RelatorioDANFE
+            RelatorioDANFEP.Dispose()
         Else
             Relatorio = RelatorioDANFEP
+            RelatorioDANFE.Dispose()
         End If
 
         Relatorio.SetDataSource(Tabela)
@@ -36,6 +39,8 @@ Partial Public Class TORROREXMonitorFuncoes
         If SaidaEmTela = False Then
             'Imprimir direto sem exibir na tela
             Relatorio.PrintToPrinter(1, False, 0, 0)
+            Relatorio.Close()
+            Relatorio.Dispose()
         Else
             'Imprimir e exibir na tela
             Dim NovaTela As New rptViewer
@@ -62,8 +67,8 @@ Partial Public Class TORROREXMonitorFuncoes
 
         Dim RetornoDaFuncao As Boolean = True
         Dim ArqLogo As Object = AppDomain.CurrentDomain.BaseDirectory + CaixaEntrada + ".JPG"
-        Dim XReader As BinaryReader
-        Dim XLogoEmp As FileStream
+        Dim XReader As BinaryReader = Nothing
+        Dim XLogoEmp As FileStream = Nothing
         Try
             ' A missing per-mailbox logo falls back to LogoEmpresa.JPG in the same directory. If
             ' that one fails too, the Catch asks the user.
@@ -84,6 +89,9 @@ Partial Public Class TORROREXMonitorFuncoes
                 RetornoDaFuncao = False
                 Call MsgBox("A DANFE NAO SERÁ GERADA!", vbCritical, "MENSAGEM")
             End If
+        Finally
+            If XReader IsNot Nothing Then XReader.Close()
+            If XLogoEmp IsNot Nothing Then XLogoEmp.Close()
         End Try
         Return RetornoDaFuncao
     End Function
