@@ -112,7 +112,9 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim Ok = False
         combo.Items.Clear()
 
-        combo.Items.Add("")
+        If PrimeiroBranco = True Then
+            combo.Items.Add("")
+        End If
         combo.Items.Add("01-Vlr. Apuração")
         combo.Items.Add("02-Sobre receita financeira")
         Ok = True
