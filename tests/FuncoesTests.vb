@@ -25,4 +25,16 @@ Public Class FuncoesTests
         Assert.Equal("C:\Planilhas\Plan.xlsx", Conexao("Data Source"))
     End Sub
 
+    <Fact>
+    Public Sub ZipUnzip_ArquivoQueNaoEGzip_NaoFicaPreso()
+        ' The manifest download unpacks the returned file; when that file is no gzip the call
+        ' fails, and the file can then be written again.
+        Dim Arquivo As String = System.IO.Path.GetTempFileName()
+        System.IO.File.WriteAllText(Arquivo, "<retDistDFeInt/>")
+        Assert.ThrowsAny(Of Exception)(Sub() Call New TORROREXMonitorFuncoes().ZipUnzip("D", Arquivo, ""))
+        Using Escrita As New System.IO.FileStream(Arquivo, System.IO.FileMode.Open, System.IO.FileAccess.Write, System.IO.FileShare.None)
+        End Using
+        System.IO.File.Delete(Arquivo)
+    End Sub
+
 End Class

@@ -67,14 +67,14 @@ Partial Public Class TORROREXMonitorFuncoes
             rs = cmm.ExecuteReader()
 
             Do While rs.Read
-                If ColunasParaInsertIgnorar.Trim.ToUpper.IndexOf(rs("name").ToString.Trim.ToUpper) = -1 Then
+                If Not ContemNome(ColunasParaInsertIgnorar.Trim.ToUpper, rs("name").ToString.Trim.ToUpper) Then
                     SQLInsert += rs("name").ToString.Trim.ToUpper & ","
                     SQLInsertValues += "orig." & rs("name").ToString.Trim.ToUpper & ","
                 End If
-                If ColunasParaUpdateIgnorar.Trim.ToUpper.IndexOf(rs("name").ToString.Trim.ToUpper) = -1 Then
+                If Not ContemNome(ColunasParaUpdateIgnorar.Trim.ToUpper, rs("name").ToString.Trim.ToUpper) Then
                     ' Primary-key columns are the match keys, so they never appear in the UPDATE
                     ' SET list.
-                    If ColPKs.Trim.ToUpper.IndexOf(rs("name").ToString.Trim.ToUpper) = -1 Then
+                    If Not ContemNome(ColPKs.Trim.ToUpper, rs("name").ToString.Trim.ToUpper) Then
                         SQLUpdate += "dest." & rs("name").ToString.Trim.ToUpper & " = orig." & rs("name").ToString.Trim.ToUpper & ","
                     End If
                 End If
@@ -167,9 +167,6 @@ Partial Public Class TORROREXMonitorFuncoes
     ''' Destino is blank, it receives the decoded text instead.
     ''' </summary>
     Public Sub ZipUnzip(ByVal Acao As String, ByVal Origem As String, ByRef Destino As String)
-        ' Cria o Stream de Entrada
-        Dim fs_in As New FileStream(Origem, FileMode.Open, FileAccess.Read)
-
         Dim strRetorno As String = ""
 
         Using inFile As New FileStream(Origem, FileMode.Open, FileAccess.Read)
@@ -187,9 +184,9 @@ Partial Public Class TORROREXMonitorFuncoes
                     ' decoded.
                     If Not Destino.Trim.Length = 0 Then
                         'grava arquivo
-                        Dim outFile2 As New FileStream(Destino, FileMode.Create, FileAccess.Write)
-                        outFile2.Write(outFile.ToArray, 0, CInt(outFile.Length))
-                        outFile2.Close()
+                        Using outFile2 As New FileStream(Destino, FileMode.Create, FileAccess.Write)
+                            outFile2.Write(outFile.ToArray, 0, CInt(outFile.Length))
+                        End Using
                     Else
                         ' The content is always decoded as UTF-8.
                         strRetorno = System.Text.Encoding.UTF8.GetString(outFile.ToArray)
@@ -198,8 +195,6 @@ Partial Public Class TORROREXMonitorFuncoes
                 End Using
             End Using
         End Using
-
-        fs_in.Close()
 
     End Sub
 
@@ -324,7 +319,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
         ListaUsuariosSSC = Diversos.ListaUsuariosExclusivosPRILAVO & "|" & Diversos.ListaUsuariosParceirosPRILAVO
 
-        If ListaUsuariosSSC.IndexOf(UsuarioLogin.ToUpper.Trim) >= 0 Or OrigemMonitorAlertas Then
+        If ContemNome(ListaUsuariosSSC, UsuarioLogin.ToUpper.Trim) Or OrigemMonitorAlertas Then
             ' ForcarEnxergarTodos is honoured only for these users or alert-monitor calls. An
             ' empty string means no filter is applied.
             If ForcarEnxergarTodos Then
@@ -354,7 +349,7 @@ Partial Public Class TORROREXMonitorFuncoes
             SQL += " and r.IDTipoRelacionamento in ('7','8')"
             SQL += ")"
             ' (07/02/2021) - Retirado da exclusão a pedidos dos usuários abaixo
-            If Diversos.ListaUsuariosPRILAVOExclusivoOperacaCadastro.IndexOf(UsuarioLogin.ToUpper.Trim) = -1 Then
+            If Not ContemNome(Diversos.ListaUsuariosPRILAVOExclusivoOperacaCadastro, UsuarioLogin.ToUpper.Trim) Then
                 SQL += " and NOT exists"
                 SQL += "("
                 SQL += " select 1 from TORROREXCaixaEntradaRelacionamentos rel WITH (NOLOCK), TORROREXRelacionamentos r WITH (NOLOCK)"
@@ -365,7 +360,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 SQL += ")"
             End If
 
-        ElseIf Diversos.ListaUsuariosELSARIA.IndexOf(UsuarioLogin.ToUpper.Trim) >= 0 Then
+        ElseIf ContemNome(Diversos.ListaUsuariosELSARIA, UsuarioLogin.ToUpper.Trim) Then
             SQL = " and exists"
             SQL += "("
             SQL += " select 1 from TORROREXCaixaEntradaRelacionamentos rel WITH (NOLOCK)"
@@ -373,7 +368,7 @@ Partial Public Class TORROREXMonitorFuncoes
             SQL += " and rel.CaixaEntrada	= e.Identificacao"
             SQL += " and rel.IDRelacionamento in (49,50,249,477,478,479)"
             SQL += ")"
-        ElseIf Diversos.ListaUsuariosSLT.IndexOf(UsuarioLogin.ToUpper.Trim) >= 0 Then
+        ElseIf ContemNome(Diversos.ListaUsuariosSLT, UsuarioLogin.ToUpper.Trim) Then
             SQL = " and exists"
             SQL += "("
             SQL += " select 1 from TORROREXCaixaEntradaRelacionamentos rel WITH (NOLOCK)"
@@ -381,7 +376,7 @@ Partial Public Class TORROREXMonitorFuncoes
             SQL += " and rel.CaixaEntrada	= e.Identificacao"
             SQL += " and rel.IDRelacionamento in (84,327,480,481,482)"
             SQL += ")"
-        ElseIf Diversos.ListaUsuariosRevisaoPropria.IndexOf(UsuarioLogin.ToUpper.Trim) >= 0 Then
+        ElseIf ContemNome(Diversos.ListaUsuariosRevisaoPropria, UsuarioLogin.ToUpper.Trim) Then
             SQL = " and exists"
             SQL += "("
             SQL += " select 1 from TORROREXCaixaEntradaRelacionamentos rel WITH (NOLOCK), TORROREXRelacionamentos re WITH (NOLOCK)"
@@ -390,7 +385,7 @@ Partial Public Class TORROREXMonitorFuncoes
             SQL += " and rel.IDRelacionamento	= re.IDRelacionamento"
             SQL += " and re.IDTipoRelacionamento = 8"
             SQL += ")"
-        ElseIf Diversos.ListaUsuariosAVG.IndexOf(UsuarioLogin.ToUpper.Trim) >= 0 Then
+        ElseIf ContemNome(Diversos.ListaUsuariosAVG, UsuarioLogin.ToUpper.Trim) Then
             SQL = " and exists"
             SQL += "("
             SQL += " select 1 from TORROREXCaixaEntradaRelacionamentos rel WITH (NOLOCK)"
@@ -399,7 +394,7 @@ Partial Public Class TORROREXMonitorFuncoes
             SQL += " and rel.IDRelacionamento in (345)"
             SQL += ")"
             ' inclusão renrirex 16/08/2024
-        ElseIf Diversos.ListaUsuariosHMPX.IndexOf(UsuarioLogin.ToUpper.Trim) >= 0 Then
+        ElseIf ContemNome(Diversos.ListaUsuariosHMPX, UsuarioLogin.ToUpper.Trim) Then
             SQL = " and exists"
             SQL += "("
             SQL += " select 1 from TORROREXCaixaEntradaRelacionamentos rel WITH (NOLOCK)"
@@ -428,6 +423,24 @@ Partial Public Class TORROREXMonitorFuncoes
         Return " and  " &
             IIf(_Alias.Trim <> "", _Alias.Trim & ".", "") &
             "IndAtivProd = " & aspas(_IndAtiv)
+    End Function
+
+    ' True when Nome occurs in Lista as a whole item, not as part of a longer name.
+    Private Function ContemNome(ByVal Lista As String, ByVal Nome As String) As Boolean
+        If Nome.Length = 0 Then Return False
+        Dim pos As Integer = Lista.IndexOf(Nome, StringComparison.Ordinal)
+        Do While pos >= 0
+            Dim fim As Integer = pos + Nome.Length
+            If (pos = 0 OrElse Not ParteDeNome(Lista(pos - 1))) AndAlso (fim >= Lista.Length OrElse Not ParteDeNome(Lista(fim))) Then
+                Return True
+            End If
+            pos = Lista.IndexOf(Nome, pos + 1, StringComparison.Ordinal)
+        Loop
+        Return False
+    End Function
+
+    Private Function ParteDeNome(ByVal c As Char) As Boolean
+        Return Char.IsLetterOrDigit(c) OrElse c = "_"c OrElse c = "."c OrElse c = "-"c
     End Function
 
 End Class
