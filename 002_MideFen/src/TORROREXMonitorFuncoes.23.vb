@@ -186,7 +186,7 @@ Partial Public Class TORROREXMonitorFuncoes
             ws_sql += " and c.Status = 'A'"
             ' When the group is blank the list is narrowed to the single inbox, which adds a
             ' second "?", so the parameter count depends on this branch.
-            If GrupoEconomico.Trim.Length = 0 Then
+            If If(GrupoEconomico, "").Trim.Length = 0 Then
                 ws_sql += " and e.Identificacao = ?"
                 cmd.Parameters.AddWithValue("?", If(CaixaEntrada, ""))
             End If
