@@ -44,4 +44,14 @@ Public Class NFTests
         Assert.Equal("Origem Mercadoria do Item: 01 Nao Informada|", NF.ConsistenciasItensGeral(Grade, "SP"))
     End Sub
 
+    <Fact>
+    Public Sub GradeDeFaturas_DuasFaturas_FicaComAsDozeLinhas()
+        ' frmNF shows the note's invoices ("Nr 1; Vc 10/01/2024; R$100,00 * ...") in a grid of 12
+        ' rows; two invoices fill the first two rows and add no blank rows.
+        Dim Grade As New DataGridView
+        Call New TORROREXMonitorFuncoes().FaturaFormataDataGridFaturas(Grade, "Nr 1; Vc 10/01/2024; R$100,00 * Nr 2; Vc 10/02/2024; R$50,00")
+        Assert.Equal(12, Grade.Rows.Count)
+        Assert.Equal("2", Grade.Rows(1).Cells("Numero").Value)
+    End Sub
+
 End Class

@@ -307,7 +307,7 @@ Partial Public Class TORROREXMonitorFuncoes
             Dim Faturas2 As String() = Faturas.Split("*")
 
             For i As Integer = 0 To Faturas2.Length - 1 Step 1
-                For j As Integer = 1 To Faturas2.Length Step 1
+                For j As Integer = DataGridFaturas.Rows.Count + 1 To Faturas2.Length Step 1
                     DataGridFaturas.Rows.Add(NewRow)
                 Next
 
