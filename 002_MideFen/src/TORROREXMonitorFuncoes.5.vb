@@ -115,8 +115,6 @@ Tenta_Inserir_Celera:
                     If Not ArquivoLogOperacao.Trim.Length = 0 Then
                         Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "XML do SAT ja Se encontra na Base de Dados com o Status [" & StatusArquivoBanco.Trim & "]. Atualização não será sobreposta.", ArquivoLogOperacao)
                         Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Interrompendo transmissão do XML", ArquivoLogOperacao)
-                        ' Desvio de Fluxo do Programa
-                        GoTo Trata_Pos_Leitura
                     End If
 
                     Dim TicketDOCRFD As String = ""
@@ -634,20 +632,24 @@ Trata_Pos_Leitura:
                 Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, MSG_ERROR_GLOBAL, ArquivoLogOperacao)
             End If
 
+            If rdoPosicao IsNot Nothing AndAlso Not rdoPosicao.IsClosed Then
+                rdoPosicao.Close()
+            End If
 
-            If ConectMygasger.State = ConnectionState.Open Then
+
+            If ConectMygasger.State = ConnectionState.Open AndAlso TransCentral.Connection IsNot Nothing Then
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Efetuando Rollback da conexao DB (Centralizador).", ArquivoLogOperacao)
                 End If
                 TransCentral.Rollback()
             End If
-            If ArcXml.State = ConnectionState.Open Then
+            If ArcXml.State = ConnectionState.Open AndAlso TransXML.Connection IsNot Nothing Then
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Efetuando Rollback da conexao DBX (Guarda do XML).", ArquivoLogOperacao)
                 End If
                 TransXML.Rollback()
             End If
-            If ArcPosicao.State = ConnectionState.Open Then
+            If ArcPosicao.State = ConnectionState.Open AndAlso TransPosicao.Connection IsNot Nothing Then
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Efetuando Rollback da conexao DB2 (Abertura de Ticket).", ArquivoLogOperacao)
                 End If
@@ -657,6 +659,8 @@ Trata_Pos_Leitura:
             If ConectMygasger.State = ConnectionState.Open Then
                 ConectMygasger.Close()
             End If
+            If ArcPosicao.State = ConnectionState.Open Then ArcPosicao.Close()
+            If ArcXml.State = ConnectionState.Open Then ArcXml.Close()
 
             If InStr(ErrorDescription.ToUpper(), "EXCEDIDO") <> 0 _
                 Or InStr(ErrorDescription.ToUpper(), "TEMPO") <> 0 _

@@ -153,7 +153,6 @@ Partial Public Class TORROREXMonitorFuncoes
                             If Not ArquivoLogOperacao.Trim.Length = 0 Then
                                 GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "XML ja Se encontra na Base de Dados com o Status [" & Status.Trim & "]. Atualização não será sobreposta.", ArquivoLogOperacao)
                                 GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Interrompendo transmissão do XML", ArquivoLogOperacao)
-                                GoTo Commitar
                             End If
 
                             TicketExistente = ""
