@@ -1301,7 +1301,7 @@ Public Class NF3eLida
                 If cn2.State = ConnectionState.Open Then cn2.Close()
                 If cn3.State = ConnectionState.Open Then cn3.Close()
 
-                If (InStr(Mensagem.ToUpper, "EXCEDIDO") <> 0) Or (InStr(Mensagem.ToUpper, "TEMPO") <> 0) Or (InStr(Mensagem.ToUpper, "TIMEOUT") <> 0) Or (InStr(Mensagem.ToUpper, "DEADLOCK") <> 0) Or (InStr(Mensagem, "BROKEN") <> 0) Or (InStr(Mensagem, "DBNETLIB") <> 0) Or (InStr(Mensagem, "SQLOLEDB") <> 0) Then
+                If (InStr(Mensagem.ToUpper, "EXCEDIDO") <> 0) Or (InStr(Mensagem.ToUpper, "TEMPO") <> 0) Or (InStr(Mensagem.ToUpper, "TIMEOUT") <> 0) Or (InStr(Mensagem.ToUpper, "DEADLOCK") <> 0) Or (InStr(Mensagem.ToUpper, "BROKEN") <> 0) Or (InStr(Mensagem, "DBNETLIB") <> 0) Or (InStr(Mensagem, "SQLOLEDB") <> 0) Then
                     'Se for algum erro de concorrencia, se a primeira e unica tentativa, tenta uma segunda e ultima vez
                     ProblemaCelera = True
                     If Tentativa = True Then

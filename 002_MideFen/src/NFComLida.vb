@@ -1049,7 +1049,7 @@ Public Class NFComLida
                      InStr(NumeroMensagemErro.ToUpper(), "TEMPO") <> 0 Or
                        InStr(NumeroMensagemErro.ToUpper(), "TIMEOUT") <> 0 Or
                              InStr(NumeroMensagemErro.ToUpper(), "DEADLOCK") <> 0 Or
-                              InStr(NumeroMensagemErro, "BROKEN") <> 0 Or
+                              InStr(NumeroMensagemErro.ToUpper(), "BROKEN") <> 0 Or
                                 InStr(NumeroMensagemErro, "DBNETLIB") <> 0 Or
                                     InStr(NumeroMensagemErro, "SQLOLEDB") <> 0 Then
 

@@ -187,7 +187,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 End If
                 If ConnectionSQL.State = ConnectionState.Open Then ConnectionSQL.Close()
                 If (InStr(m.ToUpper, "EXCEDIDO") <> 0 Or InStr(m.ToUpper, "TEMPO") <> 0 Or InStr(m.ToUpper, "TIMEOUT") <> 0 Or _
-                   InStr(m.ToUpper, "DEADLOCK") <> 0 Or InStr(m, "BROKEN") <> 0 Or _
+                   InStr(m.ToUpper, "DEADLOCK") <> 0 Or InStr(m.ToUpper, "BROKEN") <> 0 Or _
                    InStr(m, "DBNETLIB") <> 0 Or InStr(m, "SQLOLEDB") <> 0) Then
                     ProblemaCelera = True
                     If Primeiro Then

@@ -38,6 +38,9 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim OledbAtuXML As New OleDbCommand
         Dim PrimeiraExec As Boolean = True
         Dim rdoPosicao As OleDbDataReader
+        Dim TransCentral As OleDbTransaction
+        Dim TransXML As OleDbTransaction
+        Dim TransPosicao As OleDbTransaction
 
 Tenta_Inserir_Celera:
         If ConectMygasger.State = ConnectionState.Open Then ConectMygasger.Close()
@@ -53,29 +56,42 @@ Tenta_Inserir_Celera:
         ConectMygasger.ConnectionString = ConnectionStringDBCentralizador
         OledbCommand.Connection = ConectMygasger
 
-        If ConectMygasger.State = ConnectionState.Closed Then
-            ConectMygasger.Open()
-            OledbCommand.CommandTimeout = 60
-        End If
+        Try
+            If ConectMygasger.State = ConnectionState.Closed Then
+                ConectMygasger.Open()
+                OledbCommand.CommandTimeout = 60
+            End If
 
-        If ArcPosicao.State = ConnectionState.Closed Then
-            ArcPosicao.Open()
-            OledbAtu2.CommandTimeout = 60
-        End If
+            If ArcPosicao.State = ConnectionState.Closed Then
+                ArcPosicao.Open()
+                OledbAtu2.CommandTimeout = 60
+            End If
 
-        If ArcXml.State = ConnectionState.Closed Then
-            ArcXml.Open()
-            OledbAtuXML.CommandTimeout = 60
-        End If
+            If ArcXml.State = ConnectionState.Closed Then
+                ArcXml.Open()
+                OledbAtuXML.CommandTimeout = 60
+            End If
 
-        Dim TransCentral As OleDbTransaction = ConectMygasger.BeginTransaction()
-        OledbCommand.Transaction = TransCentral
+            TransCentral = ConectMygasger.BeginTransaction()
+            OledbCommand.Transaction = TransCentral
 
-        Dim TransXML As OleDbTransaction = ArcXml.BeginTransaction()
-        OledbAtuXML.Transaction = TransXML
+            TransXML = ArcXml.BeginTransaction()
+            OledbAtuXML.Transaction = TransXML
 
-        Dim TransPosicao As OleDbTransaction = ArcPosicao.BeginTransaction()
-        OledbAtu2.Transaction = TransPosicao
+            TransPosicao = ArcPosicao.BeginTransaction()
+            OledbAtu2.Transaction = TransPosicao
+        Catch
+            If ConectMygasger.State = ConnectionState.Open Then
+                ConectMygasger.Close()
+            End If
+            If ArcPosicao.State = ConnectionState.Open Then
+                ArcPosicao.Close()
+            End If
+            If ArcXml.State = ConnectionState.Open Then
+                ArcXml.Close()
+            End If
+            Throw
+        End Try
 
         Try
 
@@ -666,7 +682,7 @@ Trata_Pos_Leitura:
                 Or InStr(ErrorDescription.ToUpper(), "TEMPO") <> 0 _
                 Or InStr(ErrorDescription.ToUpper(), "TIMEOUT") <> 0 _
                 Or InStr(ErrorDescription.ToUpper(), "DEADLOCK") <> 0 _
-                Or InStr(ErrorDescription, "BROKEN") <> 0 _
+                Or InStr(ErrorDescription.ToUpper(), "BROKEN") <> 0 _
                 Or InStr(ErrorDescription, "DBNETLIB") <> 0 _
                 Or InStr(ErrorDescription, "SQLOLEDB") <> 0 _
                 Then

@@ -31,6 +31,8 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim Operacao As String
 
         Dim AbreuTicket As Boolean
+        Dim ForcarAberturaTicket As Boolean = False
+        Dim RepetiuChavePrimaria As Boolean = False
 
         Dim Status As String
         Dim TicketExistente As String
@@ -65,36 +67,49 @@ Partial Public Class TORROREXMonitorFuncoes
             ConexaoDB.ConnectionString = ConnectionStringDBCentralizador
             ComandoDB.Connection = ConexaoDB
 
-            If ConexaoDB.State = ConnectionState.Closed Then
+            Try
+                If ConexaoDB.State = ConnectionState.Closed Then
 
-                ConexaoDB.Open()
-                ComandoDB.CommandTimeout = 60
+                    ConexaoDB.Open()
+                    ComandoDB.CommandTimeout = 60
 
-            End If
+                End If
 
-            If ConexaoMYGASGER.State = ConnectionState.Closed Then
+                If ConexaoMYGASGER.State = ConnectionState.Closed Then
 
-                ConexaoMYGASGER.Open()
-                ComandoMYGASGER.CommandTimeout = 60
+                    ConexaoMYGASGER.Open()
+                    ComandoMYGASGER.CommandTimeout = 60
 
-            End If
+                End If
 
-            If ConexaoDBX.State = ConnectionState.Closed Then
+                If ConexaoDBX.State = ConnectionState.Closed Then
 
-                ConexaoDBX.Open()
-                ComandoDBX.CommandTimeout = 60
+                    ConexaoDBX.Open()
+                    ComandoDBX.CommandTimeout = 60
 
-            End If
+                End If
 
-            TransacaoDB = ConexaoDB.BeginTransaction()
-            ComandoDB.Transaction = TransacaoDB
+                TransacaoDB = ConexaoDB.BeginTransaction()
+                ComandoDB.Transaction = TransacaoDB
 
-            TransacaoDBX = ConexaoDBX.BeginTransaction()
-            ComandoDBX.Transaction = TransacaoDBX
+                TransacaoDBX = ConexaoDBX.BeginTransaction()
+                ComandoDBX.Transaction = TransacaoDBX
 
 
-            TransacaoMYGASGER = ConexaoMYGASGER.BeginTransaction()
-            ComandoMYGASGER.Transaction = TransacaoMYGASGER
+                TransacaoMYGASGER = ConexaoMYGASGER.BeginTransaction()
+                ComandoMYGASGER.Transaction = TransacaoMYGASGER
+            Catch
+                If ConexaoDB.State = ConnectionState.Open Then
+                    ConexaoDB.Close()
+                End If
+                If ConexaoMYGASGER.State = ConnectionState.Open Then
+                    ConexaoMYGASGER.Close()
+                End If
+                If ConexaoDBX.State = ConnectionState.Open Then
+                    ConexaoDBX.Close()
+                End If
+                Throw
+            End Try
 
             Try
 
@@ -177,6 +192,7 @@ Partial Public Class TORROREXMonitorFuncoes
                                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                                     GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "NÃO Detectado Ticket Existente para esta Chave. Ticket Será Aberto Compulsoriamente", ArquivoLogOperacao)
                                 End If
+                                ForcarAberturaTicket = True
                                 GoTo AberturaTicket
                             End If
 
@@ -598,7 +614,7 @@ ExecutaSQL:
 
 AberturaTicket:
                         AbreuTicket = False
-                        If (Operacao = "I" Or (Operacao = "A" And Status = "7")) And NFE.TipoSaida And NFE.CNPJCPFEmitente = CaixaEntrada And TSPED = "S" And NFE.AmbienteSubmetido.Trim = "1" Then
+                        If (Operacao = "I" Or (Operacao = "A" And Status = "7") Or ForcarAberturaTicket) And NFE.TipoSaida And NFE.CNPJCPFEmitente = CaixaEntrada And TSPED = "S" And NFE.AmbienteSubmetido.Trim = "1" Then
 
                             If Not ArquivoLogOperacao.Trim.Length = 0 Then
                                 GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Iniciando o Processamento para Abertura do Ticket - Chave: " & NFE.ChaveAcessoNFE & " - ACAO: " & Operacao & " - Status do SAT: " & Status, ArquivoLogOperacao)
@@ -621,6 +637,7 @@ AberturaTicket:
 
                             ComandoMYGASGER.CommandText = SQL
                             ComandoMYGASGER.ExecuteNonQuery()
+                            AbreuTicket = True
 
                             If Not ArquivoLogOperacao.Trim.Length = 0 Then
                                 GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Abertura do Ticket Efetuada com Sucesso.", ArquivoLogOperacao)
@@ -747,15 +764,19 @@ Commitar:
                     GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, Linha, ArquivoLogOperacao)
                 End If
 
-                If ConexaoDB.State = ConnectionState.Open Then
+                If leitorDB IsNot Nothing AndAlso Not leitorDB.IsClosed Then
+                    leitorDB.Close()
+                End If
+
+                If ConexaoDB.State = ConnectionState.Open AndAlso TransacaoDB.Connection IsNot Nothing Then
                     TransacaoDB.Rollback()
                 End If
 
-                If ConexaoDBX.State = ConnectionState.Open Then
+                If ConexaoDBX.State = ConnectionState.Open AndAlso TransacaoDBX.Connection IsNot Nothing Then
                     TransacaoDBX.Rollback()
                 End If
 
-                If ConexaoMYGASGER.State = ConnectionState.Open Then
+                If ConexaoMYGASGER.State = ConnectionState.Open AndAlso TransacaoMYGASGER.Connection IsNot Nothing Then
                     TransacaoMYGASGER.Rollback()
                 End If
 
@@ -764,7 +785,8 @@ Commitar:
                 End If
 
                 If MensagemExcecao.ToUpper.IndexOf("PRIMARY KEY") >= 0 Then
-                    If NFE.TipoSaida Then
+                    If NFE.TipoSaida And Not RepetiuChavePrimaria Then
+                        RepetiuChavePrimaria = True
                         If Not ArquivoLogOperacao.Trim.Length = 0 Then
                             GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Nota de Saída Não Gerada Pelo TORROREXMonitor. Assumindo o Numero = NumeroNFE.", ArquivoLogOperacao)
                         End If
@@ -777,7 +799,7 @@ Commitar:
                    InStr(MensagemExcecao.ToUpper, "TEMPO") <> 0 Or
                    InStr(MensagemExcecao.ToUpper, "TIMEOUT") <> 0 Or
                    InStr(MensagemExcecao.ToUpper, "DEADLOCK") <> 0 Or
-                   InStr(MensagemExcecao, "BROKEN") <> 0 Or
+                   InStr(MensagemExcecao.ToUpper, "BROKEN") <> 0 Or
                    InStr(MensagemExcecao, "DBNETLIB") <> 0 Or
                    InStr(MensagemExcecao, "SQLOLEDB") <> 0 Then
 
@@ -792,6 +814,14 @@ Commitar:
 
                 Else
                     ProblemaCelera = False
+                End If
+
+                If ConexaoMYGASGER.State = ConnectionState.Open Then
+                    ConexaoMYGASGER.Close()
+                End If
+
+                If ConexaoDBX.State = ConnectionState.Open Then
+                    ConexaoDBX.Close()
                 End If
 
                 Throw New System.Exception(Linha)

@@ -105,30 +105,43 @@ Partial Public Class TORROREXMonitorFuncoes
             ConnectionDBAtualizaCadastroProdEmit.ConnectionString = ConnectionStringArcXML
             CmdAtualizaCadastroProdEmit.Connection = ConnectionDBAtualizaCadastroProdEmit
 
-            If ConnectionDB.State = ConnectionState.Closed Then
-                ConnectionDB.Open()
-                cmd.CommandTimeout = 60
-            End If
+            Try
+                If ConnectionDB.State = ConnectionState.Closed Then
+                    ConnectionDB.Open()
+                    cmd.CommandTimeout = 60
+                End If
 
-            If ConnectionDBAuxiliar.State = ConnectionState.Closed Then
-                ConnectionDBAuxiliar.Open()
-                CmdAuxiliar.CommandTimeout = 60
-            End If
+                If ConnectionDBAuxiliar.State = ConnectionState.Closed Then
+                    ConnectionDBAuxiliar.Open()
+                    CmdAuxiliar.CommandTimeout = 60
+                End If
 
-            If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Closed Then
-                ConnectionDBAtualizaCadastroProdEmit.Open()
-                CmdAtualizaCadastroProdEmit.CommandTimeout = 60
-            End If
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Closed Then
+                    ConnectionDBAtualizaCadastroProdEmit.Open()
+                    CmdAtualizaCadastroProdEmit.CommandTimeout = 60
+                End If
 
 
-            tran = ConnectionDB.BeginTransaction()
-            cmd.Transaction = tran
+                tran = ConnectionDB.BeginTransaction()
+                cmd.Transaction = tran
 
-            tranATprod = ConnectionDBAtualizaCadastroProdEmit.BeginTransaction()
-            CmdAtualizaCadastroProdEmit.Transaction = tranATprod
+                tranATprod = ConnectionDBAtualizaCadastroProdEmit.BeginTransaction()
+                CmdAtualizaCadastroProdEmit.Transaction = tranATprod
 
-            tranTICKET = ConnectionDBAuxiliar.BeginTransaction()
-            CmdAuxiliar.Transaction = tranTICKET
+                tranTICKET = ConnectionDBAuxiliar.BeginTransaction()
+                CmdAuxiliar.Transaction = tranTICKET
+            Catch
+                If ConnectionDB.State = ConnectionState.Open Then
+                    ConnectionDB.Close()
+                End If
+                If ConnectionDBAuxiliar.State = ConnectionState.Open Then
+                    ConnectionDBAuxiliar.Close()
+                End If
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open Then
+                    ConnectionDBAtualizaCadastroProdEmit.Close()
+                End If
+                Throw
+            End Try
 
 
             Try
@@ -1528,7 +1541,7 @@ pulodesviogravacao2:
                     Not InStr(Ocorrencia.ToUpper, "TEMPO") = 0 Or _
                     Not InStr(Ocorrencia.ToUpper, "TIMEOUT") = 0 Or _
                     Not InStr(Ocorrencia.ToUpper, "DEADLOCK") = 0 Or _
-                    Not InStr(Ocorrencia, "BROKEN") = 0 Or _
+                    Not InStr(Ocorrencia.ToUpper, "BROKEN") = 0 Or _
                     Not InStr(Ocorrencia, "DBNETLIB") = 0 Or _
                     Not InStr(Ocorrencia, "SQLOLEDB") = 0) Then
                     ProblemaCelera = True

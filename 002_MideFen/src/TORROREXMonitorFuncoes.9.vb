@@ -62,28 +62,41 @@ Partial Public Class TORROREXMonitorFuncoes
             ArcXMLConnectionObj.ConnectionString = ConnectionStringArcXML
             DBArcXMLCommand.Connection = ArcXMLConnectionObj
 
-            If DBCentralizadorConnectionObj.State = ConnectionState.Closed Then
-                DBCentralizadorConnectionObj.Open()
-                DBCentralizadorCommand.CommandTimeout = 60
-            End If
-            If MYGASGERConnectionObj.State = ConnectionState.Closed Then
-                MYGASGERConnectionObj.Open()
-                MYGASGERCommand.CommandTimeout = 60
-            End If
-            If ArcXMLConnectionObj.State = ConnectionState.Closed Then
-                ArcXMLConnectionObj.Open()
-                DBArcXMLCommand.CommandTimeout = 60
-            End If
-
             Dim TransCentralizador As OleDb.OleDbTransaction
-            TransCentralizador = DBCentralizadorConnectionObj.BeginTransaction
-            DBCentralizadorCommand.Transaction = TransCentralizador
             Dim TransTURBOSPED As OleDb.OleDbTransaction
-            TransTURBOSPED = MYGASGERConnectionObj.BeginTransaction
-            MYGASGERCommand.Transaction = TransTURBOSPED
             Dim TransARCXML As OleDb.OleDbTransaction
-            TransARCXML = ArcXMLConnectionObj.BeginTransaction
-            DBArcXMLCommand.Transaction = TransARCXML
+            Try
+                If DBCentralizadorConnectionObj.State = ConnectionState.Closed Then
+                    DBCentralizadorConnectionObj.Open()
+                    DBCentralizadorCommand.CommandTimeout = 60
+                End If
+                If MYGASGERConnectionObj.State = ConnectionState.Closed Then
+                    MYGASGERConnectionObj.Open()
+                    MYGASGERCommand.CommandTimeout = 60
+                End If
+                If ArcXMLConnectionObj.State = ConnectionState.Closed Then
+                    ArcXMLConnectionObj.Open()
+                    DBArcXMLCommand.CommandTimeout = 60
+                End If
+
+                TransCentralizador = DBCentralizadorConnectionObj.BeginTransaction
+                DBCentralizadorCommand.Transaction = TransCentralizador
+                TransTURBOSPED = MYGASGERConnectionObj.BeginTransaction
+                MYGASGERCommand.Transaction = TransTURBOSPED
+                TransARCXML = ArcXMLConnectionObj.BeginTransaction
+                DBArcXMLCommand.Transaction = TransARCXML
+            Catch
+                If DBCentralizadorConnectionObj.State = ConnectionState.Open Then
+                    DBCentralizadorConnectionObj.Close()
+                End If
+                If MYGASGERConnectionObj.State = ConnectionState.Open Then
+                    MYGASGERConnectionObj.Close()
+                End If
+                If ArcXMLConnectionObj.State = ConnectionState.Open Then
+                    ArcXMLConnectionObj.Close()
+                End If
+                Throw
+            End Try
 
             Try
                 If GuardarXmlRepositorioSomente = True Then
@@ -784,7 +797,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
                 '------- TRECHO PARA LEITURA DO ERRO ACIMA E DETERMINAR SE É UM SIMPLES PROBLEMA DE COMUNICACAO, E SE O PROGRAMA DEVE SER REPROCESSADO ATE EXECUTAR! ---------------
                 '------- ENTRA SE FOR TIMEOUT OU OUTRO PROBLEMA RELACIONADO A COMMIT, ROLLBACK OU PROBLEMA DE COMUNICACAO----------------
-                If InStr(ErrorMsg.ToUpper, "EXCEDIDO") <> 0 Or InStr(ErrorMsg.ToUpper, "TEMPO") <> 0 Or InStr(ErrorMsg.ToUpper, "TIMEOUT") <> 0 Or InStr(ErrorMsg.ToUpper, "DEADLOCK") <> 0 Or InStr(ErrorMsg, "BROKEN") <> 0 Or InStr(ErrorMsg, "DBNETLIB") <> 0 Or InStr(ErrorMsg, "SQLOLEDB") <> 0 Then
+                If InStr(ErrorMsg.ToUpper, "EXCEDIDO") <> 0 Or InStr(ErrorMsg.ToUpper, "TEMPO") <> 0 Or InStr(ErrorMsg.ToUpper, "TIMEOUT") <> 0 Or InStr(ErrorMsg.ToUpper, "DEADLOCK") <> 0 Or InStr(ErrorMsg.ToUpper, "BROKEN") <> 0 Or InStr(ErrorMsg, "DBNETLIB") <> 0 Or InStr(ErrorMsg, "SQLOLEDB") <> 0 Then
                     ProblemaCelera = True
 
                     '----- SO FAZ ISSO SE FOR A PRIMEIRA VEZ (NAO TENTA UMA SEGUNDA).
