@@ -322,7 +322,11 @@ Partial Public Class TORROREXMonitorFuncoes
                             Str1 = Str1 & Val(NFE.Numero.Trim) & ","
                             Str1 = Str1 & Val(NFE.NumeroNFE.Trim) & ","
                             Str1 = Str1 & SQLDate(NFE.DataEmissao, "S", "date") & ","
-                            Str1 = Str1 & "NULL,"
+                            If Len(Trim(NFE.DataEntradaSaida)) <> 0 Then
+                                Str1 = Str1 & SQLDate(NFE.DataEntradaSaida, "S", "date") & ","
+                            Else
+                                Str1 = Str1 & "NULL,"
+                            End If
 
                             If NFE.TipoEntrada Then
                                 Str1 = Str1 & aspas("X") & ","
@@ -1161,7 +1165,7 @@ Partial Public Class TORROREXMonitorFuncoes
                         ElseIf NFE.CodigoResposta = "101" Or NFE.CodigoResposta = "151" Then
                             Str1 = Str1 & "Status = " & aspas("7") & ","
                             Str1 = Str1 & "MensagemResposta = " & aspas("Cancelamento de NF-e homologado") & ","
-                        ElseIf NFE.CodigoResposta = "110" Or NFE.CodigoResposta = "301" Or NFE.CodigoResposta = "302" Then
+                        ElseIf NFE.CodigoResposta = "110" Or NFE.CodigoResposta = "301" Or NFE.CodigoResposta = "302" Or NFE.CodigoResposta = "303" Then
                             If Not Crawler Then
                                 Str1 = Str1 & "Status = " & aspas("5") & ","
                             Else
@@ -1511,14 +1515,14 @@ pulodesviogravacao2:
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     GravaLogOperacao(NomeArquivo, CaixaEntrada, Msg_File_Log, ArquivoLogOperacao)
                 End If
-                If ConnectionDB.State = ConnectionState.Open Then
+                If ConnectionDB.State = ConnectionState.Open AndAlso tran.Connection IsNot Nothing Then
                     tran.Rollback()
                 End If
-                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open Then
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open AndAlso tranATprod.Connection IsNot Nothing Then
                     tranATprod.Rollback()
                 End If
 
-                If ConnectionDBAuxiliar.State = ConnectionState.Open Then
+                If ConnectionDBAuxiliar.State = ConnectionState.Open AndAlso tranTICKET.Connection IsNot Nothing Then
                     tranTICKET.Rollback()
                 End If
 
@@ -1528,7 +1532,7 @@ pulodesviogravacao2:
 
                 'QUANDO A MENSAGEM DO ERRO FAZ REFERENCIA DE Primary Key A Nota Já Existe no Banco de Dados Centralizador
                 If Ocorrencia.ToUpper.IndexOf("PRIMARY KEY") >= 0 Then
-                    If NFE.TipoSaida Then
+                    If NFE.TipoSaida And Not Val(NFE.Numero) = Val(NFE.NumeroNFE) Then
                         'Nota de saida preferencia pela numeração do NumeroNFE já processada.
                         If Not ArquivoLogOperacao.Trim.Length = 0 Then
                             GravaLogOperacao(NomeArquivo, CaixaEntrada, "Nota de Saída Não Gerada Pelo TORROREXMonitor. Assumindo o Numero = NumeroNFE.", ArquivoLogOperacao)
@@ -1554,6 +1558,12 @@ pulodesviogravacao2:
                     End If
                 Else
                     ProblemaCelera = False
+                End If
+                If ConnectionDBAuxiliar.State = ConnectionState.Open Then
+                    ConnectionDBAuxiliar.Close()
+                End If
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open Then
+                    ConnectionDBAtualizaCadastroProdEmit.Close()
                 End If
                 Throw New System.Exception(Msg_File_Log)
             End Try
