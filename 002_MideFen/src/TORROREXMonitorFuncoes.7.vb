@@ -1451,6 +1451,7 @@ Partial Public Class TORROREXMonitorFuncoes
                         CmdAtualizaCadastroProdEmit.CommandText = Str1
                         rdrConsulta = CmdAtualizaCadastroProdEmit.ExecuteReader()
                         If Not rdrConsulta.Read Then
+                            rdrConsulta.Close()
                             Throw New System.Exception("Erro ao Certificar XML na Base ARCNFE")
                         Else
                             rdrConsulta.Close()

@@ -40,7 +40,7 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim DBArcXMLCommand As New OleDb.OleDbCommand
         Dim Ler As Boolean = True
 
-        While Ler
+        While True
 
             If DBCentralizadorConnectionObj.State = ConnectionState.Open Then
                 DBCentralizadorConnectionObj.Close()
@@ -125,6 +125,7 @@ Partial Public Class TORROREXMonitorFuncoes
                     Else
                         Sequencial = Val(MaxSequencial)
                         OperacaoBase = "A"
+                        StatusOperacao = "A"
                     End If
                     If OperacaoBase = "I" Then
 
@@ -731,6 +732,7 @@ Partial Public Class TORROREXMonitorFuncoes
                     Dim dbDataReader As OleDb.OleDbDataReader
                     dbDataReader = DBArcXMLCommand.ExecuteReader
                     If Not dbDataReader.Read Then
+                        dbDataReader.Close()
                         Throw New System.Exception("Erro ao Certificar XML na Base ARCCTE")
                     End If
                     dbDataReader.Close()
@@ -781,18 +783,24 @@ Partial Public Class TORROREXMonitorFuncoes
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     GravaLogOperacao(NomeArquivo, CaixaEntrada, MsgVar, ArquivoLogOperacao)
                 End If
-                If DBCentralizadorConnectionObj.State = ConnectionState.Open Then
+                If DBCentralizadorConnectionObj.State = ConnectionState.Open AndAlso TransCentralizador.Connection IsNot Nothing Then
                     TransCentralizador.Rollback()
                 End If
-                If MYGASGERConnectionObj.State = ConnectionState.Open Then
+                If MYGASGERConnectionObj.State = ConnectionState.Open AndAlso TransTURBOSPED.Connection IsNot Nothing Then
                     TransTURBOSPED.Rollback()
                 End If
-                If ArcXMLConnectionObj.State = ConnectionState.Open Then
+                If ArcXMLConnectionObj.State = ConnectionState.Open AndAlso TransARCXML.Connection IsNot Nothing Then
                     TransARCXML.Rollback()
                 End If
 
                 If DBCentralizadorConnectionObj.State = ConnectionState.Open Then
                     DBCentralizadorConnectionObj.Close()
+                End If
+                If MYGASGERConnectionObj.State = ConnectionState.Open Then
+                    MYGASGERConnectionObj.Close()
+                End If
+                If ArcXMLConnectionObj.State = ConnectionState.Open Then
+                    ArcXMLConnectionObj.Close()
                 End If
 
                 '------- TRECHO PARA LEITURA DO ERRO ACIMA E DETERMINAR SE É UM SIMPLES PROBLEMA DE COMUNICACAO, E SE O PROGRAMA DEVE SER REPROCESSADO ATE EXECUTAR! ---------------
