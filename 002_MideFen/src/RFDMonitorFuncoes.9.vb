@@ -390,9 +390,9 @@ Partial Public Class TORROREXMonitorFuncoes
 
                 ' close the Excel book
                 If Filename.Trim.Length <> 0 Then
-                    ' IndexOf is case-sensitive, so only an upper-case ".CSV" in the name selects
-                    ' CSV. Any other name is saved in Excel's default format.
-                    If Filename.Trim.IndexOf(".CSV") >= 0 Then
+                    ' A ".csv" in the name, in any case, selects CSV. Any other name is saved in
+                    ' Excel's default format.
+                    If Filename.Trim.ToUpper.IndexOf(".CSV") >= 0 Then
                         CType(Excel_wkb, Excel._Workbook).SaveAs(Filename, Excel.XlFileFormat.xlCSVWindows, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)
                     Else
                         CType(Excel_wkb, Excel._Workbook).SaveAs(Filename, AccessMode:=Excel.XlSaveAsAccessMode.xlNoChange)

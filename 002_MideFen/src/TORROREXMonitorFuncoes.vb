@@ -227,6 +227,8 @@ Partial Public Class TORROREXMonitorFuncoes
                     Else
                         MsgBox("Erro no Clipboard: " & Ex.Message)
                     End If
+                    xlapp.Quit()
+                    Exit Sub
                 End Try
 
                 xlWorkbook = xlapp.Workbooks.Add
@@ -239,7 +241,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 xlWorksheet.Cells.EntireRow.WrapText = False
                 xlWorksheet.Columns.AutoFit()
                 If Not Filename.Trim.Length = 0 Then
-                    If Filename.Trim.IndexOf(".CSV") >= 0 Then
+                    If Filename.Trim.ToUpper.IndexOf(".CSV") >= 0 Then
                         xlWorkbook.SaveAs(Filename, _
                                           Excel.XlFileFormat.xlCSVWindows, _
                                           Missing.Value, _
@@ -272,11 +274,16 @@ Partial Public Class TORROREXMonitorFuncoes
                     xlapp.Visible = True
                 End If
             Catch ex As System.Runtime.InteropServices.ExternalException
+                xlapp.DisplayAlerts = False
+                xlapp.Quit()
                 If MsgBox("Operação via Clipboard não Foi Possível!" & vbNewLine & vbNewLine & _
                     "Deseja Exportar Célula por Célula?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "MENSAGEM") = MsgBoxResult.No Then
                     Exit Sub
                 End If
                 UsarClipBoard = True
+                dgvName.SelectionMode = SelectMode
+                dgvName.MultiSelect = MultSelect
+                OLD_ExportToExcel(dgvName, Filename, False)
             Finally
 
                 xlWorksheet = Nothing
@@ -298,6 +305,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 MsgBox("Problema Não Identificado. Mensagem original:" & vbNewLine & _
                     ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Finally
+                xlapp.Quit()
                 xlWorksheet = Nothing
                 xlWorkbook = Nothing
                 xlapp = Nothing
@@ -593,11 +601,11 @@ Partial Public Class TORROREXMonitorFuncoes
         str = "<?xml version=" & ChrW(34) & "1.0" & ChrW(34) & " encoding=" & ChrW(34) & "utf-8" & ChrW(34) & "?>"
         str += "<ModalidadeNaoRegular>"
         str += "<Alerta>Operacao Efetuada sob a Modalidade Nao Regular com a Responsabilidade Assumida pelo Usuário/Login nesta Data/Hora Mediante Mensagem e Resposta de Aceite Abaixo Apresentada</Alerta>"
-        str += "<MensagemApresentada>" & msgAlertaNaoRegular.Replace(vbNewLine, " ") & "</MensagemApresentada>"
+        str += "<MensagemApresentada>" & System.Security.SecurityElement.Escape(msgAlertaNaoRegular.Replace(vbNewLine, " ")) & "</MensagemApresentada>"
         str += "<RespostaMensagemApresentada>SIM</RespostaMensagemApresentada>"
-        str += "<Login>" & MySettingsUsuarioLogin & "</Login>"
+        str += "<Login>" & System.Security.SecurityElement.Escape(MySettingsUsuarioLogin) & "</Login>"
         str += "<DataHora>" & Format(Now, "dd/MM/yyyy HH:mm:ss") & "</DataHora>"
-        str += "<RespostaOriginalWebServicesSefaz>" & MensagemResposta & "</RespostaOriginalWebServicesSefaz>"
+        str += "<RespostaOriginalWebServicesSefaz>" & System.Security.SecurityElement.Escape(MensagemResposta) & "</RespostaOriginalWebServicesSefaz>"
         str += "</ModalidadeNaoRegular>"
         Return str
     End Function
