@@ -194,7 +194,7 @@ Partial Public Class TORROREXMonitorFuncoes
                 ' Unit value per stock unit, used only by the reference-price check. Example: (100
                 ' + 10 - 5) / 2 / 5 = 10.5. A zero Qtde or factor makes this division by zero on
                 ' Doubles rather than an exception.
-                ValorUnitario = ((Val(ValTot.Replace(",", ".")) + Val(ValorIPI.Replace(",", ".")) - Val(DescontoItem.Replace(",", "."))) / Val(Qtde.Replace(",", ".")) / Val(FatorConvEstoque))
+                ValorUnitario = ((Val(ValTot.Replace(",", ".")) + Val(ValorIPI.Replace(",", ".")) - Val(DescontoItem.Replace(",", "."))) / Val(Qtde.Replace(",", ".")) / Val(FatorConvEstoque.Replace(",", ".")))
 
                 ' Origin codes 1, 2, 3 and 8 force the own-ICMS rate to 4, which later selects the
                 ' import margin.
@@ -207,7 +207,7 @@ Partial Public Class TORROREXMonitorFuncoes
                     ' charged. Without that column, a zero ST value on the item is used instead.
                     If DataGridItens.Rows(Item).Cells("Protocolo").Value.ToString.Trim.Length = 0 Then NotaSemST = True
                 Else
-                    If Val(ValorICMSSubs) = 0 Then NotaSemST = True
+                    If Val(ValorICMSSubs.Replace(",", ".")) = 0 Then NotaSemST = True
                 End If
 
                 ' Only CST 60 items with no ST already charged and an interstate CFOP (starting
@@ -301,7 +301,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
                     Else
                         'Modo Pauta
-                        If Val(ValorUnitario) > IIf(ICMSValorPautaIndQtdeProduto = 0, ICMSValorPautaOpeInt, ICMSValorPautaIndQtdeProduto) Then
+                        If Val(ValorUnitario.Replace(",", ".")) > IIf(ICMSValorPautaIndQtdeProduto = 0, ICMSValorPautaOpeInt, ICMSValorPautaIndQtdeProduto) Then
 
                             ValorBaseICMSST = Format(Val(ValTot.Replace(",", ".")) - Val(DescontoItem.Replace(",", ".")) + Val(ValorFreteItem.Replace(",", ".")) + Val(ValorSeguroItem.Replace(",", ".")) + Val(ValorOutrasItem.Replace(",", ".")), "#0.00")
                             ValorBaseICMSST = Format(Val(ValorBaseICMSST.Replace(",", ".")) + Val(ValorIPI.Replace(",", ".")), "#0.00")
