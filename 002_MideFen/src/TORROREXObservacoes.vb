@@ -218,6 +218,7 @@ Public Class TORROREXObservacoes
             cmd.Parameters.Clear()
 
             dtAdapter.SelectCommand = cmd
+            DataSet.Clear()
             dtAdapter.Fill(DataSet, "Tabela")
 
             If DB.State = ConnectionState.Open Then DB.Close()
