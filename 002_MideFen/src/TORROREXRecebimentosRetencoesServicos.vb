@@ -133,8 +133,8 @@ Public Class TORROREXRecebimentosRetencoesServicos
 	Public Function PopulaGridRetencoes(ByVal dgv As DataGridView, ByVal FiltroTipoOperacao As String, ByVal FiltroStatus As String, ByVal FiltroTipoImposto As String, ByVal FiltroDataEmissaoDe As String, ByVal FiltroDataEmissaoAte As String, ByVal FiltroNumeroNFS As String) As Boolean
         Try
             If DB.State = ConnectionState.Closed Then DB.Open()
-            ' Clear empties the rows of the shared DataSet, which the other grid method also binds
-            ' as "Tabela".
+            ' Clear empties the rows of every table in the shared DataSet, including the one the
+            ' other grid method binds.
             DataSet.Clear()
             cmd.Parameters.Clear()
             SQL = "EXEC PrTORROREXRecebimentosRetencoesServicos "
@@ -175,7 +175,7 @@ Public Class TORROREXRecebimentosRetencoesServicos
 	Public Function PopulaGridDetalhesRecebimentos(ByVal dgv As DataGridView) As Boolean
 		Try
 			If DB.State = ConnectionState.Closed Then DB.Open()
-			DataSet.Clear()
+			If DataSet.Tables.Contains("TabelaDetalhes") Then DataSet.Tables("TabelaDetalhes").Clear()
 			cmd.Parameters.Clear()
 
             SQL = "SELECT "
@@ -210,9 +210,9 @@ Public Class TORROREXRecebimentosRetencoesServicos
 			
 			cmd.CommandText = SQL
 			dtAdapter.SelectCommand = cmd
-			dtAdapter.Fill(DataSet, "Tabela")
+			dtAdapter.Fill(DataSet, "TabelaDetalhes")
 			dgv.DataSource = DataSet
-			dgv.DataMember = "Tabela"
+			dgv.DataMember = "TabelaDetalhes"
 			Return True
 		Catch E As Exception
 			MsgBox("Erro ao Selecionar os Detalhes do Recebimento: " & E.Message & "", MsgBoxStyle.Critical, "MENSAGEM")
