@@ -71,8 +71,8 @@ Public Class TORROREXSpedSincContingenciaSAT
     Private Sub EscreverXMLPasta(ByVal PathArquivoZIP As String, ByVal PathXML As String, _
                                  ByVal CaixaEntrada As String, ByVal Prefixo As String, _
                                  ByVal NumeroLoja As String, ByVal ArquivoLogOperacao As String)
-        ' Errors rethrown inside are already logged. The outer Catch stops them here, so the
-        ' caller goes on to the next batch and the log is the only record.
+        ' Errors rethrown inside are already logged. The outer Catch passes them on to the
+        ' caller, which stops the run.
         Try
             Dim Arquivos() As String
             Dim Arquivos2() As String
@@ -156,6 +156,7 @@ Public Class TORROREXSpedSincContingenciaSAT
             End Try
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 #End Region
@@ -232,6 +233,10 @@ Public Class TORROREXSpedSincContingenciaSAT
                             "select CaixaEntrada,  s.nserieSAT,  s.DataEmissao, s.ChaveAcessoNFE, isnull(s.ChaveAcessoNFECanceladora,'') as ChaveAcessoNFECanceladora, Origem = 'C' " & _
                             "from RFDSAT s WITH (NOLOCK) " & _
                             "where DataEmissao >=@DataEmissao And DataEmissao <=@DataEmissao and CaixaEntrada = @CaixaEntrada and isnull(s.ChaveAcessoNFECanceladora,'') <> ''"
+
+        If FiltroNserieSAT.Length > 0 Then
+            String1 = String1 & "and NserieSAT = @FiltroNserieSAT"
+        End If
         String1 = String1 & vbCrLf
 
         String1 = String1 & "Insert #GDFE " & _
@@ -515,6 +520,9 @@ Public Class TORROREXSpedSincContingenciaSAT
             End If
 
         Catch ex As Exception
+            If DB.State = ConnectionState.Open Then
+                DB.Close()
+            End If
             ' The prefix is the same whatever step failed; the original message follows it.
             Dim Erro As String = "Erro: ao Limpar Arquivos XMLs: " & ex.Message.Trim
             Funcoes.GravaLogOperacao("", "", Erro, ArquivoLogOperacao)
