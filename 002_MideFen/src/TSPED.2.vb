@@ -148,8 +148,12 @@ Partial Public Class TSPED
                 SQL += " AND Ticket = " & Val(Ticket)
             Else
 
-                SQL += " AND TipoArquivo IN (" + Tipos + ")"
-                SQL += " AND IND_OPER IN (" + Ind_Oper + ")"
+                If Tipos.Trim.Length <> 0 Then
+                    SQL += " AND TipoArquivo IN (" + Tipos + ")"
+                End If
+                If Ind_Oper.Trim.Length <> 0 Then
+                    SQL += " AND IND_OPER IN (" + Ind_Oper + ")"
+                End If
 
                 If IsDate(DeData) And IsDate(AteData) Then
                     SQL += " and DataMovimento >= " + Funcoes.aspas(Format(CDate(DeData), "yyyy/MM/dd"))
