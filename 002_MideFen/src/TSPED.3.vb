@@ -334,6 +334,12 @@ Partial Public Class TSPED
                 Do While dr.Read
                     ListaCentralizadores = ListaCentralizadores & dr("Identificacao").ToString & "|"
                 Loop
+                ' A user who administers no TSPED inbox has nothing to see, so the caller keeps its
+                ' empty table. With no list the procedure would not be limited to this user's inboxes.
+                If ListaCentralizadores.Length = 0 Then
+                    dr.Close()
+                    Exit Sub
+                End If
                 ListaCentralizadores = Mid(ListaCentralizadores, 1, ListaCentralizadores.Trim.Length - 1)
 
                 dr.Close()
