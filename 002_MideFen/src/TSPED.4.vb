@@ -184,6 +184,8 @@ Partial Public Class TSPED
                     cmd_Centralizador.Parameters.AddWithValue("?", CStr(CDate(DataMovimento).Year))
                     cmd_Centralizador.Parameters.AddWithValue("?", CStr(CDate(DataMovimento).Month))
                     cmd_Centralizador.Parameters.AddWithValue("?", ChaveAcessoDOC)
+                Else
+                    Continue For
                 End If
 
                 cmd_Centralizador.CommandText = sSQL
