@@ -167,6 +167,9 @@ Partial Public Class TSPED
                     CmdDB2Selecao.Parameters.AddWithValue("CaixaEntrada", CaixaEntrada)
                     SQL += " and b.ChaveAcessoNFCom = ?"
                     CmdDB2Selecao.Parameters.AddWithValue("ChaveAcessoNFCom", ChaveAcessoDOC)
+                Else
+                    ' A model without a source table is skipped, so the ticket is kept and not counted.
+                    Continue For
                 End If
                 CmdDB2Selecao.CommandText = SQL
                 DR = CmdDB2Selecao.ExecuteReader()
