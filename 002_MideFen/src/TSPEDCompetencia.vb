@@ -631,7 +631,7 @@ Public Class TSPEDCompetencia
             SQL &= " GO"
 
             SQL &= " delete from TORROREXGadGetCompetencia "
-            SQL &= " where" & vbTab & "convert(smalldatetime, convert(char(4), Ano) + '-' + convert(char(2), Mes) + '-' + '01') > GETDATE()"
+            SQL &= " where" & vbTab & "convert(smalldatetime, convert(char(4), Ano) + '-' + right('0'+convert(varchar(2),Mes),2) + '-' + '01') > GETDATE()"
             SQL &= " and not exists "
             SQL &= " " & vbTab & vbTab & "(" & vbTab & "select" & vbTab & "1 "
             SQL &= " " & vbTab & vbTab & vbTab & "from" & vbTab & "#TempCompetencia a "
