@@ -377,17 +377,19 @@ Partial Public Class TSPEDMalote
             SQL &= " and n.TipoEntrada = 'X'"
 
 
-            ' Only the first row is read. In Entrada mode the Status '4' filter leaves a single
-            ' group, but in the other mode there can be several groups.
+            ' Only the first row is read. The Status '4' filter leaves a single group.
             If DataSel_Analise = "Entrada" Then
                 SQL += " and isnull(n.DataEntradaSaida, e.DataEmissao) >= " & aspas(Format(CDate(PrimeiroDiaPeriodo), "yyyy/MM/dd"))
                 SQL += " and isnull(n.DataEntradaSaida, e.DataEmissao) <= " & aspas(Format(CDate(UltimoDiaPeriodo), "yyyy/MM/dd"))
                 SQL &= " and e.Status = '4' "
                 SQL &= " and (isnull(e.StatusConsultaNFe, 'N') = 'V')"
             Else
-                SQL += " and n.DataEmissao >= " & aspas(Format(CDate(PrimeiroDiaPeriodo), "yyyy/MM/dd"))
-                SQL += " and n.DataEmissao <= " & aspas(Format(CDate(UltimoDiaPeriodo), "yyyy/MM/dd"))
+                SQL += " and isnull(n.DataEntradaSaida, e.DataEmissao) >= " & aspas(Format(CDate(PrimeiroDiaPeriodo), "yyyy/MM/dd"))
+                SQL += " and isnull(n.DataEntradaSaida, e.DataEmissao) <= " & aspas(Format(CDate(UltimoDiaPeriodo), "yyyy/MM/dd"))
+                SQL &= " and e.Status = '4' "
+                SQL &= " and (isnull(e.StatusConsultaNFe, 'N') = 'V')"
             End If
+            SQL &= " and IsNull(n.UsuarioImpSPED,'') <> 'NAO_GERA_SPED'"
             SQL += " and e.CNPJCPFEmitente <> " & aspas(CaixaEntrada)
             SQL &= " group by e.Status"
 
