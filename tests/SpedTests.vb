@@ -112,4 +112,12 @@ Public Class SpedTests
         Assert.StartsWith("D600|21|", Registros.D600F(r, Nothing))
     End Sub
 
+    <Fact>
+    Public Sub CoerenciaPISCOFINS_SaidaComCST99EhValida()
+        ' CST 99 (other operations) is valid on an outgoing operation, as on an incoming one.
+        Dim Tab As New Tabelas
+        Assert.Equal("", Tab.ValidacaoCoerenciaPIS("D", "99", "0", "0", "", "", ""))
+        Assert.Equal("", Tab.ValidacaoCoerenciaCOFINS("D", "99", "0", "0", "", "", ""))
+    End Sub
+
 End Class

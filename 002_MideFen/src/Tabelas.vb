@@ -399,7 +399,7 @@ Public Class Tabelas
                 ' example, "5" sorts below "50" and is not taken as an entry CST, while "05" is
                 ' handled as intended. Reaching this line means no earlier check jumped to Linha,
                 ' so no message is overwritten.
-                If CST >= "50" Then Retorno = "CST " & CST & " Inválido Para o Tipo da Operação"
+                If CST >= "50" And CST <> "99" Then Retorno = "CST " & CST & " Inválido Para o Tipo da Operação"
 
             ElseIf Operacao = "C" Then 'Entradas
 
@@ -527,7 +527,7 @@ Linha:
                     End If
                 End If
 
-                If CST >= "50" Then Retorno = "CST " & CST & " Inválido Para o Tipo da Operação"
+                If CST >= "50" And CST <> "99" Then Retorno = "CST " & CST & " Inválido Para o Tipo da Operação"
 
             ElseIf Operacao = "C" Then 'Entradas
 
