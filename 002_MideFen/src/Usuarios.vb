@@ -180,6 +180,9 @@ Public Class Usuarios
         Catch Exc As Exception
             MsgBox(Exc.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
         Return True
     End Function
@@ -484,12 +487,11 @@ Public Class Usuarios
             SQL += "UF = ?,"
             SQL += "CEP = ?"
             SQL += " where usuario = ?"
-            SQL += " OR CPF = ?"
             ' This order has to match the placeholders from LogAlteracao through CEP and then the
-            ' two in the WHERE clause. OleDb binds "?" by position, not by name.
+            ' one in the WHERE clause. OleDb binds "?" by position, not by name.
             Valores.AddRange(New Object() {xLogAlteracaoConfigAtual, Endereco, Bairro, Nro, Complemento, CPF, CRC,
                                            CNPJContabilista, TelefoneContabilista, FAXContabilista, Cidade, CodigoCidade,
-                                           UF, CEP, Usuario, Usuario})
+                                           UF, CEP, Usuario})
             PreparaComando(SQL, Valores.ToArray())
             cmd.ExecuteNonQuery()
             If DB.State = ConnectionState.Open Then DB.Close()
@@ -566,6 +568,7 @@ Public Class Usuarios
             SQL = "select usuario, nome, ativo, cpf from usuario (nolock)"
             PreparaComando(SQL)
             dtAdapter.SelectCommand = cmd
+            DataSet.Clear()
             dtAdapter.Fill(DataSet, "Tabela")
 
             ' The rows are already copied into DataSet, so the connection can be closed before the
@@ -874,6 +877,9 @@ Public Class Usuarios
         Catch Exc As Exception
             MsgBox(Exc.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Function
+        Finally
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
         Return True
     End Function
