@@ -309,6 +309,7 @@ Partial Public Class frmAppFilasTSped2
                     If FormAuxiliar.SelecionadoCodigoProduto.Length <> 0 And MySettingsDigitarProdutoRelacionado = "S" Then
                         DataGridView1.Rows(e.RowIndex).Cells("Produto").Value = FormAuxiliar.SelecionadoCodigoProduto & "  |  " & FormAuxiliar.SelecionadoDescricao
                     End If
+                    FormAuxiliar.Dispose()
 
                     Me.DataGridView1.EndEdit()
                     Me.DataGridView1.Refresh()
