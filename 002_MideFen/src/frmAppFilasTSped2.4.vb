@@ -44,6 +44,7 @@ Partial Public Class frmAppFilasTSped2
 
 
         Catch ex As Exception
+            MsgBox(ex.Message, vbInformation + vbOKOnly, "MENSAGEM")
 
         Finally
             Me.Cursor = Cursors.Default
