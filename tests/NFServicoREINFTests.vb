@@ -124,4 +124,119 @@ Public Class NFServicoREINFTests
         End Try
     End Sub
 
+    ' The R*Funcoes classes hold an OleDbConnection in a field, which Mono's constructor refuses: the
+    ' tests build them with GetUninitializedObject and set the fields the XML writers read. The
+    ' event file is written and closed before the signing step, which Mono stops at the database.
+    Private Function Evento(Of T)() As T
+        Return CType(System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(T)), T)
+    End Function
+
+    Private Function Pai(ByVal Arquivo As String, ByVal Elemento As String) As String
+        Return System.Xml.Linq.XDocument.Load(Arquivo).Descendants().First(Function(x) x.Name.LocalName = Elemento).Parent.Name.LocalName
+    End Function
+
+    Private Function Valores(ByVal Arquivo As String, ByVal Elemento As String) As List(Of String)
+        Return System.Xml.Linq.XDocument.Load(Arquivo).Descendants().Where(Function(x) x.Name.LocalName = Elemento).Select(Function(x) x.Value).ToList()
+    End Function
+
+    <Fact>
+    Public Sub R1050Alteracao_IdentificaOPeriodoAtualENaoONovo()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r1050_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R As MideFen.R1050Funcoes = Evento(Of MideFen.R1050Funcoes)()
+        R.CaixaEntrada = Caixa : R.ID = "00001" : R.IND = "A" : R.tpEntLig = "1" : R.cnpjLig = "11111111000111"
+        R.iniValid = "2018-03-01" : R.fimValid = "2018-12-01" : R.iniValidNova = "2018-05-01" : R.fimValidNova = "2019-12-01"
+        Try
+            Mensagens.Durante(Nothing, Sub() R.GeraR1050XML(Pasta, "", ""))
+
+            Assert.Equal({"2018-03", "2018-05"}, Valores(Pasta & "\Reinf_eve_R1050.xml", "iniValid"))
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub R1070Exclusao_PeriodoLidoDoBanco_VaiComoAnoMes()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r1070_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R As MideFen.R1070Funcoes = Evento(Of MideFen.R1070Funcoes)()
+        ' BuscaRegistroIDR1070 reads the periods from datetime columns into text.
+        R.CaixaEntrada = Caixa : R.ID = "00001" : R.IND = "E" : R.tpProc = "2" : R.nrProc = "12345"
+        R.PeriodoDe = CStr(New Date(2018, 3, 1)) : R.PeriodoAte = CStr(New Date(2018, 12, 1))
+        Try
+            Mensagens.Durante(Nothing, Sub() R.GeraR1070XML(Pasta, "", ""))
+
+            Assert.Equal({"2018-03"}, Valores(Pasta & "\Reinf_eve_R1070.xml", "iniValid"))
+            Assert.Equal({"2018-12"}, Valores(Pasta & "\Reinf_eve_R1070.xml", "fimValid"))
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub R2020ComProcesso_ProcessoDentroDoTomador()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r2020_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R As MideFen.R2010Funcoes = Evento(Of MideFen.R2010Funcoes)()
+        R.CaixaEntrada = Caixa : R.ID = "00001" : R.indRetif = "1" : R.nrRecibo = "" : R.perApur = "2018-03-01"
+        R.nrInsc = Caixa : R.tpProcRetPrinc = "1" : R.nrProcRetPrinc = "12345" : R.tpProcRetAdic = ""
+        R.DataSetItens = New System.Data.DataSet
+        R.DataSetItens.Tables.Add("Itens")
+        Try
+            Assert.ThrowsAny(Of Exception)(Sub() R.GeraR2020XML(Pasta, "", ""))
+
+            Assert.Equal("ideTomador", Pai(Pasta & "\Reinf_eve_R2020.xml", "infoProcRetPr"))
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub R2070PessoaFisica1889_ProcessoJudicialForaDoInfoRRA()
+        Dim R As MideFen.R2070Funcoes = Evento(Of MideFen.R2070Funcoes)()
+        R.ID = "r2070_" & Guid.NewGuid.ToString("N") : R.codPgto = "1889" : R.tpInscBenef = "2" : R.CodPagtoClass = ""
+        R.GeraR2070XML()
+
+        Dim Xml = System.Xml.Linq.XDocument.Parse(R.XMLEvt)
+        Assert.Equal("pgtoPF", Xml.Descendants("infoProcJud").Single().Parent.Name.LocalName)
+        Assert.Equal("pgtoPF", Xml.Descendants("infoRRA").Single().Parent.Name.LocalName)
+    End Sub
+
+    <Fact>
+    Public Sub ValidacaoR4010_PeriodoVazio_VaiParaAsMensagens()
+        Dim R4010 As MideFen.R4010Funcoes = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.R4010Funcoes))
+        R4010.ID = "00001"
+        R4010.Ano = "2024"
+        R4010.Mes = "03"
+        R4010.indRetif = "1"
+        R4010.nrRecibo = ""
+        R4010.perApur = ""
+        Try
+            R4010.ValidaConteudo()
+        Catch ex As Exception
+            ' the check of the natures of income that follows needs the database
+        End Try
+        Assert.Contains("Período da Apuração informado não é  mesmo da Competência selecionada.", R4010.MensagemErro)
+    End Sub
+
+    <Fact>
+    Public Sub GeracaoXMLR4020_ComErro_NaoPrendeOArquivoDoEvento()
+        ' Mono's OleDbConnection constructor throws, so R4020Funcoes' field initializers can't run
+        ' here; the event's period is read before any database call.
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r4020_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R4020 As MideFen.R4020Funcoes = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(MideFen.R4020Funcoes))
+        R4020.ID = "00001"
+        R4020.indRetif = "1"
+        R4020.nrRecibo = ""
+        R4020.perApur = ""
+        Try
+            Assert.Throws(Of Exception)(Function() R4020.GeraR4020XML(Pasta, "", ""))
+            ' The next generation writes the same file.
+            File.WriteAllText(Path.Combine(Pasta, "Reinf_eve_R4020.xml"), "")
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
 End Class

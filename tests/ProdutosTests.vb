@@ -36,4 +36,94 @@ Public Class ProdutosTests
         End Using
     End Sub
 
+    ' Saving from the product screen: a factor typed with a decimal comma below one is valid,
+    ' and a blank SPED registration code is only a warning. Background mode collects the
+    ' messages instead of showing them.
+    <Fact>
+    Public Sub Consistencia_FatorComVirgulaECodigoSpedEmBrancoSoAvisam()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        For Each Campo In GetType(Produtos).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String))
+            Campo.SetValue(p, "")
+        Next
+        p.Produto = "1001" : p.Apelido = "ARROZ" : p.Descricao = "ARROZ TIPO 1" : p.DescricaoFiscal = "ARROZ"
+        p.TipoItem = "00" : p.UnidadeEstoque = "KG" : p.UnidadeComercial = "FD" : p.ArmazemSped = "01"
+        p.FatorConvComercial = "0,500000"
+        Dim Erros As String = ""
+        Mensagens.Durante(Nothing, Sub() p.Consistencia(True, Erros, Nothing, "N", "N", "N", Nothing, Nothing, Nothing, "N", "", "T"))
+        Assert.Equal("Produtos sem o Código de Escrituração SPED|", Erros)
+    End Sub
+
+    ' Importing the full product sheet: a non-numeric outgoing account is reported on its row.
+    <Fact>
+    Public Sub Importacao_ContaContabilSaidasNaoNumericaApontada()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        For Each Campo In GetType(Produtos).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String))
+            Campo.SetValue(p, "")
+        Next
+        Dim Estrutura As New System.Data.DataSet
+        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
+        GetType(Produtos).GetMethod("CriarEstruturaTabela", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, New Object() {"Importar"})
+        Using Grade As New System.Windows.Forms.DataGridView
+            Grade.AllowUserToAddRows = False
+            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
+                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
+            Next
+            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
+            Dim Valores As New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"ProdutoRegistroSped", "1001"}, {"ProdutoReferencialSPED", "12345678.999"}, {"ContaContabilSaidas", "CAIXA"}}
+            For Each v In Valores
+                Grade.Rows(0).Cells(v.Key).Value = v.Value
+            Next
+            Mensagens.Durante(Nothing, Sub() p.ValidaImportacao(Grade, "0", "1", "N", "N", "N", True))
+            Assert.Contains("Conteúdo em [ContaContabilSaidas] Inválido", CStr(Grade.Rows(0).Cells("InconsitImp").Value))
+        End Using
+    End Sub
+
+    ' Importing the reduced product sheet (the template carries both laws of the state rules):
+    ' a product not yet registered gets its state row inserted with the law of the Var block.
+    <Fact>
+    Public Sub ImportacaoSimplificada_ProdutoNovoGravaLeiDoBlocoVar()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        Dim Estrutura As New System.Data.DataSet
+        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
+        GetType(Produtos).GetMethod("CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Nothing)
+        Using Grade As New System.Windows.Forms.DataGridView
+            Grade.AllowUserToAddRows = False
+            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
+                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
+            Next
+            Grade.Columns.Add("LeiICMSOpetInt", "LeiICMSOpetInt")
+            Grade.Columns.Add("LeiICMSOpetIntVar", "LeiICMSOpetIntVar")
+            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
+            Dim Valores As New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"UF", "SP"}, {"SefazVigenciaInicio", "2024-01-01"}, {"SefazVigenciaFinal", "2099-12-31"}, {"LeiICMSOpetInt", "DECRETO 1/2024"}, {"LeiICMSOpetIntVar", "DECRETO 2/2024"}}
+            For Each v In Valores
+                Grade.Rows(0).Cells(v.Key).Value = v.Value
+            Next
+            Dim SQL As String = GetType(Produtos).GetMethod("GravaImportacaoProdutosSimplesClientesSemrevisao_ProdutosSefaz", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, New Object() {Grade, False, 0, "0"})
+            Assert.Contains("'DECRETO 2/2024'", SQL)
+        End Using
+    End Sub
+
+    ' Importing the reduced product sheet: a row whose entry CSTs of PIS and COFINS differ is
+    ' told so once, however many columns follow the two CST columns.
+    <Fact>
+    Public Sub ImportacaoSimplificada_CSTsDiferentesApontadosUmaVez()
+        Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
+        Dim Estrutura As New System.Data.DataSet
+        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
+        GetType(Produtos).GetMethod("CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Nothing)
+        Using Grade As New System.Windows.Forms.DataGridView
+            Grade.AllowUserToAddRows = False
+            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
+                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
+            Next
+            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
+            Dim Valores As New Dictionary(Of String, String) From {{"Produto", "1001"}, {"CSTPis", "50"}, {"CSTCofins", "51"}, {"CSTPisSaida", "01"}, {"CSTCofinsSaida", "01"}}
+            For Each v In Valores
+                Grade.Rows(0).Cells(v.Key).Value = v.Value
+            Next
+            Assert.False(p.ValidaImportacaoProdutosSimplesClientesSemrevisao(Grade, "0", "1"))
+            Assert.Equal("CSTs de Etranda do PIS e COFINS estão Diferentes e Inválido", Grade.Rows(0).Cells("InconsitImp").Value)
+        End Using
+    End Sub
+
 End Class

@@ -301,7 +301,7 @@ Partial Public Class Produtos
                                 SQL &= Funcoes.aspas(Descricao) & ","
                                 SQL &= Funcoes.aspas(DescricaoAntiga) & ","
                                 If dtg0205.Rows.Count > 0 Then
-                                    If dtg0205.Rows(dtg0205.Rows.Count - 1).Cells("DESCRICAO_ANT").ToString.Trim <> "" Then
+                                    If Convert.ToString(dtg0205.Rows(dtg0205.Rows.Count - 1).Cells("DESCRICAO_ANT").Value).Trim <> "" Then
                                         Dim DtdtFinalantigo As Date
                                         DtdtFinalantigo = dtg0205.Rows(dtg0205.Rows.Count - 1).Cells("DT_FIM").Value.ToString.Trim
                                         SQL &= Funcoes.SQLDate(DtdtFinalantigo.Date.AddDays(1), "S", "Date") & ","
@@ -884,7 +884,7 @@ FazerCommit:
 
             msgErro = excpt.Message
 
-            If Not objTran.Connection Is Nothing Then
+            If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then
                 objTran.Rollback()
             End If
             Throw New Exception("Aviso do Banco de Dados: " & msgErro)
@@ -893,7 +893,7 @@ FazerCommit:
 
             msgErro = excpt.Message
 
-            If Not objTran.Connection Is Nothing Then
+            If Not objTran Is Nothing AndAlso Not objTran.Connection Is Nothing Then
                 objTran.Rollback()
             End If
             Throw New Exception("Mensagem do Processamento: " & msgErro)

@@ -260,7 +260,7 @@ Partial Public Class Produtos
                 If LikeInicio = LikeFinal Then
                     SQL &= " where p.Descricao LIKE '" & LikeInicio & "%'"
                 Else
-                    SQL &= " WHERE p.Descricao LIKE '[" & LikeInicio & "-" & LikeFinal & "]%'"
+                    SQL &= " WHERE p.Descricao LIKE '[" & Mid(LikeInicio, 1, 1) & "-" & Mid(LikeFinal, 1, 1) & "]%'"
                 End If
             Else
                 SQL &= " WHERE 1 = 1"
@@ -309,13 +309,14 @@ Partial Public Class Produtos
                 SQLCB &= " and  s.VigenciaInicio	<= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
                 SQLCB &= " and  s.VigenciaFinal	>= " & Funcoes.aspas(Format(CDate(DataBase), "yyyy/MM/dd"))
                 SQLCB &= Funcoes.AjustaAtividade(IndAtiv, "s")
+                SQLCB &= " and  s.UF = " & Funcoes.aspas(CaixaEntradaUF)
                 SQLCB &= " )"
 
                 If Not LikeInicio.Trim.Length = 0 Then
                     If LikeInicio = LikeFinal Then
                         SQLCB &= " where p.Descricao LIKE '" & LikeInicio & "%'"
                     Else
-                        SQLCB &= " WHERE p.Descricao LIKE '[" & LikeInicio & "-" & LikeFinal & "]%'"
+                        SQLCB &= " WHERE p.Descricao LIKE '[" & Mid(LikeInicio, 1, 1) & "-" & Mid(LikeFinal, 1, 1) & "]%'"
                     End If
                 Else
                     SQLCB &= " WHERE 1 = 1"

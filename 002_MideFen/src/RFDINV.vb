@@ -719,11 +719,11 @@ Public Class RFDINV
                 DB.Open()
             End If
 
-            ' Rows in SubGrupo are deleted first, matched on CodigoGrupo, and only then the
+            ' Rows in CadSubGrupo are deleted first, matched on CodigoGrupo, and only then the
             ' CadGrupo row, matched on Codigo. The caller must set both fields before calling. The
             ' two deletes run as separate statements with no transaction, so if the second fails
             ' the subgroup rows are already gone and the function returns False.
-            SQL = "DELETE SubGrupo"
+            SQL = "DELETE CadSubGrupo"
             SQL += " WHERE Grupo = ?"
             cmd.CommandText = SQL
             cmd.Parameters.Clear()
@@ -825,7 +825,7 @@ Public Class RFDINV
 
 
     ''' <summary>
-    ''' Inserts Codigo and Descricao into CadSubGrupo.
+    ''' Inserts CodigoGrupo, Codigo and Descricao into CadSubGrupo.
     ''' </summary>
     Public Function IncluirRegistroSubGrupo() As Boolean
         IncluirRegistroSubGrupo = False
@@ -835,15 +835,18 @@ Public Class RFDINV
             End If
 
             SQL = "INSERT INTO CadSubGrupo ("
+            SQL += "Grupo,"
             SQL += "SubGrupo,"
             SQL += "Descricao"
             SQL += ") VALUES ("
+            SQL += "?,"
             SQL += "?,"
             SQL += "?"
             SQL += ")"
 
             cmd.CommandText = SQL
             cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("@Grupo", CodigoGrupo)
             cmd.Parameters.AddWithValue("@SubGrupo", Codigo)
             cmd.Parameters.AddWithValue("@Descricao", Descricao.ToUpper)
 

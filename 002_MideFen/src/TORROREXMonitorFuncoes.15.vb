@@ -99,15 +99,14 @@ Partial Public Class TORROREXMonitorFuncoes
             ds3 = New DataSet
             ds3.Tables.Add(Tabela3)
 
-            relatorio1 = New ReportClass
             rpt1 = New rpt_Diverge_ItensNF_InterestaduaisUso345_ComTotais
             relatorio1 = rpt1
             relatorio1.SetDataSource(ds3)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
             relatorio1.DataDefinition.FormulaFields("colunaAjuste").Text = aspas(ColunaAjusteAliquota)
-            ' Values are wrapped in single quotes to form formula string literals, so the names
-            ' must not contain a single quote.
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            ' Values are wrapped in single quotes to form formula string literals, and a single
+            ' quote in a name is doubled.
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'Período de Emissão: " & txtDe & " até " & txtAte & "'"
 
             If CaixaEntradaUF = "SP" Then
@@ -123,6 +122,9 @@ Partial Public Class TORROREXMonitorFuncoes
             rpt2 = New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            rpt1.Close()
+            rpt1.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
@@ -192,7 +194,6 @@ Partial Public Class TORROREXMonitorFuncoes
             ds3 = New DataSet
             ds3.Tables.Add(Tabela3)
 
-            relatorio1 = New ReportClass
             rpt1 = New rptNFe_AnaliseICMSProprio
             rpt3 = New rptNFe_AnaliseICMSProprio_COM_OBS
             rpt4 = New rptNFe_AnaliseICMSProprio_COM_Agrupado_OBS
@@ -206,7 +207,7 @@ Partial Public Class TORROREXMonitorFuncoes
             relatorio1.SetDataSource(ds3)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
 
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'Período de Emissão: " & txtDe & " até " & txtAte & "'"
             ' HEADER gets SubMensagem as raw formula text, without the quoting used for the other
             ' fields, so a caller passing text must supply its own quotes.
@@ -219,6 +220,13 @@ Partial Public Class TORROREXMonitorFuncoes
             rpt2 = New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            rpt1.Close()
+            rpt1.Dispose()
+            rpt3.Close()
+            rpt3.Dispose()
+            rpt4.Close()
+            rpt4.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
@@ -262,13 +270,16 @@ Partial Public Class TORROREXMonitorFuncoes
 
             relatorio1.SetDataSource(ds3)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             ' Unlike the other reports, the period is printed without the emission-period prefix.
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'" & txtDe & " até " & txtAte & "'"
 
             Dim rpt2 As New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            relatorio1.Close()
+            relatorio1.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)
@@ -324,12 +335,15 @@ Partial Public Class TORROREXMonitorFuncoes
 
             relatorio1.SetDataSource(ds4)
             relatorio1.DataDefinition.FormulaFields("Title").Text = aspas(Title)
-            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada & " (" & NomeCaixaEntrada & ") '"
+            relatorio1.DataDefinition.FormulaFields("CaixaEntrada").Text = "'" & CaixaEntrada.Replace("'", "''") & " (" & NomeCaixaEntrada.Replace("'", "''") & ") '"
             relatorio1.DataDefinition.FormulaFields("Competencia").Text = "'" & txtDe & " até " & txtAte & "'"
 
             Dim rpt2 As New rptViewer
             rpt2.rptDocument = relatorio1
             rpt2.ShowDialog()
+            rpt2.Dispose()
+            relatorio1.Close()
+            relatorio1.Dispose()
 
         Catch ex As Exception
             Throw New Exception(ex.Message)

@@ -38,6 +38,9 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim OledbAtuXML As New OleDbCommand
         Dim PrimeiraExec As Boolean = True
         Dim rdoPosicao As OleDbDataReader
+        Dim TransCentral As OleDbTransaction
+        Dim TransXML As OleDbTransaction
+        Dim TransPosicao As OleDbTransaction
 
 Tenta_Inserir_Celera:
         If ConectMygasger.State = ConnectionState.Open Then ConectMygasger.Close()
@@ -53,29 +56,42 @@ Tenta_Inserir_Celera:
         ConectMygasger.ConnectionString = ConnectionStringDBCentralizador
         OledbCommand.Connection = ConectMygasger
 
-        If ConectMygasger.State = ConnectionState.Closed Then
-            ConectMygasger.Open()
-            OledbCommand.CommandTimeout = 60
-        End If
+        Try
+            If ConectMygasger.State = ConnectionState.Closed Then
+                ConectMygasger.Open()
+                OledbCommand.CommandTimeout = 60
+            End If
 
-        If ArcPosicao.State = ConnectionState.Closed Then
-            ArcPosicao.Open()
-            OledbAtu2.CommandTimeout = 60
-        End If
+            If ArcPosicao.State = ConnectionState.Closed Then
+                ArcPosicao.Open()
+                OledbAtu2.CommandTimeout = 60
+            End If
 
-        If ArcXml.State = ConnectionState.Closed Then
-            ArcXml.Open()
-            OledbAtuXML.CommandTimeout = 60
-        End If
+            If ArcXml.State = ConnectionState.Closed Then
+                ArcXml.Open()
+                OledbAtuXML.CommandTimeout = 60
+            End If
 
-        Dim TransCentral As OleDbTransaction = ConectMygasger.BeginTransaction()
-        OledbCommand.Transaction = TransCentral
+            TransCentral = ConectMygasger.BeginTransaction()
+            OledbCommand.Transaction = TransCentral
 
-        Dim TransXML As OleDbTransaction = ArcXml.BeginTransaction()
-        OledbAtuXML.Transaction = TransXML
+            TransXML = ArcXml.BeginTransaction()
+            OledbAtuXML.Transaction = TransXML
 
-        Dim TransPosicao As OleDbTransaction = ArcPosicao.BeginTransaction()
-        OledbAtu2.Transaction = TransPosicao
+            TransPosicao = ArcPosicao.BeginTransaction()
+            OledbAtu2.Transaction = TransPosicao
+        Catch
+            If ConectMygasger.State = ConnectionState.Open Then
+                ConectMygasger.Close()
+            End If
+            If ArcPosicao.State = ConnectionState.Open Then
+                ArcPosicao.Close()
+            End If
+            If ArcXml.State = ConnectionState.Open Then
+                ArcXml.Close()
+            End If
+            Throw
+        End Try
 
         Try
 
@@ -115,8 +131,6 @@ Tenta_Inserir_Celera:
                     If Not ArquivoLogOperacao.Trim.Length = 0 Then
                         Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "XML do SAT ja Se encontra na Base de Dados com o Status [" & StatusArquivoBanco.Trim & "]. Atualização não será sobreposta.", ArquivoLogOperacao)
                         Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Interrompendo transmissão do XML", ArquivoLogOperacao)
-                        ' Desvio de Fluxo do Programa
-                        GoTo Trata_Pos_Leitura
                     End If
 
                     Dim TicketDOCRFD As String = ""
@@ -634,20 +648,24 @@ Trata_Pos_Leitura:
                 Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, MSG_ERROR_GLOBAL, ArquivoLogOperacao)
             End If
 
+            If rdoPosicao IsNot Nothing AndAlso Not rdoPosicao.IsClosed Then
+                rdoPosicao.Close()
+            End If
 
-            If ConectMygasger.State = ConnectionState.Open Then
+
+            If ConectMygasger.State = ConnectionState.Open AndAlso TransCentral.Connection IsNot Nothing Then
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Efetuando Rollback da conexao DB (Centralizador).", ArquivoLogOperacao)
                 End If
                 TransCentral.Rollback()
             End If
-            If ArcXml.State = ConnectionState.Open Then
+            If ArcXml.State = ConnectionState.Open AndAlso TransXML.Connection IsNot Nothing Then
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Efetuando Rollback da conexao DBX (Guarda do XML).", ArquivoLogOperacao)
                 End If
                 TransXML.Rollback()
             End If
-            If ArcPosicao.State = ConnectionState.Open Then
+            If ArcPosicao.State = ConnectionState.Open AndAlso TransPosicao.Connection IsNot Nothing Then
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     Call GravaLogOperacao(NomeArquivoUpload, CaixaEntrada, "Efetuando Rollback da conexao DB2 (Abertura de Ticket).", ArquivoLogOperacao)
                 End If
@@ -657,12 +675,14 @@ Trata_Pos_Leitura:
             If ConectMygasger.State = ConnectionState.Open Then
                 ConectMygasger.Close()
             End If
+            If ArcPosicao.State = ConnectionState.Open Then ArcPosicao.Close()
+            If ArcXml.State = ConnectionState.Open Then ArcXml.Close()
 
             If InStr(ErrorDescription.ToUpper(), "EXCEDIDO") <> 0 _
                 Or InStr(ErrorDescription.ToUpper(), "TEMPO") <> 0 _
                 Or InStr(ErrorDescription.ToUpper(), "TIMEOUT") <> 0 _
                 Or InStr(ErrorDescription.ToUpper(), "DEADLOCK") <> 0 _
-                Or InStr(ErrorDescription, "BROKEN") <> 0 _
+                Or InStr(ErrorDescription.ToUpper(), "BROKEN") <> 0 _
                 Or InStr(ErrorDescription, "DBNETLIB") <> 0 _
                 Or InStr(ErrorDescription, "SQLOLEDB") <> 0 _
                 Then

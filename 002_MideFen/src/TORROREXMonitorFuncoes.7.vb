@@ -105,30 +105,43 @@ Partial Public Class TORROREXMonitorFuncoes
             ConnectionDBAtualizaCadastroProdEmit.ConnectionString = ConnectionStringArcXML
             CmdAtualizaCadastroProdEmit.Connection = ConnectionDBAtualizaCadastroProdEmit
 
-            If ConnectionDB.State = ConnectionState.Closed Then
-                ConnectionDB.Open()
-                cmd.CommandTimeout = 60
-            End If
+            Try
+                If ConnectionDB.State = ConnectionState.Closed Then
+                    ConnectionDB.Open()
+                    cmd.CommandTimeout = 60
+                End If
 
-            If ConnectionDBAuxiliar.State = ConnectionState.Closed Then
-                ConnectionDBAuxiliar.Open()
-                CmdAuxiliar.CommandTimeout = 60
-            End If
+                If ConnectionDBAuxiliar.State = ConnectionState.Closed Then
+                    ConnectionDBAuxiliar.Open()
+                    CmdAuxiliar.CommandTimeout = 60
+                End If
 
-            If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Closed Then
-                ConnectionDBAtualizaCadastroProdEmit.Open()
-                CmdAtualizaCadastroProdEmit.CommandTimeout = 60
-            End If
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Closed Then
+                    ConnectionDBAtualizaCadastroProdEmit.Open()
+                    CmdAtualizaCadastroProdEmit.CommandTimeout = 60
+                End If
 
 
-            tran = ConnectionDB.BeginTransaction()
-            cmd.Transaction = tran
+                tran = ConnectionDB.BeginTransaction()
+                cmd.Transaction = tran
 
-            tranATprod = ConnectionDBAtualizaCadastroProdEmit.BeginTransaction()
-            CmdAtualizaCadastroProdEmit.Transaction = tranATprod
+                tranATprod = ConnectionDBAtualizaCadastroProdEmit.BeginTransaction()
+                CmdAtualizaCadastroProdEmit.Transaction = tranATprod
 
-            tranTICKET = ConnectionDBAuxiliar.BeginTransaction()
-            CmdAuxiliar.Transaction = tranTICKET
+                tranTICKET = ConnectionDBAuxiliar.BeginTransaction()
+                CmdAuxiliar.Transaction = tranTICKET
+            Catch
+                If ConnectionDB.State = ConnectionState.Open Then
+                    ConnectionDB.Close()
+                End If
+                If ConnectionDBAuxiliar.State = ConnectionState.Open Then
+                    ConnectionDBAuxiliar.Close()
+                End If
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open Then
+                    ConnectionDBAtualizaCadastroProdEmit.Close()
+                End If
+                Throw
+            End Try
 
 
             Try
@@ -309,7 +322,11 @@ Partial Public Class TORROREXMonitorFuncoes
                             Str1 = Str1 & Val(NFE.Numero.Trim) & ","
                             Str1 = Str1 & Val(NFE.NumeroNFE.Trim) & ","
                             Str1 = Str1 & SQLDate(NFE.DataEmissao, "S", "date") & ","
-                            Str1 = Str1 & "NULL,"
+                            If Len(Trim(NFE.DataEntradaSaida)) <> 0 Then
+                                Str1 = Str1 & SQLDate(NFE.DataEntradaSaida, "S", "date") & ","
+                            Else
+                                Str1 = Str1 & "NULL,"
+                            End If
 
                             If NFE.TipoEntrada Then
                                 Str1 = Str1 & aspas("X") & ","
@@ -1148,7 +1165,7 @@ Partial Public Class TORROREXMonitorFuncoes
                         ElseIf NFE.CodigoResposta = "101" Or NFE.CodigoResposta = "151" Then
                             Str1 = Str1 & "Status = " & aspas("7") & ","
                             Str1 = Str1 & "MensagemResposta = " & aspas("Cancelamento de NF-e homologado") & ","
-                        ElseIf NFE.CodigoResposta = "110" Or NFE.CodigoResposta = "301" Or NFE.CodigoResposta = "302" Then
+                        ElseIf NFE.CodigoResposta = "110" Or NFE.CodigoResposta = "301" Or NFE.CodigoResposta = "302" Or NFE.CodigoResposta = "303" Then
                             If Not Crawler Then
                                 Str1 = Str1 & "Status = " & aspas("5") & ","
                             Else
@@ -1434,6 +1451,7 @@ Partial Public Class TORROREXMonitorFuncoes
                         CmdAtualizaCadastroProdEmit.CommandText = Str1
                         rdrConsulta = CmdAtualizaCadastroProdEmit.ExecuteReader()
                         If Not rdrConsulta.Read Then
+                            rdrConsulta.Close()
                             Throw New System.Exception("Erro ao Certificar XML na Base ARCNFE")
                         Else
                             rdrConsulta.Close()
@@ -1498,14 +1516,14 @@ pulodesviogravacao2:
                 If Not ArquivoLogOperacao.Trim.Length = 0 Then
                     GravaLogOperacao(NomeArquivo, CaixaEntrada, Msg_File_Log, ArquivoLogOperacao)
                 End If
-                If ConnectionDB.State = ConnectionState.Open Then
+                If ConnectionDB.State = ConnectionState.Open AndAlso tran.Connection IsNot Nothing Then
                     tran.Rollback()
                 End If
-                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open Then
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open AndAlso tranATprod.Connection IsNot Nothing Then
                     tranATprod.Rollback()
                 End If
 
-                If ConnectionDBAuxiliar.State = ConnectionState.Open Then
+                If ConnectionDBAuxiliar.State = ConnectionState.Open AndAlso tranTICKET.Connection IsNot Nothing Then
                     tranTICKET.Rollback()
                 End If
 
@@ -1515,7 +1533,7 @@ pulodesviogravacao2:
 
                 'QUANDO A MENSAGEM DO ERRO FAZ REFERENCIA DE Primary Key A Nota Já Existe no Banco de Dados Centralizador
                 If Ocorrencia.ToUpper.IndexOf("PRIMARY KEY") >= 0 Then
-                    If NFE.TipoSaida Then
+                    If NFE.TipoSaida And Not Val(NFE.Numero) = Val(NFE.NumeroNFE) Then
                         'Nota de saida preferencia pela numeração do NumeroNFE já processada.
                         If Not ArquivoLogOperacao.Trim.Length = 0 Then
                             GravaLogOperacao(NomeArquivo, CaixaEntrada, "Nota de Saída Não Gerada Pelo TORROREXMonitor. Assumindo o Numero = NumeroNFE.", ArquivoLogOperacao)
@@ -1528,7 +1546,7 @@ pulodesviogravacao2:
                     Not InStr(Ocorrencia.ToUpper, "TEMPO") = 0 Or _
                     Not InStr(Ocorrencia.ToUpper, "TIMEOUT") = 0 Or _
                     Not InStr(Ocorrencia.ToUpper, "DEADLOCK") = 0 Or _
-                    Not InStr(Ocorrencia, "BROKEN") = 0 Or _
+                    Not InStr(Ocorrencia.ToUpper, "BROKEN") = 0 Or _
                     Not InStr(Ocorrencia, "DBNETLIB") = 0 Or _
                     Not InStr(Ocorrencia, "SQLOLEDB") = 0) Then
                     ProblemaCelera = True
@@ -1541,6 +1559,12 @@ pulodesviogravacao2:
                     End If
                 Else
                     ProblemaCelera = False
+                End If
+                If ConnectionDBAuxiliar.State = ConnectionState.Open Then
+                    ConnectionDBAuxiliar.Close()
+                End If
+                If ConnectionDBAtualizaCadastroProdEmit.State = ConnectionState.Open Then
+                    ConnectionDBAtualizaCadastroProdEmit.Close()
                 End If
                 Throw New System.Exception(Msg_File_Log)
             End Try
