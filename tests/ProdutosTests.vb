@@ -60,19 +60,7 @@ Public Class ProdutosTests
         For Each Campo In GetType(Produtos).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String))
             Campo.SetValue(p, "")
         Next
-        Dim Estrutura As New System.Data.DataSet
-        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
-        GetType(Produtos).GetMethod("CriarEstruturaTabela", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, New Object() {"Importar"})
-        Using Grade As New System.Windows.Forms.DataGridView
-            Grade.AllowUserToAddRows = False
-            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
-                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
-            Next
-            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
-            Dim Valores As New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"ProdutoRegistroSped", "1001"}, {"ProdutoReferencialSPED", "12345678.999"}, {"ContaContabilSaidas", "CAIXA"}}
-            For Each v In Valores
-                Grade.Rows(0).Cells(v.Key).Value = v.Value
-            Next
+        Using Grade = GradeDeImportacao(p, "CriarEstruturaTabela", New Object() {"Importar"}, New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"ProdutoRegistroSped", "1001"}, {"ProdutoReferencialSPED", "12345678.999"}, {"ContaContabilSaidas", "CAIXA"}})
             Mensagens.Durante(Nothing, Sub() p.ValidaImportacao(Grade, "0", "1", "N", "N", "N", True))
             Assert.Contains("Conteúdo em [ContaContabilSaidas] Inválido", CStr(Grade.Rows(0).Cells("InconsitImp").Value))
         End Using
@@ -83,21 +71,7 @@ Public Class ProdutosTests
     <Fact>
     Public Sub ImportacaoSimplificada_ProdutoNovoGravaLeiDoBlocoVar()
         Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
-        Dim Estrutura As New System.Data.DataSet
-        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
-        GetType(Produtos).GetMethod("CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Nothing)
-        Using Grade As New System.Windows.Forms.DataGridView
-            Grade.AllowUserToAddRows = False
-            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
-                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
-            Next
-            Grade.Columns.Add("LeiICMSOpetInt", "LeiICMSOpetInt")
-            Grade.Columns.Add("LeiICMSOpetIntVar", "LeiICMSOpetIntVar")
-            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
-            Dim Valores As New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"UF", "SP"}, {"SefazVigenciaInicio", "2024-01-01"}, {"SefazVigenciaFinal", "2099-12-31"}, {"LeiICMSOpetInt", "DECRETO 1/2024"}, {"LeiICMSOpetIntVar", "DECRETO 2/2024"}}
-            For Each v In Valores
-                Grade.Rows(0).Cells(v.Key).Value = v.Value
-            Next
+        Using Grade = GradeDeImportacao(p, "CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Nothing, New Dictionary(Of String, String) From {{"cnpjcpfMandatorio", "99999999999999"}, {"Produto", "1001"}, {"UF", "SP"}, {"SefazVigenciaInicio", "2024-01-01"}, {"SefazVigenciaFinal", "2099-12-31"}, {"LeiICMSOpetInt", "DECRETO 1/2024"}, {"LeiICMSOpetIntVar", "DECRETO 2/2024"}}, "LeiICMSOpetInt", "LeiICMSOpetIntVar")
             Dim SQL As String = GetType(Produtos).GetMethod("GravaImportacaoProdutosSimplesClientesSemrevisao_ProdutosSefaz", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, New Object() {Grade, False, 0, "0"})
             Assert.Contains("'DECRETO 2/2024'", SQL)
         End Using
@@ -108,22 +82,31 @@ Public Class ProdutosTests
     <Fact>
     Public Sub ImportacaoSimplificada_CSTsDiferentesApontadosUmaVez()
         Dim p As Produtos = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Produtos))
-        Dim Estrutura As New System.Data.DataSet
-        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Estrutura)
-        GetType(Produtos).GetMethod("CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Nothing)
-        Using Grade As New System.Windows.Forms.DataGridView
-            Grade.AllowUserToAddRows = False
-            For Each Coluna As System.Data.DataColumn In Estrutura.Tables(0).Columns
-                Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
-            Next
-            Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
-            Dim Valores As New Dictionary(Of String, String) From {{"Produto", "1001"}, {"CSTPis", "50"}, {"CSTCofins", "51"}, {"CSTPisSaida", "01"}, {"CSTCofinsSaida", "01"}}
-            For Each v In Valores
-                Grade.Rows(0).Cells(v.Key).Value = v.Value
-            Next
+        Using Grade = GradeDeImportacao(p, "CriarEstruturaTabelaProdutosSimplesClientesSemrevisao", Nothing, New Dictionary(Of String, String) From {{"Produto", "1001"}, {"CSTPis", "50"}, {"CSTCofins", "51"}, {"CSTPisSaida", "01"}, {"CSTCofinsSaida", "01"}})
             Assert.False(p.ValidaImportacaoProdutosSimplesClientesSemrevisao(Grade, "0", "1"))
             Assert.Equal("CSTs de Etranda do PIS e COFINS estão Diferentes e Inválido", Grade.Rows(0).Cells("InconsitImp").Value)
         End Using
     End Sub
+
+    ' A one-row sheet with the columns of the import layout that Estrutura builds on p (the
+    ' layout's own method, run without the constructor's connection), any columns more, and the
+    ' given values.
+    Private Shared Function GradeDeImportacao(p As Produtos, Estrutura As String, Argumentos As Object(), Valores As Dictionary(Of String, String), ParamArray ColunasAMais() As String) As System.Windows.Forms.DataGridView
+        Dim Tabelas As New System.Data.DataSet
+        GetType(Produtos).GetField("DataSet", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(p, Tabelas)
+        GetType(Produtos).GetMethod(Estrutura, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Argumentos)
+        Dim Grade As New System.Windows.Forms.DataGridView With {.AllowUserToAddRows = False}
+        For Each Coluna As System.Data.DataColumn In Tabelas.Tables(0).Columns
+            Grade.Columns.Add(Coluna.ColumnName, Coluna.ColumnName)
+        Next
+        For Each Nome In ColunasAMais
+            Grade.Columns.Add(Nome, Nome)
+        Next
+        Grade.Rows.Add(Enumerable.Repeat(Of Object)("", Grade.Columns.Count).ToArray())
+        For Each v In Valores
+            Grade.Rows(0).Cells(v.Key).Value = v.Value
+        Next
+        Return Grade
+    End Function
 
 End Class
