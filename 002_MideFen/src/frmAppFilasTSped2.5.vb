@@ -184,7 +184,7 @@ Partial Public Class frmAppFilasTSped2
         ' Ctrl+V paste works only while listing missing links with the save button visible. The
         ' column test checks only the first selected cell.
         If cmbStatus.Text = "Falta Relacionamento (X)" And btnSalvarRelacionamento.Visible = True Then
-            If Me.DataGridView1.Columns.Contains("Produto") = True Then
+            If Me.DataGridView1.Columns.Contains("Produto") = True AndAlso Me.DataGridView1.SelectedCells.Count > 0 Then
                 If Me.DataGridView1.Columns(Me.DataGridView1.SelectedCells(0).ColumnIndex).Name = "Produto" Then
                     If e.Control = True And e.KeyCode = Keys.V And Me.ActiveControl.Name = "DataGridView1" Then
                         'Cola em todas as células selecionadas.
@@ -209,7 +209,13 @@ Partial Public Class frmAppFilasTSped2
 
         ' The text is a case-insensitive regular expression, not a literal, so "." matches any
         ' character.
-        Dim Regex As New System.Text.RegularExpressions.Regex(TextoFiltro, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        Dim Regex As System.Text.RegularExpressions.Regex
+        Try
+            Regex = New System.Text.RegularExpressions.Regex(TextoFiltro, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        Catch ex As ArgumentException
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End Try
 
         Dim ItensCombo As New List(Of String)
         ' Tag is read as the full list, so each filter starts from all entries instead of
