@@ -282,7 +282,7 @@ Public Class frmCadProdSimplificado
                             e.Cancel = True
                             GoTo Final
                         End If
-                        If ComparaVal < "50" Then
+                        If ComparaVal > "49" And ComparaVal <> "99" Then
                             DataGridView1.Rows(e.RowIndex).ErrorText = "CST de Saida Inválido"
                             e.Cancel = True
                             GoTo Final
@@ -706,6 +706,7 @@ Final:
         ' to be a DataSet. An unbound grid gets the row directly.
         If Not DataGridView1.DataSource Is Nothing Then
             Dim source As DataSet = DirectCast(DataGridView1.DataSource, DataSet)
+            ReDim Preserve EmptyItem(source.Tables(0).Columns.Count - 1)
             source.Tables(0).Rows.Add(EmptyItem)
         Else
             DataGridView1.Rows.Add(EmptyItem)
