@@ -425,7 +425,7 @@ Public Class frmDivergeciasProdutorRuralNovoDetalhado
             ' month as a 'yyyy-MM-01' literal built from Ano and Mes.
             SQL += " VALORCALCULADO = CONVERT(DECIMAL(12,2),VALOR * (ISNULL(pr.Aliquota,1.5)/100))"
             SQL += " FROM  ParticipanteProdutorRural pr "
-            SQL += " Where Convert(varchar(14),TIPO) = Convert(varchar(14),pr.cnpjcpf) and '" + Ano + "-" + Mes + "-" + "01' between pr.VigenciaInicio and pr.VigenciaFinal "
+            SQL += " Where Convert(varchar(14),COD_ITEM) = Convert(varchar(14),pr.cnpjcpf) and '" + Ano + "-" + Mes + "-" + "01' between pr.VigenciaInicio and pr.VigenciaFinal "
 
 
             SQL += " Update #R1400 "
@@ -579,14 +579,14 @@ Public Class frmDivergeciasProdutorRuralNovoDetalhado
             SQL += " SET [Alíquota] = Convert(varchar(10),pr.Aliquota),"
             SQL += " [Valor Calculado] = CONVERT(DECIMAL(12,2),([Valor Total do Item] - VAlorDevolucao) * (ISNULL(pr.Aliquota,1.5)/100))"
             SQL += " FROM  ParticipanteProdutorRural pr "
-            SQL += " Where Convert(varchar(14),TIPO) = Convert(varchar(14),pr.cnpjcpf) and '" + Ano + "-" + Mes + "-" + "01' between pr.VigenciaInicio and pr.VigenciaFinal "
+            SQL += " Where COD_PART = '''' + Convert(varchar(14),pr.cnpjcpf) and '" + Ano + "-" + Mes + "-" + "01' between pr.VigenciaInicio and pr.VigenciaFinal "
 
             SQL += " UPDATE #R1400 SET "
             ' Each figure comes from item total minus returns. For example, 10,000 − 2,000 = 8,000
             ' gives Valor Calculado 120.00, INSS 96.00, RAT 8.00 and SENAR 16.00.
             SQL += "	   [Valor Total da Nota (Total Nota - Devolução)] = CONVERT(DECIMAL(12,2),([Valor Total da Nota] - VAlorDevolucao)),"
             SQL += "	   [Valor Liquido (Valor Item - Devolução)] = CONVERT(DECIMAL(12,2),([Valor Total do Item] - VAlorDevolucao)),"
-            SQL += "	   [Valor Calculado] = CONVERT(DECIMAL(12,2),([Valor Total do Item] - VAlorDevolucao) * (1.5/100)),"
+            SQL += "	   [Valor Calculado] = CONVERT(DECIMAL(12,2),([Valor Total do Item] - VAlorDevolucao) * (ISNULL(CONVERT(DECIMAL(12,4),REPLACE([Alíquota],',','.')),1.5)/100)),"
             SQL += "	   [Valor da Contribuição INSS 1,2%] = CONVERT(DECIMAL(12,2),([Valor Total do Item] - VAlorDevolucao) * (1.2/100)),"
             SQL += "	   [Valor da Contribuição RAT 0,1%] = CONVERT(DECIMAL(12,2),([Valor Total do Item] - VAlorDevolucao) * (0.1/100)),"
             SQL += "	   [Valor da Contribuição SENAR 0,2%] = CONVERT(DECIMAL(12,2),([Valor Total do Item] - VAlorDevolucao) * (0.2/100))"
