@@ -108,6 +108,7 @@ Public Class frmEditarMovtoSPED
             btnMarcarExclusao.Enabled = False
             btnDesmarcarExclusao.Enabled = False
             mnuAlteraDataEntrada.Enabled = False
+            MoverParaOStatusXToolStripMenuItem.Enabled = False
         Else
             IND_OPER = "0"
             mnuAlteraDataEntrada.Enabled = True
@@ -456,6 +457,11 @@ Public Class frmEditarMovtoSPED
                     mesExtemp = DataGridView1.Rows(e.RowIndex).Cells("MesExtemp").Value.ToString.Trim
                     '
                     DataCompetencia = "01/" + DataGridView1.Rows(e.RowIndex).Cells("MesExtemp").Value.ToString.Trim + "/" + e.FormattedValue.ToString.Trim
+                    If Not IsDate(DataCompetencia) Then
+                        DataGridView1.Rows(e.RowIndex).ErrorText = "Competência Extemporânea Inválida."
+                        e.Cancel = True
+                        GoTo tratamento_msg_validacao
+                    End If
                     If Format(CDate(DataCompetencia), "yyyyMM") < Format(CDate(DataEmissao), "yyyyMM") Then
                         DataGridView1.Rows(e.RowIndex).ErrorText = "Data Entrada Não Pode ser Menor que a Data Extemporânea."
                         e.Cancel = True
@@ -467,6 +473,11 @@ Public Class frmEditarMovtoSPED
                         DataCompetencia = "01/" + e.FormattedValue.ToString.Trim + "/" + DataGridView1.Rows(e.RowIndex).Cells("AnoExtemp").Value.ToString.Trim
                         mesExtemp = e.FormattedValue.ToString.Trim
                         AnoExtemp = DataGridView1.Rows(e.RowIndex).Cells("AnoExtemp").Value.ToString.Trim
+                        If Not IsDate(DataCompetencia) Then
+                            DataGridView1.Rows(e.RowIndex).ErrorText = "Competência Extemporânea Inválida."
+                            e.Cancel = True
+                            GoTo tratamento_msg_validacao
+                        End If
                         If Format(CDate(DataCompetencia), "yyyyMM") < Format(CDate(DataEmissao), "yyyyMM") Then
                             DataGridView1.Rows(e.RowIndex).ErrorText = "Data Entrada Não Pode ser Menor que a Data Extemporânea."
                             e.Cancel = True
@@ -514,6 +525,11 @@ tratamento_msg_validacao:
 
     Private Sub btnSalvar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSalvar.Click
         Dim SQL As String
+        '
+        If OperacaoProibida And (MySettingsEstaServidorHistorico = "S" Or Not (TipoDocumento = "55" And IND_OPER = "1")) Then
+            MsgBox("Competência Fechada/Encerrada ou Database Histórico. Funcionalidade Não Disponível!", MsgBoxStyle.Exclamation, "MENSAGEM")
+            Exit Sub
+        End If
         '
         Dim CountEdit As Integer = 0
         Dim CountExcluido As Integer = 0
@@ -567,7 +583,9 @@ tratamento_msg_validacao:
         Msg2 += vbCrLf + " -> Qtde Registros a Excluir da Competência: " + CountExcluido.ToString
         Msg2 += vbCrLf + " -> Qtde Registros a Mover desta Competência: " + CountSemAcao.ToString + vbCrLf
         Msg2 += vbCrLf + "CONFIRMA ?"
-        If MsgBox(Msg2, MsgBoxStyle.Exclamation, "MENSAGEM") = MsgBoxResult.No Then
+        ' Called from "Mover para o Status X" (sender Nothing) the notes are already in status X,
+        ' so the summary is only shown there.
+        If MsgBox(Msg2, MsgBoxStyle.Exclamation + If(sender Is Nothing, MsgBoxStyle.OkOnly, MsgBoxStyle.YesNo), "MENSAGEM") = MsgBoxResult.No Then
             Exit Sub
         End If
         Validado = False
@@ -923,7 +941,7 @@ tratamento_msg_validacao:
         Dim statusD As String = ""
         Dim motivoX As String = ""
         Dim motivoD As String = ""
-        competencia.RetornarStatusCompetencia(Me.CaixaEntrada, DataGridView1.Rows(0).Cells("Ano").Value.ToString().Trim(), DataGridView1.Rows(0).Cells("Mes").Value.ToString().Trim(), statusX, statusD, motivoX, motivoD)
+        competencia.RetornarStatusCompetencia(Me.CaixaEntrada, DataGridView1.SelectedRows(0).Cells("Ano").Value.ToString().Trim(), DataGridView1.SelectedRows(0).Cells("Mes").Value.ToString().Trim(), statusX, statusD, motivoX, motivoD)
         'MOTIVOS: F=Bloqueio parcial; V=Bloqueio Definitivo; Y=Bloqueio por Pendencias
         If statusX <> "A" Or statusD <> "A" Then ' se alguma das competencias estão fechadas...
             MsgBox("O documento está Importado para uma Competência já Fechada. Não é possível Excluir.", MsgBoxStyle.Exclamation, "ERRO")
@@ -1028,6 +1046,13 @@ tratamento_msg_validacao:
                     MsgBox("Data inválida! Entre no formato dd/MM/aaaa.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MENSAGEM")
                 End If
             Loop
+
+            For i = 0 To DataGridView1.SelectedRows.Count - 1
+                If Format(CDate(data), "yyyyMMdd") < Format(CDate(DataGridView1.SelectedRows.Item(i).Cells("DT_DOC").Value.ToString()), "yyyyMMdd") Then
+                    MsgBox("Data Entrada Não Pode ser Menor que a Data de Emissão", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MENSAGEM")
+                    Exit Sub
+                End If
+            Next
 
             For i = 0 To DataGridView1.SelectedRows.Count - 1
                 DataGridView1.SelectedRows.Item(i).Cells("DT_E_S").Value = data
