@@ -60,6 +60,8 @@ Public Class frmFilasAPP
             MsgBox("Erro No Banco de Dados: " & myerror.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch e1 As Exception
             MsgBox(e1.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Sub
 
@@ -209,6 +211,8 @@ Public Class frmFilasAPP
         Catch e1 As Exception
             MsgBox(e1.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
             Exit Sub
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
         ' Formatting runs only after a successful fill, because the error paths exit before this
@@ -271,6 +275,8 @@ Public Class frmFilasAPP
             MsgBox("Erro No Banco de Dados: " & myerror.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch e1 As Exception
             MsgBox(e1.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
     End Sub
 
@@ -409,6 +415,8 @@ Public Class frmFilasAPP
             MsgBox("Erro No Banco de Dados: " & myerror.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch e1 As Exception
             MsgBox(e1.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If DB.State = ConnectionState.Open Then DB.Close()
         End Try
 
     End Sub
@@ -421,7 +429,7 @@ Public Class frmFilasAPP
         Dim wrkCell As DataGridViewCell = dgv.Rows(e.RowIndex).Cells(e.ColumnIndex)
         ' Every cell shows its row's MsgErro as a tooltip, which requires the MsgErro column to be
         ' in the result.
-        wrkCell.ToolTipText = dgv.Rows(e.RowIndex).Cells("MsgErro").Value.ToString
+        wrkCell.ToolTipText = Convert.ToString(dgv.Rows(e.RowIndex).Cells("MsgErro").Value)
     End Sub
 
     Private Sub cmbStatus_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbStatus.SelectedIndexChanged
