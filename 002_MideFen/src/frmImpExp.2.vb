@@ -261,6 +261,7 @@ Partial Public Class frmImpExp
         txtPathPlanilha.Text = ""
         ProgressBar1.Visible = False
         lblUltimoRegistro.Visible = False
+        btnValidarEfetivar.Visible = (cmbImpExp.Text = "Importar" And (cmbCadastro.Text = "Produtos" Or cmbCadastro.Text = "Produtos x EAN Relacionados"))
         btnMapearColunas.Visible = False
 
         btnGLANDATA.Visible = False
