@@ -294,8 +294,8 @@ Partial Public Class frmImpExp
                 '-------------------------------------
                 'Grid com Somente Codigo Externo FIX 
                 '================================================================================================================
+                Dim CxConn As New OleDbConnection
                 Try
-                    Dim CxConn As New OleDbConnection
                     Dim CxCmd As New OleDbCommand
                     Dim strSQL As String = ""
 
@@ -326,6 +326,8 @@ Partial Public Class frmImpExp
                 Catch ex1 As Exception
                     MsgBox(ex1.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "MENSAGEM DE ERRO")
                     Exit Sub
+                Finally
+                    If CxConn.State <> ConnectionState.Closed Then CxConn.Close()
                 End Try
                 '================================================================================================================
 
