@@ -286,6 +286,7 @@ Partial Public Class frmImpExp
             Exit Sub
         End If
 
+        Dim s As System.IO.StreamWriter = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
 
@@ -293,7 +294,7 @@ Partial Public Class frmImpExp
             ' "Cód.Natureza" takes one byte per character. The False argument overwrites an
             ' existing file instead of appending.
             Dim Unicode As System.Text.Encoding = System.Text.Encoding.GetEncoding(1252)
-            Dim s As New System.IO.StreamWriter(txtPathPlanilha.Text.Trim, False, Unicode)
+            s = New System.IO.StreamWriter(txtPathPlanilha.Text.Trim, False, Unicode)
             Dim Linha As String = ""
 
             ' The header has 17 semicolon-separated fields and each data row writes the same 17.
@@ -354,6 +355,7 @@ Partial Public Class frmImpExp
             s.Close()
             MsgBox("Arquivo Gerado Sucesso em: " & txtPathPlanilha.Text)
         Catch ex As Exception
+            If s IsNot Nothing Then s.Close()
             MsgBox("Planilha Não Foi Salva.", vbCritical, "MENSAGEM")
         End Try
         ' This sits outside the Try, so it also runs after the Catch shows its message.
