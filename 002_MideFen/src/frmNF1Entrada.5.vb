@@ -151,10 +151,9 @@ Partial Public Class frmNF1Entrada
                 e.Cancel = True
                 GoTo Msg
             Else
-                ' The limit is on the formatted text, which may be at most 11 characters. 1000000
-                ' formats to 12 characters (7 digits, separator, 4 decimals) and is rejected. A
-                ' minus sign also counts.
-                If Format(Val(e.FormattedValue.ToString.Replace(",", ".")), "######0.0000").Length > 11 Then
+                ' The limit is on the formatted text, which may be at most 12 characters (7 digits,
+                ' separator, 4 decimals). A minus sign also counts.
+                If Format(Val(e.FormattedValue.ToString.Replace(",", ".")), "######0.0000").Length > 12 Then
                     DataGridItens.Rows(e.RowIndex).ErrorText = "Qtde Máxima Permitida de 9999999,9999"
                     e.Cancel = True
                     GoTo Msg
@@ -294,7 +293,9 @@ Partial Public Class frmNF1Entrada
         End If
 
         If Col = "TributacaoCOFINS" Then
-            DataGridItens.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue.ToString.Substring(0, 2)
+            If Not e.FormattedValue.ToString.Trim.Length = 0 Then
+                DataGridItens.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue.ToString.Substring(0, 2)
+            End If
         End If
 
         If Col = "COFINS" Then
