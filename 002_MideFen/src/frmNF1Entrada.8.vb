@@ -184,7 +184,7 @@ Partial Public Class frmNF1Entrada
                             StrA += "DtHrImportacao"
                             StrA += ") values ("
 
-                            StrA += Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString().Trim) + ","
+                            StrA += Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.PadLeft(14, "0"c).Trim) + ","
                             If DataGridView2.Rows(i).Cells("TipoEntrada").Value.ToString.Trim = "X" Then
                                 If DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "").Length > 11 Then
                                     StrA += Aspas(Mid("0" & DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", ""), Len("0" & DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "")) - 13, 14)) + ","
@@ -194,7 +194,7 @@ Partial Public Class frmNF1Entrada
                                     StrA += Aspas(Mid("0" & DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", ""), Len("0" & DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "")) - 10, 11)) + ","
                                 End If
                             ElseIf DataGridView2.Rows(i).Cells("TipoSaida").Value.ToString.Trim = "X" Then
-                                StrA += Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.Trim) + ","
+                                StrA += Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.PadLeft(14, "0"c).Trim) + ","
 
                                 If DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "").Length > 11 Then
                                     StrA += Aspas(Mid("0" & DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", ""), Len("0" & DataGridView2.Rows(i).Cells("CnpjCpf").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "")) - 13, 14)) + ","
@@ -314,6 +314,9 @@ Partial Public Class frmNF1Entrada
                 SC1.CommandText = StrA
                 SC1.ExecuteNonQuery()
 
+                Dim Tr As OleDb.OleDbTransaction = Bd.BeginTransaction()
+                SC1.Transaction = Tr
+
                 StrA = " delete TORROREXNota1Item"
                 StrA += " where Exists ( Select 1 from #n"
                 StrA += " where #n.CaixaEntrada	= TORROREXNota1Item.CaixaEntrada"
@@ -380,6 +383,7 @@ Partial Public Class frmNF1Entrada
                 StrA += " and    TORROREXNota1.TipoEntrada = 'X'"
                 StrA += " and    year(TORROREXNota1.DataEmissao) = " + Aspas(DtReferencia)
                 StrA += " and    month(TORROREXNota1.DataEmissao) = " + Aspas(Comp)
+                StrA += " and    TORROREXNota1.CaixaEntrada = " + Aspas(Identificacao)
                 StrA += " and	ltrim(rtrim(TORROREXNota1.UsuarioImpSPED)) =  'NÃO_GERA_SPED'"
 
                 SC1.CommandText = StrA
@@ -417,6 +421,7 @@ Partial Public Class frmNF1Entrada
                 StrA += " from   TORROREXNota1 with (NOLOCK)"
                 StrA += " where	Year(TORROREXNota1.DataEmissao) = " + Aspas(DtReferencia)
                 StrA += " and    month(TORROREXNota1.DataEmissao) = " + Aspas(Comp)
+                StrA += " and    TORROREXNota1.CaixaEntrada = " + Aspas(Identificacao)
                 StrA += " and	ComandoNFP = 'c'"
 
                 SC1.CommandText = StrA
@@ -608,6 +613,8 @@ Partial Public Class frmNF1Entrada
                 SC1.CommandText = StrA
                 SC1.ExecuteNonQuery()
 
+                Tr.Commit()
+
             Else
 
                 StrA = " Select"
@@ -754,12 +761,12 @@ Partial Public Class frmNF1Entrada
                         StrA += "C485_QUANT_BC_COFINS	    = '0',"
                         StrA += "DescricaoECF			    = (Select Descricao " +
                                 "                                    from Produtos p, #b b" +
-                                "                                    Where(" + Aspas(DataGridView2.Rows(i).Cells("C470_COD_ITEM").Value.ToString.Trim()) + " = p.Produto)" +
+                                "                                    Where(" + Aspas(DataGridView2.Rows(i).Cells("C470_COD_ITEM").Value.ToString.Trim()) + " = p.Produto and p.CaixaEntrada = " + Aspas(Identificacao) + ")" +
                                 "                                    group by Descricao)," +
                         "DataHoraImportacao		    = Getdate(),"
                         StrA += "NCM						    = (Select p.NCM " +
                                 "                                    from Produtos p, #b b" +
-                                "                                    Where(" + Aspas(DataGridView2.Rows(i).Cells("C470_COD_ITEM").Value.ToString.Trim()) + " = p.Produto)" +
+                                "                                    Where(" + Aspas(DataGridView2.Rows(i).Cells("C470_COD_ITEM").Value.ToString.Trim()) + " = p.Produto and p.CaixaEntrada = " + Aspas(Identificacao) + ")" +
                                 "                                    group by p.NCM)," +
                         "SeqRecepcao				    = '1',"
                         StrA += "CRO						    = C405_CRZ,"
@@ -813,6 +820,9 @@ Partial Public Class frmNF1Entrada
                 SC1.CommandText = StrA
                 SC1.ExecuteNonQuery()
 
+                StrDbFuncAux = ""
+                NumDoc = "0"
+
 
                 For i = 0 To DataGridView2.Rows.Count - 1
                     If DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.PadLeft(14, "0"c).Trim = Identificacao Then
@@ -839,7 +849,7 @@ Partial Public Class frmNF1Entrada
                         StrA += "            from #t t, #b b    "
                         StrA += "            Where " + Aspas(DataGridView2.Rows(i).Cells("ECF_FAB").Value.ToString.Trim) + "= t.ECF_FAB   "
                         StrA += "            and " + Aspas(DataGridView2.Rows(i).Cells("C405_CRZ").Value.ToString.Trim) + "= t.C405_CRZ   "
-                        StrA += "            and " + Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.Trim) + "= t.CaixaEntrada   "
+                        StrA += "            and " + Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.PadLeft(14, "0"c).Trim) + "= t.CaixaEntrada   "
                         StrA += "            and " + Aspas(DataGridView2.Rows(i).Cells("Ano").Value.ToString.Trim) + "= t.Ano "
                         StrA += "            and " + Aspas(DataGridView2.Rows(i).Cells("Mes").Value.ToString.Trim) + "= t.Mes"
                         StrA += "            and     case	When " + SQLDecimal(DataGridView2.Rows(i).Cells("C470_ALIQ_ICMS").Value.ToString.Trim) + " > 0 " +
@@ -853,15 +863,15 @@ Partial Public Class frmNF1Entrada
                         StrA += "                                from #t t"
                         StrA += "                                Where(" + Aspas(DataGridView2.Rows(i).Cells("ECF_FAB").Value.ToString.Trim) + "= t.ECF_FAB "
                         StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("C405_CRZ").Value.ToString.Trim) + "= t.C405_CRZ "
-                        StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.Trim) + "= t.CaixaEntrada "
+                        StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.PadLeft(14, "0"c).Trim) + "= t.CaixaEntrada "
                         StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("Ano").Value.ToString.Trim) + "= t.Ano "
                         StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("Mes").Value.ToString.Trim) + "= t.Mes)), "
 
                         StrA += "C460_VL_DOC_BRT			=(select sum(C470_vl_Item_total) "
-                        StrA += "                                from #t t, #b b "
+                        StrA += "                                from #t t "
                         StrA += "                                Where(" + Aspas(DataGridView2.Rows(i).Cells("ECF_FAB").Value.ToString.Trim) + "= t.ECF_FAB "
                         StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("C405_CRZ").Value.ToString.Trim) + "= t.C405_CRZ "
-                        StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.Trim) + "= t.CaixaEntrada "
+                        StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("CaixaEntrada").Value.ToString.PadLeft(14, "0"c).Trim) + "= t.CaixaEntrada "
                         StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("Ano").Value.ToString.Trim) + "= t.Ano "
                         StrA += "                                and " + Aspas(DataGridView2.Rows(i).Cells("Mes").Value.ToString.Trim) + "= t.Mes)) "
 
