@@ -195,7 +195,7 @@ Partial Public Class frmNF1Entrada
                         DataGridView2.Rows(i).Cells("Bairro").Value = NFEProcessador.Bairro
                         DataGridView2.Rows(i).Cells("Cidade").Value = NFEProcessador.Cidade
                         DataGridView2.Rows(i).Cells("CodigoCidade").Value = NFEProcessador.CodigoCidade
-                        DataGridView2.Rows(i).Cells("CEP").Value = NFEProcessador.UF
+                        DataGridView2.Rows(i).Cells("CEP").Value = NFEProcessador.CEP
                         DataGridView2.Rows(i).Cells("IE").Value = NFEProcessador.IE
 
                     Catch ex As Exception
