@@ -364,9 +364,11 @@ Partial Public Class frmNFServico
                 End If
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
-                ' In background mode the exception is dropped and the save ends silently.
+                ' In background mode the exception is passed on to the caller.
                 If Not modoBackground Then
                     MsgBox(ex.Message, vbCritical, "MENSAGEM")
+                Else
+                    Throw
                 End If
             End Try
         End If
