@@ -144,7 +144,7 @@ Partial Public Class frmNFServico
         If STA >= "50" And STA <= "56" Then
             ' CST is compared as text, which holds for two-digit codes. Rates must match "1,65"
             ' and "7,60" exactly as text.
-            If RegimeTributario = "R" And PIS <> "1,65" And COFINS <> "7,60" Then
+            If RegimeTributario = "R" And (PIS <> "1,65" Or COFINS <> "7,60") Then
                 cmbCodCred.SelectedIndex = 2
             Else
                 cmbCodCred.SelectedIndex = 1
