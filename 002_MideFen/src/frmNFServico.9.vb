@@ -231,7 +231,7 @@ Partial Public Class frmNFServico
                         ' A code that is found but has no Cod_Servico only skips this invoice. The
                         ' code is added to the list shown in Finally.
                         If objServ.Cod_Servico.Length = 0 Then
-                            CodigosServicoNaoEncontrados &= CodServ_Generico & vbNewLine
+                            CodigosServicoNaoEncontrados &= CodServ & vbNewLine
                             ' The jump skips the save but still reaches btnRefresh_Click, so the
                             ' form is reset the same way for skipped rows.
                             GoTo ProximoRegistro
@@ -263,7 +263,10 @@ Partial Public Class frmNFServico
                             GoTo ProximoRegistro
                         Else
                             txtCod_Servico.Text = objServ.Cod_Servico
-                            objServ.BuscaDescricaoProdutos(IndAtiv, RegimeTributario, IND_OPER, CodServ, DadosContabeisRetornados, CSTPis, AliqPis, CSTCofins, AliqCofins, ContaContabil, True, txtCompetencia.Value)
+                            If Not objServ.BuscaDescricaoProdutos(IndAtiv, RegimeTributario, IND_OPER, CodServ, DadosContabeisRetornados, CSTPis, AliqPis, CSTCofins, AliqCofins, ContaContabil, True, txtCompetencia.Value) Then
+                                CodigosServicoNaoEncontrados &= CodServ_Generico & vbNewLine
+                                GoTo ProximoRegistro
+                            End If
                             txtCod_Servico_LostFocus(Nothing, Nothing)
                         End If
                     End If
