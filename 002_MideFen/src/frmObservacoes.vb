@@ -26,7 +26,7 @@ Public Class frmObservacoes
             Text = "(T310) - Tabela de Observações para Ajustes C195/C595/D195/C855/C895"
         End If
 
-        LimpaTela()
+        btnRefresh_Click(sender, e)
     End Sub
 
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
