@@ -351,6 +351,10 @@ Public Class frmPRD
         '--------------------------------------------------------------------------------------------------------------------------------------------------
         '#20 - VALIDA SE EXISTE PRODUTO SELECIONADO ANTES DE EXECUTAR NCM
         '--------------------------------------------------------------------------------------------------------------------------------------------------
+        If Not AtalhoNCMFabricante.Trim.Length = 8 Then
+            MsgBox("Não Existe NCM Válido (8 Dígitos) do Fornecedor Para Aplicar ao Produto!", MsgBoxStyle.Critical, "MENSAGEM")
+            Exit Sub
+        End If
         If DataGridView1.SelectedRows.Count = 0 Then
             MsgBox("Selecione um Produto Para Aplicar o NCM!", MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
