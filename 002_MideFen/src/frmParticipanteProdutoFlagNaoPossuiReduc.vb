@@ -142,8 +142,8 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
 
     ''' <summary>
     ''' Saves by deleting all of the partner's rows and inserting every non-blank code in the grid.
-    ''' The form closes even if an error occurs. After a failed insert, only the rows inserted
-    ''' before it remain.
+    ''' The delete and inserts run in one transaction, so after an error nothing is changed. The
+    ''' form closes even if an error occurs.
     ''' </summary>
     Private Sub btnRetornar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRetornar.Click
 
@@ -169,6 +169,10 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
             If conexao.State = ConnectionState.Closed Then
                 conexao.Open()
             End If
+
+            ' Closing the connection without a commit rolls back the pending transaction.
+            Dim trans As OleDbTransaction = conexao.BeginTransaction()
+            cmd.Transaction = trans
 
             If Not Me.DataGridView1 Is Nothing Then
                 sql = "DELETE ParticipanteProdutoFlagNaoPossuiReduc"
@@ -201,6 +205,8 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
                     End If
                 Next
             End If
+
+            trans.Commit()
 
         Catch ex As OleDbException
             MsgBox("Mensagem do Banco de Dados: " + ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
