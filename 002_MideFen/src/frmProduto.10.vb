@@ -117,7 +117,7 @@ Partial Public Class frmProduto
     ''' <summary>
     ''' Every path that reaches the end of this method sets JaClicouEmValidar. That includes the
     ''' no-permission, empty and wrong-length branches, where nothing was validated. Only the
-    ''' wildcard path leaves early, and it sets the flag itself.
+    ''' wildcard path leaves early: it sets the flag itself, unless deleting the old tax rows fails.
     ''' </summary>
     Private Sub btnValidar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnValidar.Click
         '
@@ -138,9 +138,11 @@ Partial Public Class frmProduto
             If PRD = "S" And txtCB.Text.Trim.Length <> 0 Then
                 If MsgBox("Deseja tentar trazer o Referencial padrão associado ao Código EAN " & txtCB.Text & " deste produto ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.Yes Then
                     '
+                    Dim conexaoOLE As OleDbConnection = Nothing
+                    Dim drOLE As OleDbDataReader = Nothing
                     Try
                         '
-                        Dim conexaoOLE As OleDbConnection = New OleDbConnection
+                        conexaoOLE = New OleDbConnection
                         Dim strSQL As String = ""
                         Dim cmOLE As OleDbCommand = New OleDbCommand
                         '
@@ -156,7 +158,6 @@ Partial Public Class frmProduto
                         '
                         cmOLE.CommandText = strSQL
                         '
-                        Dim drOLE As OleDbDataReader
                         drOLE = cmOLE.ExecuteReader()
                         Do While drOLE.Read
                             txtProdutoReferencialSPED.Text = drOLE("ProdutoReferencialSPED").ToString.Trim
@@ -166,6 +167,9 @@ Partial Public Class frmProduto
                         If conexaoOLE.State = ConnectionState.Open Then conexaoOLE.Close()
                     Catch ex As Exception
                         MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+                    Finally
+                        If drOLE IsNot Nothing Then drOLE.Close()
+                        If conexaoOLE IsNot Nothing Then conexaoOLE.Dispose()
                     End Try
                 End If
             End If
@@ -182,8 +186,9 @@ Partial Public Class frmProduto
                 If MsgBox("Este Referencial é Coringa." & vbNewLine & _
                     "Os Tributos Federais e Impostos Estaduais serão apagados e devem ser informados Manualmente. Confirma?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.Yes Then
                     If MsgBox("Deseja Realmente Confirmar a Operação?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.Yes Then
+                        Dim conexao As OleDbConnection = Nothing
                         Try
-                            Dim conexao As OleDbConnection = New OleDbConnection
+                            conexao = New OleDbConnection
                             Dim cm As OleDbCommand = New OleDbCommand
                             Dim strSQL As String = ""
                             '
@@ -209,6 +214,9 @@ Partial Public Class frmProduto
                             If conexao.State = ConnectionState.Open Then conexao.Close()
                         Catch ex As Exception
                             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+                            Exit Sub
+                        Finally
+                            If conexao IsNot Nothing Then conexao.Close()
                         End Try
                         '
                         LimpaTelaImpostos()
