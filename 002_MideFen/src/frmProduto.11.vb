@@ -86,7 +86,7 @@ Partial Public Class frmProduto
             GARF = "N"
 
             For i = 0 To dtgIEstadual.RowCount - 1
-                GARF = "N"
+                GARF = ""
                 ' A blank UF stops the save before any product data is built.
                 If dtgIEstadual.Rows(i).Cells("UF").Value.ToString.Trim = "" Then
                     MsgBox("Existem UFs em Branco na Aba de Impostos Sefaz! ", MsgBoxStyle.Critical, "MENSAGEM")
@@ -95,6 +95,7 @@ Partial Public Class frmProduto
                 For ii = 0 To DataGridView4.RowCount - 1
                     If DataGridView4.Rows(ii).Cells("UFProdutos").Value.Length > 0 Then
                         UFProdutos = DataGridView4.Rows(ii).Cells("UFProdutos").Value
+                        If GARF = "" Then GARF = "N"
                         ' Entries are split on "|" and empty ones skipped, so "SP||RJ|" yields SP
                         ' and RJ. The grid UF is trimmed but the list entry is not, so an entry
                         ' with spaces never matches.
@@ -105,15 +106,15 @@ Partial Public Class frmProduto
                                 End If
                             End If
                         Next
-                        ' GARF is reset only once per state row, not per list row. The error fires
-                        ' at the first non-empty list that has not yet matched, and once a match
-                        ' is found every later list passes.
-                        If GARF = "N" Then
-                            MsgBox("Existem UFs não liberadas para a Caixa de Entrada. Por favor, entrar em contato com o Depto de Contratos! ", MsgBoxStyle.Critical, "MENSAGEM")
-                            Exit Sub
-                        End If
                     End If
                 Next
+                ' GARF is reset only once per state row, not per list row, so a match in any
+                ' list row releases the UF. With no non-empty list row GARF stays "" and the row
+                ' passes.
+                If GARF = "N" Then
+                    MsgBox("Existem UFs não liberadas para a Caixa de Entrada. Por favor, entrar em contato com o Depto de Contratos! ", MsgBoxStyle.Critical, "MENSAGEM")
+                    Exit Sub
+                End If
             Next
 
         End If
@@ -222,7 +223,7 @@ Partial Public Class frmProduto
         p.OrigemProcesso = "Tela TORROREXProduto"
         p.StatusParaSolicitacao = "P"
 
-        p.CSTPisLP = txtCSTCofinsLP.Text
+        p.CSTPisLP = txtCSTPisLP.Text
         p.CSTPisSaidaLP = txtCSTPisSaidasLP.Text
         p.CSTCofinsLP = txtCSTCofinsLP.Text
         p.CSTCofinsSaidaLP = txtCSTCofinsSaidasLP.Text
