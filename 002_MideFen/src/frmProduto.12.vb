@@ -463,9 +463,9 @@ Partial Public Class frmProduto
         AlternatingRowsDefaultCellStyleDataGrid04.BackColor = Color.FromArgb(CType(CType(216, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(248, Byte), Integer))
         dtgAliquotas.AlternatingRowsDefaultCellStyle = AlternatingRowsDefaultCellStyleDataGrid04
 
-        dtgIEstadual.AllowUserToAddRows = False
-        dtgIEstadual.AllowUserToDeleteRows = False
-        dtgIEstadual.ReadOnly = True
+        dtgAliquotas.AllowUserToAddRows = False
+        dtgAliquotas.AllowUserToDeleteRows = False
+        dtgAliquotas.ReadOnly = True
 
         dtgAliquotas.MultiSelect = False
         ' Single-cell selection, so one rate can be picked instead of a whole row.
