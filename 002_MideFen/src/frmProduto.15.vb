@@ -109,7 +109,7 @@ Partial Public Class frmProduto
         Dim oConnect As New System.Data.OleDb.OleDbConnection
         Dim oCommand As New System.Data.OleDb.OleDbCommand
         Dim oDs As New DataSet
-        Dim oDr As OleDbDataReader
+        Dim oDr As OleDbDataReader = Nothing
         Dim oDa As New System.Data.OleDb.OleDbDataAdapter
         Dim ConnStringSPED As String
         Dim cAuxSQL As String
@@ -157,7 +157,7 @@ Partial Public Class frmProduto
                 oConnect.Close()
             End If
 
-            ConnStringSPED = Funcoes.RetornaProviderDatabaseGenericoNoProvedor(IPServidorSPED, Me.NomeDatabaseSPED, Me.MySettingsUsuarioLogin)
+            ConnStringSPED = Funcoes.RetornaProviderDatabaseGenericoNoProvedor(IPServidorSPED, NomeDatabaseSPEDOrigem, Me.MySettingsUsuarioLogin)
             ' Set only when both lookups succeed. resposta stays empty on every error path.
             resposta = ConnStringSPED
 
@@ -165,6 +165,13 @@ Partial Public Class frmProduto
             MsgBox("Mensagem do Banco de Dados: " & ex2.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
         Catch ex As Exception
             MsgBox("Mensagem: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+        Finally
+            If oDr IsNot Nothing AndAlso Not oDr.IsClosed Then
+                oDr.Close()
+            End If
+            If oConnect.State = ConnectionState.Open Then
+                oConnect.Close()
+            End If
         End Try
         Return resposta
     End Function
