@@ -37,10 +37,11 @@ Partial Public Class frmProduto
                 End If
             End If
 
-            ' ConsFinRJ is not reset per row, so a row that matches none of these three tests
-            ' inherits the value left by the previous row. The tests run in order: a row with ECF
+            ' ConsFinRJ is reset to "0" for each row, so a row that matches none of these three
+            ' tests keeps "0". The tests run in order: a row with ECF
             ' CST 40, CST 20 and ECF rate 11 gets "0" from the first test. With the box unticked,
             ' ConsFinRJ stays "0".
+            ConsFinRJ = "0"
             If ckbConsumidorFinal.Checked Then
                 If dtgIEstadual.Rows(i).Cells("SaidaCSTECF").Value = "40" And
                     dtgIEstadual.Rows(i).Cells("SaidaCST").Value = "20" Then
@@ -229,7 +230,7 @@ Partial Public Class frmProduto
                         ElseIf chkSaidas.Checked Or ckbSAT.Checked Or ckbNFCe.Checked Or ckbConsumidorFinal.Checked Then
                             If dtgIEstadual.Rows(i).Cells("SaidaCST").Value = "40" Or dtgIEstadual.Rows(i).Cells("SaidaCST").Value = "51" Then
                                 dtgIEstadual.Rows(i).Cells("SaidaCST").Value = dtgIEstadual.Rows(i).Cells("SaidaCST").Value
-                                dtgIEstadual.Rows(i).Cells("SaidaCSTECF").Value = "0,00"
+                                dtgIEstadual.Rows(i).Cells("SaidaCSTECF").Value = dtgIEstadual.Rows(i).Cells("SaidaCST").Value
                                 dtgIEstadual.Rows(i).Cells("SaidaICMSAliqConsFinalReducao").Value = "0,00"
                                 dtgIEstadual.Rows(i).Cells("SaidaICMSAliq").Value = "0,00"
                                 dtgIEstadual.Rows(i).Cells("SaidaICMSAliqECF").Value = "0,00"
