@@ -417,6 +417,7 @@ Partial Public Class frmProduto
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         objfrmProdutoDesativarSemMovimento.ShowDialog()
+        objfrmProdutoDesativarSemMovimento.Dispose()
 
     End Sub
 
@@ -567,6 +568,7 @@ Partial Public Class frmProduto
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         objfrmProdutoDesativarSemMovimento.ShowDialog()
+        objfrmProdutoDesativarSemMovimento.Dispose()
 
     End Sub
 
