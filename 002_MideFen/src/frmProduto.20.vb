@@ -316,7 +316,7 @@ Partial Public Class frmProduto
                         Dim InfoArquivo As String = System.IO.File.ReadAllText(OpenFD.FileName)
                         Dim PosReg9900 As Integer = InfoArquivo.IndexOf("|9900|C100|")
 
-                        If Val(PosReg9900) = 0 Then
+                        If PosReg9900 = -1 Then
                             Throw New System.Exception("Registro Totalilzador |9900| para o C100 não Localizado. Estrutura de PVA Inválida!")
                         End If
 
@@ -461,7 +461,7 @@ Partial Public Class frmProduto
                             ' field value is kept and a note is added to the report.
                             LinhaR0150 = Participantes.Select("COD_PART=" & aspas(CNPJ_CPFC100))
                             If LinhaR0150.Length = 0 Then
-                                ListaLinhasItensNotasNaoLocalizadas += vbCrLf & "COD_PART na C100 Inexistente no 0150: " & Produto.Trim
+                                ListaLinhasItensNotasNaoLocalizadas += vbCrLf & "COD_PART na C100 Inexistente no 0150: " & CNPJ_CPFC100.Trim
                             Else
                                 If LinhaR0150(0)("CNPJ").ToString.Trim.Length <> 0 Then
                                     CNPJ_CPFC100 = LinhaR0150(0)("CNPJ").ToString.Trim
