@@ -93,7 +93,7 @@ Partial Public Class frmProduto
                     Exit Sub
                 End If
                 For ii = 0 To DataGridView4.RowCount - 1
-                    If DataGridView4.Rows(ii).Cells("UFProdutos").Value.Length > 0 Then
+                    If DataGridView4.Rows(ii).Cells("UFProdutos").Value.ToString.Length > 0 Then
                         UFProdutos = DataGridView4.Rows(ii).Cells("UFProdutos").Value
                         If GARF = "" Then GARF = "N"
                         ' Entries are split on "|" and empty ones skipped, so "SP||RJ|" yields SP

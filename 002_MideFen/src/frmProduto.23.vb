@@ -97,7 +97,7 @@ Partial Public Class frmProduto
                 Dim UFImp As String
                 cmbUFImp.Items.Clear()
                 For i As Integer = 0 To DataGridView4.RowCount - 1
-                    If DataGridView4.Rows(i).Cells("UFProdutos").Value.Length > 0 Then
+                    If DataGridView4.Rows(i).Cells("UFProdutos").Value.ToString.Length > 0 Then
                         UFImp = CType(DataGridView4.Rows(i).Cells("UFProdutos").Value, String)
                         ' UFProdutos is split on "|". For example, "SP|RJ|" adds "SP" and "RJ",
                         ' and the trailing empty piece is skipped. Only the blank test is trimmed,
@@ -116,7 +116,7 @@ Partial Public Class frmProduto
                 ' This fills the Simples Nacional combo with the same list; keep both loops in
                 ' step.
                 For i As Integer = 0 To DataGridView4.RowCount - 1
-                    If DataGridView4.Rows(i).Cells("UFProdutos").Value.Length > 0 Then
+                    If DataGridView4.Rows(i).Cells("UFProdutos").Value.ToString.Length > 0 Then
                         UFImp = CType(DataGridView4.Rows(i).Cells("UFProdutos").Value, String)
                         For a As Integer = 0 To UFImp.Split("|"c).Length - 1
                             If UFImp.Split("|"c)(a).Trim.Length <> 0 Then

@@ -262,7 +262,7 @@ Partial Public Class frmProdutoReferencial
                 'LOOP PARA ALIMENTAR COMBO E DATAGRID DE ENTRADA
                 cmbUFImp.Items.Clear()
                 For idx As Integer = 0 To DataGridView4.RowCount - 1 Step 1
-                    If DataGridView4.Rows(idx).Cells("UFProdutos").Value.Length > 0 Then
+                    If DataGridView4.Rows(idx).Cells("UFProdutos").Value.ToString.Length > 0 Then
                         Dim dados As String = DataGridView4.Rows(idx).Cells("UFProdutos").Value
                         ' UFProdutos is a "|"-separated list. For example "SP|RJ||" adds SP and
                         ' RJ, and blank pieces are skipped. Items are added without trimming, so
