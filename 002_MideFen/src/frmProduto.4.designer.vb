@@ -995,6 +995,6 @@ Partial Class frmProduto
         '
         Me.txtLPresCOFINSMonofasico_1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtLPresCOFINSMonofasico_1.Location = New System.Drawing.Point(125, 37)
-        Me.txtLPresCOFINSMonofasico_1.MaxLength = 3
+        Me.txtLPresCOFINSMonofasico_1.MaxLength = 0
     End Sub
 End Class
