@@ -698,7 +698,7 @@ Partial Public Class frmProduto
         '
         Me.TextBox7.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TextBox7.Location = New System.Drawing.Point(125, 36)
-        Me.TextBox7.MaxLength = 3
+        Me.TextBox7.MaxLength = 0
         Me.TextBox7.Name = "TextBox7"
         Me.TextBox7.Size = New System.Drawing.Size(60, 20)
         Me.TextBox7.TabIndex = 84

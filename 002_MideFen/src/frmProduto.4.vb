@@ -507,7 +507,7 @@ Partial Public Class frmProduto
         '
         Me.TextBox66.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TextBox66.Location = New System.Drawing.Point(125, 36)
-        Me.TextBox66.MaxLength = 3
+        Me.TextBox66.MaxLength = 0
         Me.TextBox66.Name = "TextBox66"
         Me.TextBox66.Size = New System.Drawing.Size(60, 20)
         Me.TextBox66.TabIndex = 84
