@@ -249,6 +249,7 @@ Partial Public Class frmProduto
             Application.DoEvents()
 
             FrmListaRevisaoProdutos.ShowDialog()
+            FrmListaRevisaoProdutos.Dispose()
         End If
 
         If Me.TSPED = "S" Then
@@ -343,13 +344,13 @@ Partial Public Class frmProduto
         lblCSTCOFINSLP.Visible = True
         lblCSTCOFINSSaidasLP.Visible = True
 
-        GpPisPres2.Size = New Size(263, 65)
+        GpCofinsPres2.Size = New Size(263, 65)
         txtCSTCofinsLP1.Visible = True
         txtCSTCOFINSSaidasLP1.Visible = True
         lblCSTCofinsLP1.Visible = True
         lblCSTCofinsSaidasLP1.Visible = True
 
-        GpPisPres3.Size = New Size(263, 65)
+        GpCofinsPres3.Size = New Size(263, 65)
         txtCSTCofinsLP2.Visible = True
         txtCSTCOFINSSaidasLP2.Visible = True
         lblCSTCOFINSLP2.Visible = True
