@@ -88,6 +88,18 @@ Public Class ProdutosTests
         End Using
     End Sub
 
+    ' Clearing the tax tabs for the next product also empties the first extra state tab's PIS
+    ' CST, so the previous product's code is not saved with the next one.
+    <Fact>
+    Public Sub LimparImpostos_EsvaziaCSTPisDaPrimeiraUFExtra()
+        Using Form As New frmProduto With {.EfetivamenteTemPRD = True}
+            Dim Cst As System.Windows.Forms.Control = Form.Controls.Find("txtCSTPISLP1", True)(0)
+            Cst.Text = "50"
+            GetType(frmProduto).GetMethod("LimpaTelaImpostos", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form, Nothing)
+            Assert.Equal("", Cst.Text)
+        End Using
+    End Sub
+
     ' A one-row sheet with the columns of the import layout that Estrutura builds on p (the
     ' layout's own method, run without the constructor's connection), any columns more, and the
     ' given values.

@@ -515,7 +515,7 @@ Partial Public Class frmProduto
         txtCSTPisLP.Text = ""
         txtCSTPisSaidasLP.Text = ""
 
-        txtCSTCofinsLP1.Text = ""
+        txtCSTPisLP1.Text = ""
         txtCSTPISSaidasLP1.Text = ""
 
         txtCSTPisLP2.Text = ""
