@@ -334,6 +334,8 @@ Partial Public Class frmProduto
                 If conFiscal.State = ConnectionState.Open Then conFiscal.Close()
 
             Catch ex As Exception
+            Finally
+                If conFiscal.State = ConnectionState.Open Then conFiscal.Close()
             End Try
         End If
 
