@@ -54,7 +54,7 @@ Partial Class frmProduto
         '
         Me.TextBox96.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TextBox96.Location = New System.Drawing.Point(125, 36)
-        Me.TextBox96.MaxLength = 3
+        Me.TextBox96.MaxLength = 0
         Me.TextBox96.Name = "TextBox96"
         Me.TextBox96.Size = New System.Drawing.Size(60, 20)
         Me.TextBox96.TabIndex = 84
