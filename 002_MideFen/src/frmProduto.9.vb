@@ -27,11 +27,11 @@ Partial Public Class frmProduto
                     GoTo Mensagem
                 End If
 
-                ' Every row takes part in the count, the edited one included, and its UF is
-                ' compared as stored before this edit, so any single match rejects the entry.
+                ' Every row but the edited one takes part in the count, and its UF is
+                ' compared as stored, so any single match rejects the entry.
                 Dim contador As Integer = 0
                 For i As Integer = 0 To dtgIEstadual.Rows.Count - 1
-                    If UF = dtgIEstadual.Rows(i).Cells("UF").Value Then
+                    If UF = dtgIEstadual.Rows(i).Cells("UF").Value And e.RowIndex <> i Then
                         contador = contador + 1
                     End If
                 Next
@@ -56,7 +56,7 @@ Partial Public Class frmProduto
                     ' Text that is not a date as typed is read as groups of 2, 2 and 4 characters
                     ' joined by slashes, so 12345678 becomes 12/34/5678. If that is not a date
                     ' either, the edit is neither rewritten nor cancelled.
-                    Data = Mid(e.FormattedValue.ToString.Trim, 1, 2) & "/" & Mid(e.FormattedValue.ToString.Trim, 3, 2) & "/" & Mid(e.FormattedValue.ToString, 5, 4)
+                    Data = Mid(e.FormattedValue.ToString.Trim, 1, 2) & "/" & Mid(e.FormattedValue.ToString.Trim, 3, 2) & "/" & Mid(e.FormattedValue.ToString.Trim, 5, 4)
                     If IsDate(Data) Then
                         dtgIEstadual.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Data
                     End If
@@ -68,7 +68,7 @@ Partial Public Class frmProduto
 
             ' CST is the only code column that may not be left empty; CSTInd and CSTVar below
             ' accept an empty value.
-            If String.IsNullOrEmpty(e.FormattedValue.ToString) Then
+            If String.IsNullOrEmpty(e.FormattedValue.ToString.Trim) Then
                 dtgIEstadual.Rows(e.RowIndex).ErrorText = "CST Obrigatório"
                 e.Cancel = True
                 GoTo Mensagem
@@ -232,9 +232,9 @@ Mensagem:
                 End If
 
                 ' The edited row is skipped, so keeping a row's own code is accepted. The entry is
-                ' compared as typed, before trimming.
+                ' compared after trimming.
                 For i As Integer = 0 To dtgEAN.Rows.Count - 1
-                    If dtgEAN.Rows(i).Cells("CB").Value = e.FormattedValue And e.RowIndex <> i Then
+                    If dtgEAN.Rows(i).Cells("CB").Value = e.FormattedValue.ToString().Trim And e.RowIndex <> i Then
                         dtgEAN.Rows(e.RowIndex).ErrorText = "EAN duplicado neste PLU"
                         e.Cancel = True
                         GoTo Mensagem
