@@ -95,7 +95,7 @@ Partial Public Class frmProduto
         UsoItem = InputBox("Digite a Aplicação Uso Item a Ser Utilizado: ")
         ' Val returns 0 for an empty reply (Cancel) or for text with no leading number, so both
         ' are rejected. The accepted range is 1 to 7.
-        If Val(UsoItem) <= 0 Or Val(UsoItem) > 7 Then
+        If Val(UsoItem) <= 0 Or Val(UsoItem) > 7 Or Not (UsoItem.Trim Like "[1-7]") Then
             MsgBox("Aplicação Uso Item Inválido!", MsgBoxStyle.Exclamation, "ERRO")
             Exit Sub
         Else
@@ -110,6 +110,7 @@ Partial Public Class frmProduto
         Dim CommandSPED As New OleDb.OleDbCommand
         Dim sql As String = ""
         Dim i As Integer
+        Dim TransacaoSPED As OleDb.OleDbTransaction = Nothing
         ConnectionSPED.ConnectionString = ConnectionStringSPED
         CommandSPED.Connection = ConnectionSPED
 
@@ -117,10 +118,11 @@ Partial Public Class frmProduto
             If ConnectionSPED.State = ConnectionState.Closed Then
                 ConnectionSPED.Open()
             End If
+            TransacaoSPED = ConnectionSPED.BeginTransaction()
+            CommandSPED.Transaction = TransacaoSPED
 
-            ' Each statement commits on its own. If an exception stops the loop, the rows already
-            ' processed stay replaced, and the row that failed may have been deleted without being
-            ' inserted again.
+            ' All statements run in one transaction. If an exception stops the loop, every delete
+            ' and insert already made is rolled back.
             For i = 0 To DataGridView1.Rows.Count - 1
 
                 ' The delete runs before the insert so that each supplier and supplier product
@@ -163,6 +165,8 @@ Partial Public Class frmProduto
                 CommandSPED.CommandText = sql
                 CommandSPED.ExecuteNonQuery()
             Next
+            TransacaoSPED.Commit()
+            TransacaoSPED = Nothing
 
             ' The grids are read again after saving so that both show the links as stored.
             ' Formatting is reapplied after they are repopulated.
@@ -175,9 +179,11 @@ Partial Public Class frmProduto
             MsgBox("Alteração Efetuada Com Sucesso", MsgBoxStyle.Information, "MENSAGEM")
 
         Catch ex As OleDb.OleDbException
+            If TransacaoSPED IsNot Nothing Then TransacaoSPED.Rollback()
             MsgBox("Mensagem do Banco de Dados: " & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
         Catch ex As Exception
+            If TransacaoSPED IsNot Nothing Then TransacaoSPED.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
         Finally
@@ -444,9 +450,12 @@ Partial Public Class frmProduto
             Exit Sub
 
         Catch ex As Exception
-            ' This method also runs on every tmrNotificacoes tick, so an error that keeps
-            ' happening shows this box again on each tick.
+            ' This method also runs on every tmrNotificacoes tick. The timer is paused while this
+            ' box is open, so an error that keeps happening shows it again on a later tick.
+            Dim TimerAtivo As Boolean = tmrNotificacoes.Enabled
+            tmrNotificacoes.Stop()
             MsgBox(ex.Message)
+            If TimerAtivo Then tmrNotificacoes.Start()
             Exit Sub
         Finally
             If ConexaoCentralizador.State = ConnectionState.Open Then
