@@ -78,6 +78,7 @@ Partial Public Class frmProduto
     ''' </summary>
     Private Sub btnExcluirProdutosAtomicos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcluirProdutoAtomico.Click
 
+        Dim cnnSPED As OleDbConnection = Nothing
         Try
             'Determinar se os registros de origem foram de fato selecionados
             If dtgProdutosAtomicos.SelectedRows.Count = 0 Then
@@ -92,7 +93,7 @@ Partial Public Class frmProduto
                 Exit Sub
             End If
 
-            Dim cnnSPED As New OleDbConnection
+            cnnSPED = New OleDbConnection
             Dim cmdSPED As New OleDbCommand
             Dim sql As String = ""
 
@@ -149,7 +150,9 @@ Partial Public Class frmProduto
             MsgBox(ex.Message, vbCritical, "MENSAGEM DE ERRO")
             Exit Sub
         Finally
-
+            If cnnSPED IsNot Nothing Then
+                cnnSPED.Dispose()
+            End If
         End Try
     End Sub
 
