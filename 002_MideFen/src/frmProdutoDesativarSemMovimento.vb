@@ -271,6 +271,7 @@ Public Class frmProdutoDesativarSemMovimento
                 End If
             Catch ex As Exception
                 MsgBox("Erro: " & ex.Message, MsgBoxStyle.Exclamation, "ERRO")
+                Exit Sub
             Finally
                 If xDB.State = ConnectionState.Open Then
                     xDB.Close()
