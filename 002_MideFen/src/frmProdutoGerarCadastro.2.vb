@@ -245,6 +245,7 @@ Partial Public Class frmProdutoGerarCadastro
         'Conectar na Database Principal e Ler as Caixas De Entrada
         '================================================
 
+        Try
         Connection.ConnectionString = MySettingsConnectionStringMYGASGER
         If Connection.State = ConnectionState.Closed Then Connection.Open()
 
@@ -297,6 +298,13 @@ Partial Public Class frmProdutoGerarCadastro
         DadosOleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter
         DadosOleDbDataAdapter.SelectCommand = Command
         DadosOleDbDataAdapter.Fill(DadosDataTable, "Tabela")
+        Catch ex As Exception
+            If Connection.State = ConnectionState.Open Then Connection.Close()
+            Me.Cursor = Cursors.Default
+            lblMensagens.Text = "Mensagem:"
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
+            Exit Sub
+        End Try
 
         DataGridView1.DataSource = DadosDataTable
         DataGridView1.DataMember = "Tabela"
