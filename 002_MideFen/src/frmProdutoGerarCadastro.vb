@@ -42,7 +42,7 @@ Partial Public Class frmProdutoGerarCadastro
         Dim Encode As System.Text.Encoding
 
         Dim Comando As OleDbCommand
-        Dim sr As StreamReader
+        Dim sr As StreamReader = Nothing
 
         Dim arquivoIni As String
         Dim ATIVARFILTRO As String
@@ -278,14 +278,12 @@ PróximoArquivo:
             If Conexao.State = ConnectionState.Closed Then
                 Conexao.Open()
             End If
-            If UsarBaseFisicaSPED = True Then
-                Comando1 = "exec PrRFDGerarCadProduto "
-                Comando1 += "@Funcao = 'S',"
-                Comando1 += "@identificacao = " & Funcoes.aspas(Me.CaixaEntrada) & ","
-                Comando1 += "@DataInicio = " & Funcoes.aspas(Format(CDate(DataMovimento), "yyyy/MM/dd")) & ","
-                Comando1 += "@DataFinal = " & Funcoes.aspas(Format(CDate(DataMovimentoAte), "yyyy/MM/dd")) & ","
-                Comando1 += "@ArquivoTexto = 'S'"
-            End If
+            Comando1 = "exec PrRFDGerarCadProduto "
+            Comando1 += "@Funcao = 'S',"
+            Comando1 += "@identificacao = " & Funcoes.aspas(Me.CaixaEntrada) & ","
+            Comando1 += "@DataInicio = " & Funcoes.aspas(Format(CDate(DataMovimento), "yyyy/MM/dd")) & ","
+            Comando1 += "@DataFinal = " & Funcoes.aspas(Format(CDate(DataMovimentoAte), "yyyy/MM/dd")) & ","
+            Comando1 += "@ArquivoTexto = 'S'"
             Comando.CommandText = Comando1
             Comando.CommandTimeout = 0
 
@@ -308,6 +306,9 @@ PróximoArquivo:
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "MENSAGEM")
         Finally
+            If sr IsNot Nothing Then
+                sr.Close()
+            End If
 
             If Conexao.State = ConnectionState.Open Then
                 Conexao.Close()
