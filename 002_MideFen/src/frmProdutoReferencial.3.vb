@@ -47,7 +47,7 @@ Partial Public Class frmProdutoReferencial
         ' The origin and destination filters and the concluded-term checkbox are read only here,
         ' so changing them has no effect until a UF is selected again.
         objProd.PopularGridProtocolo(DataGridView3,
-                                     cmbUFImp.Text,
+                                     ufSelecionada,
                                      SelecionadoCodigo.ToString.Trim,
                                      IndAtiv,
                                      ChkVigenciaConcluidaProtocolo.Checked,
@@ -158,9 +158,9 @@ Partial Public Class frmProdutoReferencial
         Dim objeto As New System.Windows.Forms.DataGridViewCellStyle
         objeto.BackColor = Color.FromArgb(216, 228, 248)
         dtgAliquotas.AlternatingRowsDefaultCellStyle = objeto
-        dtgIEstadual.AllowUserToAddRows = False
-        dtgIEstadual.AllowUserToDeleteRows = False
-        dtgIEstadual.ReadOnly = True
+        dtgAliquotas.AllowUserToAddRows = False
+        dtgAliquotas.AllowUserToDeleteRows = False
+        dtgAliquotas.ReadOnly = True
         dtgAliquotas.MultiSelect = False
         dtgAliquotas.SelectionMode = DataGridViewSelectionMode.CellSelect
         dtgAliquotas.RowHeadersVisible = False
