@@ -43,16 +43,14 @@ Partial Public Class frmProdutoReferencial
                 ' OLE DB parameters are positional, so the AddWithValue calls must follow the
                 ' order of the "?" marks in the text: this one first, then UF. A Nothing default
                 ' becomes an empty string rather than a DBNull.
-                TabelaDescricao += " where p.capitulo + p.item = ?"
+                TabelaDescricao += " where s.produto = p.produto and p.capitulo + p.item = ?"
                 objCmdSelect.Parameters.AddWithValue("?", If(DescricaoDefault, ""))
 
 
                 '28/02/2020
                 If (RestringirVigenciaParaEFDMatrizProdutos) Then
-                    ' The join between s and p is added only here, together with the current-date
-                    ' validity filter. Keep the two conditions in mind as a pair when editing this
-                    ' branch.
-                    TabelaDescricao = TabelaDescricao & " and   s.produto = p.produto and GetDate() between s.VigenciaInicio and s.VigenciaFinal"
+                    ' The current-date validity filter is added only here.
+                    TabelaDescricao = TabelaDescricao & " and GetDate() between s.VigenciaInicio and s.VigenciaFinal"
                 End If
 
                 ' An empty UF adds no state filter, so products from every state are listed.
@@ -63,7 +61,7 @@ Partial Public Class frmProdutoReferencial
                 If RestringeVisaoNCMPermissoesUsuario.Trim.Length <> 0 Then
                     ' The permission clause adds no parameters. If it ever does, they must be
                     ' added after UF to keep the positional order.
-                    TabelaDescricao += Funcoes.AdicionarClausulaPermissaoCapituloUsuario(RestringeVisaoNCMPermissoesUsuario, "c.capitulo")
+                    TabelaDescricao += Funcoes.AdicionarClausulaPermissaoCapituloUsuario(RestringeVisaoNCMPermissoesUsuario, "p.capitulo")
                 End If
                 ' Both statements run in one command on one connection, so the second statement
                 ' can read #t. The semicolon ends the SELECT INTO before the WITH clause starts.
@@ -202,6 +200,7 @@ Partial Public Class frmProdutoReferencial
             SelecionadoCodigo = DataGridView1.SelectedRows(0).Cells(0).Value.ToString.Trim
             SelecionadoDescricao = DataGridView1.SelectedRows(0).Cells(1).Value.ToString.Trim
         End If
+        If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
 
 
         Dim dataSetProduto As DataSet
