@@ -239,11 +239,11 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
     ''' <summary>
     ''' Finds the first row after the selected one that has a cell containing the text. The search
     ''' does not wrap around. With row 2 selected it checks rows 3 onward. With nothing selected
-    ''' RowSelect is 0, so it starts at row 1.
+    ''' it starts at row 0.
     ''' </summary>
     Private Sub btnProcurar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcurar.Click
 
-        Dim RowSelect As Integer = 0
+        Dim RowSelect As Integer = -1
         If Me.DataGridView1.SelectedRows.Count > 0 Then
             RowSelect = Me.DataGridView1.SelectedRows(0).Index
         End If

@@ -5,7 +5,7 @@ Partial Public Class frmProdutoReferencial
 
 
     Private Sub btnProcurar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcurar.Click
-        Dim posic_combo_aux As Integer = 0
+        Dim posic_combo_aux As Integer = -1
         If DataGridView1.SelectedRows.Count > 0 Then posic_combo_aux = DataGridView1.SelectedRows(0).Index
 
         Dim retorno As String = Nothing
@@ -105,7 +105,7 @@ Partial Public Class frmProdutoReferencial
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
