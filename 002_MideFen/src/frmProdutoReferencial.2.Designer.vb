@@ -919,7 +919,7 @@ Partial Class frmProdutoReferencial
         '
         Me.txtLPresCOFINSMonofasico_1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtLPresCOFINSMonofasico_1.Location = New System.Drawing.Point(125, 37)
-        Me.txtLPresCOFINSMonofasico_1.MaxLength = 3
+        Me.txtLPresCOFINSMonofasico_1.MaxLength = 0
         Me.txtLPresCOFINSMonofasico_1.Name = "txtLPresCOFINSMonofasico_1"
         Me.txtLPresCOFINSMonofasico_1.Size = New System.Drawing.Size(60, 20)
         Me.txtLPresCOFINSMonofasico_1.TabIndex = 84

@@ -31,7 +31,7 @@ Partial Class frmProdutoReferencial
         '
         Me.txtLPresCOFINSMonofasico_2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtLPresCOFINSMonofasico_2.Location = New System.Drawing.Point(125, 36)
-        Me.txtLPresCOFINSMonofasico_2.MaxLength = 3
+        Me.txtLPresCOFINSMonofasico_2.MaxLength = 0
         Me.txtLPresCOFINSMonofasico_2.Name = "txtLPresCOFINSMonofasico_2"
         Me.txtLPresCOFINSMonofasico_2.Size = New System.Drawing.Size(60, 20)
         Me.txtLPresCOFINSMonofasico_2.TabIndex = 84

@@ -872,7 +872,7 @@ Partial Class frmProdutoReferencial
         '
         Me.txtLPresCOFINSMonofasico.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtLPresCOFINSMonofasico.Location = New System.Drawing.Point(125, 36)
-        Me.txtLPresCOFINSMonofasico.MaxLength = 3
+        Me.txtLPresCOFINSMonofasico.MaxLength = 0
         Me.txtLPresCOFINSMonofasico.Name = "txtLPresCOFINSMonofasico"
         Me.txtLPresCOFINSMonofasico.Size = New System.Drawing.Size(60, 20)
         Me.txtLPresCOFINSMonofasico.TabIndex = 84
