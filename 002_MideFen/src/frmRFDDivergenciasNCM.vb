@@ -387,7 +387,7 @@ Public Class frmRFDDivergenciasNCM
             ' Ordering by NumeroNFC works only with the detailed select. The grouped select has no
             ' NumeroNFC column. The checkbox handlers tie ordering by number to the detailed form
             ' for this reason.
-            If opcaoimpressao Then
+            If opcaoimpressao Or opcaorelatorio Then
                 SQL &= "order by CodigoProduto"
             Else
                 SQL &= "order by NumeroNFC"
@@ -519,7 +519,7 @@ Public Class frmRFDDivergenciasNCM
             SQL &= " INNER JOIN RFDNFCItem i WITH (NOLOCK) ON n.CaixaEntrada = i.CaixaEntrada "
             SQL &= " WHERE	    n.NumeroNFE	= i.NumeroNFE "
             SQL &= " AND		n.Serie	= i.Serie "
-            SQL &= " AND		n.Serie	= i.Serie "
+            SQL &= " AND		n.CNPJCPFEmitente	= i.CNPJCPFEmitente "
             SQL &= " AND		n.CaixaEntrada  = " & Funcoes.aspas(CaixaEntrada)
             SQL &= " AND		n.DataEmissao  >= " & Funcoes.aspas(PeriodoDe)
             SQL &= " AND		n.DataEmissao  <= " & Funcoes.aspas(PeriodoAte)
@@ -916,7 +916,7 @@ Public Class frmRFDDivergenciasNCM
 
             ' The same rule applies as in the NFC-e builder. nserieSAT and NumeroNFE exist only in
             ' the detailed select, so ordering by document needs opcaorelatorio False.
-            If opcaoimpressao Then
+            If opcaoimpressao Or opcaorelatorio Then
                 SQL &= "order by CodigoProduto"
             Else
                 SQL &= "order by nserieSAT, NumeroNFE"
