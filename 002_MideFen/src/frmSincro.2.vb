@@ -19,10 +19,9 @@ Partial Public Class frmSincro
         ' A blank or whitespace-only value in either flag rejects the inbox.
         If RegimeTributario.Trim.Length = 0 Or IndAtiv.Trim.Length = 0 Then
             MsgBox("Indicadores de Regime Tributario ou Atividade Ecônomica no Cadastro da Caixa de Entrada Estão Inválidos", MsgBoxStyle.Critical, "MENSAGEM")
-            Me.Close()
-            Me.Dispose()
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Me.Close))
             ' Close does not end this handler, so Exit Sub is what stops the rest of the setup
-            ' from running on a closed form.
+            ' from running on a form that is being closed.
             Exit Sub
         End If
 
@@ -46,8 +45,7 @@ Partial Public Class frmSincro
         ' synchronize, because the others are referenced to it.
         If CaixaEntradaBaseRelacionaProduto.Trim.Length <> 0 And Me.CaixaEntrada <> CaixaEntradaBaseRelacionaProduto Then
             MsgBox("Caixa de Entrada Selecionada Não é a Caixa de Entrada (" & CaixaEntradaBaseRelacionaProduto & ") Usada para Referenciar Todas as Demais.", MsgBoxStyle.Critical, "MENSAGEM")
-            Me.Close()
-            Me.Dispose()
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Me.Close))
             Exit Sub
         End If
 
