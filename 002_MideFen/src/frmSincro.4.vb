@@ -63,6 +63,7 @@ Partial Public Class frmSincro
             cn.Open()
         End If
 
+        Try
         Tabela = ""
         TabelaImposto = ""
         TabelaImpostoSefaz = ""
@@ -2130,6 +2131,7 @@ Partial Public Class frmSincro
                         SQL += "Familia,"
                         SQL += "ProdutoEssencial,"
                         SQL += "CodigoServicoPrestados,"
+                        SQL += "BloqueadoImpSped,"
                         SQL += "IgnorarDivergICMS )"
                         SQL += " select o.cnpjcpfMandatorio,"
                         SQL += "o.Produto,"
@@ -2174,6 +2176,7 @@ Partial Public Class frmSincro
                         SQL += "o.Familia,"
                         SQL += "o.ProdutoEssencial,"
                         SQL += "o.CodigoServicoPrestados,"
+                        SQL += "o.BloqueadoImpSped,"
                         SQL += "o.IgnorarDivergICMS"
                         SQL += " from #tProdutos o"
                         SQL += " where not exists ( select 1 from " & Tabela & " d (nolock)"
@@ -2446,6 +2449,8 @@ Partial Public Class frmSincro
                         SQL += "SaidaLeiICMS,"
                         SQL += "SaidaCST,"
                         SQL += "SaidaCSTECF, "
+                        SQL += "flagFEEF,"
+                        SQL += "ICMSAliqEfetiva,"
                         SQL += "Artigo ,"
                         SQL += "ArtigoVar ,"
                         SQL += "ArtigoAtc ,"
@@ -2521,6 +2526,8 @@ Partial Public Class frmSincro
                         SQL += "o.SaidaLeiICMS,"
                         SQL += "o.SaidaCST,"
                         SQL += "o.SaidaCSTECF, "
+                        SQL += "o.flagFEEF,"
+                        SQL += "o.ICMSAliqEfetiva,"
                         SQL += "o.Artigo ,"
                         SQL += "o.ArtigoVar ,"
                         SQL += "o.ArtigoAtc ,"
@@ -2739,11 +2746,16 @@ Partial Public Class frmSincro
             Next
         End If
 
+        Finally
+            If objTran IsNot Nothing AndAlso objTran.Connection Is cn Then
+                objTran.Rollback()
+            End If
         ' For the Produto block this closes the MYGASGER connection opened for the sync time;
         ' for every other block it closes the SPED connection.
         If cn.State = ConnectionState.Open Then
             cn.Close()
         End If
+        End Try
 
         Return True
 
