@@ -103,7 +103,7 @@ Public Class frmTORROREXBrowseIE
 
         ElseIf ConteudoPaginaXML.Trim().Length <> 0 Then
 
-            ' A failed write is ignored and navigation is still tried on the same path.
+            ' A failed write is reported and the window is closed without navigating.
             NomeArquivoVisualizar = System.AppDomain.CurrentDomain.BaseDirectory + "tmp_doc.XML"
 
             Try
@@ -111,6 +111,12 @@ Public Class frmTORROREXBrowseIE
                 File.WriteAllText(NomeArquivoVisualizar, ConteudoPaginaXML)
 
             Catch ex As Exception
+
+                MsgBox("ATENÇÃO: Houve um problema ao ser apresentada um comunicado do Sistema. Tentaremos novamente no proximo Login." & ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+
+                Me.Close()
+
+                Exit Sub
 
             End Try
 
