@@ -152,10 +152,12 @@ Partial Public Class frmTORROREXParticipante
         'Iniciando Reconsulta de Sefaz **************************************************************************************** 27/12/2016 incidente 77437
         Dim objParticipante As New Participante(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED)
 
+        dtgDados.Enabled = False
+        Try
         For iRegistroAtual As Integer = 0 To dtgDados.SelectedRows.Count - 1
             dtgDados.FirstDisplayedScrollingRowIndex = iRegistroAtual
-            ' Lets the grid repaint between the sequential web calls. It also means user input is
-            ' handled while the loop is still running.
+            ' Lets the grid repaint between the sequential web calls. The grid is disabled
+            ' meanwhile, so a click cannot change the selected rows.
             Application.DoEvents()
 
             If Funcoes.ValidaCNPJ_CPF(dtgDados.SelectedRows(iRegistroAtual).Cells("CnpjCpf").Value.ToString.Trim) = False Then
@@ -216,6 +218,9 @@ Partial Public Class frmTORROREXParticipante
 
             End Try
         Next
+        Finally
+            dtgDados.Enabled = True
+        End Try
 
 
         If ExcecaoAcumulada.Trim.Length = 0 Then
@@ -301,6 +306,8 @@ Partial Public Class frmTORROREXParticipante
         objNFe.NomeRespostaXML = MySettingsPathNFeXML & "\ConsultaCAD-rec.XML"
 
         'Iniciando Reconsulta de Sefaz **************************************************************************************** 27/12/2016 incidente 77437
+        dtgDados.Enabled = False
+        Try
         For iRegistroAtual As Integer = 0 To dtgDados.SelectedRows.Count - 1
 
             ' Runs at the top of every row, before any Continue For, because the save below takes
@@ -366,6 +373,9 @@ Partial Public Class frmTORROREXParticipante
             End Try
 
         Next
+        Finally
+            dtgDados.Enabled = True
+        End Try
 
         ' Reloads the grid after the whole loop so the rows show the saved data. This comes before
         ' the summary message.
