@@ -376,7 +376,7 @@ Partial Class frmTORROREXRegistro0500
         'txtPesq_CNPJEstab
         '
         Me.txtPesq_CNPJEstab.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtPesq_CNPJEstab.MaxLength = 3
+        Me.txtPesq_CNPJEstab.MaxLength = 14
         Me.txtPesq_CNPJEstab.Name = "txtPesq_CNPJEstab"
         Me.txtPesq_CNPJEstab.Size = New System.Drawing.Size(150, 23)
         '
