@@ -34,4 +34,36 @@ Public Class CadastroTests
         Assert.Equal("", UsoItem.Text)
     End Sub
 
+
+    ' The 0500 chart of accounts, manual entry: after one account is saved, a second save with the
+    ' account name left blank is refused and leaves nothing in the grid that Save writes from.
+    <Fact>
+    Public Sub Registro0500_SalvarComCampoEmBrancoNaoRegravaAContaAnterior()
+        Dim Tela As frmTORROREXRegistro0500 = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(frmTORROREXRegistro0500))
+        GC.SuppressFinalize(Tela)
+        Dim Campo = Sub(Nome As String, Controle As Object) GetType(frmTORROREXRegistro0500).GetProperty(Nome, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Tela, Controle)
+        Dim NomeConta As New System.Windows.Forms.TextBox With {.Text = "CAIXA"}
+        Campo("txtNomeConta", NomeConta)
+        Campo("txtCNPJEstab", New System.Windows.Forms.TextBox)
+        For Each Nome In {"txtNivelConta", "txtCodigoConta", "txtCodCtaRef"}
+            Campo(Nome, New System.Windows.Forms.TextBox With {.Text = "1"})
+        Next
+        For Each Nome In {"txtInicial", "txtFinal", "mskDT_ALT"}
+            Campo(Nome, New System.Windows.Forms.MaskedTextBox With {.Text = "01/01/2024"})
+        Next
+        For Each Nome In {"cmbCodigoNaturezaGrupo", "cmbIndicadorTipoConta"}
+            Dim Combo As New System.Windows.Forms.ComboBox
+            Combo.Items.Add("01 - Contas de ativo")
+            Combo.SelectedIndex = 0
+            Campo(Nome, Combo)
+        Next
+        Dim Grade As New System.Windows.Forms.DataGridView With {.AllowUserToAddRows = False}
+        Campo("DataGridView2", Grade)
+        Tela.LevaGrid2()
+        Assert.Equal(1, Grade.Rows.Count)
+        NomeConta.Text = ""
+        Mensagens.Durante(Nothing, Sub() Tela.LevaGrid2())
+        Assert.Equal(0, Grade.Rows.Count)
+    End Sub
+
 End Class

@@ -147,8 +147,7 @@ Public Class frmTORROREXRegistro0500
 
             ' btnValidar.Enabled doubles as the mode flag: True means the grid holds an imported
             ' spreadsheet, False means a single account typed into the edit fields.
-            ' btnImportar_Click sets it and btnNova_Click clears it, so any call to btnNova_Click
-            ' switches the save to manual entry.
+            ' btnImportar_Click sets it and btnNova_Click clears it; a row click keeps it.
             If btnValidar.Enabled = True Then
                 ' The saved plan is read without filters. If nothing is saved yet, no end date is
                 ' asked for and an empty string is passed to GravaImportacao.
@@ -163,17 +162,17 @@ RetornaData:
                     MensagemVF &= "A Vigência Final deve ser menor ou igual a Inicial que está nessa importação."
 
 
+                    If IsDate(strVigenciaFinal) = False Then
+                        MsgBox("Data Inválida!", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "MENSAGEM")
+                        Exit Sub
+                    End If
+
                     For c = 0 To DataGridView1.Rows.Count - 1
                         If CDate(DataGridView1.Rows.Item(c).Cells("DataInicioVigencia").Value.ToString.Trim) <= CDate(strVigenciaFinal) Then
                             MsgBox(MensagemVF, vbCritical + vbOKOnly, "ERRO")
                             GoTo RetornaData
                         End If
                     Next
-
-                    If IsDate(strVigenciaFinal) = False Then
-                        MsgBox("Data Inválida!", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "MENSAGEM")
-                        Exit Sub
-                    End If
                 End If
 
                 If ObjectOrc.GravaImportacao(DataGridView1, ProgressBar1, lblUltimoRegistro, TelaOrigem, strVigenciaFinal) = True Then
@@ -381,7 +380,7 @@ RetornaData:
             ' characters is cut.
             ObjectOrc.MySettingsUsuarioLogin = Mid("xls-" & MySettingsUsuarioLogin.Trim, 1, 30)
             ' The grid must come from an import; without the "Inconsistencias" column the Visible
-            ' lines throw, and the empty Catch drops the error.
+            ' lines throw, and the Catch reports the error.
             If Not ObjectOrc.ValidaImportacao(DataGridView1, IndAtiv, RegimeTributario) Then
                 DataGridView1.Columns.Item("Inconsistencias").Visible = True
                 MsgBox("Houve Inconsistências. Importação Não Possível!", MsgBoxStyle.Critical, "MENSAGEM")
@@ -395,6 +394,8 @@ RetornaData:
             End If
             FormataDataGridView()
         Catch ex As Exception
+            btnSalvar.Enabled = False
+            MsgBox("Mensagem: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "MENSAGEM DE ERRO")
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -415,34 +416,40 @@ RetornaData:
         Try
             If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
             ' Resets the fields and reloads the combo items before matching. It also enables Save
-            ' and disables Validate, which puts btnSalvar_Click into manual-entry mode.
+            ' and disables Validate; in import mode both button states are restored afterwards.
+            Dim ModoImportacao As Boolean = btnValidar.Enabled
+            Dim SalvarHabilitado As Boolean = btnSalvar.Enabled
             btnNova_Click(sender, e)
+            If ModoImportacao = True Then
+                btnValidar.Enabled = True
+                btnSalvar.Enabled = SalvarHabilitado
+            End If
 
             For c = 0 To cmbCodigoNaturezaGrupo.Items.Count - 1
                 ' Matches on the first two characters of the item text against the stored code,
                 ' e.g. "05 - Contas de compensação" matches "05". A code with no matching item
                 ' leaves the combo unselected.
-                If cmbCodigoNaturezaGrupo.Items(c).ToString.Substring(0, 2) = DataGridView1.SelectedRows.Item(0).Cells("CodigoNaturezaGrupo").Value.ToString.Trim Then
+                If cmbCodigoNaturezaGrupo.Items(c).ToString.Substring(0, 2) = DataGridView1.Rows.Item(e.RowIndex).Cells("CodigoNaturezaGrupo").Value.ToString.Trim Then
                     cmbCodigoNaturezaGrupo.SelectedIndex = c
                     Exit For
                 End If
             Next
 
             For c = 0 To cmbIndicadorTipoConta.Items.Count - 1
-                If cmbIndicadorTipoConta.Items(c).ToString.Substring(0, 1) = DataGridView1.SelectedRows.Item(0).Cells("IndicadorTipoConta").Value.ToString.Trim Then
+                If cmbIndicadorTipoConta.Items(c).ToString.Substring(0, 1) = DataGridView1.Rows.Item(e.RowIndex).Cells("IndicadorTipoConta").Value.ToString.Trim Then
                     cmbIndicadorTipoConta.SelectedIndex = c
                     Exit For
                 End If
             Next
 
-            txtNivelConta.Text = DataGridView1.SelectedRows.Item(0).Cells("NivelConta").Value.ToString.Trim
-            txtCodigoConta.Text = DataGridView1.SelectedRows.Item(0).Cells("CodigoConta").Value.ToString.Trim
-            txtNomeConta.Text = DataGridView1.SelectedRows.Item(0).Cells("NomeConta").Value.ToString.Trim
-            txtCodCtaRef.Text = DataGridView1.SelectedRows.Item(0).Cells("CodigoContaRef").Value.ToString.Trim
-            txtCNPJEstab.Text = DataGridView1.SelectedRows.Item(0).Cells("CNPJEstab").Value.ToString.Trim
-            mskDT_ALT.Text = DataGridView1.SelectedRows.Item(0).Cells("DataInclusaoAlteracao").Value.ToString.Trim
-            txtInicial.Text = DataGridView1.SelectedRows.Item(0).Cells("DataInicioVigencia").Value.ToString.Trim
-            txtFinal.Text = DataGridView1.SelectedRows.Item(0).Cells("DataFimVigencia").Value.ToString.Trim
+            txtNivelConta.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("NivelConta").Value.ToString.Trim
+            txtCodigoConta.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("CodigoConta").Value.ToString.Trim
+            txtNomeConta.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("NomeConta").Value.ToString.Trim
+            txtCodCtaRef.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("CodigoContaRef").Value.ToString.Trim
+            txtCNPJEstab.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("CNPJEstab").Value.ToString.Trim
+            mskDT_ALT.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("DataInclusaoAlteracao").Value.ToString.Trim
+            txtInicial.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("DataInicioVigencia").Value.ToString.Trim
+            txtFinal.Text = DataGridView1.Rows.Item(e.RowIndex).Cells("DataFimVigencia").Value.ToString.Trim
         Catch ex As Exception
         End Try
     End Sub
@@ -569,6 +576,7 @@ RetornaData:
         End If
 
         If msg.Trim.Length <> 0 Then
+            DataGridView2.Rows.Clear()
             MsgBox(msg, MsgBoxStyle.Critical, "ATENÇÃO")
             Exit Sub
         Else
