@@ -22,4 +22,20 @@ Public Class TelasTests
         End Try
     End Sub
 
+    ' The password change enables OK only while the password, trimmed as it is saved, is strong:
+    ' spaces around it do not count as its special characters.
+    <Fact>
+    Public Sub TrocaSenha_OKSoComSenhaForteSemOsEspacos()
+        Using Troca As New MideFen.frmTORROREXTrocaSenha
+            Troca.UsuarioLogin = "12345678901"
+            Troca.Show()
+            Dim Senha = Troca.Controls.Find("txtSenha", True)(0)
+            Dim OK = Troca.Controls.Find("btnOKSenha", True)(0)
+            Senha.Text = "AAbb11!!"
+            Assert.True(OK.Enabled)
+            Senha.Text = "  AAbb11"
+            Assert.False(OK.Enabled)
+        End Using
+    End Sub
+
 End Class

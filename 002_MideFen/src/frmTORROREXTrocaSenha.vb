@@ -6,6 +6,7 @@ Public Class frmTORROREXTrocaSenha
     Public UsuarioLogin As String = ""
 
     Private Sub frmTORROREXTrocaSenha_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        SEG = New Seguranca(UsuarioLogin)
         lblUsuario.Text = UsuarioLogin
         ' Runs the strength check once at load so the OK button state is set before the user
         ' types.
@@ -67,9 +68,9 @@ Public Class frmTORROREXTrocaSenha
     End Sub
 
     Private Sub txtSenha_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSenha.TextChanged
-        ' OK stays enabled only while the raw text passes the strength check, yet the history
-        ' check and the save use the trimmed text.
-        If SEG.ValidarSeSenhaForte(txtSenha.Text, txtLOG.Text, 8, 2, 2, 2, 2) = True Then
+        ' OK stays enabled only while the trimmed text passes the strength check, the same text
+        ' the history check and the save use.
+        If SEG.ValidarSeSenhaForte(txtSenha.Text.Trim, txtLOG.Text, 8, 2, 2, 2, 2) = True Then
             btnOKSenha.Enabled = True
         Else
             btnOKSenha.Enabled = False
