@@ -157,6 +157,7 @@ Public Class frmTrocaCentralizador2
             End If
         Catch ex As Exception
             MsgBox("Mensagem do Sistema: " & ex.Message, MsgBoxStyle.Information, "MENSAGEM")
+            Exit Sub
         Finally
             If cn.State = ConnectionState.Open Then
                 cn.Close()
@@ -279,22 +280,31 @@ Public Class frmTrocaCentralizador2
 
             cn.ConnectionString = ConnectionStringDB2
             Dim Conta As Integer = -1
+            Try
 
-            If cn.State = ConnectionState.Closed Then
-                cn.Open()
-            End If
+                If cn.State = ConnectionState.Closed Then
+                    cn.Open()
+                End If
 
-            Dim SQL As String = "update TORROREXUsuariosAdmin set Senha = ?"
-            SQL = SQL & " where CPF = ?"
+                Dim SQL As String = "update TORROREXUsuariosAdmin set Senha = ?"
+                SQL = SQL & " where CPF = ?"
 
-            cmd.Connection = cn
-            cmd.CommandText = SQL
-            cmd.Parameters.AddWithValue("Senha", txtSenha.Text.Trim)
-            cmd.Parameters.AddWithValue("CPF", UsuarioLogin.Trim)
-            cmd.ExecuteNonQuery()
+                cmd.Connection = cn
+                cmd.CommandText = SQL
+                cmd.Parameters.AddWithValue("Senha", txtSenha.Text.Trim)
+                cmd.Parameters.AddWithValue("CPF", UsuarioLogin.Trim)
+                cmd.ExecuteNonQuery()
 
-            MsgBox("Senha Alterada Com Sucesso! Utilize-a na proxima vez que for fazer um Logon no Sistema!", MsgBoxStyle.Exclamation, "MENSASGEM")
-            btnCancelSenha_Click(btnCancelSenha, e)
+                MsgBox("Senha Alterada Com Sucesso! Utilize-a na proxima vez que for fazer um Logon no Sistema!", MsgBoxStyle.Exclamation, "MENSASGEM")
+                btnCancelSenha_Click(btnCancelSenha, e)
+            Catch ex As Exception
+                MsgBox("Mensagem do Sistema: " & ex.Message, MsgBoxStyle.Information, "MENSAGEM")
+            Finally
+                If cn.State = ConnectionState.Open Then
+                    cn.Close()
+                End If
+                cn.Dispose()
+            End Try
         End If
 
     End Sub
