@@ -2,9 +2,10 @@ Namespace ActivityMonitor
 Module Utils
     Public Function TimespanToString(ByVal ts As TimeSpan) As String
         Dim retVal As String = ""
-        ' Days are dropped, since Hours only runs 0 to 23.
-        If ts.Hours >= 1 Then
-            retVal += CStr(ts.Hours) + " hr, "
+        ' Days are folded into hours, since Hours only runs 0 to 23.
+        Dim totalHours As Long = CLng(ts.Days) * 24 + ts.Hours
+        If totalHours >= 1 Then
+            retVal += CStr(totalHours) + " hr, "
         End If
         If ts.Minutes >= 1 Then
             retVal += ts.Minutes & IIf(ts.Minutes > 1, " minutos, ", " minuto, ")
