@@ -50,7 +50,7 @@ Public Class FiscalAmigoCadProd
                     End If
                     ' The first 8 characters of the reference must equal the NCM. For example, NCM
                     ' "12345678" needs a reference starting "12345678".
-                    If DataGridView1.Rows(Lin).Cells("NCM").Value.ToString <> Mid(DataGridView1.Rows(Lin).Cells("ProdutoReferencialSPED").Value.ToString.Trim, 1, 8) Then
+                    If DataGridView1.Rows(Lin).Cells("NCM").Value.ToString.Trim <> Mid(DataGridView1.Rows(Lin).Cells("ProdutoReferencialSPED").Value.ToString.Trim, 1, 8) Then
                         MsgBox("Referencial IT Works Diverge do NCM no Produto: " & DataGridView1.Rows(Lin).Cells("Produto").Value.ToString.Trim & " - " & DataGridView1.Rows(Lin).Cells("Descricao").Value.ToString.Trim, MsgBoxStyle.Exclamation, "MENSAGEM")
                         MsgBox("Processamento de Salvar Atribuições Não Será Continuado.", MsgBoxStyle.Exclamation, "MENSAGEM")
                         Exit Sub
