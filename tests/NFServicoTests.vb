@@ -1,6 +1,30 @@
 Public Class NFServicoTests
 
     <Fact>
+    Public Sub ExtracaoNFS_ISSRetidoComDecimaisSemSeparador()
+        Dim Tabela As New System.Data.DataTable
+        For Each Coluna In ("DataInicio DataFim InscricaoMunicipal InscricaoMunicipalPart NUM_DOC DT_DOC IndicadorPart COD_PART razaosocial TipoEnderecoPart EnderecoPart NroPart ComplementoPart BairroPart CidadePart UFPart CEPPart emailPart VL_DOC VL_DEDUCOES Cod_Servico Aliq_ISS ISS_RETVal ISS_RET IndicadorTomador CNPJTomador InscricaoMunicipalTomador IETomador Nome TipoEnderecoTomador Endereco Nro Complemento Bairro Cidade UF CEP email " &
+                "ValorPIS ValorCOFINS ValorINSS ValorIR ValorCSLL ValorCargaTributaria PercentualCargaTributaria FonteCargaTributaria CodigoCEI MatriculaObra MunicipioPrestacao NumeroEncapsulamento A170_DESCR_COMPL").Split(" "c)
+            Tabela.Columns.Add(Coluna).DefaultValue = "0"
+        Next
+        Dim Linha = Tabela.NewRow()
+        Linha("DT_DOC") = "2024-03-15"
+        Linha("ISS_RETVal") = 12.5D.ToString("0.00")
+        Tabela.Rows.Add(Linha)
+        Dim Dados As New System.Data.DataSet
+        Dados.Tables.Add(Tabela)
+        Dim Arquivo As String = Path.Combine(Path.GetTempPath(), "nfts_" & Guid.NewGuid.ToString("N") & ".txt")
+        Using Tela As New RaldaTor.TORROREXExtracaoNFS
+            GetType(RaldaTor.TORROREXExtracaoNFS).GetMethod("ExportaArquivo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Tela, {Arquivo, Dados, "0"})
+        End Using
+        Try
+            Assert.Contains("000000000001250000000000000000", File.ReadAllLines(Arquivo)(1))
+        Finally
+            File.Delete(Arquivo)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RFDNFS_LeXMLsDaPasta_SoNotasDaCaixaDeEntrada()
         Dim Pasta As String = Path.Combine(Path.GetTempPath(), "nfse_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Pasta)

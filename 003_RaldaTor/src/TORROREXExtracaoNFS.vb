@@ -278,7 +278,7 @@ Public Class TORROREXExtracaoNFS
             Segmento2 += dtNFTS.Tables(0).Rows(i).Item("VL_DEDUCOES").ToString.Trim.Replace(",", "").Replace(".", "").PadLeft(15, "0")
             Segmento2 += dtNFTS.Tables(0).Rows(i).Item("Cod_Servico").ToString.Trim.Replace(".", "").PadLeft(5, "0")
             Segmento2 += dtNFTS.Tables(0).Rows(i).Item("Aliq_ISS").ToString.Trim.Replace(",", "").Replace(".", "").PadLeft(4, "0")
-            Segmento2 += dtNFTS.Tables(0).Rows(i).Item("ISS_RETVal").ToString.Trim.PadLeft(15, "0")
+            Segmento2 += dtNFTS.Tables(0).Rows(i).Item("ISS_RETVal").ToString.Trim.Replace(",", "").Replace(".", "").PadLeft(15, "0")
             Segmento2 += "0".PadLeft(15, "0")
             Segmento2 += dtNFTS.Tables(0).Rows(i).Item("ISS_RET").ToString.Trim
             Segmento2 += dtNFTS.Tables(0).Rows(i).Item("IndicadorTomador").ToString.Trim.PadRight(1, "0")
