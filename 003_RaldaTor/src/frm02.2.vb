@@ -463,8 +463,6 @@ Partial Public Class frm02
         oCAIXAENTRADA.PermiteCalculoInventario = Mid(cmbPermiteCalculoInventario.Text, 1, 1)
         oCAIXAENTRADA.CContabilInventario = txtCContabilInventario.Text.Trim
         oCAIXAENTRADA.CreditoOutorgado = chkCreditoOutorgado.Checked
-        oCAIXAENTRADA.VigenciaInicialCreditoOutorgado = txtVigenciaInicialCreditoOutorgado.Text
-        oCAIXAENTRADA.VigenciaFinalCreditoOutorgado = txtVigenciaFinalCreditoOutorgado.Text
         oCAIXAENTRADA.LimiteCredito = chkLimiteCredito.Checked
         oCAIXAENTRADA.VigenciaInicialLimiteCredito = txtVigenciaInicialLimiteCredito.Text
         oCAIXAENTRADA.VigenciaFinalLimiteCredito = txtVigenciaFinalLimiteCredito.Text
@@ -554,11 +552,11 @@ Partial Public Class frm02
                 MsgBox("Alteração Não Efetuada!", MsgBoxStyle.Information, "MENSAGEM")
             Else
                 MsgBox("Alteração Efetuada com Sucesso!", MsgBoxStyle.Information, "MENSAGEM")
-            End If
-            If EmailAnterior.Trim.ToUpper <> txtEmail.Text.Trim.ToUpper Then
-                ListaConfirmacao = ListaConfirmacao & Trim(txtNome.Text) & "(" & txtIdentificacao.Text & ")|"
-                ListaIDConfirmacao = ListaIDConfirmacao & txtIdentificacao.Text & "|"
-                ListaEmailConfirmacao = ListaEmailConfirmacao & Trim(txtEmail.Text) & "|"
+                If EmailAnterior.Trim.ToUpper <> txtEmail.Text.Trim.ToUpper Then
+                    ListaConfirmacao = ListaConfirmacao & Trim(txtNome.Text) & "(" & txtIdentificacao.Text & ")|"
+                    ListaIDConfirmacao = ListaIDConfirmacao & txtIdentificacao.Text & "|"
+                    ListaEmailConfirmacao = ListaEmailConfirmacao & Trim(txtEmail.Text) & "|"
+                End If
             End If
 
         End If
