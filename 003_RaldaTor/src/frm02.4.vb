@@ -24,7 +24,7 @@ Partial Public Class frm02
             'Carrega da caixa de entrada
             Dim CaixaEntrada As New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
             ' The first column holds the identification. An empty cell makes ToString throw, and
-            ' the Catch ends the load with no message.
+            ' the Catch reports the error and clears the screen.
             CaixaEntrada.Identificacao = DataGridView1.Rows.Item(e.RowIndex).Cells(0).Value.ToString.Trim
             If Not CaixaEntrada.SelectRegistro() Then
                 Exit Sub
@@ -608,6 +608,8 @@ Partial Public Class frm02
                 cmbDeduzirICMSdePisConfinsNFEEntradas.Enabled = True
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+            LimpaTela(sender, e)
         Finally
             CarregandoDadosCaixaEntrada = False
         End Try
