@@ -16,4 +16,14 @@ Public Class Frm02Tests
         End Using
     End Sub
 
+    ' A save's change-log line is built also with the R-4080 nature-of-income combo left empty:
+    ' its entry stays blank.
+    <Fact>
+    Public Sub LogDaGravacao_ComNaturezaR4080Vazia()
+        Using f As New RaldaTor.frm02
+            Dim Monta = GetType(RaldaTor.frm02).GetMethod("MontaStringLogCaixaEntrada", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Assert.Contains("NatRendPadraoR4080 =  | ", CStr(Monta.Invoke(f, Nothing)))
+        End Using
+    End Sub
+
 End Class

@@ -244,10 +244,9 @@ Partial Public Class frm02
         MontaStringLogCaixaEntrada = MontaStringLogCaixaEntrada & "AssumirCNPJPLU = " & chkAssumirCNPJPLU.Checked & " | "
         MontaStringLogCaixaEntrada = MontaStringLogCaixaEntrada & "NaoAplicarMateriaPrima0002 = " & chkNaoAplicarMateriaPrima0002.Checked & " | "
         MontaStringLogCaixaEntrada = MontaStringLogCaixaEntrada & "RelacionarProdutoPeloEAN = " & chkRelacionarProdutoPeloEAN.Checked & " | "
-        ' This line requires an item to be selected in cmbNatRendPadraoR4080, because ToString is
-        ' called on SelectedValue directly. The other SelectedValue entries are joined with &,
+        ' Like the other SelectedValue entries, cmbNatRendPadraoR4080 is joined with &,
         ' which turns Nothing into an empty value.
-        MontaStringLogCaixaEntrada = MontaStringLogCaixaEntrada & "NatRendPadraoR4080 = " & cmbNatRendPadraoR4080.SelectedValue.ToString() & " | "
+        MontaStringLogCaixaEntrada = MontaStringLogCaixaEntrada & "NatRendPadraoR4080 = " & cmbNatRendPadraoR4080.SelectedValue & " | "
 
         ' The user comes from the application settings, not from a control on this form. It
         ' records whoever is logged in when the line is built.
