@@ -432,11 +432,13 @@ Partial Public Class frm02
             dbCmd.Parameters.AddWithValue("@CamposAlterados", CamposAlterados)
             ' Nothing here catches errors. A failing insert propagates to the caller, and no log
             ' row exists for this comparison.
-            dbCmd.ExecuteNonQuery()
-
-            If dbCn.State = ConnectionState.Open Then
-                dbCn.Close()
-            End If
+            Try
+                dbCmd.ExecuteNonQuery()
+            Finally
+                If dbCn.State = ConnectionState.Open Then
+                    dbCn.Close()
+                End If
+            End Try
         End If
 
         ' Returned whether or not a log row was written. An empty string means no stored value

@@ -84,8 +84,11 @@ Partial Public Class frm02
             dbCmd.Parameters.AddWithValue("@Aba", Aba)
             dbCmd.Parameters.AddWithValue("@TodosCamposSalvos", CamposSalvos)
             dbCmd.Parameters.AddWithValue("@CamposAlterados", CamposAlterados)
-            dbCmd.ExecuteNonQuery()
-            dbCn.Close()
+            Try
+                dbCmd.ExecuteNonQuery()
+            Finally
+                dbCn.Close()
+            End Try
         End If
         Return CamposAlterados
     End Function
