@@ -152,7 +152,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("CodigoNacionalECF").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("CodigoNacionalECF").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("CodigoNacionalECF").ReadOnly = False
-        DataGridView1.Columns.Item("CodigoNacionalECF").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("CodigoNacionalECF").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("CodigoNacionalECF").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' Número de Série da MF do ECF
@@ -161,7 +161,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("NroSerieMFD").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("NroSerieMFD").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("NroSerieMFD").ReadOnly = False
-        DataGridView1.Columns.Item("NroSerieMFD").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("NroSerieMFD").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("NroSerieMFD").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' Lacre Externo 1
@@ -170,7 +170,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("LacreExterno1").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("LacreExterno1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("LacreExterno1").ReadOnly = False
-        DataGridView1.Columns.Item("LacreExterno1").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("LacreExterno1").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("LacreExterno1").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' Lacre Externo 2
@@ -179,7 +179,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("LacreExterno2").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("LacreExterno2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("LacreExterno2").ReadOnly = False
-        DataGridView1.Columns.Item("LacreExterno2").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("LacreExterno2").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("LacreExterno2").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' Lacre Externo 3
@@ -188,7 +188,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("LacreExterno3").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("LacreExterno3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("LacreExterno3").ReadOnly = False
-        DataGridView1.Columns.Item("LacreExterno3").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("LacreExterno3").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("LacreExterno3").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' Lacre Externo 4
@@ -197,7 +197,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("LacreExterno4").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("LacreExterno4").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("LacreExterno4").ReadOnly = False
-        DataGridView1.Columns.Item("LacreExterno4").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("LacreExterno4").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("LacreExterno4").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' Dispositivo de Proteção
@@ -215,7 +215,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("NroProtecaoSB").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("NroProtecaoSB").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("NroProtecaoSB").ReadOnly = False
-        DataGridView1.Columns.Item("NroProtecaoSB").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("NroProtecaoSB").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("NroProtecaoSB").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' MFD
@@ -233,7 +233,7 @@ Public Class frm02E
         DataGridView1.Columns.Item("LacreMFD").DefaultCellStyle.Format = ""
         DataGridView1.Columns.Item("LacreMFD").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.Columns.Item("LacreMFD").ReadOnly = False
-        DataGridView1.Columns.Item("LacreMFD").DefaultCellStyle.NullValue = False
+        DataGridView1.Columns.Item("LacreMFD").DefaultCellStyle.NullValue = ""
         DataGridView1.Columns.Item("LacreMFD").SortMode = DataGridViewColumnSortMode.NotSortable
 
         ' Linha
@@ -571,7 +571,10 @@ Public Class frm02E
             ' Only the first character of the shown text is kept, which turns the display text
             ' back into the item value, for example "1-Etiqueta" into "1". The combo texts must
             ' therefore begin with their value.
-            DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue.ToString().Substring(0, 1)
+            Dim textoTipo As String = e.FormattedValue.ToString()
+            If textoTipo.Length > 0 AndAlso textoTipo <> Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).InheritedStyle.NullValue) Then
+                DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = textoTipo.Substring(0, 1)
+            End If
 
         ElseIf DataGridView1.Columns(e.ColumnIndex).Name = "MFD" Then
             DataGridView1.Rows(e.RowIndex).Cells("MFD").Value = e.FormattedValue
@@ -647,8 +650,9 @@ FinalCellValidating:
             If e.FormattedValue.ToString().Length > 7 Then
                 DataGridView2.Rows(e.RowIndex).ErrorText = "Totalizador Deve Ter No Máximo 7 Caracteres"
                 e.Cancel = True
+            Else
+                DataGridView2.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue.ToString().Trim()
             End If
-            DataGridView2.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue.ToString().Trim()
 
         ElseIf DataGridView2.Columns(e.ColumnIndex).Name = "Aliquota" Then
             If Val(e.FormattedValue.ToString().Replace(",", ".")) < 0 Then
