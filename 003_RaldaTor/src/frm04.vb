@@ -138,7 +138,7 @@ Public Class frm04
             myCmd.CommandText = Comando
             myCmd.Parameters.AddWithValue("@Identificacao", Me.Identificacao)
             myReader = myCmd.ExecuteReader
-            If Not myReader.Read Then
+            If Not myReader.Read OrElse (Not Me.VisaoTodasCaixasEntrada AndAlso CInt(myReader("qtde")) = 0) Then
                 MsgBox("Para Histograma a Caixa de Entrada Deve ter Cadastrado os Equipamentos!", vbInformation, "MENSAGEM")
                 Exit Sub
             End If
@@ -241,6 +241,7 @@ Public Class frm04
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
         Finally
+            myConn.Close()
             Me.Cursor = Cursors.Default
         End Try
         ' Empty cells display as blank instead of the default null text.
@@ -297,6 +298,11 @@ Public Class frm04
                 mnuResPeriodo.Enabled = True
                 mnuTirarResPeriodo.Enabled = True
             End If
+        End If
+        If My.Settings.EstaServidorHistorico = "S" Then
+            mnuMan.Enabled = False : mnuRes.Enabled = False
+            mnuTirarMan.Enabled = False : mnuTirarRes.Enabled = False : mnuTirarSMovto.Enabled = False
+            mnuResPeriodo.Enabled = False : mnuTirarResPeriodo.Enabled = False
         End If
     End Sub
 
@@ -528,8 +534,8 @@ Public Class frm04
                 Exit Sub
             End If
             NovoForm.IndAtiv = RFDCaixaEntrada.IndAtiv
+            AddHandler NovoForm.Shown, AddressOf NovoForm.btnConsultar_Click
             NovoForm.ShowDialog()
-            NovoForm.btnConsultar_Click(sender, e)
         End If
     End Sub
 
@@ -609,7 +615,7 @@ Public Class frm04
             ' Answering No returns at once and leaves the panel open with its mode, so the dates
             ' can be corrected and Ok pressed again.
             If MsgBox(Comps, MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
-            Me.lblMensagem.Visible = True
+            Me.lblMensagem.Visible = True : Me.DataGridView1.Enabled = False
             DataIncrementar = DataInicio
             While Format(CDate(DataIncrementar), "yyyyMMdd") <= Format(CDate(DataFim), "yyyyMMdd")
                 Me.lblMensagem.Text = "Processando dia...: " & DataIncrementar
@@ -634,7 +640,7 @@ Public Class frm04
             Comps = Comps & vbCrLf & vbCrLf & "Confirma ?"
 
             If MsgBox(Comps, MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
-            Me.lblMensagem.Visible = True
+            Me.lblMensagem.Visible = True : Me.DataGridView1.Enabled = False
             DataIncrementar = DataInicio
             While Format(CDate(DataIncrementar), "yyyyMMdd") <= Format(CDate(DataFim), "yyyyMMdd")
                 Me.lblMensagem.Text = "Processando dia...: " & DataIncrementar
@@ -654,7 +660,7 @@ Public Class frm04
             Comps = Comps & vbCrLf & vbCrLf & "Confirma ?"
 
             If MsgBox(Comps, MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
-            Me.lblMensagem.Visible = True
+            Me.lblMensagem.Visible = True : Me.DataGridView1.Enabled = False
             DataIncrementar = DataInicio
             While Format(CDate(DataIncrementar), "yyyyMMdd") <= Format(CDate(DataFim), "yyyyMMdd")
                 Me.lblMensagem.Text = "Processando dia...: " & DataIncrementar
@@ -674,7 +680,7 @@ Public Class frm04
             Comps = Comps & vbCrLf & vbCrLf & "Confirma ?"
 
             If MsgBox(Comps, MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
-            Me.lblMensagem.Visible = True
+            Me.lblMensagem.Visible = True : Me.DataGridView1.Enabled = False
             DataIncrementar = DataInicio
             While Format(CDate(DataIncrementar), "yyyyMMdd") <= Format(CDate(DataFim), "yyyyMMdd")
                 Me.lblMensagem.Text = "Processando dia...: " & DataIncrementar
@@ -695,7 +701,7 @@ Public Class frm04
             Comps = Comps & vbCrLf & vbCrLf & "Confirma ?"
 
             If MsgBox(Comps, MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
-            Me.lblMensagem.Visible = True
+            Me.lblMensagem.Visible = True : Me.DataGridView1.Enabled = False
             DataIncrementar = DataInicio
             While Format(CDate(DataIncrementar), "yyyyMMdd") <= Format(CDate(DataFim), "yyyyMMdd")
                 Me.lblMensagem.Text = "Processando dia...: " & DataIncrementar
@@ -715,7 +721,7 @@ Public Class frm04
             Comps = Comps & vbCrLf & vbCrLf & "Confirma ?"
 
             If MsgBox(Comps, MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
-            Me.lblMensagem.Visible = True
+            Me.lblMensagem.Visible = True : Me.DataGridView1.Enabled = False
             DataIncrementar = DataInicio
             While Format(CDate(DataIncrementar), "yyyyMMdd") <= Format(CDate(DataFim), "yyyyMMdd")
                 Me.lblMensagem.Text = "Processando dia...: " & DataIncrementar
@@ -735,6 +741,7 @@ Public Class frm04
         Me.lblMensagem.Visible = LMG
         Me.panReserva.Visible = False
         Me.Reserva = ""
+        Me.DataGridView1.Enabled = True
         btnConsultar_Click(btnConsultar, e)
     End Sub
 
@@ -744,6 +751,7 @@ Public Class frm04
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.panReserva.Visible = False
         Me.Reserva = ""
+        Me.DataGridView1.Enabled = True
     End Sub
 
     ''' <summary>
