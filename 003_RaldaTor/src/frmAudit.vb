@@ -87,10 +87,11 @@ Public Class frmAudit
                 If ECFEspecifica.Trim.Length <> 0 And SeqEspecifica.Trim.Length <> 0 Then
                     Exit Sub
                 End If
-                ' On a failed save LimpaTela clears the grid columns, so the Columns.Count check
-                ' below skips formatting.
+                ' On a failed save LimpaTela clears the grid columns and the handler ends without
+                ' reporting success.
                 If Not Arquivos.SalvarAuditoria(WorkStation, Ano, Mes) Then
                     LimpaTela()
+                    Exit Sub
                 End If
                 If DataGridView1.Columns.Count > 0 Then
                     FormataGrid()
@@ -99,6 +100,8 @@ Public Class frmAudit
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -529,6 +532,8 @@ Public Class frmAudit
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "MENSAGEM")
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -765,7 +770,7 @@ Public Class frmAudit
                     ' Types containing any of these substrings are left out of the E12 gross
                     ' total, but the E13 line above was already appended, so they are still
                     ' written to E13. The match is on the upper-cased type.
-                    If TypeTotE13.IndexOf("AT") >= 0 Or TypeTotE13.IndexOf("AS") >= 0 Or TypeTotE13.IndexOf("OPNF") >= 0 Or TypeTotE13.IndexOf("DO") >= 0 Or TypeTotE13.IndexOf("AO") >= 0 Or TypeTotE13.IndexOf("Can-O") >= 0 Or TypeTotE13.IndexOf("IOF") >= 0 Then  'não totaliza
+                    If TypeTotE13.IndexOf("AT") >= 0 Or TypeTotE13.IndexOf("AS") >= 0 Or TypeTotE13.IndexOf("OPNF") >= 0 Or TypeTotE13.IndexOf("DO") >= 0 Or TypeTotE13.IndexOf("AO") >= 0 Or TypeTotE13.IndexOf("CAN-O") >= 0 Or TypeTotE13.IndexOf("IOF") >= 0 Then  'não totaliza
                         Continue For
                     Else
                         ' Val only reads "." as a decimal point, so the running sum is converted
