@@ -224,7 +224,7 @@ Public Class frmCadNFC
         If DataGridView1.Columns(e.ColumnIndex).Name = "Serie" Then
             ' Serie is required and may have at most 9 characters. CodigoLocal may be empty but
             ' may have at most 10.
-            If String.IsNullOrEmpty(e.FormattedValue.ToString()) Then
+            If String.IsNullOrEmpty(e.FormattedValue.ToString()) OrElse e.FormattedValue.ToString() = DataGridView1.DefaultCellStyle.NullValue.ToString() Then
                 DataGridView1.Rows(e.RowIndex).ErrorText = "Nro do SAT Inválido"
                 e.Cancel = True
             ElseIf e.FormattedValue.ToString().Length > 9 Then
@@ -240,7 +240,7 @@ Public Class frmCadNFC
             If e.FormattedValue.ToString.Length > 10 Then
                 DataGridView1.Rows(e.RowIndex).ErrorText = "Identif. Local (PDV) Deve Ter No Máximo 10 Caracteres"
                 e.Cancel = True
-            Else
+            ElseIf e.FormattedValue.ToString() <> DataGridView1.DefaultCellStyle.NullValue.ToString() Then
                 DataGridView1.Rows(e.RowIndex).Cells("CodigoLocal").Value = e.FormattedValue.ToString.ToUpper
             End If
         End If

@@ -190,7 +190,7 @@ Public Class frmCadSAT
         End If
 
         If DataGridView1.Columns(e.ColumnIndex).Name = "NSerieSat" Then
-            If (String.IsNullOrEmpty(e.FormattedValue.ToString())) Then
+            If (String.IsNullOrEmpty(e.FormattedValue.ToString()) OrElse e.FormattedValue.ToString() = DataGridView1.DefaultCellStyle.NullValue.ToString()) Then
                 DataGridView1.Rows(e.RowIndex).ErrorText = "Nro do SAT Inválido"
                 e.Cancel = True
                 GoTo Verifica
@@ -214,7 +214,7 @@ Public Class frmCadSAT
                 e.Cancel = True
                 GoTo Verifica
             End If
-            DataGridView1.Rows(e.RowIndex).Cells("CodigoLocal").Value = e.FormattedValue.ToString.ToUpper
+            If e.FormattedValue.ToString() <> DataGridView1.DefaultCellStyle.NullValue.ToString() Then DataGridView1.Rows(e.RowIndex).Cells("CodigoLocal").Value = e.FormattedValue.ToString.ToUpper
         End If
 
         If DataGridView1.Columns(e.ColumnIndex).Name = "DigitoSAT" Then
