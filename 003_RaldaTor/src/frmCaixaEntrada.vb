@@ -666,6 +666,7 @@ Public Class frmCaixaEntrada
                 If NFE.EnderecoURL.Trim.Length = 0 Then
                     If strUF = "SP" Then
                         MsgBox("ATENÇÃO: A UF " & NFE.UF & " do Participante " & NFE.CNPJDestinatario & " Ainda Não Disponibiliza Consulta Via Web Services.", MsgBoxStyle.Exclamation, "MENSAGEM")
+                        Exit While
                     Else
                         strUF = "SP"
                         Continue While
@@ -861,7 +862,7 @@ Public Class frmCaixaEntrada
                         ' Unlike the form, this value is not uppercased, so only "ISENTO" in
                         ' capitals is accepted as exempt.
                         DataGridView1.Rows(i).Cells("IE").Value = DataGridView1.Rows(i).Cells("IE").Value.ToString.Trim.Replace(".", "").Replace("/", "").Replace("-", "")
-                        If DataGridView1.Rows(i).Cells("IE").Value.ToString.Trim <> "ISENTO" Then
+                        If DataGridView1.Rows(i).Cells("IE").Value.ToString.Trim <> "ISENTO" And DataGridView1.Rows(i).Cells("IE").Value.ToString.Trim.Length <> 0 Then
                             If Not IsNumeric(DataGridView1.Rows(i).Cells("IE").Value.ToString.Trim) Then
                                 TextoResultado += "INSCRIÇÃO ESTADUAL Deve Conter Apenas Numeros ou a literal 'ISENTO'|"
                             ElseIf Not Funcoes.ValidaIE(DataGridView1.Rows(i).Cells("IE").Value.ToString.Trim, DataGridView1.Rows(i).Cells("UF").Value.ToString.Trim) Then
@@ -961,7 +962,7 @@ Public Class frmCaixaEntrada
                             TextoResultado += "SUFRAMA Inválido.|"
                         End If
 
-                        If DataGridView1.Rows(i).Cells("Contato").Value.ToString.Trim.Length = 0 And DataGridView1.Rows(i).Cells("Contato").Value.ToString.Trim.Length > txtContato.MaxLength Then
+                        If DataGridView1.Rows(i).Cells("Contato").Value.ToString.Trim.Length <> 0 And DataGridView1.Rows(i).Cells("Contato").Value.ToString.Trim.Length > txtContato.MaxLength Then
                             TextoResultado += "contato Inválido.|"
                         End If
 
@@ -1023,8 +1024,9 @@ Public Class frmCaixaEntrada
                     End If
 
                     Dim TemErros As Boolean = False
-                    ' A single CaixaEntrada instance is reused for every row, and each row
-                    ' overwrites only the properties assigned below.
+                    ' An existing row reloads its stored settings through SelectRegistro, and a
+                    ' new row starts from a fresh CaixaEntrada with the form's defaults. Each row
+                    ' then overwrites the properties assigned below.
                     Caixas.ModoSilencioso = True
                     Dim Acao As String = ""
                     'Por ultimo, processo a exportacao
@@ -1040,6 +1042,11 @@ Public Class frmCaixaEntrada
                                 Acao = "A"
                             Catch ex As Exception
                                 Acao = "I"
+                                Caixas = New MideFen.CaixaEntrada(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB)
+                                Caixas.ModoSilencioso = True
+                                Caixas.Identificacao = DataGridView1.Rows(i).Cells("Identificacao").Value.ToString.Trim
+                                Caixas.Ativo = True
+                                Caixas.BAK = True
                             End Try
 
                             Caixas.Nome = DataGridView1.Rows(i).Cells("Nome").Value.ToString.Trim
@@ -1055,6 +1062,11 @@ Public Class frmCaixaEntrada
                             Caixas.Telefone = DataGridView1.Rows(i).Cells("Telefone").Value.ToString.Trim
                             Caixas.Contato = DataGridView1.Rows(i).Cells("Contato").Value.ToString.Trim
                             Caixas.Email = DataGridView1.Rows(i).Cells("Email").Value.ToString.Trim
+                            Caixas.Suframa = DataGridView1.Rows(i).Cells("Suframa").Value.ToString.Trim
+                            Caixas.InscricaoMunicipal = DataGridView1.Rows(i).Cells("InscricaoMunicipal").Value.ToString.Trim
+                            ' The lot export carries no access code, so a blank cell keeps the
+                            ' stored one.
+                            If DataGridView1.Rows(i).Cells("CodigoAcesso").Value.ToString.Trim.Length <> 0 Then Caixas.CodigoAcesso = DataGridView1.Rows(i).Cells("CodigoAcesso").Value.ToString.Trim
 
                             Caixas.OptanteSimplesNacional = DataGridView1.Rows(i).Cells("OptanteSimplesNacional").Value.ToString.Trim
                             Caixas.RegimeTributario = DataGridView1.Rows(i).Cells("RegimeTributario").Value.ToString.Trim
