@@ -73,6 +73,7 @@ Partial Public Class frmMenu
         Application.DoEvents()
         '
         frmListagemNFES.ShowDialog()
+        Me.Cursor = Cursors.Default
         '
     End Sub
 
@@ -133,6 +134,7 @@ Partial Public Class frmMenu
         System.Windows.Forms.Application.DoEvents()
         '
         frm08ConvINTE.ShowDialog()
+        Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>
     ''' Unlike the other screens, the audit accepts the "all inboxes" option.
@@ -265,6 +267,7 @@ Partial Public Class frmMenu
         Application.DoEvents()
         '
         frmListagemExtrato.ShowDialog()
+        Me.Cursor = Cursors.Default
         '
     End Sub
     ''' <summary>
@@ -448,7 +451,7 @@ Partial Public Class frmMenu
         If CaixaEntradaSelecionada.ToString.Trim.Length > 0 Then
             ' The check on this fixed nine-character prefix runs last on purpose, so that it
             ' overrides the visibility set by the TSPED rules above.
-            If CaixaEntradaSelecionada.Substring(0, 9) = "604090750" Then
+            If CaixaEntradaSelecionada.StartsWith("604090750") Then
                 sepParticipante.Visible = True
                 mnuParticipante.Visible = True
                 btnNFServicos.Visible = True
