@@ -216,12 +216,14 @@ Partial Public Class frmMenu
                         End If
 
                         If LogadoAmbienteHomologacao <> "S" And xml57.cteHeader.AmbienteSubmetido <> "1" Then
+                            qtdeErro = qtdeErro + 1
                             GravaLogOperacao(Arquivo, CaixaEntradaSelecionada, "Ambiente da SEFAZ no XML NÃO É 1=Produção e Voce Não esta Logado na Homologação do e-Malote.", "LOG_AdHoc.TXT")
                             GravaLogOperacao(Arquivo, CaixaEntradaSelecionada, "---- Fim da Validacao ----", "LOG_AdHoc.TXT")
                             Continue For
                         End If
 
                         If xml57.cteHeader.CodigoResposta.Trim.Length = 0 Then
+                            qtdeErro = qtdeErro + 1
                             GravaLogOperacao(Arquivo, CaixaEntradaSelecionada, "Tags <cStat> não encontrada no XML.", "LOG_AdHoc.TXT")
                             GravaLogOperacao(Arquivo, CaixaEntradaSelecionada, "---- Fim da Validacao ----", "LOG_AdHoc.TXT")
                             Continue For
@@ -274,6 +276,7 @@ Partial Public Class frmMenu
                             Continue For
                         End If
                         If LogadoAmbienteHomologacao <> "S" And xml59.nfeHeader.AmbienteSubmetido <> "1" Then
+                            qtdeErro = qtdeErro + 1
                             GravaLogOperacao(Arquivo, CaixaEntradaSelecionada, "Ambiente da SEFAZ no XML NÃO É 1=Produção e Voce Não esta Logado na Homologação do e-Malote.", "LOG_AdHoc.TXT")
                             GravaLogOperacao(Arquivo, CaixaEntradaSelecionada, "---- Fim da Validacao ----", "LOG_AdHoc.TXT")
                             Continue For
@@ -353,7 +356,6 @@ Partial Public Class frmMenu
                                 TORROREXDataHoraImpSPED = dr.Item("DataHoraImpSPED").ToString.Trim
                             End If
 
-                        Catch ex As Exception
                         Finally
                             ' The connection is closed after each file's lookup, whatever the
                             ' outcome.
