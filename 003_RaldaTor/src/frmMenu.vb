@@ -543,6 +543,8 @@ Partial Public Class frmMenu
                     DataEmissao = dr.Item("DataEmissao").ToString.Trim
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
+                Exit Sub
             Finally
                 If conx.State = ConnectionState.Open Then
                     conx.Close()
