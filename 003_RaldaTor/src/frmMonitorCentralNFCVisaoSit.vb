@@ -286,11 +286,13 @@ Public Class frmMonitorCentralNFCVisaoSit
   End Sub
 
   ''' <summary>
-  ''' Only the grid layout is dropped here. Dataset keeps the previous month until btnConsultar runs
-  ''' again.
+  ''' The grid layout and the previous month's tables are dropped here, so nothing is shown until
+  ''' btnConsultar runs again.
   ''' </summary>
   Private Sub txtCompetencia_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCompetencia.ValueChanged
     DataGridView1.Columns.Clear()
+    Dataset.Tables.Clear()
+    Me.btnImprimir.Enabled = False
   End Sub
 
   Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
@@ -299,6 +301,7 @@ Public Class frmMonitorCentralNFCVisaoSit
     Dim DataUltima As String
     Dim DataPrimeira As String = ""
     If Me.cmbFiltros.Text = "<grafico>" Then
+      If e.ColumnIndex < 3 Then Exit Sub
       ' In <grafico> the day comes from the column name: D05 with competencia 07/2008 gives
       ' 05/07/2008. Other views read the row's Data column.
       DataPrimeira = Format(Val(DataGridView1.Columns(e.ColumnIndex).Name.Replace("D", "")), "00") + "/" + Me.txtCompetencia.Text
@@ -396,10 +399,10 @@ Public Class frmMonitorCentralNFCVisaoSit
       Dim Filtro As String
       Filtro = "1 = 1"
 
-      ' Empty, zero or non-numeric input (Val gives 0) leaves the series unfiltered. The text is
-      ' appended unquoted, as a number.
+      ' Empty, zero or non-numeric input (Val gives 0) leaves the series unfiltered. The number
+      ' Val reads is appended unquoted, so trailing letters never reach the filter.
       If Val(Me.txtSerie.Text) <> 0 Then
-        Filtro = Filtro + " AND Serie = " + Me.txtSerie.Text
+        Filtro = Filtro + " AND Serie = " + Str(Val(Me.txtSerie.Text)).Trim
       End If
 
       Dim data As New DataView(Dataset.Tables(1))
@@ -475,7 +478,7 @@ Public Class frmMonitorCentralNFCVisaoSit
       End If
 
       If Val(Me.txtSerie.Text) <> 0 Then
-        Filtro = Filtro + " AND Serie = " + Me.txtSerie.Text
+        Filtro = Filtro + " AND Serie = " + Str(Val(Me.txtSerie.Text)).Trim
       End If
 
       Dim data As New DataView(Dataset.Tables(0))
@@ -522,5 +525,6 @@ Public Class frmMonitorCentralNFCVisaoSit
   Private Sub btnIncluiDesativadas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIncluiDesativadas.Click
     ' The grid is cleared so that a new query reflects the changed flag.
     DataGridView1.Columns.Clear()
+    Me.btnImprimir.Enabled = False
   End Sub
 End Class
