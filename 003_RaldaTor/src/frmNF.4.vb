@@ -592,6 +592,7 @@ Partial Public Class frmNF
         VisualizarEFD.ConteudoPaginaXML = ConteudoXML
         ' Shown modally, so this screen waits until the viewer closes.
         VisualizarEFD.ShowDialog()
+        VisualizarEFD.Dispose()
 
     End Sub
 
