@@ -242,7 +242,7 @@ Partial Public Class frmNF
                     Dim hValor1 As String = valor.Trim
                     Dim hValorContaSomaMaisOUMenosSeFor1() As String = hValor1.Split("|")
                     If Val(hValorContaSomaMaisOUMenosSeFor1(0)) = 0 Then
-                        OK = True
+                        ' OK keeps the result of the date and import checks above.
                     Else
                         OK = False
                         ResultadoTicket = ResultadoTicket & "NFE: " & hNumeroNFE & "  - Ja Possui Ticket Aberto com numero: " & valor.Replace("-", "").Trim & vbNewLine
@@ -553,7 +553,7 @@ Partial Public Class frmNF
         Try
             ' The form is never shown; only this method is called, with the properties set above.
             ' The success message appears only when the call returns without an exception.
-            Form.AlteraDataEmissaoNFENFC(txtSerie.Text, txtNumeroNFE.Text, txtDataEmissao.Text)
+            Form.AlteraDataEmissaoNFENFC(txtSerie.Text, txtNumero.Text, txtDataEmissao.Text)
             MsgBox("Data Alterada Com Sucesso!", MsgBoxStyle.Exclamation, "MENSAGEM")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
