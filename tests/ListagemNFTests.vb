@@ -44,4 +44,21 @@ Public Class ListagemNFTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub FiltroDaPlanilhaDeManifesto_PeriodoDeTresMeses_ERecusado()
+        ' The filter takes one whole month: 01/01/2024 to 31/03/2024 ends on day 31, as January
+        ' does, but spans three months.
+        Using Tela As New RaldaTor.frmNF
+            Dim Tipo As Type = GetType(RaldaTor.frmNF)
+            Dim Membros As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+            CType(Tipo.GetProperty("txtDe", Membros).GetValue(Tela), DateTimePicker).Value = New Date(2024, 1, 1)
+            CType(Tipo.GetProperty("txtAte", Membros).GetValue(Tela), DateTimePicker).Value = New Date(2024, 3, 31)
+            CType(Tipo.GetProperty("DataGridRelatarManifest", Membros).GetValue(Tela), DataGridView).Columns.Add("ChaveAcessoNFE", "ChaveAcessoNFE")
+            Dim Botao As Object = Tipo.GetProperty("btnPlanilhaManifestAplicarFiltro", Membros).GetValue(Tela)
+            Dim Textos As New List(Of String)
+            Mensagens.Durante(Tela, Sub() Tipo.GetMethod("btnPlanilhaManifestValidar_Click", Membros).Invoke(Tela, {Botao, EventArgs.Empty}), Textos)
+            Assert.Contains(Textos, Function(t) t IsNot Nothing AndAlso t.Contains("último dia do Mes/Ano"))
+        End Using
+    End Sub
+
 End Class

@@ -423,8 +423,8 @@ Partial Public Class frmNF
         Dim ComandoEntrada As String = "<?xml version=""1.0"" encoding=""utf-8""?><RFDWS><Servico><Versao>001</Versao><Metodo>RelatarManifestacao</Metodo></Servico>"
         ComandoEntrada &= "<Credencial><Centralizador>" & My.Settings.IDCentralizador.Trim & "</Centralizador><CaixaEntrada>" & Identificacao & "</CaixaEntrada><CodigoAcesso>" & CodigoAcesso & "</CodigoAcesso></Credencial>"
         ComandoEntrada &= "<ParametroEntrada><ChaveAcessoXML>" & DataGridView1.SelectedRows(0).Cells("ChaveAcessoNFE").Value.ToString.Trim & "</ChaveAcessoXML><CodigoEvento>210200</CodigoEvento><VersaoEvento>1.00</VersaoEvento>"
-        ComandoEntrada &= "<Justificativa>" & txtJustificativaManual.Text.Trim & "</Justificativa><DataEvento>" & Format(Now, "yyyy-MM-dd") & "</DataEvento><DataHoraEnvio>" & Format(Now, "yyyy-MM-dd") & "</DataHoraEnvio>"
-        ComandoEntrada &= "<Protocolo>" & txtProtocoloSefaz.Text.Trim & "</Protocolo></ParametroEntrada></RFDWS>"
+        ComandoEntrada &= "<Justificativa>" & System.Security.SecurityElement.Escape(txtJustificativaManual.Text.Trim) & "</Justificativa><DataEvento>" & Format(Now, "yyyy-MM-dd") & "</DataEvento><DataHoraEnvio>" & Format(Now, "yyyy-MM-dd") & "</DataHoraEnvio>"
+        ComandoEntrada &= "<Protocolo>" & System.Security.SecurityElement.Escape(txtProtocoloSefaz.Text.Trim) & "</Protocolo></ParametroEntrada></RFDWS>"
         Dim ValorSaidaXML As String = "", ValorSaidaTXT As String = ""
         Try
             Dim WSRFD As New RalvaNia.RFDWS.RFDWS

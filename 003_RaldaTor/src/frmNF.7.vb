@@ -175,8 +175,8 @@ Partial Public Class frmNF
             End If
             ' The end date must fall on the last day of the start date's month. For example, txtDe
             ' on 1 Feb 2024 gives 1 Mar 2024 minus one day, which is day 29, so txtAte must be on
-            ' day 29. Only day numbers are compared.
-            If Me.txtAte.Value.Day <> Me.txtDe.Value.AddMonths(1).AddDays(-1).Day Then
+            ' day 29. The full dates are compared, so txtAte must be 29 Feb 2024.
+            If Me.txtAte.Value.Date <> Me.txtDe.Value.AddMonths(1).AddDays(-1).Date Then
                 MsgBox("As Datas para o Período devem estar compreendias entre o 1o. dia e o último dia do Mes/Ano", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "MENSAGEM")
                 Exit Sub
             End If
@@ -310,6 +310,9 @@ Partial Public Class frmNF
         Dim MsgError As String = ""
         Dim WSRFD As New RalvaNia.RFDWS.RFDWS
         For i As Int32 = 0 To Me.DataGridRelatarManifest.Rows.Count - 1
+            If Me.DataGridRelatarManifest.Rows(i).Cells("ChaveAcessoNFE").Value.ToString.Trim.Length = 0 Then
+                Continue For
+            End If
             Dim ComandoEntrada2 As String = "<?xml version=""1.0"" encoding=""utf-8""?>"
             ComandoEntrada2 = ComandoEntrada2 & "<RFDWS>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "  <Servico>" & vbCrLf
@@ -322,13 +325,13 @@ Partial Public Class frmNF
             ComandoEntrada2 = ComandoEntrada2 & "    <CodigoAcesso>" & Me.CodigoAcesso & "</CodigoAcesso>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "  </Credencial>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "  <ParametroEntrada>" & vbCrLf
-            ComandoEntrada2 = ComandoEntrada2 & "    <ChaveAcessoXML>" & Me.DataGridRelatarManifest.Rows(i).Cells("ChaveAcessoNFE").Value.ToString.Trim & "</ChaveAcessoXML>" & vbCrLf
-            ComandoEntrada2 = ComandoEntrada2 & "    <CodigoEvento>" & Me.DataGridRelatarManifest.Rows(i).Cells("CodigoEvento").Value.ToString.Trim & "</CodigoEvento>" & vbCrLf
+            ComandoEntrada2 = ComandoEntrada2 & "    <ChaveAcessoXML>" & System.Security.SecurityElement.Escape(Me.DataGridRelatarManifest.Rows(i).Cells("ChaveAcessoNFE").Value.ToString.Trim) & "</ChaveAcessoXML>" & vbCrLf
+            ComandoEntrada2 = ComandoEntrada2 & "    <CodigoEvento>" & System.Security.SecurityElement.Escape(Me.DataGridRelatarManifest.Rows(i).Cells("CodigoEvento").Value.ToString.Trim) & "</CodigoEvento>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "    <VersaoEvento>1.00</VersaoEvento>" & vbCrLf
-            ComandoEntrada2 = ComandoEntrada2 & "    <Justificativa>" & Me.txtJustificativaManual.Text.Trim & "</Justificativa>" & vbCrLf
+            ComandoEntrada2 = ComandoEntrada2 & "    <Justificativa>" & System.Security.SecurityElement.Escape(Me.txtJustificativaManual.Text.Trim) & "</Justificativa>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "    <DataEvento>" & Format(CDate(Me.DataGridRelatarManifest.Rows(i).Cells("DataEvento").Value.ToString.Trim), "yyyy-MM-dd") & "</DataEvento>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "    <DataHoraEnvio>" & Format(CDate(Me.DataGridRelatarManifest.Rows(i).Cells("DataHoraEnvio").Value.ToString.Trim), "yyyy-MM-dd") & "</DataHoraEnvio>" & vbCrLf
-            ComandoEntrada2 = ComandoEntrada2 & "    <Protocolo>" & Me.DataGridRelatarManifest.Rows(i).Cells("Protocolo").Value.ToString.Trim & "</Protocolo>" & vbCrLf
+            ComandoEntrada2 = ComandoEntrada2 & "    <Protocolo>" & System.Security.SecurityElement.Escape(Me.DataGridRelatarManifest.Rows(i).Cells("Protocolo").Value.ToString.Trim) & "</Protocolo>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "  </ParametroEntrada>" & vbCrLf
             ComandoEntrada2 = ComandoEntrada2 & "</RFDWS>" & vbCrLf
 
