@@ -84,7 +84,7 @@ Partial Public Class frmNF
 
                     ' This list must stay in step with the one shown in the summary message after
                     ' the loop.
-                    If "AL|AP|DF|ES|MG|PA|PI|RJ|RO|RR|SE|TO".Contains(Me.DataGridView1.SelectedRows(i).Cells("UF").Value.ToString.Trim) Then
+                    If Array.IndexOf("AL|AP|DF|ES|MG|PA|PI|RJ|RO|RR|SE|TO".Split("|"c), Me.DataGridView1.SelectedRows(i).Cells("UF").Value.ToString.Trim) >= 0 Then
                         EncontrouUFSemConsulta = True
                         GoTo proximo
                     End If
@@ -177,7 +177,7 @@ Partial Public Class frmNF
                         sCredencia = ""
 
                         ' Only "0" and "1" are mapped. Any other cSit leaves sCadEncontrado empty,
-                        ' and the check after loading the XML then ends the handler before saving.
+                        ' and the check after loading the XML then skips this note before saving.
                         If oNF.cSit = "0" Then
                             sCadEncontrado = oNF.cSit & "-Não Habilitado"
                         ElseIf oNF.cSit = "1" Then
@@ -205,6 +205,7 @@ Partial Public Class frmNF
                             ' Val compares numerically, so "0012" and "12" count as equal.
                             If Not Val(oNF.IE) = Val(IE) Then
                                 MsgRetorno = "ATENÇÃO: Multipas Inscrições Estaduais Retornadas. Verifique no botão do XML se houve retorno para a Inscrição Estadual constante no XML."
+                                MsgBox(MsgRetorno, MsgBoxStyle.Information, "MENSAGEM")
 
                             End If
                         End If
@@ -217,7 +218,7 @@ Partial Public Class frmNF
                         CadEmitXMLInnerXml = doc.InnerXml.Trim
 
                         If sCadEncontrado.ToString.Trim.Length = 0 Or (oNF.CodigoResposta <> "111" And oNF.CodigoResposta <> "112") Then
-                            Exit Sub
+                            GoTo proximo
                         End If
 
                         cSQL = ""
