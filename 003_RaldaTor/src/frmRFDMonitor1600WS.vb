@@ -170,11 +170,11 @@ Public Class frmRFDMonitor1600WS
 
         ' Verifica se existe algum problema no conteúdo inserido
         If (dtg.Columns(e.ColumnIndex).Name.ToUpper = "DATA") Or (dtg.Columns(e.ColumnIndex).Name.ToUpper = "COD_PART") Then
-            ' Another row with the same DATA and COD_PART is treated as a duplicate entry.
+            ' Another row with the same Ano, Mes and COD_PART is treated as a duplicate entry.
             For rowNumber = 0 To dtg.Rows.Count - 1
                 If (rowNumber) <> e.RowIndex Then
-                    If dtg.Columns.Contains("DATA").ToString Then
-                        If ((dtg.Rows(rowNumber).Cells("DATA").Value.ToString.Trim = dtg.Rows(e.RowIndex).Cells("DATA").Value.ToString.Trim) And (dtg.Rows(rowNumber).Cells("COD_PART").Value.ToString.Trim = dtg.Rows(e.RowIndex).Cells("COD_PART").Value.ToString.Trim)) Then
+                    If dtg.Columns.Contains("Ano") And dtg.Columns.Contains("Mes") Then
+                        If ((dtg.Rows(rowNumber).Cells("Ano").Value.ToString.Trim = dtg.Rows(e.RowIndex).Cells("Ano").Value.ToString.Trim) And (dtg.Rows(rowNumber).Cells("Mes").Value.ToString.Trim = dtg.Rows(e.RowIndex).Cells("Mes").Value.ToString.Trim) And (dtg.Rows(rowNumber).Cells("COD_PART").Value.ToString.Trim = dtg.Rows(e.RowIndex).Cells("COD_PART").Value.ToString.Trim)) Then
                             dtg.Rows(e.RowIndex).ErrorText = "Essa Data já foi inserida!"
                             e.Cancel = True
                             GoTo Fim
@@ -226,6 +226,13 @@ Fim:
             MsgBox("Ainda esta em Modo de Edição a Informaçao: " & dtg.CurrentCell.Value, MsgBoxStyle.Exclamation, "MENSAGEM")
             Exit Sub
         End If
+
+        For row = 0 To dtg.Rows.Count - 1
+            If dtg.Rows(row).Cells("COD_PART").Value.ToString.Trim = "<digite>" Then
+                MsgBox("Informe o Participante da Linha " & (row + 1) & "!", MsgBoxStyle.Exclamation, "MENSAGEM")
+                Exit Sub
+            End If
+        Next
 
         If MsgBox("Deseja Salvar os Dados?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "MENSAGEM") = MsgBoxResult.No Then Exit Sub
 
@@ -514,11 +521,12 @@ Fim:
 
             R1600WS.TotalizaR1600WS(ds)
 
-            ' Year and month come from the first totalized row. If there are no rows, Rows(0)
-            ' throws, the Catch shows the message, and register 1600 is left untouched for the
-            ' period.
-            R1600.ANO = ds.Tables("Tabela").Rows(0).Item("Ano")
-            R1600.MES = ds.Tables("Tabela").Rows(0).Item("Mes")
+            ' Year and month come from the period chosen in the picker, so register 1600 is
+            ' cleared for the period even when there are no totalized rows. A failed totalization
+            ' leaves no table, and then nothing is cleared.
+            R1600.ANO = txtDataDe.Value.Year
+            R1600.MES = txtDataDe.Value.Month
+            If ds.Tables.Count = 0 Then Exit Sub
 
             ' Register 1600 for the period is cleared before the loop reinserts it, so running the
             ' totalization again replaces the previous result.
