@@ -708,7 +708,7 @@ FimValidacao:
                     vITEM = DataGridView1.Rows(i).Cells("COD_ITEM").Value.ToString.Trim
 
                     'para performace: na string vITENS_VALIDOS eh colocada os intens ja validados. aqui verificamos se existe no cad e colocamos na string
-                    If vITENS_VALIDOS.Trim.IndexOf(vITEM) < 0 Then
+                    If ("," & vITENS_VALIDOS.Trim).IndexOf("," & vITEM & ",") < 0 Then
                         Dim PRODUTO As New MideFen.Produtos(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDb, ConnectionStringSPED)
                         Dim UNIDADE_MEDIDA As String = ""
                         Dim DESCRICAO As String = ""
