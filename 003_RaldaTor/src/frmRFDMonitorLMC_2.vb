@@ -82,6 +82,8 @@ Public Class frmRFDMonitorLMC_2
         ' The first and last grid rows give the default day range, so it follows the row order of
         ' the validation result.
         If DataGridView1.Columns.Contains("Data") Then
+            txtDiaDe.Enabled = True
+            txtDiaAte.Enabled = True
             txtDiaDe.Text = Format(CDate(DataGridView1.Rows(0).Cells("Data").Value.ToString.Trim).Day, "00")
             txtDiaAte.Text = Format(CDate(DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells("Data").Value.ToString.Trim).Day, "00")
         End If
@@ -175,6 +177,8 @@ Public Class frmRFDMonitorLMC_2
                 btnImprimir.Enabled = True
                 grmImprimir.Enabled = True
                 If DataGridView1.Columns.Contains("Data") Then
+                    txtDiaDe.Enabled = True
+                    txtDiaAte.Enabled = True
                     txtDiaDe.Text = Format(CDate(DataGridView1.Rows(0).Cells("Data").Value.ToString.Trim).Day, "00")
                     txtDiaAte.Text = Format(CDate(DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells("Data").Value.ToString.Trim).Day, "00")
                 End If
@@ -188,6 +192,7 @@ Public Class frmRFDMonitorLMC_2
     ''' binding regenerate them from the new table.
     ''' </summary>
     Private Sub LimpaTela()
+        chkConfirmo.Checked = False
         btnGerar.Enabled = False
         btnImprimir.Enabled = False
         grmImprimir.Enabled = False
