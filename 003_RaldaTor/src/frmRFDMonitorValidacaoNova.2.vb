@@ -64,10 +64,10 @@ Partial Public Class frmRFDMonitorValidacaoNova
         ' VALIDAR PERMISSÃO DO USUÁRIO PARA VALIDAÇÃO POR RESPONSABILIDADE
         '*********************************************************************
         If cmbModalidade.Text = "Responsabilidade" Then
+            Dim connResponsabilidade As New OleDbConnection
             Try
                 Dim SQLResponsabilidade As String = ""
                 Dim commResponsabilidade As New OleDbCommand
-                Dim connResponsabilidade As New OleDbConnection
                 connResponsabilidade.ConnectionString = ConnectionStringDBCentralizador
                 commResponsabilidade.Connection = connResponsabilidade
                 If connResponsabilidade.State = ConnectionState.Closed Then
@@ -85,6 +85,10 @@ Partial Public Class frmRFDMonitorValidacaoNova
                 End If
             Catch ex As Exception
                 ' Em caso de falha na consulta, mantém a permissão padrão
+            Finally
+                If connResponsabilidade.State <> ConnectionState.Closed Then
+                    connResponsabilidade.Close()
+                End If
             End Try
 
             If NaoValidarPorResponsabilidade.ToString.Trim = "S" Then
@@ -313,7 +317,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
             LogGNRE = "Executando FilaTicketTSPEDCompetenciaBloqueada()"
             Dim pTSPED As New MideFen.TSPED
             FuncaoTicket = "A"
-            If pTSPED.FilaTicketTSPEDCompetenciaBloqueada(ConnectionStringDB2, Identificacao, CDate(txtDataEntradaSaidaApuracao.Text).Year, CDate(txtDataEntradaSaidaApuracao.Text).Month) = True Then
+            If IsDate(txtDataEntradaSaidaApuracao.Text) AndAlso pTSPED.FilaTicketTSPEDCompetenciaBloqueada(ConnectionStringDB2, Identificacao, CDate(txtDataEntradaSaidaApuracao.Text).Year, CDate(txtDataEntradaSaidaApuracao.Text).Month) = True Then
                 If MySettingsTicketCompetenciaFechada = "S" Then
                     FuncaoTicket = "W"
                 End If
@@ -328,7 +332,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
                     Return
                 End If
             Else
-                If pTSPED.VerificaFechamentoMaloteNFEE(ConnectionStringDB2, Identificacao, CDate(txtDataEntradaSaidaApuracao.Text).Year, CDate(txtDataEntradaSaidaApuracao.Text).Month) Then
+                If IsDate(txtDataEntradaSaidaApuracao.Text) AndAlso pTSPED.VerificaFechamentoMaloteNFEE(ConnectionStringDB2, Identificacao, CDate(txtDataEntradaSaidaApuracao.Text).Year, CDate(txtDataEntradaSaidaApuracao.Text).Month) Then
                     MsgBox("Impossível validar esta nota. Malote do Período " & CDate(txtDataEntradaSaidaApuracao.Text).Month & "/" & CDate(txtDataEntradaSaidaApuracao.Text).Year & " se encontra fechado. Para validar esta nota é necessário reabrir o Malote.", MsgBoxStyle.Critical, "MENSAGEM")
                     Return
                 End If
@@ -566,11 +570,11 @@ Partial Public Class frmRFDMonitorValidacaoNova
                                     If MsgBox("Participante não Cadastrado ou sem Atividade Informada." & vbCrLf & "Não é Possível Validar a Necessidade de GNRE!" & vbCrLf & vbCrLf & "Deseja Validar assim Mesmo?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "MENSAGEM") = MsgBoxResult.No Then
                                         Return
                                     End If
-                                    GoTo ConsistenciaReferenciadaConcluida
+                                    Exit For
                                 End If
 
                                 If Not flagNacionalizado = "A" And Not flagNacionalizado = "I" And Not flagNacionalizado = "V" And Not flagNacionalizado = "P" Then
-                                    GoTo ConsistenciaReferenciadaConcluida
+                                    Continue For
                                 End If
 
                                 ' Buscar o Convênio/Protocolo do Produto
@@ -667,7 +671,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
 
                     dr = comm.ExecuteReader
                     While dr.Read
-                        NotasReferenciadas = dr("NFeReferenciadas")
+                        NotasReferenciadas = dr("NFeReferenciadas").ToString
                     End While
                     dr.Close()
 
@@ -843,7 +847,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
                                         NroDocReferenciado = ""
                                         For IdxDocs As Integer = 0 To ArrChavesReferenciadasManual.Count - 1
                                             NroDocReferenciado = ChaveReferenciada.Replace(",", "|")
-                                            SQL = "UPDATE RFDNOTA1 SET NFEReferenciadas = NFEReferenciadas + Replace(" & Funcoes.aspas(NroDocReferenciado) & "," & Funcoes.aspas(ArrChavesReferenciadasManual(IdxDocs)) & "," & Funcoes.aspas(txtChaveAcessoNFE.Text) & ")"
+                                            SQL = "UPDATE RFDNOTA1 SET NFEReferenciadas = isnull(NFEReferenciadas,'') + Replace(" & Funcoes.aspas(NroDocReferenciado) & "," & Funcoes.aspas(ArrChavesReferenciadasManual(IdxDocs)) & "," & Funcoes.aspas(txtChaveAcessoNFE.Text) & ")"
                                             SQL &= " WHERE ChaveAcessoNFE = " & Funcoes.aspas(ArrChavesReferenciadasManual(IdxDocs))
                                             comm.CommandText = SQL
                                             comm.ExecuteNonQuery()
@@ -1609,10 +1613,12 @@ ConsistenciaReferenciadaConcluida:
             Funcoes.GravaLogOperacao("", Identificacao, MensagemLog, NomeArquivoLog)
 
             ' LIMPAR TELA PARA NOVO SALVAMENTO
-            LimparTela()
-            txtChaveAcessoNFE.Text = ""
-            TipoXML = ""
-            cmbModalidade.SelectedIndex = 0
+            If LogGNRE = "Fim da Validacao" Or ErroGravouHistorico.Trim.Length > 0 Then
+                LimparTela()
+                txtChaveAcessoNFE.Text = ""
+                TipoXML = ""
+                cmbModalidade.SelectedIndex = 0
+            End If
         End Try
 
         If OrigemChamada = "VisualizacaoNF" Or OrigemChamada = "Valida-CTE" Then
