@@ -521,11 +521,13 @@ Partial Public Class frmRFDMonitorValidacaoNova
                         If TSPED.FilaTicketTSPEDCompetenciaBloqueada(ConnectionStringDB2,
                                                                      Identificacao,
                                                                      CDate(MyDrDB1("DataEntradaSaidaApuracao").ToString).Year,
-                                                                     CDate(MyDrDB1("DataEntradaSaidaApuracao").ToString).Month) And MySettingsConnectionStringSPED <> "S" Then
+                                                                     CDate(MyDrDB1("DataEntradaSaidaApuracao").ToString).Month) And MySettingsTicketCompetenciaFechada <> "S" Then
 
                             ' Reached only when revalidation is allowed and RespeitaDataLimite is
                             ' N. In that case the already-imported warning is dropped, and only a
-                            ' locked competence for the apuração year and month stops the load.
+                            ' locked competence for the apuração year and month stops the load,
+                            ' unless the user may send tickets to a closed competence; the save
+                            ' then queues the ticket as "W".
                             ' That year and month are read from DataEntradaSaidaApuracao through
                             ' its string form. A null value gives an empty string, CDate then
                             ' throws, and the load ends in the generic Catch.
