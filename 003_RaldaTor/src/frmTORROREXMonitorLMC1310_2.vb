@@ -58,7 +58,7 @@ Public Class frmTORROREXMonitorLMC1310_2
         End If
 
         'Habilita Cell Abertura apenas no 1º registro caso de ausencia de valor
-        If Val(Me.DataGridView1.Rows(0).Cells("ESTQ_ABERTO").Value.ToString.Trim.Replace(",", ".")) = 0 Then
+        If Me.DataGridView1.Columns.Count > 1 AndAlso Me.DataGridView1.Rows.Count > 0 AndAlso Val(Me.DataGridView1.Rows(0).Cells("ESTQ_ABERTO").Value.ToString.Trim.Replace(",", ".")) = 0 Then
             ' Row 0 is where CalculaGrid starts its running opening balance. That is why it is the
             ' only ESTQ_ABERTO cell that can be unlocked here.
             Me.DataGridView1.Rows(0).Cells("ESTQ_ABERTO").ReadOnly = False
@@ -415,6 +415,7 @@ Public Class frmTORROREXMonitorLMC1310_2
             ' The returned volume is written back without recalculating. The totals update on the
             ' next validated edit or refresh.
             Me.DataGridView1.Rows(Me.DataGridView1.CurrentCell.RowIndex).Cells("VOL_SAIDAS").Value = frmTORROREXMonitorLMC1320_2.VOL_SAIDAS
+            frmTORROREXMonitorLMC1320_2.Dispose()
 
         End If
 
@@ -581,8 +582,8 @@ Public Class frmTORROREXMonitorLMC1310_2
                     End If
 
                     ' Codes already found are kept in a comma list so repeated codes skip the
-                    ' lookup. A blank code is found at position 0, so it is never looked up.
-                    If produtosBase.Trim.IndexOf(prod) < 0 Then
+                    ' lookup. A blank code is never looked up.
+                    If prod.Length <> 0 AndAlso ("," & produtosBase).IndexOf("," & prod & ",") < 0 Then
                         Dim objproduto As New MideFen.Produtos(My.Settings.ConnectionStringDB2, My.Settings.ConnectionStringDB, Me.ConnectionStringSPED)
                         Dim sCODIGO As String = ""
                         Dim sGerado As String = ""
