@@ -243,10 +243,10 @@ Partial Public Class frmUsuariosAdmin
         Log.ShowDialog()
     End Sub
     Private Sub btnPermissaoTelas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Needs a CPF and at least one grid row. The profile is read from the PerfilUsuario cell
+        ' Needs a CPF and at least one selected grid row. The profile is read from the PerfilUsuario cell
         ' of the first selected row.
         If txtCPF.Text.Trim.Length = 0 Then Exit Sub
-        If DataGridView1.Rows.Count = 0 Then Exit Sub
+        If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
         Dim tmp As New frmTORROREXPermissaoTelas
         tmp.CPF = txtCPF.Text.Trim
         tmp.perfilusu = DataGridView1.SelectedRows(0).Cells("PerfilUsuario").Value
