@@ -35,8 +35,10 @@ Partial Public Class frmProduto
 
         If dtgProdutos.SelectedRows.Count > 0 Then
             incluirObj(3) = dtgProdutos.SelectedRows(0).Cells("Produto").Value.ToString.Trim
-        Else
+        ElseIf dtgProdutos.Rows.Count > 0 Then
             incluirObj(3) = dtgProdutos.Rows(0).Cells("Produto").Value.ToString.Trim
+        Else
+            Exit Sub
         End If
         incluirObj(4) = ""
         incluirObj(5) = ""
@@ -63,25 +65,26 @@ Partial Public Class frmProduto
     ''' The parameters are cleared on each pass because the same command is reused.
     ''' </summary>
     Private Sub btn0205_Click(sender As System.Object, e As System.EventArgs) Handles btn0205.Click
+        Dim olecon As New OleDbConnection
         Try
             If EstaServidorHistorico = "S" Then
                 MsgBox("Esta Conexão é com o Database Histórico. Funcionalidade Não Disponível!", vbExclamation, "MENSAGEM")
                 Exit Sub
             End If
 
-            Dim olecon As New OleDbConnection
             Dim olecmd As New OleDbCommand
 
             Dim Sql As String = ""
             If dtg0205.SelectedRows.Count > 0 Then
                 ' Only the current row is checked against the new-row placeholder. The loop then
-                ' deletes every selected row.
+                ' deletes every selected row except the new-row placeholder.
                 If dtg0205.CurrentRow.IsNewRow = False Then
                     If MsgBox("Excluir Linha?", vbQuestion + vbYesNo + vbDefaultButton2, "MENSAGEM") = MsgBoxResult.Yes Then
                         olecon.ConnectionString = ConnectionStringSPED
                         olecmd.Connection = olecon
                         If olecon.State = Data.ConnectionState.Closed Then olecon.Open()
                         For x As Integer = 0 To dtg0205.SelectedRows.Count - 1
+                            If dtg0205.SelectedRows(x).IsNewRow Then Continue For
                             olecmd.Parameters.Clear()
                             Sql = "DELETE FROM R0205"
                             Sql += " WHERE Mes = ?"
@@ -95,17 +98,18 @@ Partial Public Class frmProduto
                             olecmd.CommandText = Sql
                             olecmd.ExecuteNonQuery()
                         Next
+                        MsgBox("Registo(s) Excluidos com Sucesso!", vbInformation, "MENSAGEM")
                     End If
                 End If
             End If
 
-            MsgBox("Registo(s) Excluidos com Sucesso!", vbInformation, "MENSAGEM")
             btnRefresh_Click(sender, e)
             If olecon.State = Data.ConnectionState.Open Then olecon.Close()
 
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "MENSAGEM DE ERRO")
         Finally
+            If olecon.State = Data.ConnectionState.Open Then olecon.Close()
         End Try
     End Sub
 
@@ -134,11 +138,13 @@ Partial Public Class frmProduto
         Select Case dtg0205.Columns(e.ColumnIndex).Name
             Case "DT_FIM"
                 ' The DT_FIM entry is trimmed and upper-cased, then Mes and Ano are derived from
-                ' it. For example, month 3 gives "03" through the "#00" format, and the year keeps
+                ' it when it is a date. For example, month 3 gives "03" through the "#00" format, and the year keeps
                 ' four digits. CDate parses using the current culture.
                 dtg0205.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = e.FormattedValue.ToString.Trim.ToUpper
-                dtg0205.Rows(e.RowIndex).Cells("Mes").Value = CDate(dtg0205.Rows(e.RowIndex).Cells("DT_FIM").Value).Month.ToString("#00")
-                dtg0205.Rows(e.RowIndex).Cells("Ano").Value = CDate(dtg0205.Rows(e.RowIndex).Cells("DT_FIM").Value).Year.ToString("#0000")
+                If IsDate(dtg0205.Rows(e.RowIndex).Cells("DT_FIM").Value) Then
+                    dtg0205.Rows(e.RowIndex).Cells("Mes").Value = CDate(dtg0205.Rows(e.RowIndex).Cells("DT_FIM").Value).Month.ToString("#00")
+                    dtg0205.Rows(e.RowIndex).Cells("Ano").Value = CDate(dtg0205.Rows(e.RowIndex).Cells("DT_FIM").Value).Year.ToString("#0000")
+                End If
         End Select
 
         ' RefreshEdit pushes the rewritten values back into the editing control so the user sees
