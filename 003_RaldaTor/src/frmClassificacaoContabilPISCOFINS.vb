@@ -313,7 +313,11 @@ Public Class frmClassificacaoContabilPISCOFINS
                 objArquivos.TipoCodigo = TipoCodigo
                 objArquivos.TipoImposto = TipoImposto
                 If cmbFiltro.Text = "<Ajustes Acréscimo>" Or cmbFiltro.Text = "<Ajustes Redução>" Or cmbFiltro.Text = "<Codigo Contribuição>" Then
-                    ' An empty or non-numeric rate cell makes CDec throw.
+                    ' A non-numeric rate cell makes CDec throw; an empty one stops the save with a message.
+                    If DataGridView1.Rows(II).Cells("Aliquota").Value.ToString.Trim = "" Then
+                        MsgBox("Informe a Aliquota da linha " & (II + 1).ToString, MsgBoxStyle.Exclamation, "MENSAGEM")
+                        Exit Sub
+                    End If
                     objArquivos.Aliquota = CDec(DataGridView1.Rows(II).Cells("Aliquota").Value.ToString.Trim)
                 Else
                     objArquivos.Aliquota = 0
@@ -395,8 +399,8 @@ Public Class frmClassificacaoContabilPISCOFINS
                             ' follow the "?" order in the text: codigo, TipoCodigo, TipoImposto,
                             ' Aliquota, CaixaEntrada.
                             cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("Codigo").Value.ToString.Trim)
-                            cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("TipoCodigo").Value.ToString.Trim)
-                            cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("TipoImposto").Value.ToString.Trim)
+                            cmd.Parameters.AddWithValue("?", TipoCodigo)
+                            cmd.Parameters.AddWithValue("?", TipoImposto)
                             cmd.Parameters.AddWithValue("?", AliquotaFilha)
                             cmd.Parameters.AddWithValue("?", CaixaEntradaFilha)
                             cmd.CommandText = TabelaDestino
@@ -420,8 +424,8 @@ Public Class frmClassificacaoContabilPISCOFINS
                             cmd.Parameters.AddWithValue("?", CaixaEntradaFilha)
                             cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("Codigo").Value.ToString.Trim)
                             cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("Descricao").Value.ToString.Trim)
-                            cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("TipoCodigo").Value.ToString.Trim)
-                            cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("TipoImposto").Value.ToString.Trim)
+                            cmd.Parameters.AddWithValue("?", TipoCodigo)
+                            cmd.Parameters.AddWithValue("?", TipoImposto)
                             cmd.Parameters.AddWithValue("?", AliquotaFilha)
                             cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("ContaContabilDebito").Value.ToString.Trim)
                             cmd.Parameters.AddWithValue("?", DataGridView1.Rows(II).Cells("ContaContabilCredito").Value.ToString.Trim)
