@@ -550,9 +550,9 @@ Public Class frmTORROREXImpGrama
                     row.Cells("ImagemFederal").Value = ImageList1.Images(4)
                 End If
 
-                ' Only rows with IndFinal "NORMAL" have their ICMS CST and rate compared, against
-                ' SaidaCST and SaidaICMSAliq. Rows with any other IndFinal value get no ICMS
-                ' highlight from this block.
+                ' Rows with IndFinal "NORMAL" have their ICMS CST and rate compared against
+                ' SaidaCST and SaidaICMSAliq. Rows with any other IndFinal value are compared
+                ' against SaidaCSTECF and SaidaICMSAliqECF.
                 If row.Cells("IndFinal").Value.ToString.Trim = "NORMAL" Then
                     If Not row.Cells("TributacaoICMS").Value.ToString.Trim = row.Cells("SaidaCST").Value.ToString.Trim Then
                         row.Cells("TributacaoICMS").Style.BackColor = Color.Salmon
@@ -564,7 +564,7 @@ Public Class frmTORROREXImpGrama
                         row.Cells("ICMS").Style.BackColor = Color.Salmon
                         row.Cells("SaidaICMSAliq").Style.BackColor = Color.Salmon
                     End If
-                ElseIf row.Cells("IndFinal").Value.ToString.Trim = "NORMAL" Then
+                Else
                     If Not row.Cells("TributacaoICMS").Value.ToString.Trim = row.Cells("SaidaCSTECF").Value.ToString.Trim Then
                         row.Cells("TributacaoICMS").Style.BackColor = Color.Salmon
                         row.Cells("SaidaCSTECF").Style.BackColor = Color.Salmon
