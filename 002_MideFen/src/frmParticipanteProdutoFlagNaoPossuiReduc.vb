@@ -142,8 +142,8 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
 
     ''' <summary>
     ''' Saves by deleting all of the partner's rows and inserting every non-blank code in the grid.
-    ''' The form closes even if an error occurs. After a failed insert, only the rows inserted
-    ''' before it remain.
+    ''' The delete and inserts run in one transaction, so after an error nothing is changed. The
+    ''' form closes even if an error occurs.
     ''' </summary>
     Private Sub btnRetornar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRetornar.Click
 
@@ -169,6 +169,10 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
             If conexao.State = ConnectionState.Closed Then
                 conexao.Open()
             End If
+
+            ' Closing the connection without a commit rolls back the pending transaction.
+            Dim trans As OleDbTransaction = conexao.BeginTransaction()
+            cmd.Transaction = trans
 
             If Not Me.DataGridView1 Is Nothing Then
                 sql = "DELETE ParticipanteProdutoFlagNaoPossuiReduc"
@@ -202,6 +206,8 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
                 Next
             End If
 
+            trans.Commit()
+
         Catch ex As OleDbException
             MsgBox("Mensagem do Banco de Dados: " + ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
         Catch ex As Exception
@@ -233,11 +239,11 @@ Public Class frmParticipanteProdutoFlagNaoPossuiReduc
     ''' <summary>
     ''' Finds the first row after the selected one that has a cell containing the text. The search
     ''' does not wrap around. With row 2 selected it checks rows 3 onward. With nothing selected
-    ''' RowSelect is 0, so it starts at row 1.
+    ''' it starts at row 0.
     ''' </summary>
     Private Sub btnProcurar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcurar.Click
 
-        Dim RowSelect As Integer = 0
+        Dim RowSelect As Integer = -1
         If Me.DataGridView1.SelectedRows.Count > 0 Then
             RowSelect = Me.DataGridView1.SelectedRows(0).Index
         End If

@@ -47,7 +47,7 @@ Partial Public Class frmProdutoReferencial
         ' The origin and destination filters and the concluded-term checkbox are read only here,
         ' so changing them has no effect until a UF is selected again.
         objProd.PopularGridProtocolo(DataGridView3,
-                                     cmbUFImp.Text,
+                                     ufSelecionada,
                                      SelecionadoCodigo.ToString.Trim,
                                      IndAtiv,
                                      ChkVigenciaConcluidaProtocolo.Checked,
@@ -158,9 +158,9 @@ Partial Public Class frmProdutoReferencial
         Dim objeto As New System.Windows.Forms.DataGridViewCellStyle
         objeto.BackColor = Color.FromArgb(216, 228, 248)
         dtgAliquotas.AlternatingRowsDefaultCellStyle = objeto
-        dtgIEstadual.AllowUserToAddRows = False
-        dtgIEstadual.AllowUserToDeleteRows = False
-        dtgIEstadual.ReadOnly = True
+        dtgAliquotas.AllowUserToAddRows = False
+        dtgAliquotas.AllowUserToDeleteRows = False
+        dtgAliquotas.ReadOnly = True
         dtgAliquotas.MultiSelect = False
         dtgAliquotas.SelectionMode = DataGridViewSelectionMode.CellSelect
         dtgAliquotas.RowHeadersVisible = False
@@ -262,7 +262,7 @@ Partial Public Class frmProdutoReferencial
                 'LOOP PARA ALIMENTAR COMBO E DATAGRID DE ENTRADA
                 cmbUFImp.Items.Clear()
                 For idx As Integer = 0 To DataGridView4.RowCount - 1 Step 1
-                    If DataGridView4.Rows(idx).Cells("UFProdutos").Value.Length > 0 Then
+                    If DataGridView4.Rows(idx).Cells("UFProdutos").Value.ToString.Length > 0 Then
                         Dim dados As String = DataGridView4.Rows(idx).Cells("UFProdutos").Value
                         ' UFProdutos is a "|"-separated list. For example "SP|RJ||" adds SP and
                         ' RJ, and blank pieces are skipped. Items are added without trimming, so

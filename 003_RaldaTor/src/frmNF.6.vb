@@ -242,7 +242,7 @@ Partial Public Class frmNF
                     Dim hValor1 As String = valor.Trim
                     Dim hValorContaSomaMaisOUMenosSeFor1() As String = hValor1.Split("|")
                     If Val(hValorContaSomaMaisOUMenosSeFor1(0)) = 0 Then
-                        OK = True
+                        ' OK keeps the result of the date and import checks above.
                     Else
                         OK = False
                         ResultadoTicket = ResultadoTicket & "NFE: " & hNumeroNFE & "  - Ja Possui Ticket Aberto com numero: " & valor.Replace("-", "").Trim & vbNewLine
@@ -423,8 +423,8 @@ Partial Public Class frmNF
         Dim ComandoEntrada As String = "<?xml version=""1.0"" encoding=""utf-8""?><RFDWS><Servico><Versao>001</Versao><Metodo>RelatarManifestacao</Metodo></Servico>"
         ComandoEntrada &= "<Credencial><Centralizador>" & My.Settings.IDCentralizador.Trim & "</Centralizador><CaixaEntrada>" & Identificacao & "</CaixaEntrada><CodigoAcesso>" & CodigoAcesso & "</CodigoAcesso></Credencial>"
         ComandoEntrada &= "<ParametroEntrada><ChaveAcessoXML>" & DataGridView1.SelectedRows(0).Cells("ChaveAcessoNFE").Value.ToString.Trim & "</ChaveAcessoXML><CodigoEvento>210200</CodigoEvento><VersaoEvento>1.00</VersaoEvento>"
-        ComandoEntrada &= "<Justificativa>" & txtJustificativaManual.Text.Trim & "</Justificativa><DataEvento>" & Format(Now, "yyyy-MM-dd") & "</DataEvento><DataHoraEnvio>" & Format(Now, "yyyy-MM-dd") & "</DataHoraEnvio>"
-        ComandoEntrada &= "<Protocolo>" & txtProtocoloSefaz.Text.Trim & "</Protocolo></ParametroEntrada></RFDWS>"
+        ComandoEntrada &= "<Justificativa>" & System.Security.SecurityElement.Escape(txtJustificativaManual.Text.Trim) & "</Justificativa><DataEvento>" & Format(Now, "yyyy-MM-dd") & "</DataEvento><DataHoraEnvio>" & Format(Now, "yyyy-MM-dd") & "</DataHoraEnvio>"
+        ComandoEntrada &= "<Protocolo>" & System.Security.SecurityElement.Escape(txtProtocoloSefaz.Text.Trim) & "</Protocolo></ParametroEntrada></RFDWS>"
         Dim ValorSaidaXML As String = "", ValorSaidaTXT As String = ""
         Try
             Dim WSRFD As New RalvaNia.RFDWS.RFDWS
@@ -553,7 +553,7 @@ Partial Public Class frmNF
         Try
             ' The form is never shown; only this method is called, with the properties set above.
             ' The success message appears only when the call returns without an exception.
-            Form.AlteraDataEmissaoNFENFC(txtSerie.Text, txtNumeroNFE.Text, txtDataEmissao.Text)
+            Form.AlteraDataEmissaoNFENFC(txtSerie.Text, txtNumero.Text, txtDataEmissao.Text)
             MsgBox("Data Alterada Com Sucesso!", MsgBoxStyle.Exclamation, "MENSAGEM")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM DE ERRO")
