@@ -1,5 +1,5 @@
 ''' <summary>
-''' Members that frmMenu.3.vb calls unqualified through its Imports RaldaTor.ClasseGlobal. Each
+''' Members that frmMenu.EnviaMultiplosXML.vb calls unqualified through its Imports RaldaTor.ClasseGlobal. Each
 ''' runs the library's own function.
 ''' </summary>
 Module ClasseGlobal
