@@ -1,6 +1,5 @@
 ''' <summary>
-''' The checks that the import/export importers written for frmImpExp (ProdutosFederal, Participante)
-''' share, after the pattern of the importers the project has.
+''' The checks that the import/export importers of frmImpExp (ProdutosFederal, Participante) share.
 ''' </summary>
 Friend Module ValidacaoImportacao
 
