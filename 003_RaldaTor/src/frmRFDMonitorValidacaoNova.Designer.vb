@@ -265,7 +265,7 @@ Partial Class frmRFDMonitorValidacaoNova
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.Size = New System.Drawing.Size(984, 520)
         Me.TabControl1.TabIndex = 22
-        Me.TabControl1.Anchor = CType(15, System.Windows.Forms.AnchorStyles)
+        Me.TabControl1.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.TabControl1.Controls.Add(Me.tabClassificacao)
         Me.TabControl1.Controls.Add(Me.tabFaturas)
         Me.TabControl1.Controls.Add(Me.tabDocReferenciado)
@@ -315,7 +315,7 @@ Partial Class frmRFDMonitorValidacaoNova
         Me.DataGridItens.Name = "DataGridItens"
         Me.DataGridItens.Size = New System.Drawing.Size(964, 430)
         Me.DataGridItens.TabIndex = 30
-        Me.DataGridItens.Anchor = CType(15, System.Windows.Forms.AnchorStyles)
+        Me.DataGridItens.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.tabFaturas.Name = "tabFaturas"
         Me.tabFaturas.Size = New System.Drawing.Size(976, 494)
         Me.tabFaturas.TabIndex = 31
@@ -349,7 +349,7 @@ Partial Class frmRFDMonitorValidacaoNova
         Me.DataGridFaturas.Name = "DataGridFaturas"
         Me.DataGridFaturas.Size = New System.Drawing.Size(964, 426)
         Me.DataGridFaturas.TabIndex = 36
-        Me.DataGridFaturas.Anchor = CType(15, System.Windows.Forms.AnchorStyles)
+        Me.DataGridFaturas.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.tabDocReferenciado.Name = "tabDocReferenciado"
         Me.tabDocReferenciado.Size = New System.Drawing.Size(976, 494)
         Me.tabDocReferenciado.TabIndex = 37
@@ -428,7 +428,7 @@ Partial Class frmRFDMonitorValidacaoNova
         Me.DataGridEventos.Name = "DataGridEventos"
         Me.DataGridEventos.Size = New System.Drawing.Size(964, 456)
         Me.DataGridEventos.TabIndex = 51
-        Me.DataGridEventos.Anchor = CType(15, System.Windows.Forms.AnchorStyles)
+        Me.DataGridEventos.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1000, 620)
