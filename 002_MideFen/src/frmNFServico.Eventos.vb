@@ -529,7 +529,7 @@ Partial Public Class frmNFServico
                 ' Inscrição estadual do tomador, retenções, carga tributária, obra e encapsulamento
                 ' não vêm nas notas: seus campos saem em branco ou zerados.
                 Registro &= Space(8 + 15 + 15 + 1 + 14 + 8 + 75 + 15) & "".PadLeft(6 * 15 + 5, "0") & Space(10) & "".PadLeft(12 + 12 + 7, "0") & Space(30) & "".PadLeft(7, "0") & Space(161)
-                Registro &= C("A170_DESCR_COMPL").Replace(Chr(13) + Chr(10), " ").Replace(Chr(10), " ")
+                Registro &= C("A170_DESCR_COMPL").Replace(vbCrLf, " ").Replace(vbLf, " ")
                 Arquivo.Write(Registro & vbNewLine)
                 If C("VL_DOC") <> "" Then SomaVL_DOC += CDec(C("VL_DOC"))
                 If C("VL_DEDUCOES") <> "" Then SomaVL_DEDUCOES += CDec(C("VL_DEDUCOES"))
