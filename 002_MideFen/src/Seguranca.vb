@@ -577,6 +577,7 @@ Public Class Seguranca
 
         Catch Err As Exception
             MsgBox("Mensagem do Sistema: " & Err.Message, MsgBoxStyle.Information, "MENSAGEM")
+            retorno = False
         Finally
                 If Conn.State = ConnectionState.Open Then Conn.Close()
         End Try
