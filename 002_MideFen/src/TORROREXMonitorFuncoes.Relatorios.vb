@@ -354,7 +354,7 @@ Partial Public Class TORROREXMonitorFuncoes
 #End Region
 
     ''' <summary>
-    ''' Returns True when the trimmed login matches the fixed name ignoring case, or the trimmed
+    ''' Returns True when the trimmed login matches the UsuarioInternoLogin setting ignoring case, or the trimmed
     ''' profile is exactly "2", "3" or "4". For example, " Usrx " or " 3" pass, while "03", "1" or
     ''' empty fail. Nothing passed for either argument throws on Trim.
     ''' </summary>
@@ -363,7 +363,7 @@ Partial Public Class TORROREXMonitorFuncoes
         Dim UsuarioAutorizado As Boolean = False
 
 
-        If MySettingsUsuarioLogin.Trim.ToUpper = "usrx".ToUpper Then
+        If MySettingsUsuarioLogin.Trim.ToUpper = My.Settings.UsuarioInternoLogin.Trim.ToUpper Then
 
             UsuarioAutorizado = True
 

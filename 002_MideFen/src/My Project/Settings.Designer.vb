@@ -125,6 +125,15 @@ Namespace My
                 Return CType(Me("UsuarioLogin"),String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("usrx")>  _
+        Public ReadOnly Property UsuarioInternoLogin() As String
+            Get
+                Return CType(Me("UsuarioInternoLogin"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
