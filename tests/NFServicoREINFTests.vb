@@ -192,6 +192,27 @@ Public Class NFServicoREINFTests
     End Sub
 
     <Fact>
+    Public Sub R2060_EventoDaCPRBComPeriodoEEstabelecimento()
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "r2060_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        Dim R As MideFen.R2060Funcoes = Evento(Of MideFen.R2060Funcoes)()
+        R.CaixaEntrada = Caixa : R.ID = "00001" : R.indRetif = "1" : R.nrRecibo = "" : R.perApur = CStr(New Date(2018, 3, 1))
+        R.tpInsc = "1" : R.nrInsc = Caixa : R.tpInscEstab = "1" : R.nrInscEstab = Caixa
+        R.vlrRecBrutaTotal = "1000" : R.vlrCPApurTotal = "45" : R.vlrCPRBSuspTotal = "0"
+        R.DataSetItens = New System.Data.DataSet
+        R.DataSetItens.Tables.Add("Itens")
+        Try
+            Assert.ThrowsAny(Of Exception)(Sub() R.GeraR2060XML(Pasta, "", ""))
+
+            Assert.Equal({"2018-03"}, Valores(Pasta & "\Reinf_eve_R2060.xml", "perApur"))
+            Assert.Equal("evtCPRB", Pai(Pasta & "\Reinf_eve_R2060.xml", "ideEvento"))
+            Assert.Equal("ideEstab", Pai(Pasta & "\Reinf_eve_R2060.xml", "vlrCPApurTotal"))
+        Finally
+            Directory.Delete(Pasta, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub R2070PessoaFisica1889_ProcessoJudicialForaDoInfoRRA()
         Dim R As MideFen.R2070Funcoes = Evento(Of MideFen.R2070Funcoes)()
         R.ID = "r2070_" & Guid.NewGuid.ToString("N") : R.codPgto = "1889" : R.tpInscBenef = "2" : R.CodPagtoClass = ""

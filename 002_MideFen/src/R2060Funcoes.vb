@@ -309,13 +309,34 @@ Public Class R2060Funcoes
             writer = New XmlTextWriter(strArquivoXML, Nothing)
             writer.WriteStartDocument()
             writer.WriteStartElement("Reinf")
-            writer.WriteAttributeString("xmlns", "http://www.reinf.esocial.gov.br/schemas/evtTomadorServicos/v2_01_02")
+            writer.WriteAttributeString("xmlns", "http://www.reinf.esocial.gov.br/schemas/evtInfoCPRB/v2_01_02")
 
-            writer.WriteStartElement("evtServTom")
+            writer.WriteStartElement("evtCPRB")
             writer.WriteAttributeString("id", "ID" & ID)
 
             writer.WriteStartElement("ideEvento")
             writer.WriteElementString("indRetif", indRetif)
+            If indRetif = "2" And nrRecibo.Trim.Length <> 0 Then
+                writer.WriteElementString("nrRecibo", nrRecibo)
+            End If
+            writer.WriteElementString("perApur", Format(CDate(perApur), "yyyy-MM"))
+            writer.WriteElementString("tpAmb", Diversos.Reinv_var_tpAmb)
+            writer.WriteElementString("procEmi", "1")
+            writer.WriteElementString("verProc", Diversos.Reinv_var_verProc)
+            writer.WriteEndElement()
+
+            writer.WriteStartElement("ideContri")
+            writer.WriteElementString("tpInsc", tpInsc)
+            writer.WriteElementString("nrInsc", Mid(nrInsc, 1, 8))
+            writer.WriteEndElement()
+
+            writer.WriteStartElement("infoCPRB")
+            writer.WriteStartElement("ideEstab")
+            writer.WriteElementString("tpInscEstab", tpInscEstab)
+            writer.WriteElementString("nrInscEstab", nrInscEstab)
+            writer.WriteElementString("vlrRecBrutaTotal", Format(Funcoes.MyVal(vlrRecBrutaTotal), "#0.00"))
+            writer.WriteElementString("vlrCPApurTotal", Format(Funcoes.MyVal(vlrCPApurTotal), "#0.00"))
+            writer.WriteElementString("vlrCPRBSuspTotal", Format(Funcoes.MyVal(vlrCPRBSuspTotal), "#0.00"))
 
             Dim i As Integer
 
