@@ -201,12 +201,18 @@ Public Class NFServicoREINFTests
         R.vlrRecBrutaTotal = "1000" : R.vlrCPApurTotal = "45" : R.vlrCPRBSuspTotal = "0"
         R.DataSetItens = New System.Data.DataSet
         R.DataSetItens.Tables.Add("Itens")
+        For Each Coluna As String In {"codAtivEcon", "vlrRecBrutaAtiv", "vlrExcRecBruta", "vlrAdicRecBruta", "vlrBcCPRB", "vlrCPRBapur"}
+            R.DataSetItens.Tables("Itens").Columns.Add(Coluna)
+        Next
+        R.DataSetItens.Tables("Itens").Rows.Add("12345678", "1000", "0", "0", "1000", "45")
         Try
             Assert.ThrowsAny(Of Exception)(Sub() R.GeraR2060XML(Pasta, "", ""))
 
             Assert.Equal({"2018-03"}, Valores(Pasta & "\Reinf_eve_R2060.xml", "perApur"))
             Assert.Equal("evtCPRB", Pai(Pasta & "\Reinf_eve_R2060.xml", "ideEvento"))
             Assert.Equal("ideEstab", Pai(Pasta & "\Reinf_eve_R2060.xml", "vlrCPApurTotal"))
+            Assert.Equal({"12345678"}, Valores(Pasta & "\Reinf_eve_R2060.xml", "codAtivEcon"))
+            Assert.Equal("ideEstab", Pai(Pasta & "\Reinf_eve_R2060.xml", "tipoCod"))
         Finally
             Directory.Delete(Pasta, True)
         End Try

@@ -342,9 +342,13 @@ Public Class R2060Funcoes
 
             For i = 0 To DataSetItens.Tables(0).Rows.Count - 1
 
-                writer.WriteStartElement("nfs")
-                writer.WriteElementString("serie", DataSetItens.Tables("Itens").Rows(i).Item("serie"))
-                writer.WriteEndElement()
+                writer.WriteStartElement("tipoCod")
+                writer.WriteElementString("codAtivEcon", DataSetItens.Tables("Itens").Rows(i).Item("codAtivEcon"))
+                writer.WriteElementString("vlrRecBrutaAtiv", Format(Funcoes.MyVal(DataSetItens.Tables("Itens").Rows(i).Item("vlrRecBrutaAtiv")), "#0.00"))
+                writer.WriteElementString("vlrExcRecBruta", Format(Funcoes.MyVal(DataSetItens.Tables("Itens").Rows(i).Item("vlrExcRecBruta")), "#0.00"))
+                writer.WriteElementString("vlrAdicRecBruta", Format(Funcoes.MyVal(DataSetItens.Tables("Itens").Rows(i).Item("vlrAdicRecBruta")), "#0.00"))
+                writer.WriteElementString("vlrBcCPRB", Format(Funcoes.MyVal(DataSetItens.Tables("Itens").Rows(i).Item("vlrBcCPRB")), "#0.00"))
+                writer.WriteElementString("vlrCPRBapur", Format(Funcoes.MyVal(DataSetItens.Tables("Itens").Rows(i).Item("vlrCPRBapur")), "#0.00"))
                 writer.WriteEndElement()
             Next
 
