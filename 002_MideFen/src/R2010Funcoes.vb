@@ -52,6 +52,7 @@ Public Class R2010Funcoes
   Public nrInscTomador As String = ""
   Public indObra As String = ""
   Public cnpjPrestador As String = ""
+  Public RazaoSocial As String = ""
   ''' <summary>
   ''' Amounts are kept as text, converted by SQLDecimal when saved and by MyVal when written to XML.
   ''' </summary>
@@ -1000,7 +1001,7 @@ Public Class R2010Funcoes
       RS = cmd.ExecuteReader
       While RS.Read
         tpServico = RS("tpServicoREINF").ToString
-        nrRecibo = RS("razaosocial").ToString
+        RazaoSocial = RS("razaosocial").ToString
       End While
       Exit Sub
 
