@@ -289,7 +289,7 @@ Partial Public Class R4010Funcoes
                             writer.WriteElementString("vlrDespCustas", Format(Funcoes.MyVal(dRowInfoProcJud("vlrDespCustas").ToString.Trim), "#0.00"))
                             writer.WriteElementString("vlrDespAdvogados", Format(Funcoes.MyVal(dRowInfoProcJud("vlrDespAdvogados").ToString.Trim), "#0.00"))
                             BuscaRegistrosIDR4010InfoProcJudIdeAdv(Sequencial, SequencialInfoPgto)
-                            For Each dRowInfoProcJudIdeAdv As DataRow In DataSetInfoRRAIdeAdv.Tables(0).Rows
+                            For Each dRowInfoProcJudIdeAdv As DataRow In DataSetInfoProcJudIdeAdv.Tables(0).Rows
                                 writer.WriteStartElement("ideAdv")
                                 writer.WriteElementString("tpInscAdv", dRowInfoProcJudIdeAdv("tpInscAdv").ToString.Trim)
                                 writer.WriteElementString("nrInscAdv", dRowInfoProcJudIdeAdv("nrInscAdv").ToString.Trim)
