@@ -88,10 +88,10 @@ Public Class TORROREXCodigoServicoCodigoRendimento
                 UsuarioManutencao = RS("UsuarioManutencao").ToString
                 DataManutencao = RS("DataManutencao").ToString
 
-                SelecionarRegistro = False
+                SelecionarRegistro = True
 
             Else
-                SelecionarRegistro = True
+                SelecionarRegistro = False
             End If
 
 
