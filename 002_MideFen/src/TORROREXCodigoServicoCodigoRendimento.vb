@@ -363,7 +363,8 @@ Public Class TORROREXCodigoServicoCodigoRendimento
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
-            ' Fill adds rows to the same "Tabela" each time this runs on one instance.
+            ' Fill adds rows to the same "Tabela", so the rows of an earlier call are cleared first.
+            DataSet.Clear()
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
