@@ -81,6 +81,19 @@ Public Class SpedTests
     End Sub
 
     <Fact>
+    Public Sub C400_ModeloDoECFVemAntesDoNumeroDeFabricacao()
+        Dim t As New DataTable
+        For Each c In {"COD_MOD", "ECF_MOD", "ECF_FAB", "ECF_CX"}
+            t.Columns.Add(c)
+        Next
+        Dim r = t.NewRow()
+        r("COD_MOD") = "2D" : r("ECF_MOD") = "MP-4000 TH FI" : r("ECF_FAB") = "BE0912345678" : r("ECF_CX") = "1"
+
+        Dim Registros As New TORROREXAppGerarTXTFederalRegistros
+        Assert.Equal("C400|2D|MP-4000 TH FI|BE0912345678|1|", Registros.C400(r, Nothing))
+    End Sub
+
+    <Fact>
     Public Sub D350F_LinhaComecaPeloRegistroD350()
         Dim t As New DataTable
         For Each c In {"COD_MOD", "ECF_MOD", "ECF_FAB", "CRO", "CRZ", "NUM_COO_FIN", "GT_FIN", "VL_BRT", "CST_PIS", "VL_BC_PIS", "ALIQ_PIS",

@@ -526,21 +526,21 @@ Partial Public Class TORROREXAppGerarTXTFederalRegistros
     End Function
 
     ''' <summary>
-    ''' Only identifies the fiscal printer by model, maker, model code and register number. The
-    ''' daily totals follow in C405.
+    ''' Only identifies the fiscal printer by model, printer model, serial number and register
+    ''' number. The daily totals follow in C405.
     ''' </summary>
     Public Function C400(ByRef Registro As DataRow, ByRef RS As OleDb.OleDbDataReader) As String
         Dim Retorno As String = "C400"
 
         If RS IsNot Nothing Then
             Retorno += pipe(RS("COD_MOD").ToString.Trim)
-            Retorno += pipe(RS("ECF_FAB").ToString.Trim)
             Retorno += pipe(RS("ECF_MOD").ToString.Trim)
+            Retorno += pipe(RS("ECF_FAB").ToString.Trim)
             Retorno += pipe(RS("ECF_CX").ToString.Trim)
         Else
             Retorno += pipe(Registro("COD_MOD").ToString.Trim)
-            Retorno += pipe(Registro("ECF_FAB").ToString.Trim)
             Retorno += pipe(Registro("ECF_MOD").ToString.Trim)
+            Retorno += pipe(Registro("ECF_FAB").ToString.Trim)
             Retorno += pipe(Registro("ECF_CX").ToString.Trim)
         End If
 
