@@ -440,6 +440,7 @@ Partial Public Class frmNF1Entrada
                         Catch ex As Exception
                             NotaProcessada = "Arquivo: " & Arquivo & " -> Caixa de Entrada: " & Identificacao & " Nota Fiscal: " & txtNumero.Text & " Erro no Processamento!" & vbNewLine
                             IO.File.AppendAllText(LogNotasNaoProcessadas, NotaProcessada)
+                            NotaImportada = False
                         End Try
 
                     End If
