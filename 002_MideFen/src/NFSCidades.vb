@@ -1162,8 +1162,8 @@ Public Class NFSCidades
                         ' Blank number, complement and district are replaced by the placeholders
                         ' "S/N", "COMPL" and "BAIRRO".
                         Numero = IIf(Mid(linha, 647, 10).Trim.Length > 0, Mid(linha, 647, 10).Trim.ToUpper, "S/N").ToString.Trim
-                        COMPL = IIf(Mid(linha, 687, 30).Trim.Length > 0, Mid(linha, 687, 30).Trim.ToUpper, "COMPL").ToString.Trim
-                        Bairro = IIf(Mid(linha, 717, 30).Trim.Length > 0, Mid(linha, 717, 30).Trim.ToUpper, "BAIRRO").ToString.Trim
+                        COMPL = IIf(Mid(linha, 657, 30).Trim.Length > 0, Mid(linha, 657, 30).Trim.ToUpper, "COMPL").ToString.Trim
+                        Bairro = IIf(Mid(linha, 687, 30).Trim.Length > 0, Mid(linha, 687, 30).Trim.ToUpper, "BAIRRO").ToString.Trim
                         Compl_Pais = ""
                         Codigo_Municipio = IIf(Mid(linha, 717, 30).Trim.Length > 0, Mid(linha, 717, 30).Trim.ToUpper, "").ToString.Trim
                         CompPais = ""
