@@ -191,7 +191,7 @@ Partial Public Class frmNF1Entrada
                         txtNumero.Text = IIf(Coluna(5).ToString.Trim.Length > 0, Mid(Coluna(5).ToString.Trim, 1, txtNumero.MaxLength), "")
                         txtBairro.Text = IIf(Coluna(17).ToString.Trim.Length > 0, Mid(Coluna(17).ToString.Trim, 1, txtBairro.MaxLength), "")
                         txtComplemento.Text = IIf(Coluna(16).ToString.Trim.Length > 0, Mid(Coluna(16).ToString.Trim, 1, txtComplemento.MaxLength), "")
-                        If Coluna.Length > 21 Then
+                        If Coluna.Length > 22 Then
                             txtTelefone.Text = IIf(Coluna(22).ToString.Trim.Length > 0, Mid(Coluna(22).ToString.Trim, 1, txtTelefone.MaxLength), "")
                         End If
                         txtCodigoCidade.Text = ""
@@ -224,7 +224,7 @@ Partial Public Class frmNF1Entrada
                         txtEnderecoTransp.Text = ""
                         txtEspecieVolume.Text = ""
                         txtSuframa.Text = ""
-                        If Coluna.Length > 22 Then
+                        If Coluna.Length > 23 Then
                             txtIE.Text = IIf(Coluna(23).ToString.Trim.Length > 0, Mid(Coluna(23).ToString.Trim, 1, txtIE.MaxLength), "")
                         End If
                         txtIESubst.Text = ""
