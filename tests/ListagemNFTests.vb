@@ -45,6 +45,34 @@ Public Class ListagemNFTests
     End Sub
 
     <Fact>
+    Public Sub ExportarXML_ComFalha_AvisaOUsuario()
+        ' The folder dialog is answered OK, the questions No and the confirmation Yes; the export's
+        ' failure (here the database class can't be created) must reach the user as a message.
+        Using Tela As New RaldaTor.frmNF
+            Dim Botao As ToolStripItem = Tela.GetType().GetProperty("btnExportarXML", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Tela)
+            Dim Textos As New List(Of String)
+            Dim Responde As New Timer With {.Interval = 20}
+            AddHandler Responde.Tick, Sub()
+                                          For Each Aberto As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Tela AndAlso f.Visible).ToList()
+                                              Dim Campos = Aberto.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(Aberto))).ToList()
+                                              If Aberto.Controls.OfType(Of TreeView)().Any() Then
+                                                  Aberto.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                              ElseIf Aberto.Text = "INFORMAÇÃO DA GERAÇÃO" Then
+                                                  Aberto.DialogResult = If(Campos.Any(Function(c) c Like "*Confirma a Geração*"), DialogResult.Yes, DialogResult.No)
+                                              Else
+                                                  Textos.AddRange(Campos)
+                                                  Aberto.Close()
+                                              End If
+                                          Next
+                                      End Sub
+            Responde.Start()
+            Botao.PerformClick()
+            Responde.Stop()
+            Assert.Contains(Textos, Function(m) m IsNot Nothing AndAlso m.Contains("OleDb"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FiltroDaPlanilhaDeManifesto_PeriodoDeTresMeses_ERecusado()
         ' The filter takes one whole month: 01/01/2024 to 31/03/2024 ends on day 31, as January
         ' does, but spans three months.

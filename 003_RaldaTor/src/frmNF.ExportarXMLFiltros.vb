@@ -61,6 +61,7 @@ Partial Public Class frmNF
             Dim objArquivoNFE As New ArquivoNFE
             objArquivoNFE.NF_MontaArquivoXMLOriginal(Me.DataGridView1, Me.Identificacao, PastaXML, bExcluirArquivos, bGerarArquivoComNomeSimplificado)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             Exit Sub
         Finally
             Me.Cursor = Cursors.Default
