@@ -279,7 +279,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
             cn.ConnectionString = MySettingsConnectionStringSPED
         Else
             'Retirar pois efetivando tem que ser na base física senão efetivo semprte grava relacionamento
-            cn.ConnectionString = cn.ConnectionString
+            cn.ConnectionString = ConnectionStringDBCentralizador
         End If
 
         cm.Connection = cn
