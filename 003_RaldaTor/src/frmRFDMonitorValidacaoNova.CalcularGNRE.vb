@@ -170,7 +170,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
             'Testes dos Itens
 
             If Me.DataGridItens.Rows(i).Cells("CodigoProdutoEfetivado").Value.ToString.Trim.Length = 0 Then
-                UsoNFEntrada = UsoNFEntrada & Me.DataGridItens.Rows(i).Cells("CodigoProdutoEfetivado").Value.ToString.Trim & ","
+                UsoNFEntrada = UsoNFEntrada & Me.DataGridItens.Rows(i).Cells("CodigoProduto").Value.ToString.Trim & ","
             End If
 
             If Val(Me.DataGridItens.Rows(i).Cells("UsoNFEntrada").Value.ToString.Trim) = 0 Then
@@ -212,6 +212,7 @@ Partial Public Class frmRFDMonitorValidacaoNova
                 Msg = "Inconsistências dos Itens:"
                 UsoNFEntrada = UsoNFEntrada.Trim.Substring(0, UsoNFEntrada.Trim.Length - 1)
                 Msg = Msg & vbCrLf & vbCrLf & "Código(s) do(s) produto(s) a ser(em) efetivado(s) inválido(s) para o(s) produto(s): " & UsoNFEntrada
+                MsgBox(Msg, MsgBoxStyle.Exclamation, "MENSAGEM")
             End If
 
             If ProdutosForaPadrão.Trim.Length <> 0 Then
