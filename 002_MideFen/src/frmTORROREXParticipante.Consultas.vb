@@ -310,9 +310,9 @@ Partial Public Class frmTORROREXParticipante
         Try
         For iRegistroAtual As Integer = 0 To dtgDados.SelectedRows.Count - 1
 
-            ' Runs at the top of every row, before any Continue For, because the save below takes
-            ' its values from the form controls.
-            LimpaTela()
+            ' Runs at the top of every row, before any Continue For: the row's stored values go to
+            ' the form, because the save below takes its values from the form controls.
+            dtgDados_RowEnter(Nothing, New DataGridViewCellEventArgs(0, dtgDados.SelectedRows(iRegistroAtual).Index))
 
             Try
 
@@ -351,15 +351,14 @@ Partial Public Class frmTORROREXParticipante
                     Dim RegimeTributario As String
                     RegimeTributario = "N"
 
-                    ' This only ever checks the box and never clears it. Its state for this row
-                    ' depends on what LimpaTela and the user left there.
-                    If objNFe.xRegApur = "SIMPLES NACIONAL" Then chkRegimeTributario.Checked = True
+                    ' The regime comes from the Sefaz answer: only "SIMPLES NACIONAL" checks the box.
+                    chkRegimeTributario.Checked = (objNFe.xRegApur = "SIMPLES NACIONAL")
 
                     Dim objParticipante As New Participante(MySettingsConnectionStringMYGASGER, MySettingsConnectionStringCENTRALIZADOR, ConnectionStringSPED)
-                    ' Fields that the service does not return are saved exactly as they stand on
-                    ' the form: complement, country, municipal registration, rural producer CPF
-                    ' and all the flag checkboxes. One Participante is created per saved row.
-                    objParticipante.SalvarParticipante("TELA_PARTICIPANTE", "Consulta_Sefaz", objNFe.CNPJDestinatario, txtRazaoSocial.Text.Trim, txtEndereco.Text.Trim, txtNro.Text.Trim, txtComplemento.Text.Trim(), txtBairro.Text.Trim, txtCodigoCidade.Text.Trim, txtCidade.Text.Trim, txtCodigoPais.Text.Trim, txtPais.Text.Trim, txtCep.Text.Trim, cmbUF.Text.Trim, "", "", txtIE.Text.Trim, txtInscricaoMunicipal.Text.Trim, "", "", "", IIf(chkConsiderarDesconto.Checked, "S", "N"), IIf(chkConsiderarFreteSegDespesas.Checked, "S", "N"), IIf(chkRegimeTributario.Checked, "S", "N"), IIf(chkPossuiBenef.Checked, "S", "N"), IIf(chkPossuiBenef44989.Checked, "S", "N"), IIf(chkPossuiBenef38398.Checked, "S", "N"), IIf(chkIgnorarConvenio34.Checked, "S", "N"), IIf(chkNaoPossuiReduc.Checked, "S", "N"), IIf(chkNaoPossuiReducST.Checked, "S", "N"), IIf(chkCaixaEntradaNaoPossuiReduc.Checked, "S", "N"), IIf(chkListaBranca.Checked, "S", "N"), IIf(chkSIMEI.Checked, "S", "N"), "", "", "", "", "", txtCPFProdutorRural.Text, "Tela do Cadastro", "", "", "", "", "N", "", "", "N", "N", "N")
+                    ' Fields that the service does not return are saved as the row holds them,
+                    ' loaded on the form above, as the Salvar button saves them. One Participante
+                    ' is created per saved row.
+                    objParticipante.SalvarParticipante("TELA_PARTICIPANTE", "Consulta_Sefaz", objNFe.CNPJDestinatario, txtRazaoSocial.Text.Trim, txtEndereco.Text.Trim, txtNro.Text.Trim, txtComplemento.Text.Trim(), txtBairro.Text.Trim, txtCodigoCidade.Text.Trim, txtCidade.Text.Trim, txtCodigoPais.Text.Trim, txtPais.Text.Trim, txtCep.Text.Trim, cmbUF.Text.Trim, txtTelefone.Text.Trim, txtemail.Text.Trim, txtIE.Text.Trim, txtInscricaoMunicipal.Text.Trim, txtSuframa.Text.Trim, Mid(cmbAtiv39ICMS.Text, 1, 1), Mid(cmbRegimePISCOFINS.Text, 1, 1), IIf(chkConsiderarDesconto.Checked, "S", "N"), IIf(chkConsiderarFreteSegDespesas.Checked, "S", "N"), IIf(chkRegimeTributario.Checked, "S", "N"), IIf(chkPossuiBenef.Checked, "S", "N"), IIf(chkPossuiBenef44989.Checked, "S", "N"), IIf(chkPossuiBenef38398.Checked, "S", "N"), IIf(chkIgnorarConvenio34.Checked, "S", "N"), IIf(chkNaoPossuiReduc.Checked, "S", "N"), IIf(chkNaoPossuiReducST.Checked, "S", "N"), IIf(chkCaixaEntradaNaoPossuiReduc.Checked, "S", "N"), IIf(chkListaBranca.Checked, "S", "N"), IIf(chkSIMEI.Checked, "S", "N"), txtALIQ_SN.Text.Trim, txtContaContabil.Text.Trim, txtCodigoServico.Text.Trim, txtCodigoServicoSP.Text.Trim, txttpServicoREINF.Text.Trim, txtCPFProdutorRural.Text, "Tela do Cadastro", IIf(chkOptanteSimplesSublimiteReceitaBruta.Checked, "S", "N"), IIf(chkTermoDeAcordo.Checked, "S", "N"), IIf(chkProdutorRuralRecolhimentoFunrural.Checked, "S", "N"), Convert.ToString(cmbDeduzirICMSdePisConfinsParticipante.SelectedValue), IIf(ckbCPRB.Checked, "S", "N"), txtDataInicioCPRB.Text.Trim, txtDataFIMCPRB.Text.Trim, IIf(chkPossuiBenef36453_04.Checked, "S", "N"), IIf(chkPossuiBenef47437_20.Checked, "S", "N"), IIf(chkPossuiBenef35418_04.Checked, "S", "N"))
 
 
                 End If
