@@ -713,13 +713,15 @@ while1:
                 End If
 
                 ' With a status label (a run from the screen), a parse error aborts the whole
-                ' query. Without one, the entry is skipped and the loop goes on.
+                ' query. Without one, the entry is logged with its NSU and skipped, and the loop
+                ' goes on.
                 Try
                     XmlDocument.LoadXml(XMLUNZiped)
                 Catch error3 As Exception
                     If Not lblStatusDownload Is Nothing Then
                         Throw New Exception(error3.Message)
                     Else
+                        Funcoes.GravaLogOperacao("", CaixaEntrada, "Erro ao Ler o XML do NSU " & LocalNSU & " - Documento Não Gravado - Erro: " & error3.Message, ArquivoLogOperacao)
                         GoTo pula3
                     End If
                 End Try

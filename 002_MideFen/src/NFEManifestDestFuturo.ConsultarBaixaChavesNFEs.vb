@@ -442,8 +442,9 @@ LacoULtNSURec:
                     ' nodes do not shift the positional ChildNodes indexes used below.
                     oConsultaNFEDest.LoadXml(vLimpaString)
                 Catch ex As Exception
-                    ' The document is skipped without being recorded or logged. Paging still moves
-                    ' past its NSU, so it is not asked for again.
+                    ' The document is skipped without being recorded. Paging still moves past its
+                    ' NSU, so it is not asked for again; the log keeps its NSU and the error.
+                    Funcoes.GravaLogOperacao("", Me.CaixaEntrada, "Erro ao Ler o XML do NSU " & vNSU & " - Documento Não Gravado - Erro: " & ex.Message, ArquivoLogOperacao)
                     GoTo Ignorar_Erro_ao_Ler_XML
                 End Try
 
