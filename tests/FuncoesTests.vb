@@ -37,4 +37,11 @@ Public Class FuncoesTests
         System.IO.File.Delete(Arquivo)
     End Sub
 
+    <Fact>
+    Public Sub NFESimpleHash_HashComSaltConfereNaVerificacao()
+        ' The Base64 hash carries its salt; verifying the same text reads the salt back from it.
+        Dim Hash As String = NFESimpleHash.ComputeHash("texto", "SHA256", False, Nothing)
+        Assert.True(NFESimpleHash.VerifyHash("texto", "SHA256", Hash))
+    End Sub
+
 End Class

@@ -147,9 +147,8 @@ Public Class NFESimpleHash
         If RetornoFormatoHexa = True Then
             Return hashValueHexa.Trim
         Else
-            'Retirado Return.ToString() para fazer correção de espaços inicial e fina,
-            'deixando o retorno em minusculas, para contemplar a nota emitida pelo ConnectCTe
-            Return hashValue.Trim.ToLower
+            'Retirado Return.ToString() para fazer correção de espaços inicial e fina
+            Return hashValue.Trim
         End If
 
     End Function
