@@ -1028,13 +1028,13 @@ while1:
                     End If
 
                     ' After the first run, events skip the date cut-off and are always recorded.
-                    ' In the first run, an event is dropped only if DtEmissao parses as a date
-                    ' earlier than DataInicioEnvioXML and the key has 44 characters. Such drops
-                    ' are counted for the summary row.
+                    ' In the first run, an event is dropped only if its date (dhEvento) parses as a
+                    ' date earlier than DataInicioEnvioXML and the key has 44 characters. Such
+                    ' drops are counted for the summary row.
                     If Not primeirarodada Then GoTo pulaX
-                    If IsDate(DtEmissao) Then
+                    If IsDate(DataEventoStr) Then
                         If DataInicioEnvioXML.Trim.Length <> 0 Then
-                            If Format(CDate(DtEmissao), "yyyyMMdd") < Format(CDate(DataInicioEnvioXML), "yyyyMMdd") Then
+                            If Format(CDate(DataEventoStr), "yyyyMMdd") < Format(CDate(DataInicioEnvioXML), "yyyyMMdd") Then
                                 If ChaveAcessoCTE.Trim.Length = 44 Then
                                     QtdeNaoPertencente = QtdeNaoPertencente + 1
                                     GoTo pula3
