@@ -713,13 +713,15 @@ while1:
                 End If
 
                 ' With a status label (a run from the screen), a parse error aborts the whole
-                ' query. Without one, the entry is skipped and the loop goes on.
+                ' query. Without one, the entry is logged with its NSU and skipped, and the loop
+                ' goes on.
                 Try
                     XmlDocument.LoadXml(XMLUNZiped)
                 Catch error3 As Exception
                     If Not lblStatusDownload Is Nothing Then
                         Throw New Exception(error3.Message)
                     Else
+                        Funcoes.GravaLogOperacao("", CaixaEntrada, "Erro ao Ler o XML do NSU " & LocalNSU & " - Documento Não Gravado - Erro: " & error3.Message, ArquivoLogOperacao)
                         GoTo pula3
                     End If
                 End Try
@@ -1026,13 +1028,13 @@ while1:
                     End If
 
                     ' After the first run, events skip the date cut-off and are always recorded.
-                    ' In the first run, an event is dropped only if DtEmissao parses as a date
-                    ' earlier than DataInicioEnvioXML and the key has 44 characters. Such drops
-                    ' are counted for the summary row.
+                    ' In the first run, an event is dropped only if its date (dhEvento) parses as a
+                    ' date earlier than DataInicioEnvioXML and the key has 44 characters. Such
+                    ' drops are counted for the summary row.
                     If Not primeirarodada Then GoTo pulaX
-                    If IsDate(DtEmissao) Then
+                    If IsDate(DataEventoStr) Then
                         If DataInicioEnvioXML.Trim.Length <> 0 Then
-                            If Format(CDate(DtEmissao), "yyyyMMdd") < Format(CDate(DataInicioEnvioXML), "yyyyMMdd") Then
+                            If Format(CDate(DataEventoStr), "yyyyMMdd") < Format(CDate(DataInicioEnvioXML), "yyyyMMdd") Then
                                 If ChaveAcessoCTE.Trim.Length = 44 Then
                                     QtdeNaoPertencente = QtdeNaoPertencente + 1
                                     GoTo pula3

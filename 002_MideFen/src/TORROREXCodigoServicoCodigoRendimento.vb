@@ -88,10 +88,10 @@ Public Class TORROREXCodigoServicoCodigoRendimento
                 UsuarioManutencao = RS("UsuarioManutencao").ToString
                 DataManutencao = RS("DataManutencao").ToString
 
-                SelecionarRegistro = False
+                SelecionarRegistro = True
 
             Else
-                SelecionarRegistro = True
+                SelecionarRegistro = False
             End If
 
 
@@ -363,7 +363,8 @@ Public Class TORROREXCodigoServicoCodigoRendimento
 
             cmd.CommandText = SQL
             dtAdapter.SelectCommand = cmd
-            ' Fill adds rows to the same "Tabela" each time this runs on one instance.
+            ' Fill adds rows to the same "Tabela", so the rows of an earlier call are cleared first.
+            DataSet.Clear()
             dtAdapter.Fill(DataSet, "Tabela")
             dgv.DataSource = DataSet
             dgv.DataMember = "Tabela"
