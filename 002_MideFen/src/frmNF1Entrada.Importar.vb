@@ -272,6 +272,7 @@ Partial Public Class frmNF1Entrada
                         CodTribCOFINS = ""
                         vSitTributariaCOFINS = ""
                         vPercRedBaseICMS = ""
+                        vBaseICMS = ""
                         CFOPItemAux = ""
                         btnNovoItem_Click(sender, e)
                         With DataGridItens.Rows(DataGridItens.Rows.Count - 1)
@@ -352,6 +353,9 @@ Partial Public Class frmNF1Entrada
                                     .Cells("CodigoServicoISS").Value = NotaEntrada.CodigoServicoISS
                                     .Cells("TributacaoPIS").Value = NotaEntrada.CSTPis
                                     .Cells("TributacaoCOFINS").Value = NotaEntrada.CSTCofins
+                                    ' The product's ICMS base reduction is what the "020" block below applies.
+                                    vPercRedBaseICMS = NotaEntrada.ICMSReducOpeInt
+                                    vBaseICMS = NotaEntrada.ICMSReducOpeInt
                                     DataGridItens.Refresh()
 
                                 End If
