@@ -48,9 +48,9 @@ Partial Public Class frmNF1Entrada
             ' form field touched. Lines with an empty first column are allowed.
             Dim QtdLinhas As Int64 = 0
             Dim IndValidoREDEF As Boolean = True
-            ' ASCII decoding turns every byte above 127 into "?", so accented text arrives
-            ' altered.
-            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.ASCII)
+            ' Read as Windows-1252, as the project's other text readers do, so accented names and
+            ' addresses arrive intact.
+            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.GetEncoding(1252))
                 Do While Not readerArquivo.EndOfStream
                     QtdLinhas = QtdLinhas + 1
                     Dim TextoLinha As String = readerArquivo.ReadLine
@@ -131,7 +131,7 @@ Partial Public Class frmNF1Entrada
             Dim CNPJCPFEmitente As String = ""
             NotaImportada = False
 
-            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.ASCII)
+            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.GetEncoding(1252))
 
 
                 Do While Not readerArquivo.EndOfStream
