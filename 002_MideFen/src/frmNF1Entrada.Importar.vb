@@ -121,9 +121,11 @@ Partial Public Class frmNF1Entrada
 
 
             ' The maximum comes from the first pass over the same file, and the loop below adds
-            ' one per line, so Value ends equal to Maximum.
+            ' one per line from zero, so Value ends equal to Maximum. Value is set here because an
+            ' earlier run that ended with a Return skipped the reset at the end.
             ProgressBar1.Minimum = 0
             ProgressBar1.Maximum = QtdLinhas
+            ProgressBar1.Value = 0
 
             ' Identificacao is restored from this copy before every line and after the loop, so a
             ' change made while handling one line does not reach the next.
