@@ -480,8 +480,9 @@ Partial Public Class frmNF1Entrada
 
         Catch ex As Exception
 
-            ' Any uncaught error ends the run. Its message is only appended to the not-processed
-            ' log, with no message shown to the user.
+            ' Any uncaught error ends the run. Its message is shown to the user and appended to the
+            ' not-processed log.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             IO.File.AppendAllText(LogNotasNaoProcessadas, ex.Message)
 
         Finally
