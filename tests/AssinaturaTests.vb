@@ -2,6 +2,7 @@ Imports MideFen
 Imports System.Security.Cryptography.X509Certificates
 
 ' NFE.vb's event sending: the event file is signed in place on the infEvento Id before it goes out.
+' NFC.vb's consultation (no web service here) clears what the previous note's query left.
 Public Class AssinaturaTests
 
     <Fact>
@@ -43,6 +44,17 @@ Public Class AssinaturaTests
         Dim Verificador As New System.Security.Cryptography.Xml.SignedXml(Documento)
         Verificador.LoadXml(Assinatura)
         Assert.True(Verificador.CheckSignature(Certificado, True))
+    End Sub
+
+    <Fact>
+    Public Sub ConsultaNFC_OutraNota_NaoGuardaEventosDaAnterior()
+        Dim Consulta As New NFC
+        Consulta.Ambiente = "1"
+        Consulta.TabelaEventos.Rows.Add("110111")
+        Consulta.HouveRespostaEventoDeCancelamento = True
+        Assert.ThrowsAny(Of Exception)(Sub() Consulta.ExecutaWebServicesConsultaNFC("1", "12345678000100", "35240112345678000199650010000012341000012345", "N", Path.GetTempPath()))
+        Assert.Equal(0, Consulta.TabelaEventos.Rows.Count)
+        Assert.False(Consulta.HouveRespostaEventoDeCancelamento)
     End Sub
 
 End Class

@@ -201,9 +201,10 @@ Public Class NFC
         ws.Url = "https://servicos.example/Servicos/ITWS/ServicosInternos/ServicosNFE.asmx"
         Try
 
-            ' Earlier results are cleared so an error does not leave values from a previous query.
-            ' TabelaEventos and HouveRespostaEventoDeCancelamento are not reset, so their contents
-            ' build up across calls.
+            ' Earlier results, events and the cancellation flag included, are cleared so neither an
+            ' error nor another note's query leaves values from a previous query.
+            TabelaEventos.Clear()
+            HouveRespostaEventoDeCancelamento = False
             EnderecoURL = ""
             VersaoAplicProcesamento = ""
             CodigoResposta = ""
