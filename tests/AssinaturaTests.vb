@@ -1,7 +1,8 @@
 Imports MideFen
 Imports System.Security.Cryptography.X509Certificates
 
-' NFE.vb's event sending: the event file is signed in place on the infEvento Id before it goes out.
+' NFE.vb's event sending: the event file is signed in place on the infEvento Id before it goes out,
+' and a CT-e consultation's request keeps its tpAmb on the instance's next call.
 ' NFC.vb's consultation (no web service here) clears what the previous note's query left.
 Public Class AssinaturaTests
 
@@ -55,6 +56,28 @@ Public Class AssinaturaTests
         Assert.ThrowsAny(Of Exception)(Sub() Consulta.ExecutaWebServicesConsultaNFC("1", "12345678000100", "35240112345678000199650010000012341000012345", "N", Path.GetTempPath()))
         Assert.Equal(0, Consulta.TabelaEventos.Rows.Count)
         Assert.False(Consulta.HouveRespostaEventoDeCancelamento)
+    End Sub
+
+    <Fact>
+    Public Sub ConsultaCTe_SegundaChamada_MantemOTpAmb()
+        ' With no endpoint in WSCTE.XML the service is not reached; each call still writes its
+        ' request.
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Pasta)
+        File.WriteAllText(Path.Combine(Pasta, "WSCTE.XML"), "<WS/>")
+        Dim Consulta As New NFE
+        Consulta.Ambiente = "1"
+        Consulta.UF = "SP"
+        Consulta.ChaveAcessoNFE = "35240112345678000199570010000012341000012345"
+        Consulta.NomeDadosXML = Path.Combine(Pasta, "ConsultaCTe-ped.XML")
+        Consulta.NomeRespostaXML = Path.Combine(Pasta, "ConsultaCTe-rec.XML")
+        For Vez As Integer = 1 To 2
+            Consulta.CTEExecutaWebServices(Pasta, NFE.UrlWSDL.ConsultaNF, Pasta, New X509Certificate2())
+        Next
+        Dim Pedido As New System.Xml.XmlDocument
+        Pedido.Load(Consulta.NomeDadosXML)
+        Directory.Delete(Pasta, True)
+        Assert.Equal("1", Pedido.GetElementsByTagName("tpAmb")(0).InnerText)
     End Sub
 
 End Class

@@ -178,12 +178,13 @@ Public Class NFE
         RetRecepcao = ""
         DownloadNFE = ""
 
-        ' Ambiente is rewritten on the instance to the element name to search for, and keeps that
-        ' value after this call.
+        ' The element name to search for is worked out locally, so the instance keeps its Ambiente
+        ' for later calls.
+        Dim AmbienteElemento As String = Ambiente
         If Ambiente = "1" Or Ambiente = "3" Then
-            Ambiente = "PRODUCAO"
+            AmbienteElemento = "PRODUCAO"
         ElseIf Ambiente = "2" Or Ambiente = "4" Then
-            Ambiente = "HOMOLOGACAO"
+            AmbienteElemento = "HOMOLOGACAO"
         End If
 
         If EnderecoWS = "RecepcaoEvento" Then
@@ -197,7 +198,7 @@ Public Class NFE
         Do While RDownload.Read
             If RDownload.NodeType = Xml.XmlNodeType.Text And RDownload.Value = UF Then
                 Do While RDownload.Read
-                    If RDownload.NodeType = Xml.XmlNodeType.Element And RDownload.Name.ToUpper = Ambiente.ToUpper Then
+                    If RDownload.NodeType = Xml.XmlNodeType.Element And RDownload.Name.ToUpper = AmbienteElemento.ToUpper Then
                         Do While RDownload.Read
                             If RDownload.NodeType = Xml.XmlNodeType.Element Then EnderecoWS = RDownload.Name
                             If RDownload.NodeType = Xml.XmlNodeType.Text Then
@@ -223,7 +224,7 @@ Public Class NFE
                             End If
                             ' Leaving at the environment's closing tag keeps entries for the other
                             ' environment of the same UF from overwriting these.
-                            If RDownload.NodeType = Xml.XmlNodeType.EndElement And RDownload.Name.ToUpper = Ambiente.ToUpper Then GoTo final
+                            If RDownload.NodeType = Xml.XmlNodeType.EndElement And RDownload.Name.ToUpper = AmbienteElemento.ToUpper Then GoTo final
                         Loop
                         GoTo final
                     End If
@@ -1306,8 +1307,6 @@ FimTransmissao:
 
             End If
 
-            ' The endpoint lookup runs after AmbienteTransmissao was worked out, because it
-            ' rewrites the Ambiente field.
             EnderecoURL = EnderecoWSDL_Orig_CTE(UrlWSDL, "CTE", MySettingsPathNFeWSDL)
             Dim MonitorWebServices As New RalvaNia.RalvaNia
             MonitorWebServices.ConsomeWebServicesCTE(oAssinaturaDigital.oCertificado, EnderecoURL, UrlWSDL, NomeDadosXML, NomeRespostaXML, funcoes.CodigoUFCodigo(UF), VersaoDados)
