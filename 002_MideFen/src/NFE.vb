@@ -1568,7 +1568,7 @@ FimTransmissao:
 
                     Dim EventoXMLOK As String = ""
                     EventoXMLOK &= "<?xml version=""1.0"" encoding=""UTF-8""?>"
-                    EventoXMLOK &= "<procEventoCTe versao=""" & VersaoEventoAutorizado & """ xmlns=""http://www.portalfiscal.inf.br/CTe"">"
+                    EventoXMLOK &= "<procEventoCTe versao=""" & VersaoEventoAutorizado & """ xmlns=""http://www.portalfiscal.inf.br/cte"">"
                     EventoXMLOK &= RProtocoloEvento(y).InnerXml
                     EventoXMLOK &= "</procEventoCTe>"
                     MyRowEvento.Item("EventoXML") = EventoXMLOK
@@ -1961,7 +1961,7 @@ FimTransmissao:
 
                     Dim EventoXMLOK As String = ""
                     EventoXMLOK &= "<?xml version=""1.0"" encoding=""UTF-8""?>"
-                    EventoXMLOK &= "<procEventoCTe versao=""" & VersaoEventoAutorizado & """ xmlns=""http://www.portalfiscal.inf.br/CTe"">"
+                    EventoXMLOK &= "<procEventoCTe versao=""" & VersaoEventoAutorizado & """ xmlns=""http://www.portalfiscal.inf.br/cte"">"
                     EventoXMLOK &= RProtocoloEvento(y).InnerXml
                     EventoXMLOK &= "</procEventoCTe>"
                     MyRowEvento.Item("EventoXML") = EventoXMLOK
