@@ -53,17 +53,15 @@ Public Class DisplayExportExcel
                                 If celC.Visible = True Then
                                     ' A cell whose Value is Nothing is written as an empty cell.
                                     If TypeOf celC.Value Is DateTime Then
-                                        ' NumberFormat is set on every cell of the sheet, not just
-                                        ' the one being written.
-                                        objSheet.Cells.NumberFormat = "@"
+                                        objSheet.Cells(LINHA, col).NumberFormat = "@"
                                         objSheet.Cells(LINHA, col) = Format(celC.Value, "dd/MM/yyyy")
                                     Else
                                         ' Numeric-looking strings are stored as text so a value
                                         ' like "007" keeps its leading zeros.
                                         If IsNumeric(celC.Value) And TypeOf celC.Value Is String Then
-                                            objSheet.Cells.NumberFormat = "@"
+                                            objSheet.Cells(LINHA, col).NumberFormat = "@"
                                         Else
-                                            objSheet.Cells.NumberFormat = OldFormat
+                                            objSheet.Cells(LINHA, col).NumberFormat = OldFormat
                                         End If
                                         objSheet.Cells(LINHA, col) = celC.Value
                                     End If
@@ -95,16 +93,16 @@ Public Class DisplayExportExcel
                             For Each celC As DataGridViewCell In lin.Cells
                                 If celC.Visible = True Then
                                     If TypeOf celC.Value Is DateTime Then
-                                        objSheet.Cells.NumberFormat = "@"
+                                        objSheet.Cells(LINHA, col).NumberFormat = "@"
                                         objSheet.Cells(LINHA, col) = Format(celC.Value, "dd/MM/yyyy")
                                     Else
                                         If Not IsNumeric(celC.Value) And TypeOf celC.Value Is String Then
-                                            objSheet.Cells.NumberFormat = "@"
+                                            objSheet.Cells(LINHA, col).NumberFormat = "@"
                                         Else
                                             If IsNumeric(celC.Value) And TypeOf celC.Value Is String Then
-                                                objSheet.Cells.NumberFormat = "@"
+                                                objSheet.Cells(LINHA, col).NumberFormat = "@"
                                             Else
-                                                objSheet.Cells.NumberFormat = OldFormat
+                                                objSheet.Cells(LINHA, col).NumberFormat = OldFormat
                                             End If
                                         End If
                                         objSheet.Cells(LINHA, col) = celC.Value
