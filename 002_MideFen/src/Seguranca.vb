@@ -410,7 +410,13 @@ Public Class Seguranca
             End If
             SQL += " and ("
             SQL += " exists (select 1 from TORROREXUsuariosAdminCentralizadores e"
-            SQL += " where e.CPF = u.CPF )"
+            SQL += " where e.CPF = u.CPF"
+            ' The context list comes quoted and comma-separated, as ListaCentralizadoresAdministrador
+            ' returns it; each centralizer goes as a parameter.
+            For Each Centralizador As String In ListaContextoCentralizadores.Split(","c)
+                Cmd.Parameters.AddWithValue("?", Centralizador.Trim.Trim("'"c).Replace("''", "'"))
+            Next
+            SQL += " and   e.centralizador in (" & String.Join(",", Enumerable.Repeat("?", Cmd.Parameters.Count)) & "))"
             SQL += " )"
             SQL += " ORDER BY u.Nome"
             Cmd.CommandText = SQL
