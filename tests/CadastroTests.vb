@@ -19,6 +19,14 @@ Public Class CadastroTests
         Assert.False(Funcoes.ValidaCNPJ_CPF("5299822472"))
     End Sub
 
+    ' A number with thousands grouping reads the same in both forms, "1.450,00" and "1,450.00".
+    <Fact>
+    Public Sub MyVal_MilharComVirgulaEDecimalComPontoLeOValorInteiro()
+        Assert.Equal(1450.0, TORROREXMonitorFuncoes.MyVal("1.450,00"))
+        Assert.Equal(1450.0, TORROREXMonitorFuncoes.MyVal("1,450.00"))
+        Assert.Equal(1234567.5, TORROREXMonitorFuncoes.MyVal("1,234,567.50"))
+    End Sub
+
     ' The CFOP x UsoItem register takes a single digit 1 to 7: "1.5" is refused and cleared, not
     ' stored. Mono's OleDbConnection constructor throws, so the screen's field initializers can't
     ' run here; the check reads only its two boxes.
