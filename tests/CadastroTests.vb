@@ -27,6 +27,14 @@ Public Class CadastroTests
         Assert.Equal(1234567.5, TORROREXMonitorFuncoes.MyVal("1,234,567.50"))
     End Sub
 
+    ' The SQL text of a grouped amount keeps its size in both forms: "1,234,567.50" gives 1234567.5.
+    <Fact>
+    Public Sub SQLDecimal_MilharComVirgulaEDecimalComPontoMantemOValor()
+        Assert.Equal("1450", TORROREXMonitorFuncoes.SQLDecimal("1.450,00"))
+        Assert.Equal("1450", TORROREXMonitorFuncoes.SQLDecimal("1,450.00"))
+        Assert.Equal("1234567.5", TORROREXMonitorFuncoes.SQLDecimal("1,234,567.50"))
+    End Sub
+
     ' The CFOP x UsoItem register takes a single digit 1 to 7: "1.5" is refused and cleared, not
     ' stored. Mono's OleDbConnection constructor throws, so the screen's field initializers can't
     ' run here; the check reads only its two boxes.

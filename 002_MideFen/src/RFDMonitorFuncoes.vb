@@ -169,6 +169,7 @@ Partial Public Class TORROREXMonitorFuncoes
 
         If varString.IndexOf(",") >= 0 And varString.IndexOf(".") >= 0 Then
             'ex =1.450,00  ou  1,450.00
+            If varString.LastIndexOf(".") > varString.LastIndexOf(",") Then varString = varString.Replace(",", "").Replace(".", ",") '1,450.00 -> 1450,00
             varString = varString.Replace(".", "|") '1|450,00
             varString = varString.Replace(",", ".") '1|450.00
             varString = varString.Replace("|", "") '1450.00
