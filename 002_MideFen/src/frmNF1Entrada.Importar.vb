@@ -48,9 +48,9 @@ Partial Public Class frmNF1Entrada
             ' form field touched. Lines with an empty first column are allowed.
             Dim QtdLinhas As Int64 = 0
             Dim IndValidoREDEF As Boolean = True
-            ' ASCII decoding turns every byte above 127 into "?", so accented text arrives
-            ' altered.
-            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.ASCII)
+            ' Read as Windows-1252, as the project's other text readers do, so accented names and
+            ' addresses arrive intact.
+            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.GetEncoding(1252))
                 Do While Not readerArquivo.EndOfStream
                     QtdLinhas = QtdLinhas + 1
                     Dim TextoLinha As String = readerArquivo.ReadLine
@@ -121,9 +121,11 @@ Partial Public Class frmNF1Entrada
 
 
             ' The maximum comes from the first pass over the same file, and the loop below adds
-            ' one per line, so Value ends equal to Maximum.
+            ' one per line from zero, so Value ends equal to Maximum. Value is set here because an
+            ' earlier run that ended with a Return skipped the reset at the end.
             ProgressBar1.Minimum = 0
             ProgressBar1.Maximum = QtdLinhas
+            ProgressBar1.Value = 0
 
             ' Identificacao is restored from this copy before every line and after the loop, so a
             ' change made while handling one line does not reach the next.
@@ -131,7 +133,7 @@ Partial Public Class frmNF1Entrada
             Dim CNPJCPFEmitente As String = ""
             NotaImportada = False
 
-            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.ASCII)
+            Using readerArquivo As New IO.StreamReader(Arquivo, System.Text.Encoding.GetEncoding(1252))
 
 
                 Do While Not readerArquivo.EndOfStream
@@ -272,6 +274,7 @@ Partial Public Class frmNF1Entrada
                         CodTribCOFINS = ""
                         vSitTributariaCOFINS = ""
                         vPercRedBaseICMS = ""
+                        vBaseICMS = ""
                         CFOPItemAux = ""
                         btnNovoItem_Click(sender, e)
                         With DataGridItens.Rows(DataGridItens.Rows.Count - 1)
@@ -352,6 +355,9 @@ Partial Public Class frmNF1Entrada
                                     .Cells("CodigoServicoISS").Value = NotaEntrada.CodigoServicoISS
                                     .Cells("TributacaoPIS").Value = NotaEntrada.CSTPis
                                     .Cells("TributacaoCOFINS").Value = NotaEntrada.CSTCofins
+                                    ' The product's ICMS base reduction is what the "020" block below applies.
+                                    vPercRedBaseICMS = NotaEntrada.ICMSReducOpeInt
+                                    vBaseICMS = NotaEntrada.ICMSReducOpeInt
                                     DataGridItens.Refresh()
 
                                 End If
@@ -474,8 +480,9 @@ Partial Public Class frmNF1Entrada
 
         Catch ex As Exception
 
-            ' Any uncaught error ends the run. Its message is only appended to the not-processed
-            ' log, with no message shown to the user.
+            ' Any uncaught error ends the run. Its message is shown to the user and appended to the
+            ' not-processed log.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MENSAGEM")
             IO.File.AppendAllText(LogNotasNaoProcessadas, ex.Message)
 
         Finally
